@@ -1,0 +1,328 @@
+Option Strict Off
+Option Explicit On
+
+Namespace KGTrayObjects
+Partial Public Class Downcomer
+
+
+    Private da As AlleRio.TrayFunc
+
+    Private ds As a
+    Private dt As Boolean
+    Private bd, dv, ej As a
+    Private ey As Double
+    Private fb, fc As Double
+    Private fo, fp As Boolean
+    Private fq As Boolean
+    Private ft As Double
+
+#Region "Bottom Chord Length Field Setups"
+
+    Property BtmEfChordLgtFt() As Double
+        Get
+            BtmEfChordLgtFt = BtmEfChordLgtM / cz.MtoFtCFac
+        End Get
+        Set(ByVal Value As Double)
+            If ds.hc = False And bd.hc = False Then
+                ' A value of zero or less keeps the stored length but clears dt, so the getter
+                ' goes back to computing it. The whole setter is ignored while ds.hc or bd.hc is
+                ' set.
+                If Value <= 0 Then 'Do not overwrite calculated value with 0 or negative value
+                    dt = False
+                Else
+                    ds.hb = Value * cz.MtoFtCFac
+                    dt = True
+                End If
+            End If
+        End Set
+    End Property
+
+    ReadOnly Property BtmEfChordLgtM() As Double 'Downcomer effective bottom chord length
+        Get
+            ' The order matters: a fixed or entered length (ds.hc or dt) comes first, then
+            ' BtmChordLgtM when fp or fq is set, and only then the geometric calculation.
+            If ds.hc Or dt Then
+                BtmEfChordLgtM = ds.hb
+            ElseIf fp Or fq Then
+                BtmEfChordLgtM = BtmChordLgtM
+            Else
+                Dim Radius As Double
+                ' A negative radius is clamped to zero so it cannot shift the reference distance
+                ' used below.
+                If RadiusM < 0 Then Radius = 0 Else Radius = RadiusM
+                Dim DwcrRefChLenToWallM As Double
+                If isNoBoxx Then
+                    If intType = 1 Or intType = 5 Or intType = 6 Then
+
+                        'Unless the wall of a Box-X downcomer is straight, use lower weir design parameters for VB and SB
+                        If isClampingBarStraight Then
+                            DwcrRefChLenToWallM = TopEtoWDistM + TopWdtM
+                        Else
+                            DwcrRefChLenToWallM = BtmEtoWDistM + BtmWdtM + Radius
+                        End If
+                    Else
+
+                        'Unless the wall of a Box-X downcomer is straight, use lower weir design parameters for HB
+                        If isClampingBarStraight Then
+                            DwcrRefChLenToWallM = TopEtoWDistM
+                        Else
+                            DwcrRefChLenToWallM = BtmEtoWDistM - Radius
+                        End If
+                    End If
+                    ' The factor (6 - PctBlBtmChord) / 6 reduces the segment length for blocking.
+                    ' For example, PctBlBtmChord = 1.5 keeps 0.75 of it, and 6 gives zero.
+                    BtmEfChordLgtM = da.SgmLgtCalc(db, DwcrRefChLenToWallM, WallDistanceM) * (6 - PctBlBtmChord) / 6
+                Else
+                    ' Any intType other than 4, 5, 6 or 7 falls through and returns 0. Types 4, 5
+                    ' and 7 add BtmWdtM, and type 6 does not.
+                    Select Case intType
+                        Case 4
+                            BtmEfChordLgtM = BoxLgtM * (6 - PctBlBtmChord) / 6 + BtmWdtM
+                        Case 5, 7
+                            BtmEfChordLgtM = BoxLgtM * (6 - PctBlBtmChord) / 6 + 1 * BtmWdtM
+                        Case 6
+                            BtmEfChordLgtM = BoxLgtM * (6 - PctBlBtmChord) / 6
+                    End Select
+                End If
+            End If
+
+        End Get
+    End Property 'BtmEfChordLgtM
+
+    ReadOnly Property ReceiveChordLgtM() As Double 'Length of the chord features of the side of the downcomer downstream of the flow line
+        Get
+            Dim RoundChAng As Double
+            ' When abg is 2 or 3, that case takes precedence over fp and fq, and the segment is
+            ' measured at BtmEtoWDistM without ReceiveWdtM.
+            If abg = 2 Or abg = 3 Then
+                ReceiveChordLgtM = da.SgmLgtCalc(db, BtmEtoWDistM, WallDistanceM)
+            ElseIf fp Or fq Then
+                If abg = 1 Then
+                    ' With no chords the full half circumference Pi * d is used, which also avoids
+                    ' dividing by zero. Otherwise n chords each span Pi / n, so 3 chords span Pi /
+                    ' 3 each.
+                    If intNumberOfChords = 0 Then
+                        ReceiveChordLgtM = cz.Pi * (db - 1 * BtmWdtM)
+                    Else
+                        RoundChAng = 1 * cz.Pi / intNumberOfChords
+                        ReceiveChordLgtM = intNumberOfChords * da.ChordLgt(db - 1 * BtmWdtM, RoundChAng)
+                    End If
+                Else
+                    If intNumberOfChords = 0 Then
+                        ReceiveChordLgtM = cz.Pi * BtmWdtM
+                    Else
+                        RoundChAng = 1 * cz.Pi / intNumberOfChords
+                        ReceiveChordLgtM = intNumberOfChords * da.ChordLgt(BtmWdtM, RoundChAng)
+                    End If
+                End If
+            Else
+                ReceiveChordLgtM = da.SgmLgtCalc(db, BtmEtoWDistM + ReceiveWdtM, WallDistanceM)
+            End If
+
+        End Get
+    End Property 'ReceiveChordLgtM
+
+    ''' <summary>
+    ''' This reports only ds.hc; a length entered through BtmEfChordLgtFt sets dt instead.
+    ''' </summary>
+    ReadOnly Property isBtmEfChordLgtF() As Boolean
+        Get
+            isBtmEfChordLgtF = ds.hc
+        End Get
+    End Property
+
+#End Region
+
+#Region "Downcomer Clearance Field Setups"
+
+    ReadOnly Property Clearance() As Double
+        Get
+            Clearance = ClearanceM / cz.HeightConversionFactor
+        End Get
+    End Property
+
+    Property ClearanceIn() As Double
+        Get
+            ClearanceIn = ClearanceM / cz.MtoInCFac
+        End Get
+        Set(ByVal Value As Double)
+            If ej.hc = False Then
+                ej.hb = Value * cz.MtoInCFac
+            End If
+        End Set
+
+    End Property
+
+    WriteOnly Property SetClearance() As Double
+        Set(ByVal Value As Double)
+            ' The value is taken in metres without conversion and is ignored while the clearance
+            ' is fixed.
+            If ej.hc = False Then
+                ej.hb = Value
+            End If
+
+        End Set
+    End Property
+
+    Property isClearanceF() As Boolean
+        Get
+            isClearanceF = ej.hc
+        End Get
+        Set(ByVal Value As Boolean)
+            ej.hc = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' This value is stored as given, with no unit conversion and no fixed-flag check.
+    ''' </summary>
+    Property RefClearanceIn() As Double
+        Get
+            RefClearanceIn = ey
+        End Get
+        Set(ByVal Value As Double)
+            ey = Value
+        End Set
+    End Property
+
+#End Region
+
+#Region "Weir Height Field Setups"
+
+    ReadOnly Property WeirHt() As Double
+        Get
+            WeirHt = WeirHtM / cz.HeightConversionFactor 'Does not set depression by subtracting depression from weir-height
+        End Get 'Is subtracted from spacing above in spacing above computations
+    End Property
+
+    Property WeirHtM() As Double 'Does not set depression by subtracting depression from weir-height
+        Get
+            ' The stepped default applies only when fo is set and the height is not fixed. ft
+            ' below 15 gives 12 in, 15 to 16 gives 16 in, 16 to 17 gives 15 in, and 17 or more
+            ' gives 14 in.
+            If fo And dv.hc = False Then
+                If ft < 15 Then
+                    WeirHtM = 12 * cz.MtoInCFac
+                ElseIf ft < 16 Then
+                    WeirHtM = 16 * cz.MtoInCFac
+                ElseIf ft < 17 Then
+                    WeirHtM = 15 * cz.MtoInCFac
+                Else
+                    WeirHtM = 14 * cz.MtoInCFac
+                End If
+            Else
+                WeirHtM = dv.hb
+            End If
+
+        End Get
+        Set(ByVal Value As Double)
+            ' Zero or a negative value clears the fixed flag but is still stored and still raises
+            ' WeirHtUpdate.
+            If Value > 0 Then
+                dv.hc = True
+            Else
+                dv.hc = False
+            End If
+            dv.hb = Value
+            RaiseEvent WeirHtUpdate(dv.hb)
+        End Set
+
+    End Property
+
+    ReadOnly Property WeirHtIn() As Double
+        Get
+            WeirHtIn = WeirHtM / cz.MtoInCFac
+        End Get
+    End Property
+
+    WriteOnly Property SetWeirHtM() As Double
+        Set(ByVal Value As Double)
+            ' Fixed heights are left alone, and no WeirHtUpdate event is raised.
+            If dv.hc = False Then
+                dv.hb = Value
+            End If
+
+        End Set
+    End Property
+
+    WriteOnly Property SetZeroWeirHtM() As Double
+        Set(ByVal Value As Double)
+            ' This fills the height only when the stored value is exactly 0, whether or not it is
+            ' fixed.
+            If dv.hb = 0 Then
+                dv.hb = Value
+            End If
+
+        End Set
+    End Property
+
+    WriteOnly Property SetWeirHtIn() As Double
+        Set(ByVal Value As Double)
+            If dv.hc = False Then
+                dv.hb = Value * cz.MtoInCFac
+            End If
+
+        End Set
+    End Property
+
+    Property isWeirHtF() As Boolean
+        Get
+            isWeirHtF = dv.hc
+        End Get
+        Set(ByVal Value As Boolean)
+            dv.hc = Value
+        End Set
+    End Property
+
+#End Region
+
+#Region "Spacing Field Setups"
+
+    ReadOnly Property SpacingAbove() As Double 'Calculated offset of weir height to spacing above in ft over what it is in m
+        Get
+            SpacingAbove = SpacingAboveM / cz.HeightConversionFactor
+        End Get
+    End Property
+
+    ReadOnly Property SpacingAboveM() As Double
+        Get
+            ' Spacing is held in inches in fb, and metres are derived from it, so 24 in becomes 24
+            ' * MtoInCFac.
+            SpacingAboveM = SpacingAboveIn * cz.MtoInCFac
+        End Get
+    End Property
+
+    Property SpacingAboveIn() As Double
+        Get
+            SpacingAboveIn = fb
+        End Get
+        Set(ByVal Value As Double)
+            fb = Value
+        End Set
+    End Property
+
+    ReadOnly Property SpacingBelowM() As Double
+        Get
+            SpacingBelowM = SpacingBelowIn * cz.MtoInCFac
+        End Get
+    End Property
+
+    Property SpacingBelowIn() As Double
+        Get
+            SpacingBelowIn = fc
+        End Get
+        Set(ByVal Value As Double)
+            fc = Value
+        End Set
+    End Property
+
+    ReadOnly Property EscArea() As Double
+        Get
+            EscArea = EscAreaM2 / cz.AreaConversionFactor
+        End Get
+    End Property
+
+#End Region
+
+End Class
+End Namespace

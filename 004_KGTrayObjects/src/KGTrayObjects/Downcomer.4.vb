@@ -1,0 +1,305 @@
+Option Strict Off
+Option Explicit On
+
+Imports KGUnitConversion.KGConversions
+Imports KGDefinitions.KGConstants
+Imports System.Math
+Imports System.String
+Imports System.Double
+Imports KGTrayObjects.KGTrayDefinitions
+#Disable Warning BC42105 ' Function '...' doesn't return a value on all code paths
+#Disable Warning BC42105 ' Function '...' doesn't return a value on all code paths
+#Disable Warning BC42105 ' Function '...' doesn't return a value on all code paths
+#Disable Warning BC42105 ' Function '...' doesn't return a value on all code paths
+Namespace KGTrayObjects
+Partial Public Class Downcomer
+
+	Private dc As Double        							'manholedia
+	Private dd As Double        							'ringwdt
+	Private fe As a
+	Private ff As a
+	Private fg As a
+
+	Private fl As Boolean       							'isProValveTrays
+	Private cm As Short       								'SFtype
+	Private fm As Boolean
+	Private fx As a
+	Private fy As a
+	Private ga As a
+	Private gb As Boolean
+
+	Private ak As Double
+
+	Public Property TopNetAreaM2() As Double 	'topnetarea m2
+		Get
+
+			If fx.hc = False Then
+				If fp Or fq Then
+					Dim startofFirstInnerChordLocationM As Double
+					' Isotriangular: the ring between the tower circle and a circle shrunk by
+					' TopWdtM on each side. For example, a 2.0 m tower with 0.1 m width gives a
+					' 1.8 m inner circle.
+					If abg = TBC_IsotriangularTray Then
+						TopNetAreaM2 = da.CircleAreaCalc(db) - da.CircleAreaCalc(db - 2 * TopWdtM)
+						' The count check also keeps the chord length division below from dividing
+						' by zero.
+						If intNumberOfChords > 0 Then
+							startofFirstInnerChordLocationM = da.SgmWdtCalc(db - 2 * TopWdtM, TopChordLgtM / intNumberOfChords)
+							TopNetAreaM2 += intNumberOfChords * da.SgmAreaCalc(db - 2 * TopWdtM, startofFirstInnerChordLocationM, 0)
+						End If
+					Else
+						Dim doesSupportPipeExist As Boolean
+						' Circular layout: support pipe area and chord segments are subtracted,
+						' the opposite sign from the isotriangular case.
+						TopNetAreaM2 = da.CircleAreaCalc(TopWdtM) - da.CircleAreaCalc(SupportPipeDiaM)
+						doesSupportPipeExist = intNumberOfChords > 0
+						If doesSupportPipeExist Then
+							startofFirstInnerChordLocationM = da.SgmWdtCalc(TopWdtM, TopChordLgtM / intNumberOfChords)
+							TopNetAreaM2 -= intNumberOfChords * da.SgmAreaCalc(TopWdtM, startofFirstInnerChordLocationM, 0)
+						End If
+					End If
+				Else
+					If isNoBoxx = True Then
+						If abg = TBC_IsosceleTray Then
+							TopNetAreaM2 = da.SgmAreaCalc(ha, TopWdtM - de, WallDistanceM)
+						Else
+							' The strip between two segment widths. For example, TopEtoWDistM 0.5,
+							' de 0.05 and TopWdtM 0.2 give widths 0.65 and 0.45.
+							TopNetAreaM2 = da.SgmAreaCalc(ha, TopEtoWDistM + TopWdtM - de, WallDistanceM) _
+							- da.SgmAreaCalc(ha, TopEtoWDistM - de, WallDistanceM)
+						End If
+					Else
+						TopNetAreaM2 = BoxLgtM * TopWdtM
+					End If
+				End If
+			Else
+				TopNetAreaM2 = fx.hb
+			End If
+		End Get
+		Set(value As Double)
+			Dim isAboveGrossArea As Boolean
+			If value > 0 Then
+				fx.hc = True
+				fx.hb = value
+				' A top net area above TopGrossAreaM2 is also written into fy.hb, so the stored
+				' gross value is never left below it.
+				isAboveGrossArea = value > TopGrossAreaM2
+				If isAboveGrossArea Then
+					fy.hb = value
+				End If
+			Else
+				' Zero or negative clears fx.hc, so the getter goes back to computing the area
+				' from geometry.
+				fx.hc = False
+			End If
+		End Set
+	End Property
+	Public ReadOnly Property TopNetArea() As Double
+		Get
+			TopNetArea = TopNetAreaM2 / cz.AreaConversionFactor
+		End Get
+	End Property
+	Public ReadOnly Property TopNetAreaSqFt() As Double
+		Get
+			TopNetAreaSqFt = TopNetAreaM2 / cz.M2toFt2CFac
+		End Get
+	End Property
+	Public Property BtmNetAreaM2() As Double 	'btmnetarea
+		Get
+			' Unlike the top area, the fp/fq layouts are only reached when isNoBoxx is True.
+			' Otherwise box length times bottom width is used.
+			If ga.hc Or gb Then
+				BtmNetAreaM2 = ga.hb
+			ElseIf isNoBoxx = True Then
+				Dim startofFirstInnerChordLocationM As Double
+				If fp Or fq Then
+					If abg = TBC_IsotriangularTray Then
+						BtmNetAreaM2 = da.CircleAreaCalc(db) - da.CircleAreaCalc(db - 2 * BtmWdtM)
+						If intNumberOfChords > 0 Then
+							startofFirstInnerChordLocationM = da.SgmWdtCalc(db - 2 * BtmWdtM, BtmChordLgtM / intNumberOfChords)
+							BtmNetAreaM2 += intNumberOfChords * da.SgmAreaCalc(db - 2 * BtmWdtM, startofFirstInnerChordLocationM, 0)
+						End If
+					Else
+						Dim doesSupportPipeExist As Boolean
+						BtmNetAreaM2 = da.CircleAreaCalc(BtmWdtM) - da.CircleAreaCalc(SupportPipeDiaM)
+						doesSupportPipeExist = intNumberOfChords > 0
+						If doesSupportPipeExist Then
+							startofFirstInnerChordLocationM = da.SgmWdtCalc(BtmWdtM, BtmChordLgtM / intNumberOfChords)
+							BtmNetAreaM2 -= intNumberOfChords * da.SgmAreaCalc(BtmWdtM, startofFirstInnerChordLocationM, 0)
+						End If
+					End If
+				Else
+					If abg = TBC_IsosceleTray Then
+						BtmNetAreaM2 = da.SgmAreaCalc(ha, BtmWdtM - de, WallDistanceM)
+					Else
+						BtmNetAreaM2 = da.SgmAreaCalc(ha, BtmEtoWDistM - de + BtmWdtM, WallDistanceM) _
+						- da.SgmAreaCalc(ha, BtmEtoWDistM - de, WallDistanceM)
+					End If
+				End If
+			Else
+				' For example, BoxLgtM 1.5 and BtmWdtM 0.2 give 0.3 m2.
+				BtmNetAreaM2 = BoxLgtM * BtmWdtM
+			End If
+		End Get
+		Set(value As Double)
+			If value > 0 Then
+				ga.hc = True
+				ga.hb = value
+			Else
+				' Both ga.hc and gb must be cleared, or the stored ga.hb would still be returned.
+				ga.hc = False
+				gb = False
+			End If
+		End Set
+	End Property
+	Public ReadOnly Property BtmNetArea() As Double
+		Get
+			BtmNetArea = BtmNetAreaM2 / cz.AreaConversionFactor
+		End Get
+	End Property
+	Public ReadOnly Property BtmNetAreaSqFt() As Double
+		Get
+			BtmNetAreaSqFt = BtmNetAreaM2 / cz.M2toFt2CFac
+		End Get
+	End Property
+	Public WriteOnly Property TwrDiaM() As Double
+		Set(value As Double)
+			db = value
+		End Set
+	End Property
+	Public WriteOnly Property RingWdtM() As Double
+		Set(value As Double)
+			dd = value
+		End Set
+	End Property
+	Public WriteOnly Property EnvelopeWdtM() As Double
+		Set(value As Double)
+			de = value
+		End Set
+	End Property
+	Public WriteOnly Property ManholeDia() As Double
+		Set(value As Double)
+			dc = value
+		End Set
+	End Property
+	Public WriteOnly Property isNyeTrays() As Boolean
+		Set(value As Boolean)
+			fd = value
+		End Set
+	End Property
+	Public ReadOnly Property NyeInsertHtM() As Double
+		Get
+			NyeInsertHtM = fe.hb
+		End Get
+	End Property
+	Public Property NyeInsertHtIn() As Double
+		Get
+			NyeInsertHtIn = NyeInsertHtM / cz.MtoInCFac
+		End Get
+		Set(value As Double)
+			' Once fe.hc is set, inch input is ignored.
+			If fe.hc = True Then Exit Property
+			fe.hb = value * cz.MtoInCFac
+		End Set
+	End Property
+	Public ReadOnly Property NyeInsertHt() As Double
+		Get
+			NyeInsertHt = NyeInsertHtM / cz.HeightConversionFactor
+		End Get
+	End Property
+	Public ReadOnly Property isNyeInsertHtF() As Boolean
+		Get
+			isNyeInsertHtF = fe.hc
+		End Get
+	End Property
+	Public ReadOnly Property NyeInsertWdtIn() As Double
+		Get
+			NyeInsertWdtIn = NyeInsertWdtM / cz.MtoInCFac
+		End Get
+	End Property
+	Public ReadOnly Property NyeInsertWdt() As Double
+		Get
+			NyeInsertWdt = NyeInsertWdtM / cz.LengthConversionFactor
+		End Get
+	End Property
+	Public ReadOnly Property isNyeInsertWdtF() As Boolean
+		Get
+			isNyeInsertWdtF = ff.hc
+		End Get
+	End Property
+	Public ReadOnly Property DcmEscVelocFpS() As Double
+		Get
+			DcmEscVelocFpS = fg.hb / cz.MtoFtCFac
+		End Get
+	End Property
+	Public ReadOnly Property DcmEscVelocMS() As Double
+		Get
+			DcmEscVelocMS = fg.hb
+		End Get
+	End Property
+	Public ReadOnly Property DcmEscVeloc() As Double
+		Get
+			DcmEscVeloc = DcmEscVelocMS / cz.VelocityConversionFactor
+		End Get
+	End Property
+	Public WriteOnly Property SetDcmEscVeloc() As Double
+		Set(value As Double)
+			' The stored velocity is only overwritten while fg.hc is False.
+			If fg.hc = False Then
+				fg.hb = value
+			End If
+			' With ej.hc True, fg.hc stays False, so later writes keep replacing the value.
+			If ej.hc = True Then
+				Exit Property
+			End If
+			fg.hc = True
+		End Set
+	End Property
+	Public Property isDcmEscVelocF() As Boolean
+		Get
+			isDcmEscVelocF = fg.hc
+		End Get
+		Set(value As Boolean)
+			fg.hc = value
+
+		End Set
+	End Property
+	Public WriteOnly Property isSFrTrays() As Boolean
+		Set(value As Boolean)
+			fk = value
+		End Set
+	End Property
+	Public WriteOnly Property isProValveTrays() As Boolean
+		Set(value As Boolean)
+			fl = value
+		End Set
+	End Property
+	Public ReadOnly Property intSFType() As Short
+		Get
+			' NoSeal unless fk is set. ChainLinksSealType when fm is False, otherwise cm.
+			If fk = False Then
+				intSFType = NoSeal
+			Else
+				If fm = False Then
+					intSFType = ChainLinksSealType
+				Else
+					intSFType = cm
+				End If
+			End If
+		End Get
+	End Property
+	Public Property ClampingBarWdtM() As Double
+		Get
+			ClampingBarWdtM = ak
+		End Get
+		Set(value As Double)
+			ak = value
+		End Set
+	End Property
+	Public ReadOnly Property StraightLgt() As Double
+		Get
+			StraightLgt = StraightLgtM / cz.HeightConversionFactor
+		End Get
+	End Property
+End Class
+End Namespace

@@ -1,0 +1,414 @@
+Option Explicit On
+
+Imports System.Math
+
+Imports VelteRio
+Imports AlleRio
+
+Namespace KGTrayObjects
+Partial Public Class Panel
+#Region " Private Variables"
+#Region " Design Phase Data (also needs to be saved)"
+
+    '------Bubble Promoters-------
+
+    '------Caps in Row GUI------
+    Private u As a
+    'fractional pitch to inner ID
+    Private ag As Double    'Cap Diameter
+    ' Distributor Piping % deltaP in a Velocity sense
+    Private iz As Double    'angle of selected trapezoidal sloped ceiling (This has been misspelt as BtmSlopeAngle for ages- now adopted)   
+    'Product Outflow Length for HTFS Froth Height
+    Private jb As a
+    Private jc As a
+    Private jd As Double
+
+    '----Distributor Design descriptors
+    Private jf As a         'Backslope Orientation factor (0.46 for rising backslopes against a downcomer, 1 for levelled backslopes
+
+    Private jl As Double    'a Calculated vs pctOpenNyeSlot
+    Private jm As Double    'calculated vs PctValvesF
+    Private jn As Double    'calculated vs pctOpenValves
+    Private jo As Double    'Number of valve notches (not used except for glich resolv)
+
+    '---------Bubbler Design Variables
+    Private ai As a
+    Private aj As a
+
+    '-------Downcomer Design variables
+
+    '--------Panel Variables shared by Downcomer calc and Bubbler design
+    '--------Misc
+    Private fn As Boolean   'Flags to locate additional Flow Gates in pans where DC is too long
+    Private gi As Double    'Open Area in Orifice SubPanel for DualFlow Trays (Simple soln = (Area Top Diff Area below holes)/2
+    Private gj As Double
+
+    Private kw As Short,
+    kx As Short
+
+    Private ky As Boolean
+    Private kz() As Double
+
+    Private la, lb, lh As Double
+
+#End Region          'Design Phase data (needs to be saved)
+    Public Event UnitsChanged As UnitsUpdateEventHandler
+#End Region
+
+#Region " Interface"
+
+    Public ReadOnly Property NyeRatio() As Double
+        Get
+            ' When the u.hc flag is set the stored u.hb value is returned as it is; otherwise the
+            ' ratio is worked out from the two members on each read.
+            Return If(u.hc, u.hb, EffNyeInsertAreaM2 + rtNyeInserttoAA)
+        End Get
+    End Property
+
+    Public ReadOnly Property isNyeRatioF() As Boolean
+        Get
+            Return u.hc
+        End Get
+    End Property
+
+    Public Property BtmSlopeAngle() As Double
+        Get
+            Return iz
+        End Get
+        Set(ByVal Value As Double)
+            iz = Value
+        End Set
+    End Property
+
+    Public Property intStartUpSpoutsFinal() As Short
+        Get
+            Return kw
+        End Get
+        Set(ByVal Value As Short)
+            kw = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property OrificeAreaM2() As Double
+        Get
+            ' gi is the same field that OrificeAreaFt2 reads and writes. This only scales it on
+            ' read and stores nothing.
+            Return gi * cz.M2toFt2CFac
+        End Get
+    End Property
+
+    Public ReadOnly Property RequiredOrificeAreaFt2() As Double
+        Get
+            Return gj
+        End Get
+    End Property
+
+    Public Property OrificeAreaFt2() As Double
+        Get
+            Return gi
+        End Get
+        Set(ByVal Value As Double)
+            gi = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Only the .hb values of the composite fields are cleared here; their .hc flags keep whatever
+    ''' they held. Setters that honour a flag, such as SetNoOfLouvres, leave their value unchanged
+    ''' while that flag is set.
+    ''' </summary>
+    Public Sub DeleteDesignParameters()
+        With Me
+            ip = 0
+            NyeRatioSet = 0
+            Me.EffNyeInsertAreaM2 = 0
+            BubblePromSet = 0
+            PushValvesOverallSet = 0
+            jf.hb = 0
+            OpenAreaM2 = 0
+            MSDHtM = 0
+            MSDpctBtmOpenSet = 0
+            ' k and t are reset to True and ad to 1, not zero, so these are the defaults rather
+            ' than blanks.
+            k = 1
+            NoOfRowsPerPathSet = 0
+            SetNoOfLouvres = 0
+            RowPitchM = 0
+            kn.hb = 0
+            PitchFPM = 0
+            ClampingBarWdtM = 0
+            PushValvesUnderPlateSet = 0
+            kl.hb = 0
+            BasePitchM = 0
+            ko.hb = 0
+            UnitsSet = 0
+            f.hb = 0
+            UnitsDenspM2 = 0
+            hx = 0
+            t = 1
+            id.hb = 0
+            pctCoverageSet = 0
+            b.hb = 0
+            GrossActiveAreaM2 = 0
+            MSDpctBypassSet = 0
+            ad = 1
+            kk.hb = 0
+            PitchM = 0
+            kd.hb = 0
+            kc.hb = 0
+            RowPitchFPM = 0
+            LouvreDiaM = 0
+            FlowPathLgtM = 0
+            PctPushSet = 0
+            MSDLgtM = 0
+            MSDTopWdtM = 0
+            MSDBtmWdtM = 0
+            ji.hb = 0
+            pctOpenAreaSet = 0
+            e.hb = 0
+            NyeBtmHolesSet = 0
+            NyeFaceHoleDiaM = 0
+            NyeBtmHoleDiaM = 0
+            s = 0
+            pctNyeBalFlowSet = 0
+            NyeFaceHolesSet = 0
+            ka.hb = 0
+            BasePitchFPM = 0
+            jc.hb = 0
+            ai.hb = 0
+            ' Going through the rtVapFlow setter with 0 only clears aj.hc. The old aj.hb value
+            ' stays and is still returned by rtVapFlow.
+            rtVapFlow = 0
+            PctOpenAreaUnderPlateSet = 0
+        End With
+    End Sub
+
+    Public WriteOnly Property isBubbleCapTray() As Boolean
+        Set(ByVal Value As Boolean)
+            fo = Value
+        End Set
+    End Property
+
+    Public WriteOnly Property SetNoOfRowsPerPath() As Double
+        Set(ByVal vData As Double)
+            ' A value is taken only while jb.hc is clear, so a row count the user has fixed is not
+            ' overwritten by a calculated one.
+            If jb.hc = 0 Then
+                jb.hb = vData
+            End If
+        End Set
+    End Property
+    Public Property isNoOfRowsPerPathF() As Boolean
+        Get
+            Return jb.hc
+        End Get
+        Set(ByVal Value As Boolean)
+            jb.hc = Value
+        End Set
+    End Property
+
+    Default Public Property CapsInRow(ByVal intRow As Short) As Double
+        Get
+            ' intRow indexes kz directly, with no bounds check. A row outside the array throws
+            ' IndexOutOfRangeException.
+            CapsInRow = kz(intRow)
+        End Get
+        Set(ByVal Value As Double)
+            kz(intRow) = Value
+        End Set
+    End Property
+
+    Public ReadOnly Property rtLiqFlow() As Double
+        Get
+            Return ai.hb
+        End Get
+    End Property
+
+    Public ReadOnly Property isrtLiqFlowF() As Boolean
+        Get
+            Return ai.hc
+        End Get
+    End Property
+
+    Public Property rtVapFlow() As Double
+        Get
+            Return aj.hb
+        End Get
+        Set(ByVal Value As Double)
+            ' Zero means "not specified". It clears the flag and leaves aj.hb as it was, so
+            ' isrtVapFlowF must be checked before trusting the value.
+            If Value = 0 Then
+                aj.hc = 0
+            Else
+                aj.hb = Value
+                aj.hc = 1
+            End If
+        End Set
+    End Property
+
+    Public ReadOnly Property isrtVapFlowF() As Boolean
+        Get
+            Return aj.hc
+        End Get
+    End Property
+
+    Public Property isPlateinDC() As Boolean
+        Get
+            Return fn
+        End Get
+        Set(ByVal Value As Boolean)
+            fn = Value
+        End Set
+    End Property
+
+    Public Property isNetRiseF() As Boolean
+        Get
+            Return kr
+        End Get
+        Set(ByVal Value As Boolean)
+            kr = Value
+        End Set
+    End Property
+
+    Public Property SlotSealKGIn() As Double
+        Get
+            ' jd is held in metres. The setter multiplies by MtoInCFac and the getter divides by
+            ' it, so a value written here reads back the same.
+            SlotSealKGIn = SlotSealKGM / cz.MtoInCFac
+        End Get
+        Set(ByVal Value As Double)
+            jd = Value * cz.MtoInCFac
+        End Set
+    End Property
+
+    Public ReadOnly Property SlotSealKG() As Double
+        Get
+            ' This is the height in the current display units, which comes from
+            ' HeightConversionFactor rather than the inch factor.
+            SlotSealKG = SlotSealKGM / cz.HeightConversionFactor
+        End Get
+    End Property
+
+    Public ReadOnly Property SlotSealKGM() As Double
+        Get
+            SlotSealKGM = jd
+        End Get
+    End Property
+
+    Public Property MaxFracRatioNew() As Double
+        Get
+            Return lh
+        End Get
+        Set(ByVal Value As Double)
+            lh = Value
+        End Set
+    End Property
+
+    Public WriteOnly Property SetNoOfLouvres() As Short
+        Set(ByVal Value As Short)
+            ' This works like SetNoOfRowsPerPath. The louvre count is only written while ky is
+            ' clear, so a value the user has fixed survives recalculation.
+            If ky = 0 Then
+                kx = Value
+            End If
+        End Set
+    End Property
+
+    Public Property isNoOfLouvresF() As Boolean
+        Get
+            Return ky
+        End Get
+        Set(ByVal Value As Boolean)
+            ky = Value
+        End Set
+    End Property
+
+    Public Property LouvreDia() As Double
+        Get
+            LouvreDia = LouvreDiaM / cz.SmallDimConversionFactor
+        End Get
+        Set(ByVal Value As Double)
+            ' Zero or negative diameters are ignored and the stored metric value is kept.
+            If Value > 0 Then
+                LouvreDiaM = Value * cz.SmallDimConversionFactor
+            End If
+            ' UnitsChanged is raised even when the new value was rejected, so listeners may
+            ' refresh with an unchanged diameter.
+            RaiseEvent UnitsChanged()
+        End Set
+    End Property
+
+    Public ReadOnly Property LouvreDiaIn() As Double
+        Get
+            LouvreDiaIn = LouvreDiaM / cz.MtoInCFac
+        End Get
+    End Property
+
+    Public Property LouvreDiaM() As Double
+        Get
+            Return ag
+        End Get
+        Set(ByVal Value As Double)
+            ag = Value
+        End Set
+    End Property
+
+    Public Property BPromOpenAreaFt2() As Double
+        Get
+            BPromOpenAreaFt2 = jl
+        End Get
+        Set(ByVal Value As Double)
+            jl = Value
+        End Set
+    End Property
+
+    Public WriteOnly Property PushValvesOpenAreaFt2() As Double
+        Set(ByVal Value As Double)
+            jm = Value
+        End Set
+    End Property
+
+    Public Property ValvesOpenAreaFt2() As Double
+        Get
+            Return jn
+        End Get
+        Set(ByVal Value As Double)
+            jn = Value
+        End Set
+    End Property
+
+    Public Property NumberOfNotches() As Double
+        Get
+            NumberOfNotches = jo
+        End Get
+        Set(ByVal dData As Double)
+            jo = dData
+        End Set
+    End Property
+
+    Public ReadOnly Property WidthM() As Double
+        Get
+            ' A negative or zero la is reported as 0.
+            WidthM = IIf(la > 0, la, 0)    '  This one for Dig Corner panel wdth
+        End Get
+    End Property
+
+
+    Public Property EtoWDistM() As Double
+
+        Get
+            Return lb
+        End Get
+        Set(ByVal Value As Double)
+            ' Any negative input is stored as 0, so lb is never below zero.
+            If Value >= 0 Then
+                lb = Value       'for seal widths only.
+            Else
+                lb = 0           'Not a seal panel so sets to zero
+            End If
+        End Set
+    End Property
+
+#End Region
+End Class
+End Namespace

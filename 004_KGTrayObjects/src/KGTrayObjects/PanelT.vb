@@ -1,0 +1,366 @@
+Imports AlleRio
+Imports VelteRio
+
+Namespace KGTrayObjects
+Partial Public Class Panel
+
+    Dim da As TrayFunc
+
+    Private hd As Double
+    Private jx As Panel.a
+    Private jy As Panel.a
+    Private jz As Panel.a
+    Private ka As Panel.a
+    Private kb As Boolean
+    Private kc As Panel.a
+    Private kd As Panel.a
+    Private go, an As Double
+    Private lc, ld, le, lf As Double
+    Private lg As Boolean
+
+    Public ReadOnly Property Chord1Lgt() As Double
+        Get
+            ' The length is 0 unless both WidthM and hd are positive. Both tests are always
+            ' evaluated, because And does not short-circuit.
+            If WidthM > 0 And hd > 0 Then
+                Return da.SgmLgtCalc(hd, EtoWDistM, Me.WallDistanceM)
+            Else
+                Return 0
+            End If
+        End Get
+    End Property
+
+    Public Property WallDistanceM As Double
+        Get
+            Return go
+        End Get
+        Set(value As Double)
+            go = value
+        End Set
+    End Property
+
+    Public WriteOnly Property pctHeavysSet As Double
+        Set(value As Double)
+            ' Accepts only 0 to 6 inclusive, and NaN fails both tests. A value outside that range
+            ' is dropped silently and the previous share is kept.
+            Dim lcl As Boolean = (Not (value >= 0)) = False And (Not (value <= 6)) = False
+            If lcl = False Then Exit Property
+            an = value
+        End Set
+    End Property
+
+    Public ReadOnly Property pctHeavys As Double
+        Get
+            Return an
+        End Get
+    End Property
+
+    Public Property TValveAreaRatio As Double
+        Get
+            Return lc
+        End Get
+        Set(value As Double)
+            lc = value
+        End Set
+    End Property
+
+    Public Property HydrDiaIn As Double
+        Get
+            Return ld
+        End Get
+        Set(value As Double)
+            ld = value
+        End Set
+    End Property
+
+    Public Property UnitOpAreaFt2 As Double
+        Get
+            Return le
+        End Get
+        Set(value As Double)
+            le = value
+        End Set
+    End Property
+
+    Public Property ValveEqDiaIn As Double
+        Get
+            Return lf
+        End Get
+        Set(value As Double)
+            lf = value
+        End Set
+    End Property
+
+    Public Property isProvalve As Boolean
+        Get
+            Return lg
+        End Get
+        Set(value As Boolean)
+            lg = value
+        End Set
+    End Property
+
+    Public ReadOnly Property UnitsFP As Double
+        Get
+            Return (jy.hb)
+        End Get
+    End Property
+
+    Public WriteOnly Property UnitsSetFP As Double
+        Set(value As Double)
+            Dim lcl As Boolean
+            If value > 0 = True Then
+                Select Case True
+                    ' True when ks is off, or when ks and kr are both on. In that case the count
+                    ' itself is marked fixed. Otherwise the count is stored without its fixed
+                    ' flag, and the pitch (ka) is fixed in its place.
+                    Case (ks = False) Or (ks And kr = True)
+                        lcl = True
+                    Case Else
+                        lcl = False
+                End Select
+                If lcl = True Then
+                    jy.hc = True
+                Else
+                    If ji.hc = True Then ji.hc = False
+                    If e.hc = True Then e.hc = False
+                    ' kl is marked fixed only while fo is off.
+                    If fo = False Then kl.hc = True
+                    ka.hc = True
+                End If
+                ' Any positive count always releases the fixed flag on the unit density.
+                jz.hc = False
+            Else
+                ' A zero or negative count clears the fixed flag and keeps the old count.
+                jy.hc = False
+                Exit Property
+            End If
+            jy.hb = value
+        End Set
+    End Property
+
+    Public WriteOnly Property SetUnitsFP As Double
+        Set(value As Double)
+            ' The Set* properties are soft writes. They change nothing while the matching fixed
+            ' flag is set, and they apply no range check.
+            Dim lcl As Boolean = (jy.hc = True)
+            If lcl = True Then Exit Property
+            jy.hb = value
+        End Set
+    End Property
+
+    Public Property isUnitsFPF As Boolean
+        Get
+            Return (jy.hc)
+        End Get
+        Set(value As Boolean)
+            jy.hc = value
+        End Set
+    End Property
+
+    Public ReadOnly Property UnitsDensFP As Double
+        Get
+            Return (jz.hb / cz.UnitDensityConversionFactor)
+        End Get
+    End Property
+
+    Public ReadOnly Property UnitsDensFPpSqFt As Double
+        Get
+            ' The density factor cancels out, so this is jz.hb times M2toFt2CFac. jz.hb holds the
+            ' density per square metre.
+            Return UnitsDensFP * cz.UnitDensityConversionFactor * cz.M2toFt2CFac
+
+        End Get
+    End Property
+
+    Public ReadOnly Property UnitsDensFPpM2 As Double
+        Get
+            Return (jz.hb)
+        End Get
+    End Property
+
+    Public WriteOnly Property SetUnitsDensFP As Double
+        Set(value As Double)
+            Dim lcl As Boolean
+            lcl = (jz.hc = True)
+            If lcl = True Then Exit Property
+            jz.hb = value
+        End Set
+    End Property
+
+    Public Property isUnitsDensFPF As Boolean
+        Get
+            Return jz.hc
+        End Get
+        Set(value As Boolean)
+            jz.hc = value
+        End Set
+    End Property
+
+    Public ReadOnly Property PitchFP As Double
+        Get
+            Return (PitchFPM / cz.SmallDimConversionFactor)
+        End Get
+    End Property
+
+    Public ReadOnly Property PitchFPIn As Double
+        Get
+            Return (PitchFPM / cz.MtoInCFac)
+        End Get
+    End Property
+
+    Public Property PitchFPM As Double
+        Get
+            Return ka.hb
+        End Get
+        Set(value As Double)
+            Dim lcl, lcl2, lcl3 As Boolean
+            If value > 0 = True Then
+                Select Case True
+                    ' Same test as in UnitsSetFP. When it fails, the pitch is stored unfixed, and
+                    ' f is fixed unless fo is on.
+                    Case (ks = False) Or (ks And kr = True)
+                        lcl = True
+                    Case Else
+                        lcl = False
+                End Select
+                If lcl = True Then
+                    ka.hc = True
+                Else
+                    lcl2 = (fo = True)
+                    If lcl2 = True Then
+                        lcl3 = True
+                    Else
+                        lcl3 = False
+                    End If
+                    If lcl3 = False Then f.hc = True
+                    If ji.hc = True Then ji.hc = False
+                    If e.hc = True Then e.hc = False
+                End If
+            Else
+                ' A zero or negative pitch is never stored. It only marks kl as fixed.
+                kl.hc = True
+                Exit Property
+            End If
+            ka.hb = value
+        End Set
+    End Property
+
+    Public WriteOnly Property SetGlobalPitchFP As Double
+        Set(value As Double)
+            Dim lcl As Boolean = (ka.hc = False)
+            Dim lcl2 As Boolean
+            If lcl = False Then Exit Property
+            lcl2 = (value > 0)
+            If lcl2 = True Then
+                ' kb records whether the last global pitch applied was positive. A zero or
+                ' negative value is still stored in ka.hb.
+                kb = True
+            Else
+                kb = False
+            End If
+            ka.hb = value
+        End Set
+    End Property
+
+    Public Property isPitchFPF As Boolean
+        Get
+            Return ka.hc
+        End Get
+        Set(value As Boolean)
+            ka.hc = value
+        End Set
+    End Property
+
+    Public ReadOnly Property RowPitchFP As Double
+        Get
+            Return (RowPitchFPM / cz.SmallDimConversionFactor)
+        End Get
+    End Property
+
+    Public WriteOnly Property SetRowPitchFP As Double
+        Set(value As Double)
+            Dim lcl As Boolean = (kc.hc = True)
+            If lcl = True Then Exit Property
+            kc.hb = value
+        End Set
+    End Property
+    Public ReadOnly Property RowPitchFPIn As Double
+        Get
+            Return (RowPitchFPM / cz.MtoInCFac)
+        End Get
+    End Property
+
+    Public WriteOnly Property RowPitchFPM As Double
+        Set(value As Double)
+            ' Both branches reset ji.ho and e.ho. A zero or negative value marks kc fixed and
+            ' leaves the old row pitch in place.
+            If value > 0 = True Then
+                kc.hb = value
+                ji.ho = Nothing
+                e.ho = Nothing
+            Else
+                kc.hc = True
+                ji.ho = Nothing
+                e.ho = Nothing
+            End If
+        End Set
+    End Property
+
+    Public Property isRowPitchFPF As Boolean
+        Get
+            Return kc.hc
+        End Get
+        Set(value As Boolean)
+            kc.hc = value
+        End Set
+    End Property
+
+    Public ReadOnly Property BasePitchFP As Double
+        Get
+            Return (BasePitchFPM / cz.SmallDimConversionFactor)
+        End Get
+    End Property
+
+    Public Property BasePitchFPIn As Double
+        Get
+            Return (BasePitchFPM / cz.MtoInCFac)
+        End Get
+        Set(value As Double)
+            Dim lcl As Boolean = (kd.hc = True)
+            If lcl = True Then Exit Property
+            ' Inches are converted with the same factor the getter divides by, so kd.hb holds
+            ' metres.
+            kd.hb = value * cz.MtoInCFac
+        End Set
+    End Property
+
+    Public Property isBasePitchFPF As Boolean
+        Get
+            Return kd.hc
+        End Get
+        Set(value As Boolean)
+            kd.hc = value
+        End Set
+    End Property
+
+    Public WriteOnly Property SetNoOfRowsPerPathFP As Double
+        Set(value As Double)
+            Dim lcl As Boolean = (jx.hc = True)
+            If lcl = True Then Exit Property
+            jx.hb = value
+        End Set
+    End Property
+
+    Public Property isNoOfRowsPerPathFPF As Boolean
+        Get
+            Return jx.hc
+        End Get
+        Set(value As Boolean)
+            jx.hc = value
+        End Set
+    End Property
+
+
+End Class
+End Namespace 'KGTrayObjects

@@ -1,0 +1,41 @@
+Partial Class frmTrayDesign
+    Inherits System.Windows.Forms.Form
+    Public WithEvents mnuPreviewTrayResults As System.Windows.Forms.MenuItem
+    Public WithEvents mnuPrintTrayDesign As System.Windows.Forms.MenuItem
+    Public WithEvents mnuPrintTrayResults As System.Windows.Forms.MenuItem
+    Public WithEvents mnuPrint As System.Windows.Forms.MenuItem
+    Public WithEvents mnuUnitsEnglish As System.Windows.Forms.MenuItem
+    Public WithEvents mnuUnitsMetric As System.Windows.Forms.MenuItem
+    Public WithEvents mnuUnitsDefault As System.Windows.Forms.MenuItem
+    Public WithEvents mnuUnitsCustom As System.Windows.Forms.MenuItem
+    Public WithEvents mnuWindowLoadings As System.Windows.Forms.MenuItem
+    Public WithEvents mnuWindowTrayResults As System.Windows.Forms.MenuItem
+    Public WithEvents mnuWindowPacking As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpContents As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpOffices As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpAssistance As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpAbout As System.Windows.Forms.MenuItem
+    Public WithEvents mnuEstimateDiameter As System.Windows.Forms.MenuItem
+    Public WithEvents mnuEstimateDowncomers As System.Windows.Forms.MenuItem
+    Public WithEvents cmdClose As System.Windows.Forms.Button
+    Public WithEvents txtMessage As System.Windows.Forms.TextBox
+    Public WithEvents txtTray10 As System.Windows.Forms.TextBox
+    Public WithEvents txtTray11 As System.Windows.Forms.TextBox
+    Public WithEvents mnuWindowMain As System.Windows.Forms.MenuItem
+    Public WithEvents mnuWindow As System.Windows.Forms.MenuItem
+    Public WithEvents lblPanels As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents lblDcm23 As System.Windows.Forms.Label
+    Public WithEvents lblDcm24 As System.Windows.Forms.Label
+    Public WithEvents lblDcmUnits24 As System.Windows.Forms.Label
+    Public WithEvents lblDcmUnits23 As System.Windows.Forms.Label
+    Public WithEvents txtDcmCenter24 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter23 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter45 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter44 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter24 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter23 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter43 As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmTrayDesignXL
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents lblTray4 As System.Windows.Forms.Label
+    Public WithEvents lblTray3 As System.Windows.Forms.Label
+    Public WithEvents lblActiveArea As System.Windows.Forms.Label
+    Public WithEvents lblValveInfo As System.Windows.Forms.Label
+    Public WithEvents lblTray9 As System.Windows.Forms.Label
+    Public WithEvents lblTrayUnits1 As System.Windows.Forms.Label
+    Public WithEvents lblTrayUnits0 As System.Windows.Forms.Label
+    Public WithEvents lblTray2 As System.Windows.Forms.Label
+    Public WithEvents lblTray1 As System.Windows.Forms.Label
+    Public WithEvents lblTray0 As System.Windows.Forms.Label
+    Public WithEvents _mnuFile_2 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuFile_4 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuFile_7 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuFile_11 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuFile_16 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuFileMain As System.Windows.Forms.MenuItem
+    Public WithEvents mnuToolsMain As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuUnits_4 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuUnitsMain As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuWindow_2 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuWindow_4 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuWindow_6 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuHelp_2 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuHelp_5 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpMain As System.Windows.Forms.MenuItem
+    Public WithEvents _lblHeader_0 As System.Windows.Forms.Label
+    Public WithEvents _lblHeader_1 As System.Windows.Forms.Label
+    Public WithEvents _lblHeader_2 As System.Windows.Forms.Label
+    Public WithEvents cmdTestDll As System.Windows.Forms.Button
+    Public WithEvents lblDate As System.Windows.Forms.Label
+    Public WithEvents lblHoleDia As System.Windows.Forms.Label
+    Public WithEvents lblTrayUnits8 As System.Windows.Forms.Label
+    Public WithEvents chkPunch As System.Windows.Forms.CheckBox
+    Public WithEvents lblPunch As System.Windows.Forms.Label
+    Public WithEvents btnTrayType2 As System.Windows.Forms.Button
+    Public WithEvents mnuSelectPrinter As System.Windows.Forms.MenuItem
+    Public WithEvents txtHeader3 As System.Windows.Forms.TextBox
+    Public WithEvents txtHeader4 As System.Windows.Forms.TextBox
+    Public WithEvents mnuNewCase As System.Windows.Forms.MenuItem
+    Public WithEvents mnuOpenCase As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSave As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSaveCaseAs As System.Windows.Forms.MenuItem
+    Public WithEvents mnuPrintPreview As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile1 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile2 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile3 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile4 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuExit As System.Windows.Forms.MenuItem
+    Public WithEvents mnuPreviewTrayDesign As System.Windows.Forms.MenuItem
+    Public WithEvents mnuPreviewTrayResults As System.Windows.Forms.MenuItem
+End Class

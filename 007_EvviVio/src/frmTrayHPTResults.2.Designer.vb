@@ -1,0 +1,42 @@
+Partial Class frmTrayHPTResults
+	Inherits System.Windows.Forms.Form
+	Public WithEvents txtDescription2 As System.Windows.Forms.TextBox
+	Public WithEvents txtZoneName2 As System.Windows.Forms.TextBox
+	Public WithEvents btnWarning2 As System.Windows.Forms.Button
+	Public WithEvents lblColumnID2 As System.Windows.Forms.Label
+	Public WithEvents pnlLoad2 As System.Windows.Forms.Panel
+	Public WithEvents txtTrayNumber3 As System.Windows.Forms.TextBox
+	Public WithEvents txtDescription3 As System.Windows.Forms.TextBox
+	Public WithEvents txtZoneName3 As System.Windows.Forms.TextBox
+	Public WithEvents btnWarning3 As System.Windows.Forms.Button
+	Public WithEvents lblColumnID3 As System.Windows.Forms.Label
+	Public WithEvents pnlLoad3 As System.Windows.Forms.Panel
+	Public WithEvents txtTrayNumber4 As System.Windows.Forms.TextBox
+	Public WithEvents txtDescription4 As System.Windows.Forms.TextBox
+	Public WithEvents txtZoneName4 As System.Windows.Forms.TextBox
+	Public WithEvents btnWarning4 As System.Windows.Forms.Button
+	Public WithEvents lblColumnID4 As System.Windows.Forms.Label
+	Public WithEvents pnlLoad4 As System.Windows.Forms.Panel
+	Public WithEvents btnTriton As System.Windows.Forms.Button
+	Public WithEvents optTriton As System.Windows.Forms.RadioButton
+	Public WithEvents btnUltrafrac As System.Windows.Forms.Button
+	Public WithEvents btnSuperfrac As System.Windows.Forms.Button
+	Public WithEvents optUltrafrac As System.Windows.Forms.RadioButton
+	Public WithEvents optSuperfrac As System.Windows.Forms.RadioButton
+	Public WithEvents _lblLineName_23 As System.Windows.Forms.Label
+	Public WithEvents fraMaxFrac As System.Windows.Forms.Panel
+	Public WithEvents _lblLineName_2 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_1 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_0 As System.Windows.Forms.Label
+	Public WithEvents _mnuFile_11 As System.Windows.Forms.MenuItem
+	Public WithEvents mnuFileMain As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuUnits_4 As System.Windows.Forms.MenuItem
+	Public WithEvents mnuUnitsMain As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuWindow_2 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuWindow_4 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuHelp_2 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuHelp_5 As System.Windows.Forms.MenuItem
+	Public WithEvents mnuHelpMain As System.Windows.Forms.MenuItem
+	Public WithEvents fraWarnUF As System.Windows.Forms.Panel
+	Public WithEvents lblWarnUF0 As System.Windows.Forms.Label
+End Class

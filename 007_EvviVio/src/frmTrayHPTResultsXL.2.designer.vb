@@ -1,0 +1,42 @@
+Partial Class frmTrayHPTResultsXL
+	Inherits System.Windows.Forms.Form
+	Public WithEvents txtDescription2 As System.Windows.Forms.TextBox
+	Public WithEvents txtZoneName2 As System.Windows.Forms.TextBox
+	Public WithEvents btnWarning2 As System.Windows.Forms.Button
+	Public WithEvents lblColumnID2 As System.Windows.Forms.Label
+    Public WithEvents pnlLoad2 As Panel
+    Public WithEvents txtTrayNumber3 As TextBox
+    Public WithEvents txtDescription3 As TextBox
+    Public WithEvents txtZoneName3 As TextBox
+    Public WithEvents btnWarning3 As Button
+    Public WithEvents lblColumnID3 As Label
+    Public WithEvents pnlLoad3 As Panel
+    Public WithEvents txtTrayNumber4 As TextBox
+    Public WithEvents txtDescription4 As TextBox
+    Public WithEvents txtZoneName4 As TextBox
+    Public WithEvents btnWarning4 As Button
+    Public WithEvents lblColumnID4 As Label
+    Public WithEvents pnlLoad4 As Panel
+    Public WithEvents btnTriton As Button
+    Public WithEvents optTriton As RadioButton
+    Public WithEvents btnUltrafrac As Button
+    Public WithEvents btnSuperfrac As Button
+    Public WithEvents optUltrafrac As RadioButton
+    Public WithEvents optSuperfrac As RadioButton
+    Public WithEvents _lblLineName_23 As Label
+    Public WithEvents fraMaxFrac As Panel
+    Public WithEvents _lblLineName_2 As Label
+    Public WithEvents _lblLineName_1 As Label
+    Public WithEvents _lblLineName_0 As Label
+    Public WithEvents _mnuFile_11 As MenuItem
+    Public WithEvents mnuFileMain As MenuItem
+    Public WithEvents _mnuUnits_4 As MenuItem
+    Public WithEvents mnuUnitsMain As MenuItem
+    Public WithEvents _mnuWindow_2 As MenuItem
+    Public WithEvents _mnuWindow_4 As MenuItem
+    Public WithEvents _mnuHelp_2 As MenuItem
+    Public WithEvents _mnuHelp_5 As MenuItem
+    Public WithEvents mnuHelpMain As MenuItem
+    Public WithEvents fraWarnUF As Panel
+    Public WithEvents lblWarnUF0 As Label
+End Class

@@ -1,0 +1,33 @@
+Partial Class frmTrayResults
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents mnuPrintTrayDesign As System.Windows.Forms.MenuItem
+    Public WithEvents mnuPrintTrayResults As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile1 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile2 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile3 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile4 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuExit As System.Windows.Forms.MenuItem
+    Public WithEvents fraMinMax As System.Windows.Forms.GroupBox
+    Public WithEvents btnMax As System.Windows.Forms.Button
+    Public WithEvents btnDes As System.Windows.Forms.Button
+    Public WithEvents btnMin As System.Windows.Forms.Button
+    Public WithEvents mnuWindowMain As System.Windows.Forms.MenuItem
+    Public WithEvents mnuWindow As System.Windows.Forms.MenuItem
+    Public WithEvents cmdClose As System.Windows.Forms.Button
+    Public WithEvents lblUnits20 As System.Windows.Forms.Label
+    Public WithEvents lblMaxDcmLoading0 As System.Windows.Forms.Label
+    Public WithEvents lblMaxDcmLoading1 As System.Windows.Forms.Label
+    Public WithEvents lblMaxDcmLoading2 As System.Windows.Forms.Label
+    Public WithEvents lblMaxDcmLoading3 As System.Windows.Forms.Label
+    Public WithEvents lblMaxDcmLoading4 As System.Windows.Forms.Label
+    Friend WithEvents 为变压器ToolStripMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents 为变压器ToolStripMenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents 为柴油机ToolStripMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents 为柴油机ToolStripMenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents btnNext As System.Windows.Forms.Button
+    Friend WithEvents btnPre As System.Windows.Forms.Button
+    Friend WithEvents 打印图纸ToolStripMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents 打印表格ToolStripMenuItem As System.Windows.Forms.MenuItem
+    Public WithEvents lblLineName18 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmGlobalMenus
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents cmnuFM1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFM2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFM3 As System.Windows.Forms.MenuItem
+    Public WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmineMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmineMetal As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine0 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine3 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine4 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine5 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine6 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine7 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAminePlastic As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine8 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine9 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine10 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine11 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine12 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmineCeramic As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine13 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine14 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine15 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuAmine16 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuCeramicMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFRCMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFRC0 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFRC1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFRC2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFSMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFS0 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFS1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFS2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFS3 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFS4 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFSLPDMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFS5 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFS6 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFS7 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuCMRCMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuCMRC0 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuCMRC1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuCMRC2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuCMRC3 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuPFactor As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuCompMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuCompMetal As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuComp0 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuComp1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuComp2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuComp3 As System.Windows.Forms.MenuItem
+End Class

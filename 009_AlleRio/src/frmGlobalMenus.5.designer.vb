@@ -1,0 +1,62 @@
+Partial Class frmGlobalMenus
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents cmnuS8 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuS9 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuS10 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuS11 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuNames As System.Windows.Forms.ContextMenu
+    Public WithEvents cmnuN0 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN3 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN4 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN5 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN6 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN7 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN8 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN9 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN10 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN11 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN12 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN13 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuWashOpt As System.Windows.Forms.ContextMenu
+    Public WithEvents cmnuW0 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuW1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuW2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuW3 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuW4 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFGDProducts As System.Windows.Forms.ContextMenu
+    Public WithEvents cmnuFG1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFG8 As System.Windows.Forms.MenuItem
+    Public WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA03 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA04 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA05 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA06 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA07 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA08 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA034 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA038 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA039 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuV03 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuV04 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuV06 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuV07 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuV08 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuV09 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuV034 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuV038 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuV039 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFGD2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFGD3 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFGD4 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFGD5 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFGD6 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFGD7 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuPFactorLine As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuCompetitorMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFG2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFG3 As System.Windows.Forms.MenuItem
+
+End Class

@@ -1,0 +1,119 @@
+Partial Public Class frmFeed
+  Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+#Region " Code for initialisation "
+
+  ''' <summary>
+  ''' Managed components are released only when disposing is True. When disposing is False, other
+  ''' managed objects may already have been finalised, so they are left alone.
+  ''' </summary>
+  Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+    If disposing Then
+      ' The Nothing check keeps Dispose from throwing when the form has no components container.
+      If Not (components Is Nothing) Then
+        components.Dispose()
+      End If
+    End If
+    ' The base call sits outside the If so the Form base class runs its own cleanup whether
+    ' disposing is True or False.
+    MyBase.Dispose(disposing)
+  End Sub
+
+  ''' <summary>
+  ''' WithEvents lets event handlers declared with Handles attach to these fields. Assigning a new
+  ''' control to a field moves those handlers to the new control. Public means code outside the form
+  ''' can read and replace them.
+  ''' </summary>
+  Public WithEvents fraHeader As System.Windows.Forms.GroupBox
+  Public WithEvents Label7 As System.Windows.Forms.Label
+  Public WithEvents _Label4_2 As System.Windows.Forms.Label
+  Public WithEvents _Label4_5 As System.Windows.Forms.Label
+  Public WithEvents _Label4_3 As System.Windows.Forms.Label
+  Public WithEvents _Label4_0 As System.Windows.Forms.Label
+  Public WithEvents _Label4_4 As System.Windows.Forms.Label
+  Public WithEvents _Label4_1 As System.Windows.Forms.Label
+  ''' <summary>
+  ''' The digit suffix 0 to 3 picks out one of up to four feed zones. Keep the suffix in step across
+  ''' every per-zone field when adding or renaming controls.
+  ''' </summary>
+  Public WithEvents txtZone3 As System.Windows.Forms.TextBox
+  Public WithEvents txtZone2 As System.Windows.Forms.TextBox
+  Public WithEvents txtZone1 As System.Windows.Forms.TextBox
+  Public WithEvents txtZone0 As System.Windows.Forms.TextBox
+  Public WithEvents lblColumnID4 As System.Windows.Forms.Label
+  Public WithEvents lblColumnID3 As System.Windows.Forms.Label
+  Public WithEvents lblColumnID2 As System.Windows.Forms.Label
+  Public WithEvents lblColumnID1 As System.Windows.Forms.Label
+  Public WithEvents lblColumnID0 As System.Windows.Forms.Label
+  Public WithEvents _lblLabel1_2 As System.Windows.Forms.Label
+  Public WithEvents txtDiameter3 As System.Windows.Forms.TextBox
+  Public WithEvents txtDiameter2 As System.Windows.Forms.TextBox
+  Public WithEvents txtDiameter1 As System.Windows.Forms.TextBox
+  Public WithEvents txtDiameter0 As System.Windows.Forms.TextBox
+  Public WithEvents Label2 As System.Windows.Forms.Label
+  Public WithEvents _lblLabel3_1 As System.Windows.Forms.Label
+  Public WithEvents Label4 As System.Windows.Forms.Label
+  Public WithEvents Label6 As System.Windows.Forms.Label
+  Public WithEvents Label9 As System.Windows.Forms.Label
+  Public WithEvents Label11 As System.Windows.Forms.Label
+  Public WithEvents Label12 As System.Windows.Forms.Label
+  Public WithEvents Label13 As System.Windows.Forms.Label
+  Public WithEvents Label15 As System.Windows.Forms.Label
+  Public WithEvents Label17 As System.Windows.Forms.Label
+  Public WithEvents Label18 As System.Windows.Forms.Label
+  Public WithEvents Label23 As System.Windows.Forms.Label
+  Public WithEvents Label24 As System.Windows.Forms.Label
+  ''' <summary>
+  ''' Any Handles clause for this button's Click relies on the field staying WithEvents.
+  ''' </summary>
+  Public WithEvents cmdExit As System.Windows.Forms.Button
+  Public WithEvents txtNozzleID3 As System.Windows.Forms.TextBox
+  Public WithEvents txtNozzleID2 As System.Windows.Forms.TextBox
+  Public WithEvents txtNozzleID1 As System.Windows.Forms.TextBox
+  Public WithEvents txtNozzleID0 As System.Windows.Forms.TextBox
+  Public WithEvents txtPipeArea3 As System.Windows.Forms.TextBox
+  Public WithEvents txtPipeArea2 As System.Windows.Forms.TextBox
+  Public WithEvents txtPipeArea1 As System.Windows.Forms.TextBox
+  Public WithEvents txtPipeArea0 As System.Windows.Forms.TextBox
+  Public WithEvents txtPipeVeloc3 As System.Windows.Forms.TextBox
+  Public WithEvents txtPipeVeloc2 As System.Windows.Forms.TextBox
+  Public WithEvents txtPipeVeloc1 As System.Windows.Forms.TextBox
+  Public WithEvents txtPipeVeloc0 As System.Windows.Forms.TextBox
+  Public WithEvents txtFeedDens3 As System.Windows.Forms.TextBox
+  Public WithEvents txtFeedDens2 As System.Windows.Forms.TextBox
+  Public WithEvents txtFeedDens1 As System.Windows.Forms.TextBox
+  Public WithEvents txtFeedDens0 As System.Windows.Forms.TextBox
+  Public WithEvents txtMomentum3 As System.Windows.Forms.TextBox
+  Public WithEvents txtMomentum2 As System.Windows.Forms.TextBox
+  Public WithEvents txtMomentum1 As System.Windows.Forms.TextBox
+  Public WithEvents txtMomentum0 As System.Windows.Forms.TextBox
+  Public WithEvents txtDevice3 As System.Windows.Forms.TextBox
+  Public WithEvents txtDevice2 As System.Windows.Forms.TextBox
+  Public WithEvents txtDevice1 As System.Windows.Forms.TextBox
+  Public WithEvents txtDevice0 As System.Windows.Forms.TextBox
+  Public WithEvents txtMaxSize3 As System.Windows.Forms.TextBox
+  Public WithEvents txtMaxSize2 As System.Windows.Forms.TextBox
+  Public WithEvents txtMaxSize1 As System.Windows.Forms.TextBox
+  Public WithEvents txtMaxSize0 As System.Windows.Forms.TextBox
+  Public WithEvents txtEntFraction3 As System.Windows.Forms.TextBox
+  Public WithEvents txtEntFraction2 As System.Windows.Forms.TextBox
+  Public WithEvents txtEntFraction1 As System.Windows.Forms.TextBox
+  Public WithEvents txtEntFraction0 As System.Windows.Forms.TextBox
+  Public WithEvents txtVapVeloc3 As System.Windows.Forms.TextBox
+  Public WithEvents txtVapVeloc2 As System.Windows.Forms.TextBox
+  Public WithEvents txtVapVeloc1 As System.Windows.Forms.TextBox
+  Public WithEvents txtVapVeloc0 As System.Windows.Forms.TextBox
+  Public WithEvents txtEquDia3 As System.Windows.Forms.TextBox
+  Public WithEvents txtEquDia2 As System.Windows.Forms.TextBox
+  Public WithEvents txtEquDia1 As System.Windows.Forms.TextBox
+  Public WithEvents txtEquDia0 As System.Windows.Forms.TextBox
+  Public WithEvents txtFeedPipe3 As System.Windows.Forms.TextBox
+  Public WithEvents txtFeedPipe2 As System.Windows.Forms.TextBox
+  Public WithEvents txtFeedPipe1 As System.Windows.Forms.TextBox
+#End Region
+
+#End Region
+
+End Class

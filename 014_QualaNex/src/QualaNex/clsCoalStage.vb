@@ -1,0 +1,248 @@
+Imports System.Math
+Imports QualaNex.VelteRio
+Imports QualaNex.AlleRio
+Imports QualaNex.QuanoTro
+
+Namespace QualaNex
+Partial Public Class clsCoalStage
+    Private y As UConv
+    Private dg As Short    'Stages' type
+    Private dh As Short    'MeteringSilo's device ID
+    Private di As Double   'Sheet thickness
+    Private dj As Double   'Number of elements
+    Private dk As Boolean  'Sheet orientation xx (xxx is vert, is horiz.)
+    Private dl As Boolean  'Plastic (o/w metal) plates are used
+    Private dm As Double   'Inclination (LSEP only)
+    Private dn As Double   'Dia (Element-holding canisters)
+    Private dp As Double   'Length (Element-holding canisters)
+    Private dq As Double   'Metal plate spacingㅡIn case of parallel-plate metal plate
+    Private dr() As Double
+
+    Public Sub New()
+        ' ReDim gives upper bound Nom_BagFilter, so Efficiency accepts indexes 0 through
+        ' Nom_BagFilter.
+        ReDim dr(Nom_BagFilter)
+        ' Every unit-converting property goes through y, so it must exist before any of them is
+        ' used.
+        y = New UConv()
+    End Sub
+
+    Public ReadOnly Property intStageType() As Short
+        Get
+            Return Me.dg
+        End Get
+    End Property
+
+    Public Property intDeviceID() As Short
+        Get
+            Return Me.dh
+        End Get
+        Set(ByVal Value As Short)
+            Me.dh = Value
+        End Set
+    End Property
+    'Determines how the element-holding canisters are arranged
+    Public Property NoOfElements() As Double
+        Get
+            ' Only the two parallel stage types use the stored count, and only when it exceeds
+            ' Filter_MounMthds. Every other case reports 1 element, whatever the setter received.
+            If Me.intStageType = GrnCrFilt_Paral Or Me.intStageType = LmnSepBulk_Paral Then
+                If Me.dj > Filter_MounMthds Then
+                    Return dj
+                Else
+                    Return 1
+                End If
+            Else
+                Return 1  'Calculation is based on 1-sheet OF plate-filter element filter
+            End If
+        End Get
+        Set(ByVal Value As Double)
+            ' The raw value is kept as given, so the getter can return 1 even after a larger count
+            ' is set here.
+            Me.dj = Value
+        End Set
+    End Property
+    'Determines orientation of approach flow
+    Public Property isSheetVertical() As Boolean
+        Get
+            Return Me.dk
+        End Get
+        Set(ByVal Value As Boolean)
+            Me.dk = Value
+        End Set
+    End Property
+    'Determines if plela stage is going to be used
+    Public Property isPlasticMaterial() As Boolean
+        Get
+            Return Me.dl
+        End Get
+        Set(ByVal Value As Boolean)
+            Me.dl = Value
+        End Set
+    End Property
+    'Total thickness in m of sheets arranged in an applicable stage
+    Public Property ThicknessM() As Double
+        Get
+            Return Me.di
+        End Get
+        Set(ByVal Value As Double)
+            Me.di = Value
+        End Set
+    End Property
+    'total thickness of the sheets in ft
+    Public ReadOnly Property TotalThicknessFt() As Double
+        Get
+            Dim c As Double
+            c = Me.NoOfElements * ThicknessM
+            Return c / y.MtoFtCFac
+        End Get
+    End Property
+    'total thickness in inch
+    Public Property TotalThickness() As Double
+        Get
+            Dim c As Double
+            ' The per-sheet value is scaled by NoOfElements, so the result depends on the stage
+            ' type and the count rule above.
+            c = Me.NoOfElements * ThicknessM
+            Return c / y.SmallDimConversionFactor
+        End Get
+        Set(ByVal Value As Double)
+            Me.ThicknessM = Value * y.SmallDimConversionFactor
+        End Set
+    End Property
+    'Specifies inclination of the thin same sheets (LSEP only)
+    Public WriteOnly Property PlateOrientationAngleDeg() As Double
+        Set(ByVal Value As Double)
+            Me.dm = Value
+        End Set
+    End Property
+    'outside dia of the canisters filled with discmists in m; called-up by the main flow-sheet
+    Public Property OutsideDiaM() As Double
+        Get
+            Return dn
+        End Get
+        Set(ByVal Value As Double)
+            dn = Value
+        End Set
+    End Property
+    Public Property OutsideDia() As Double
+        Get
+            ' dn is always held in m. The getter divides and the setter multiplies by the same
+            ' factor, so a value written here reads back unchanged.
+            Return dn / y.TwrDiaConversionFactor
+        End Get
+        Set(ByVal Value As Double)
+            dn = Value * y.TwrDiaConversionFactor
+        End Set
+    End Property
+    'length of the canister filled with discmists in m; called-up by the main flow-sheet
+    'Orientation is assumed to be always vertical
+    Public Property LengthM() As Double
+        Get
+            Return dp
+        End Get
+        Set(ByVal Value As Double)
+            dp = Value
+        End Set
+    End Property
+    Public Property Length() As Double
+        Get
+            Return dp / y.LengthConversionFactor
+        End Get
+        Set(ByVal Value As Double)
+            dp = Value * y.LengthConversionFactor
+        End Set
+    End Property
+    'spacing of the parallel cartridge-filter plates; if pdate material is plastic
+    Public Property PlateSpacingM() As Double
+        Get
+            Return dq
+        End Get
+        Set(ByVal Value As Double)
+            dq = Value
+        End Set
+    End Property
+    Public Property PlateSpacing() As Double
+        Get
+            Return dq / y.LengthConversionFactor
+        End Get
+        Set(ByVal Value As Double)
+            dq = Value * y.LengthConversionFactor
+        End Set
+    End Property
+    Public ReadOnly Property PlateSpacingIn() As Double
+        Get
+            Return Me.PlateSpacingM / y.MtoInCFac
+        End Get
+    End Property
+    'wire dia of a certain size wire mesh in ft
+    Public ReadOnly Property WireDiaFt() As Double
+        Get
+            ' intDeviceID selects the MeshTable row, so it must be set to a valid device before
+            ' this is read.
+            Return MeshTable(intDeviceID, TD_WireDia) / y.MtoInCFac / y.MtoFtCFac
+        End Get
+    End Property
+    'bulk density of the discmists
+    Public ReadOnly Property BulkDensityLbFt3() As Double
+        Get
+            Return LmnBulkDens   'lb/ft3
+        End Get
+    End Property
+    'absolute-phase desnity of the element . reported in lb/ft3
+    Public ReadOnly Property AbsDensityLbFt3() As Double
+        Get
+            Return LmnAbsDens   'lb/ft3
+        End Get
+    End Property
+    'fiber dia in ft
+    Public ReadOnly Property FiberDiaFt() As Double
+        Get
+            Return DefaultFiberDiaMic / y.MtokFtCFac / y.MtoFtCFac  ' micrometer=ft
+        End Get
+    End Property
+    'bedthickness of a filter element in m
+    Public ReadOnly Property BedThickness() As Double
+        Get
+            ' MtoFtCFac turns feet back into metres, then the metres go into the display unit the
+            ' same way TotalThickness does.
+            Return Me.BedThicknessFt * y.MtoFtCFac / y.SmallDimConversionFactor
+        End Get
+    End Property
+    Public ReadOnly Property BedThicknessFt() As Double
+        Get
+            Return DefaultBedThickIn / y.MtoInCFac
+        End Get
+    End Property
+    'Removal efficiency in %
+    Public Property Efficiency(ByVal intIndex As Short) As Double
+        Get
+            ' An index outside 0..Nom_BagFilter throws IndexOutOfRangeException.
+            Return Me.dr(intIndex)
+        End Get
+        Set(ByVal Value As Double)
+            Me.dr(intIndex) = Value
+        End Set
+    End Property
+    'Permeability constaNt
+    Private ReadOnly Property PermConst() As Double
+        Get
+            ' Double division does not throw, so a zero surface area or sphericity gives Infinity
+            ' or NaN here rather than an error.
+            Return Kx * (1 - VoidFraction) / (GrainSphericity * Me.SurfAreaFt2)
+        End Get
+    End Property
+    'pressure drop  in the filter element     Use Sklavounos' modification of Richardson' equation
+
+    Public ReadOnly Property PressureDrop(ByVal VelocityFtS As Double, _
+                                    ByVal DensityLbFt3 As Double, _
+                                    ByVal ViscCp As Double) As Double
+        Get
+            ' The drop is computed in inches of water, then converted to the display pressure
+            ' unit.
+            Return Me.PressureDropInH2O(VelocityFtS, DensityLbFt3, ViscCp) * _
+                   y.mmHgtoInWCFac / y.AbsPDropConversionFactor
+        End Get
+    End Property
+End Class
+End Namespace

@@ -1,0 +1,9 @@
+using AlleRio;
+using KGTrayObjects;
+
+namespace KGTrayCalcDcm
+{
+    public class DowncomerAux2
+    {
+    }
+}

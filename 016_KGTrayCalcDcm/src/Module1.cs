@@ -1,0 +1,7 @@
+using KGTrayObjects;
+using AlleRio;
+using KGTrayCalcDcm;
+
+internal static class Module1
+{
+}

@@ -1,0 +1,6 @@
+''' <summary>
+''' Declares no members; nothing in this file computes a value.
+''' </summary>
+Public Class FieldEquations
+
+End Class

@@ -1,0 +1,9 @@
+namespace GarvoNor
+{
+    public partial class NorProCalculator
+    {
+        public NorProCalculator()
+        {
+        }
+    }
+}
