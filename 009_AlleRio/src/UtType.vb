@@ -558,7 +558,8 @@ L0:
             .isImport = GlobalInfoFrom.isImport
             .isKatamaxAccess = GlobalInfoFrom.isKatamaxAccess
             .isKOYHEAccess = GlobalInfoFrom.isKOYHEAccess
-            .isSYLETIAAccess = GlobalInfoFrom.isSYLETIAAccess
+            .isKGHPAccess = GlobalInfoFrom.isKGHPAccess
+            .isDoublePocketAccess = GlobalInfoFrom.isDoublePocketAccess
             .is6PassAccess = GlobalInfoFrom.is6PassAccess
             .isSFAccess = GlobalInfoFrom.isSFAccess
             .isMESpecialAccess = GlobalInfoFrom.isMESpecialAccess
@@ -570,8 +571,9 @@ L0:
             .isPLMMode = GlobalInfoFrom.isPLMMode
             .isReadOnly = GlobalInfoFrom.isReadOnly
             .strVersionNumber = GlobalInfoFrom.strVersionNumber
-            .strBrineVanPath = GlobalInfoFrom.strBrineVanPath
-            .isPLMMode = GlobalInfoFrom.isPLMMode
+            .strKGDesignPath = GlobalInfoFrom.strKGDesignPath
+            .strWorkingFileNameDHMT = GlobalInfoFrom.strWorkingFileNameDHMT
+            .isLargeFonts = GlobalInfoFrom.isLargeFonts
         End With
     End Sub
 
