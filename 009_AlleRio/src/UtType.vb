@@ -531,15 +531,14 @@ L0:
             .TwrName = mQuoteFrom.TwrName
             .TwrNumber = mQuoteFrom.TwrNumber
             .CaseName = mQuoteFrom.CaseName
-            .intTotalCasesInTwr = mQuoteFrom.intTotalCasesInTwr
-            .intTotalTowers = mQuoteFrom.intTotalTowers
+            .intTotalCasesInTwr = 0
+            .intTotalTowers = 0
             Dim mInt As Short
-            ' The totals are copied first because these loops read the 1-based names up to those
-            ' totals.
-            For mInt = 1 To .intTotalTowers
+            ' The lists start empty and the loops append the 1-based names up to the source totals.
+            For mInt = 1 To mQuoteFrom.intTotalTowers
                 .strTwrName = mQuoteFrom.strTwrNameI(mInt)
             Next mInt
-            For mInt = 1 To .intTotalCasesInTwr
+            For mInt = 1 To mQuoteFrom.intTotalCasesInTwr
                 .strCaseNameInTwr = mQuoteFrom.strCaseNameInTwrI(mInt)
             Next mInt
             ' There are eight comment slots, 0 to 7. RTrim drops trailing spaces from each one.

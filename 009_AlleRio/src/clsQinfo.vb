@@ -326,9 +326,9 @@ Partial Public Class clsQinfo
         ' Rows are grouped by quote, then revision, then tower, with cases innermost. A quote is
         ' identified by file name when the row has one, otherwise by quote number. Within each
         ' group the criterion picks which row comes next. intNoOfQuotes receives the number of
-        ' quote groups, not rows. If row 0 is already empty, intMax is -1, no pass runs and
-        ' intNoOfQuotes keeps the value passed in.
-        For intNewQuote = 0 To intMax
+        ' quote groups, not rows: it is set by the first quote pass that places nothing, and the
+        ' last pass, one past intMax, always places nothing.
+        For intNewQuote = 0 To intMax + 1
             For intNewTower = 0 To intMax
                 For intNewRev = 0 To intMax
                     For intLoop = 0 To intMax
