@@ -5,8 +5,7 @@ Partial Public Class UConv
 
 #Region " Variable Declarations "
     ''' <summary>
-    ''' These fields hold factors copied once in the constructor. ApplyFormUnits does not recompute
-    ''' them, so after a unit change they still reflect the units in force at construction.
+    ''' These fields hold the fixed factors the constructor sets: metric units per English unit.
     ''' </summary>
     Private _conversionFactor1 As Double
     Private _conversionFactor2 As Double
@@ -27,6 +26,30 @@ Partial Public Class UConv
     ''' frmUnits moves the handler to the new instance.
     ''' </summary>
     Private WithEvents UnitsForm As frmUnits
+    ''' <summary>
+    ''' The quantity code of the density-dependent hot pressure drop.
+    ''' </summary>
+    Private Const inchWater As Short = UnitCodesEnum.PDROPHOTID
+    ''' <summary>
+    ''' The unit in use for each quantity (its index in the units dialog list), shared by every
+    ''' UConv, and the defaults that code 87 of UpdateUnitsForCase restores.
+    ''' </summary>
+    Public Shared intCurrentMassRateUnitID, intCurrentVapDensityUnitID, intCurrentLiqDensityUnitID, intCurrentMaterialDensityUnitID As Short
+    Public Shared intCurrentVapVolRateUnitID, intCurrentTotalVolRateUnitID, intCurrentVapStdRateUnitID, intCurrentVapLoadUnitID As Short
+    Public Shared intCurrentLiqVolRateUnitID, intCurrentLiqLoadUnitID, intCurrentMassRatePerAreaUnitID, intCurrentTemperatureUnitID As Short
+    Public Shared intCurrentPressureUnitID, intCurrentTwrDiaUnitID, intCurrentAreaUnitID, intCurrentVolumeUnitID As Short
+    Public Shared intCurrentHeightUnitID, intCurrentLengthUnitID, intCurrentSmallDimUnitID, intCurrentVelocityUnitID As Short
+    Public Shared intCurrentCFactorUnitID, intCurrentFFactorUnitID, intCurrentPDropTrayUnitID, intCurrentPDropAbsUnitID As Short
+    Public Shared intCurrentPDropIntUnitID, intCurrentPDropIntPerLgtUnitID, intCurrentHeadUnitID, intCurrentPDropPackUnitID As Short
+    Public Shared intCurrentWeirLoadUnitID, intCurrentEnthalpyUnitID, intCurrentHeatRateUnitID, intCurrentWeightUnitID, intCurrentCurrencyUnitID As Short
+    Public Shared intDefaultMassRateUnitID, intDefaultVapDensityUnitID, intDefaultLiqDensityUnitID, intDefaultVapVolRateUnitID As Short
+    Public Shared intDefaultTotalVolRateUnitID, intDefaultVapStdRateUnitID, intDefaultVapLoadUnitID, intDefaultLiqVolRateUnitID As Short
+    Public Shared intDefaultLiqLoadUnitID, intDefaultMassRatePerAreaUnitID, intDefaultTemperatureUnitID, intDefaultPressureUnitID As Short
+    Public Shared intDefaultTwrDiaUnitID, intDefaultAreaUnitID, intDefaultVolumeUnitID, intDefaultHeightUnitID As Short
+    Public Shared intDefaultLengthUnitID, intDefaultSmallDimUnitID, intDefaultVelocityUnitID, intDefaultCFactorUnitID As Short
+    Public Shared intDefaultFFactorUnitID, intDefaultPDropTrayUnitID, intDefaultPDropAbsUnitID, intDefaultPDropIntUnitID As Short
+    Public Shared intDefaultPDropIntPerLgtUnitID, intDefaultHeadUnitID, intDefaultPDropPackUnitID, intDefaultWeirLoadUnitID As Short
+    Public Shared intDefaultEnthalpyUnitID, intDefaultHeatRateUnitID, intDefaultWeightUnitID, intDefaultCurrencyUnitID As Short
 #End Region
 #Region " Events "
     ''' <summary>
@@ -38,28 +61,24 @@ Partial Public Class UConv
 #End Region
 #Region " Shared Functions "
     ''' <summary>
-    ''' Each factor below reads the current unit IDs, so those IDs must already be set before a
-    ''' UConv is created.
+    ''' Sets the fixed factors; each holds the metric units per English unit that its name gives.
     ''' </summary>
     Sub New()
-        _conversionFactor1 = VapLoadConversionFactor
-        _conversionFactor2 = TemperatureConversionFactor
-        _conversionFactor3 = LiqDensityConversionFactor
-        _conversionFactor4 = VapDensityConversionFactor
-        _conversionFactor6 = FFactorConversionFactor
-        _conversionFactor7 = CurrencyConversionFactor
-        _conversionFactor5 = VelocityConversionFactor
-        _conversionFactor8 = WeightConversionFactor
-        _conversionFactor9 = MassRateConversionFactor
-        _areaFactor = VolumeConversionFactor
-        _conversionFactor11 = MomentumConversionFactor
+        _conversionFactor1 = 0.3048 ' m per ft
+        _conversionFactor2 = 0.0254 ' m per in
+        _conversionFactor3 = 0.45359237 ' kg/hr per lb/hr
+        _conversionFactor4 = 0.22712470704 ' m3/hr per US gpm
+        _conversionFactor6 = 16.0184633740 ' kg/m3 per lb/ft3
+        _conversionFactor7 = 101.9406477312 ' m3/hr per ft3/s
+        _conversionFactor5 = 1.69901079552 ' m3/hr per ft3/min
+        _conversionFactor8 = 1.86832 ' mmHg per inch of water
+        _conversionFactor9 = 7.50061683 ' mmHg per kPa
+        _areaFactor = 51.7149326 ' mmHg per psi
+        _conversionFactor11 = 1 / 4.1868 ' kcal per kJ
         ' Fixed at 1, so it does not follow any unit selection.
         _conversionFactor12 = 1
-        ' atan(20/180) is about 0.11066 radians. Multiplying by 180/PI gives about 6.34 degrees.
-        _angleConversionFactor = Math.Atan(20 / 180) * (180 / Math.PI)
+        _angleConversionFactor = Math.PI
         _trayFunction = New TrayFunc()
-        ' Creating the form here is what connects its SetCustomUnits event to ApplyFormUnits.
-        UnitsForm = New frmUnits()
     End Sub
     ''' <summary>
     ''' Unlike the constructor fields, each property below calls ConvertValue again on every read,
@@ -67,37 +86,37 @@ Partial Public Class UConv
     ''' </summary>
     Public ReadOnly Property MassRateConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentMassRateUnitID, intCurrentMassRateUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.MASSRATEID, intCurrentMassRateUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property VapVolRateConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentVapVolRateUnitID, intCurrentVapVolRateUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.VAPVOLUMERATEID, intCurrentVapVolRateUnitID, 1)
         End Get
     End Property
 
     Public ReadOnly Property TotalVolRateConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentTotalVolRateUnitID, intCurrentTotalVolRateUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.TOTALVOLUMERATEID, intCurrentTotalVolRateUnitID, 1)
         End Get
     End Property
 
     Public ReadOnly Property VapDensityConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentVapDensityUnitID, intCurrentVapDensityUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.VAPDENSITYID, intCurrentVapDensityUnitID, 1)
 
         End Get
     End Property
 
     Public ReadOnly Property LiqDensityConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentLiqDensityUnitID, intCurrentLiqDensityUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.LIQDENSITYID, intCurrentLiqDensityUnitID, 1)
 
         End Get
     End Property
     Public ReadOnly Property MaterialDensityConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentMaterialDensityUnitID, intCurrentMaterialDensityUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.MATERIALDENSITYID, intCurrentMaterialDensityUnitID, 1)
 
         End Get
     End Property
@@ -111,122 +130,121 @@ Partial Public Class UConv
             Dim blnIsFeet As Boolean = boo_special
             Dim blnNotFeet As Boolean = Not blnIsFeet
             If blnNotFeet Then
-                Return ConvertValue(intCurrentFFactorUnitID, intCurrentFFactorUnitID, 1) / MtoFtCFac
+                Return ConvertValue(UnitCodesEnum.FSFACTORID, intCurrentFFactorUnitID, 1) / MtoFtCFac
             Else
-                Return ConvertValue(intCurrentFFactorUnitID, intCurrentFFactorUnitID, 1)
+                Return ConvertValue(UnitCodesEnum.FSFACTORID, intCurrentFFactorUnitID, 1)
             End If
         End Get
     End Property
 
     Public ReadOnly Property LiqVolRateConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentLiqVolRateUnitID, intCurrentLiqVolRateUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.LIQVOLUMERATEID, intCurrentLiqVolRateUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property TwrDiaConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentTwrDiaUnitID, intCurrentTwrDiaUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.LENGTHID, intCurrentTwrDiaUnitID, 1)
 
         End Get
     End Property
     Public ReadOnly Property LiqLoadConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentLiqLoadUnitID, intCurrentLiqLoadUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.LIQLOADID, intCurrentLiqLoadUnitID, 1)
         End Get
     End Property
     ''' <summary>
-    ''' Takes the mist-load ID and the liquid-load ID, so a change to either selection changes this
-    ''' factor.
+    ''' Mist load follows the liquid-load unit.
     ''' </summary>
     Public ReadOnly Property MistLoadConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentMistLoadUnitID, intCurrentLiqLoadUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.MISTLOADID, intCurrentLiqLoadUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property MassRatePerAreaConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentMassRatePerAreaUnitID, intCurrentMassRatePerAreaUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.MASSRATEPERAREAID, intCurrentMassRatePerAreaUnitID, 1)
         End Get
     End Property
     ''' <summary>
-    ''' Combines the weight-per-area ID with the mass-rate-per-area ID.
+    ''' Weight per area follows the mass-rate-per-area unit.
     ''' </summary>
     Public ReadOnly Property WeightPerAreaConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentWeightPerAreaUnitID, intCurrentMassRatePerAreaUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.WEIGHTPERAREAID, intCurrentMassRatePerAreaUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property FFactorConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentFFactorUnitID, intCurrentFFactorUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.FSFACTORID, intCurrentFFactorUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property CFactorConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentCFactorUnitID, intCurrentCFactorUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.VELOCITYID, intCurrentCFactorUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property PackingPDropConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentPDropPackUnitID, intCurrentPDropPackUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.PDROPPACKID, intCurrentPDropPackUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property HeightConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentHeightUnitID, intCurrentHeightUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.LENGTHID, intCurrentHeightUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property AreaConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentAreaUnitID, intCurrentAreaUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.AREAID, intCurrentAreaUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property VolumeConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentVolumeUnitID, intCurrentVolumeUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.VOLUMEID, intCurrentVolumeUnitID, 1)
         End Get
     End Property
     ''' <summary>
-    ''' Combines the unit-density ID with the area ID.
+    ''' Unit density follows the area unit.
     ''' </summary>
     Public ReadOnly Property UnitDensityConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentUnitDensityUnitID, intCurrentAreaUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.UNITDENSITYID, intCurrentAreaUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property LengthConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentLengthUnitID, intCurrentLengthUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.LENGTHID, intCurrentLengthUnitID, 1)
 
         End Get
     End Property
     Public ReadOnly Property SmallDimConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentSmallDimUnitID, intCurrentSmallDimUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.LENGTHID, intCurrentSmallDimUnitID, 1)
 
         End Get
     End Property
     Public ReadOnly Property TrayPDropConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentPDropTrayUnitID, intCurrentPDropTrayUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.PDROPTRAYID, intCurrentPDropTrayUnitID, 1)
         End Get
 
     End Property
 
     Public ReadOnly Property AbsPDropConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentPDropAbsUnitID, intCurrentPDropAbsUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.PDROPABSID, intCurrentPDropAbsUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property IntPDropConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentPDropIntUnitID, intCurrentPDropIntUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.PDROPINTID, intCurrentPDropIntUnitID, 1)
         End Get
     End Property
 
     Public ReadOnly Property IntPDropPerLgtConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentPDropIntPerLgtUnitID, intCurrentPDropIntPerLgtUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.PDROPINTPERLGTID, intCurrentPDropIntPerLgtUnitID, 1)
         End Get
     End Property
 
@@ -256,91 +274,148 @@ Partial Public Class UConv
     ''' </summary>
     Public ReadOnly Property HeadConversionFactor(ByVal LiqDensLbFt3 As Double) As Double
         Get
-            Return ConvertValue(intCurrentHeadUnitID, intCurrentHeadUnitID, LiqDensLbFt3)
+            Return ConvertValue(UnitCodesEnum.VELOCHEADID, intCurrentHeadUnitID, LiqDensLbFt3)
         End Get
     End Property
 
 
     Public ReadOnly Property WeirLoadConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentWeirLoadUnitID, intCurrentWeirLoadUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.WEIRLOADID, intCurrentWeirLoadUnitID, 1)
 
         End Get
     End Property
 
     Public ReadOnly Property PressureConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentPressureUnitID, intCurrentPressureUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.PRESSUREID, intCurrentPressureUnitID, 1)
         End Get
     End Property
     ''' <summary>
-    ''' Combines the heat-coefficient ID with the enthalpy ID.
+    ''' The heat coefficient follows the enthalpy unit.
     ''' </summary>
     Public ReadOnly Property HeatCoefConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentHeatCoefUnitID, intCurrentEnthalpyUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.HEATTRANSCOEFID, intCurrentEnthalpyUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property EnthalpyConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentEnthalpyUnitID, intCurrentEnthalpyUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.ENTHALPYID, intCurrentEnthalpyUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property HeatRateConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentHeatRateUnitID, intCurrentHeatRateUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.HEATRATEID, intCurrentHeatRateUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property WeightConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentWeightUnitID, intCurrentWeightUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.WEIGHTID, intCurrentWeightUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property CurrencyConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentCurrencyUnitID, intCurrentCurrencyUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.CURRENCYID, intCurrentCurrencyUnitID, 1)
         End Get
     End Property
     Public ReadOnly Property VapLoadConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentVapLoadUnitID, intCurrentVapLoadUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.VAPVOLUMERATEID, intCurrentVapLoadUnitID, 1)
         End Get
     End Property
 
     Public ReadOnly Property VelocityConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentVelocityUnitID, intCurrentVelocityUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.VELOCITYID, intCurrentVelocityUnitID, 1)
         End Get
     End Property
     ''' <summary>
-    ''' Combines the design-velocity ID with the velocity ID.
+    ''' Design velocity follows the velocity unit.
     ''' </summary>
     Public ReadOnly Property DesVelocityConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentDesVelocityUnitID, intCurrentVelocityUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.DESVELOCITYID, intCurrentVelocityUnitID, 1)
         End Get
     End Property
 
     Public ReadOnly Property VapStdRateConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentVapStdRateUnitID, intCurrentVapStdRateUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.VAPSTDRATEID, intCurrentVapStdRateUnitID, 1)
         End Get
     End Property
     ''' <summary>
-    ''' Combines the momentum ID with the F-factor ID.
+    ''' Momentum follows the F-factor unit.
     ''' </summary>
     Public ReadOnly Property MomentumConversionFactor() As Double
         Get
-            Return ConvertValue(intCurrentMomentumUnitID, intCurrentFFactorUnitID, 1)
+            Return ConvertValue(UnitCodesEnum.MOMENTUMID, intCurrentFFactorUnitID, 1)
+        End Get
+    End Property
+    Public ReadOnly Property TemperatureConversionFactor() As Double
+        Get
+            Return ConvertValue(UnitCodesEnum.TEMPERATUREID, intCurrentTemperatureUnitID, 1)
+        End Get
+    End Property
+    ''' <summary>
+    ''' A standard area unit is shifted to its small area unit, as strCurUnitName names it.
+    ''' </summary>
+    Public ReadOnly Property AreaSmallConversionFactor() As Double
+        Get
+            If intCurrentAreaUnitID < ConstantLookup.LookupInteger(36) Then
+                Return ConvertValue(UnitCodesEnum.AREAID, CShort(intCurrentAreaUnitID + ConstantLookup.LookupInteger(36)), 1)
+            Else
+                Return ConvertValue(UnitCodesEnum.AREAID, intCurrentAreaUnitID, 1)
+            End If
+        End Get
+    End Property
+    ''' <summary>
+    ''' Mesh wire and fiber lengths are shown in the length unit.
+    ''' </summary>
+    Public ReadOnly Property MeshLgtConversionFactor() As Double
+        Get
+            Return LengthConversionFactor
+        End Get
+    End Property
+    ''' <summary>
+    ''' Mesh hydraulic diameters are shown in the small dimension unit.
+    ''' </summary>
+    Public ReadOnly Property MeshDiaConversionFactor() As Double
+        Get
+            Return SmallDimConversionFactor
+        End Get
+    End Property
+    ''' <summary>
+    ''' Cost per mass: with a weight unit other than LookupInteger(1) the currency takes its
+    ''' per-pound entry, as strCurUnitName names it.
+    ''' </summary>
+    Public ReadOnly Property CurrencyPerMassConversionFactor() As Double
+        Get
+            If intCurrentWeightUnitID = ConstantLookup.LookupInteger(1) Then
+                Return ConvertValue(UnitCodesEnum.CURRENCYPERMASSID, intCurrentCurrencyUnitID, 1)
+            Else
+                Return ConvertValue(UnitCodesEnum.CURRENCYPERMASSID, CShort(intCurrentCurrencyUnitID + ConstantLookup.LookupInteger(2)), 1)
+            End If
+        End Get
+    End Property
+    ''' <summary>
+    ''' Cost per volume, keyed on the area unit the same way.
+    ''' </summary>
+    Public ReadOnly Property CurrencyPerVolumeConversionFactor() As Double
+        Get
+            If intCurrentAreaUnitID = ConstantLookup.LookupInteger(1) Then
+                Return ConvertValue(UnitCodesEnum.CURRENCYPERVOLUMEID, intCurrentCurrencyUnitID, 1)
+            Else
+                Return ConvertValue(UnitCodesEnum.CURRENCYPERVOLUMEID, CShort(intCurrentCurrencyUnitID + ConstantLookup.LookupInteger(2)), 1)
+            End If
         End Get
     End Property
 #End Region
 
     ''' <summary>
     ''' Unit IDs are combo positions, so reordering a combo's items changes which unit each stored
-    ''' ID names. A combo with no selection gives -1. Material density, mist load, weight per area,
-    ''' unit density, heat coefficient, design velocity and momentum IDs are not read from the form
-    ''' and keep their earlier values.
+    ''' ID names. A combo with no selection gives -1. The material density ID is not read from the
+    ''' form and keeps its earlier value.
     ''' </summary>
     Private Sub ApplyFormUnits(ByVal blnDisplayForm As Boolean) Handles UnitsForm.SetCustomUnits
 

@@ -38,6 +38,7 @@ Partial Public Class UConv
         intDefaultTemperatureUnitID = intCurrentTemperatureUnitID
         intDefaultWeirLoadUnitID = intCurrentWeirLoadUnitID
         intDefaultCurrencyUnitID = intCurrentCurrencyUnitID
+        intDefaultPDropIntPerLgtUnitID = intCurrentPDropIntPerLgtUnitID
     End Sub
     ''' <summary>
     ''' Overwrites the current unit IDs from the unit code and equipment type. strEqType is compared
@@ -52,87 +53,87 @@ Partial Public Class UConv
         Select Case intUnitCode
             'intUnitCode is passed in from MR_Module.  It is set by Update Units
             Case 70 To 86
-                ' Only code 81 selects base ID 1; every other code from 70 to 86 selects 66, so
-                ' this range yields just two unit sets.
+                ' Only code 81 selects the base ID of key 1; every other code from 70 to 86 selects
+                ' that of key 66, so this range yields just two unit sets. The IDs below are list
+                ' positions looked up by the same keys that ResolveUnitCode uses.
                 If intUnitCode = 81 Then
-                    tempUnitID = 1
+                    tempUnitID = CShort(ConstantLookup.LookupValue(1))
                 Else
-                    tempUnitID = 66
+                    tempUnitID = CShort(ConstantLookup.LookupValue(66))
                 End If
                 intCurrentMassRateUnitID = tempUnitID
                 intCurrentVapDensityUnitID = tempUnitID
                 intCurrentLiqDensityUnitID = tempUnitID
                 intCurrentVapVolRateUnitID = tempUnitID
-                ' The +36 offset picks a second ID for these quantities, e.g. base 1 gives 37 and
-                ' base 66 gives 102.
-                intCurrentTotalVolRateUnitID = tempUnitID + 36
+                ' The offset of key 36 picks a second ID for these quantities.
+                intCurrentTotalVolRateUnitID = tempUnitID + CShort(ConstantLookup.LookupValue(36))
                 intCurrentVapStdRateUnitID = tempUnitID
-                ' Vapor load does not follow the base ID: base 1 maps to 71 and base 66 maps to 2.
-                If tempUnitID = 1 Then
-                    intCurrentVapLoadUnitID = 71
+                ' Vapor load does not follow the base ID: key 1 maps to key 71 and key 66 to key 2.
+                If intUnitCode = 81 Then
+                    intCurrentVapLoadUnitID = CShort(ConstantLookup.LookupValue(71))
                 Else
-                    intCurrentVapLoadUnitID = 2
+                    intCurrentVapLoadUnitID = CShort(ConstantLookup.LookupValue(2))
                 End If
                 intCurrentLiqVolRateUnitID = tempUnitID
                 intCurrentLiqLoadUnitID = tempUnitID
                 intCurrentMassRatePerAreaUnitID = tempUnitID
                 intCurrentTemperatureUnitID = tempUnitID
                 intCurrentPressureUnitID = tempUnitID
-                intCurrentTwrDiaUnitID = tempUnitID + 36
+                intCurrentTwrDiaUnitID = tempUnitID + CShort(ConstantLookup.LookupValue(36))
                 intCurrentAreaUnitID = tempUnitID
-                ' Volume equipment keeps the base ID while other equipment takes the +36 ID, which
+                ' Volume equipment keeps the base ID while other equipment takes the offset ID, which
                 ' matches the defaults branch below.
                 If strEqType = "Volume" Then
                     intCurrentVolumeUnitID = tempUnitID
                 Else
-                    intCurrentVolumeUnitID = tempUnitID + 36
+                    intCurrentVolumeUnitID = tempUnitID + CShort(ConstantLookup.LookupValue(36))
                 End If
-                intCurrentHeightUnitID = tempUnitID + 36
-                intCurrentLengthUnitID = tempUnitID + 36
-                intCurrentSmallDimUnitID = tempUnitID + 36
-                ' Disengagement takes the +36 velocity ID, the same shift the defaults branch
+                intCurrentHeightUnitID = tempUnitID + CShort(ConstantLookup.LookupValue(36))
+                intCurrentLengthUnitID = tempUnitID + CShort(ConstantLookup.LookupValue(36))
+                intCurrentSmallDimUnitID = tempUnitID + CShort(ConstantLookup.LookupValue(36))
+                ' Disengagement takes the offset velocity ID, the same shift the defaults branch
                 ' applies to low velocity IDs.
                 If strEqType = "Disengagement" Then
-                    intCurrentVelocityUnitID = tempUnitID + 36
+                    intCurrentVelocityUnitID = tempUnitID + CShort(ConstantLookup.LookupValue(36))
                 Else
                     intCurrentVelocityUnitID = tempUnitID
                 End If
                 intCurrentCFactorUnitID = tempUnitID
                 intCurrentFFactorUnitID = tempUnitID
                 intCurrentPDropTrayUnitID = tempUnitID 'outputs
-                ' Absolute pressure drop depends on the equipment: these five types get 2 or 66,
-                ' Packings gets 36 or 66, and any other type gets 1 under both systems.
+                ' Absolute pressure drop depends on the equipment: these five types get key 2 or
+                ' 66, Packings gets 36 or 66, and any other type gets 1 under both systems.
                 If strEqType = "Valve Tray" Or strEqType = "Bubble Cap" Or strEqType = "Sieve Tray" Or strEqType = "Volume" Or strEqType = "Disengagement" Then
-                    If tempUnitID = 1 Then
-                        intCurrentPDropAbsUnitID = 2
+                    If intUnitCode = 81 Then
+                        intCurrentPDropAbsUnitID = CShort(ConstantLookup.LookupValue(2))
                     Else
-                        intCurrentPDropAbsUnitID = 66
+                        intCurrentPDropAbsUnitID = CShort(ConstantLookup.LookupValue(66))
                     End If
                 Else
                     If strEqType = "Packings" Then
-                        If tempUnitID = 1 Then
-                            intCurrentPDropAbsUnitID = 36
+                        If intUnitCode = 81 Then
+                            intCurrentPDropAbsUnitID = CShort(ConstantLookup.LookupValue(36))
                         Else
-                            intCurrentPDropAbsUnitID = 66
+                            intCurrentPDropAbsUnitID = CShort(ConstantLookup.LookupValue(66))
                         End If
                     Else
-                        intCurrentPDropAbsUnitID = 1
+                        intCurrentPDropAbsUnitID = CShort(ConstantLookup.LookupValue(1))
                     End If
                 End If
                 ' These IDs are not derived from the base ID; each system has its own fixed
-                ' values, e.g. head is 2 for base 1 and 8 for base 66.
-                If tempUnitID = 1 Then
-                    intCurrentPDropPackUnitID = 2
-                    intCurrentHeatRateUnitID = 36
-                    intCurrentPDropIntUnitID = 36
-                    intCurrentPDropIntPerLgtUnitID = 36
-                    intCurrentHeadUnitID = 2
+                ' keys, e.g. head is key 2 for the first system and key 8 for the second.
+                If intUnitCode = 81 Then
+                    intCurrentPDropPackUnitID = CShort(ConstantLookup.LookupValue(2))
+                    intCurrentHeatRateUnitID = CShort(ConstantLookup.LookupValue(36))
+                    intCurrentPDropIntUnitID = CShort(ConstantLookup.LookupValue(36))
+                    intCurrentPDropIntPerLgtUnitID = CShort(ConstantLookup.LookupValue(36))
+                    intCurrentHeadUnitID = CShort(ConstantLookup.LookupValue(2))
                 Else
                     intCurrentPDropPackUnitID = tempUnitID
-                    intCurrentHeatRateUnitID = 66
-                    intCurrentPDropIntUnitID = 2
-                    intCurrentPDropIntPerLgtUnitID = 66
-                    intCurrentHeadUnitID = 8
+                    intCurrentHeatRateUnitID = CShort(ConstantLookup.LookupValue(66))
+                    intCurrentPDropIntUnitID = CShort(ConstantLookup.LookupValue(2))
+                    intCurrentPDropIntPerLgtUnitID = CShort(ConstantLookup.LookupValue(66))
+                    intCurrentHeadUnitID = CShort(ConstantLookup.LookupValue(8))
                 End If
                 intCurrentWeirLoadUnitID = tempUnitID
                 intCurrentEnthalpyUnitID = tempUnitID
@@ -158,18 +159,18 @@ Partial Public Class UConv
                 intCurrentTwrDiaUnitID = intDefaultTwrDiaUnitID
                 intCurrentAreaUnitID = intDefaultAreaUnitID
                 'Coded this way so Column Volume being liquid always at boot up
-                If strEqType = "Volume" And intDefaultVolumeUnitID > 66 Then
-                    intCurrentVolumeUnitID = intDefaultVolumeUnitID - 36
+                If strEqType = "Volume" And intDefaultVolumeUnitID > CShort(ConstantLookup.LookupValue(66)) Then
+                    intCurrentVolumeUnitID = intDefaultVolumeUnitID - CShort(ConstantLookup.LookupValue(36))
                 Else
                     intCurrentVolumeUnitID = intDefaultVolumeUnitID
                 End If
                 intCurrentHeightUnitID = intDefaultHeightUnitID
                 intCurrentLengthUnitID = intDefaultLengthUnitID
                 intCurrentSmallDimUnitID = intDefaultSmallDimUnitID
-                ' Only a saved velocity default below 36 is raised by 36, e.g. 1 becomes 37;
-                ' defaults of 36 or more are used unchanged.
-                If strEqType = "Disengagement" And intDefaultVelocityUnitID < 36 Then
-                    intCurrentVelocityUnitID = intDefaultVelocityUnitID + 36
+                ' Only a saved velocity default below the offset of key 36 is raised by it;
+                ' other defaults are used unchanged.
+                If strEqType = "Disengagement" And intDefaultVelocityUnitID < CShort(ConstantLookup.LookupValue(36)) Then
+                    intCurrentVelocityUnitID = intDefaultVelocityUnitID + CShort(ConstantLookup.LookupValue(36))
                 Else
                     intCurrentVelocityUnitID = intDefaultVelocityUnitID
                 End If

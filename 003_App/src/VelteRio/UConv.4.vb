@@ -76,6 +76,8 @@ Partial Public Class UConv
         ' equipment type. The baseline must come first so that, if UnitsForm returns the same
         ' instance again, no control keeps the state an earlier equipment type gave it.
         Dim frm As frmUnits
+        ' The form is made on first use; that connects its SetCustomUnits event to ApplyFormUnits.
+        If Me.UnitsForm Is Nothing Then Me.UnitsForm = New frmUnits()
         frm = Me.UnitsForm
 
         With frm

@@ -508,5 +508,56 @@ Partial Public Class UConv
 
 #End Region
 #End Region
+#Region "Public Methods"
+    ''' <summary>
+    ''' Turns a unit text of the quantity family sUnit1 into its unit code (returned in intUnitCode,
+    ''' -1 when the family does not list it) and the factor that brings a value in that unit to
+    ''' the program's own unit (0 for an unknown unit).
+    ''' </summary>
+    Public Function GetConversionConstant(ByVal sUnit1 As String, ByRef intUnitCode As Short, ByVal sUnit2 As String, ByVal bShowErrorMsg As Boolean) As Double
+        intUnitCode = ResolveUnitCode(sUnit1, sUnit2, bShowErrorMsg)
+        If intUnitCode = -1 Then Return 0
+        Return ConvertValue(QuantityCode(sUnit1), intUnitCode)
+    End Function
+
+    ''' <summary>
+    ''' The ConvertValue quantity of each family that ResolveUnitCode lists: the family whose
+    ''' list is as long as that quantity's table of units.
+    ''' </summary>
+    Private Function QuantityCode(ByVal sUnit1 As String) As Short
+        Select Case sUnit1
+            Case ResourceStrings.LookupString(10974)
+                Return UnitCodesEnum.VAPSTDRATEID
+            Case ResourceStrings.LookupString(10963)
+                Return UnitCodesEnum.THERMALCONDID
+            Case ResourceStrings.LookupString(10964)
+                Return UnitCodesEnum.LIQDENSITYID
+            Case ResourceStrings.LookupString(10953)
+                Return UnitCodesEnum.LENGTHID
+            Case ResourceStrings.LookupString(10946)
+                Return UnitCodesEnum.VISCOSITYID
+            Case ResourceStrings.LookupString(10951)
+                Return UnitCodesEnum.PRESSUREPRO2ID
+            Case ResourceStrings.LookupString(11000)
+                Return UnitCodesEnum.ENTHALPYID
+            Case ResourceStrings.LookupString(11005)
+                Return UnitCodesEnum.MOLRATEID
+            Case ResourceStrings.LookupString(10998)
+                Return UnitCodesEnum.TEMPERATUREID
+            Case ResourceStrings.LookupString(10987)
+                Return UnitCodesEnum.SURFACETENSIONID
+            Case ResourceStrings.LookupString(10988)
+                Return UnitCodesEnum.VAPVOLUMERATEID
+            Case ResourceStrings.LookupString(10977)
+                Return UnitCodesEnum.HEATRATEID
+            Case ResourceStrings.LookupString(10522), ResourceStrings.LookupString(10527)
+                Return UnitCodesEnum.LIQVOLUMERATEID
+            Case ResourceStrings.LookupString(10512)
+                Return UnitCodesEnum.MASSRATEID
+            Case Else
+                Return 0
+        End Select
+    End Function
+#End Region
 End Class   'UConv
 End Namespace

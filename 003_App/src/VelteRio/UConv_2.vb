@@ -907,5 +907,14 @@ Partial Public Class UConv
         End Get
     End Property
 
+    ''' <summary>
+    ''' Micrometres per metre: a micrometre value divided by it comes out in metres.
+    ''' </summary>
+    Public ReadOnly Property MtokFtCFac() As Double
+        Get
+            Return 1000000.0
+        End Get
+    End Property
+
 End Class
 End Namespace

@@ -20,7 +20,7 @@ Friend NotInheritable Class ChildrenNode
 
     Public Shadows ReadOnly Property Inner() As Boolean
         Get
-            Return If(_children Is Nothing, 0, 1) = 0 AndAlso _children.Length <> 0
+            Return If(_children Is Nothing, 0, 1) = 1 AndAlso _children.Length <> 0
         End Get
     End Property
     Public Sub New(ByVal node As NodeBase)

@@ -1,0 +1,39 @@
+' Stand-in for the program's hidden constant/string tables (lookups by number): nothing is decoded;
+' each member answers from its key alone, 1 for a number and the key written in decimal for a text.
+Option Strict Off
+Option Explicit On
+
+Namespace Bootstrap
+    ''' <summary> Hidden numbers of 017 KGTrayCalcDesign (Imports Bootstrap, Bootstrap.ConstantTable). </summary>
+    Public NotInheritable Class ConstantTable
+        Public Shared Function ts(ByVal intKey As Integer) As Double
+            Return 1
+        End Function
+        ' Short: Option Strict On callers use it as a Case of a Select on a Short.
+        Public Shared Function [to](ByVal intKey As Integer) As Short
+            Return 1
+        End Function
+        Public Shared Function GetDouble(ByVal intKey As Integer) As Double
+            Return 1
+        End Function
+        Public Shared Function GetInt32(ByVal intKey As Integer) As Integer
+            Return 1
+        End Function
+        Public Shared Function GetInteger(ByVal intKey As Integer) As Integer
+            Return 1
+        End Function
+        Public Shared Function DoubleValue(ByVal intKey As Integer) As Double
+            Return 1
+        End Function
+        Public Shared Function IntValue(ByVal intKey As Integer) As Integer
+            Return 1
+        End Function
+    End Class
+
+    ''' <summary> Hidden texts of 017 KGTrayCalcDesign/BelneVia. </summary>
+    Public NotInheritable Class ResourceLoader
+        Public Shared Function LookupString(ByVal intKey As Integer) As String
+            Return CStr(intKey)
+        End Function
+    End Class
+End Namespace

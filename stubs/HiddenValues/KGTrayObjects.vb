@@ -1,0 +1,20 @@
+' Stand-in for the program's hidden constant/string tables (lookups by number): nothing is decoded;
+' each member answers from its key alone, 1 for a number and the key written in decimal for a text.
+Option Strict Off
+Option Explicit On
+
+Namespace KGTrayObjects
+    ''' <summary> Hidden number of 017 KGTrayCalcDesign (TrDTray.26: KGTrayObjects.Tray.a). </summary>
+    Public NotInheritable Class Tray
+        Public Shared Function a(ByVal intKey As Integer) As Integer
+            Return 1
+        End Function
+    End Class
+
+    ''' <summary> Hidden message text of 004 KGTrayObjects (Downcomer.5: ms). </summary>
+    Public Module MessageText
+        Public Function ms(ByVal intKey As Integer) As String
+            Return CStr(intKey)
+        End Function
+    End Module
+End Namespace
