@@ -7,7 +7,8 @@ Imports KGLoadings
 
 Partial Public Class AreaCalc
     Public Sub New()
-
+        mTrayFunc = New TrayFunc
+        mUConv = New UConv
     End Sub
 
 #Region "  Module Variavles  "
@@ -40,7 +41,7 @@ Partial Public Class AreaCalc
     ''' nothing hidden or showing. Only the differences from that layout are then applied per
     ''' shape.
     ''' </summary>
-    Public Sub SetShapeParameters(ByVal intShapeType As Short)
+    Public Sub SetShapeParameters(ByVal intShapeType As Short) Handles frmArea.ShapeChange
         With frmArea
             .lblDiameter.Visible = True
             .txtDiameter.Visible = True

@@ -36,34 +36,34 @@ Public Class frmCalcArea
     ''' These six raisers differ only in the index they send. A new field needs its own index and a
     ''' raiser of the same form.
     ''' </summary>
-    Private Sub RaiseAreaFieldAction1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub RaiseAreaFieldAction1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtDiameter.Leave
         RaiseEvent AreaFieldAction(CShort(Global.a.ar.zl(5)), _
            CShort(Global.a.ar.zl(2)), CShort(Global.a.ar.zl(1)))
     End Sub
-    Private Sub RaiseAreaFieldAction2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub RaiseAreaFieldAction2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSize1.Leave
         RaiseEvent AreaFieldAction(CShort(Global.a.ar.zl(5)), _
            CShort(Global.a.ar.zl(8)), CShort(Global.a.ar.zl(1)))
     End Sub
-    Private Sub RaiseAreaFieldAction3(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub RaiseAreaFieldAction3(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSize2.Leave
         RaiseEvent AreaFieldAction(CShort(Global.a.ar.zl(5)), _
            CShort(Global.a.ar.zl(69)), CShort(Global.a.ar.zl(1)))
     End Sub
-    Private Sub RaiseAreaFieldAction4(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub RaiseAreaFieldAction4(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtPadAngle.Leave
         RaiseEvent AreaFieldAction(CShort(Global.a.ar.zl(5)), _
            CShort(Global.a.ar.zl(70)), CShort(Global.a.ar.zl(1)))
     End Sub
-    Private Sub RaiseAreaFieldAction5(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub RaiseAreaFieldAction5(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtArea.Leave
         RaiseEvent AreaFieldAction(CShort(Global.a.ar.zl(5)), _
            CShort(Global.a.ar.zl(7)), CShort(Global.a.ar.zl(1)))
     End Sub
-    Private Sub RaiseAreaFieldAction6(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub RaiseAreaFieldAction6(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtElements.Leave
         RaiseEvent AreaFieldAction(CShort(Global.a.ar.zl(5)), _
            CShort(Global.a.ar.zl(6)), CShort(Global.a.ar.zl(1)))
     End Sub
     ''' <summary>
     ''' AreaExit always reports False here, however the window is closed.
     ''' </summary>
-    Private Sub frmCalcArea_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+    Private Sub frmCalcArea_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.FormClosing
         RaiseEvent AreaExit(False)
     End Sub
 #End Region

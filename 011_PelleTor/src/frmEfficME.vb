@@ -6,6 +6,84 @@ Partial Public Class frmEfficME
 	Inherits System.Windows.Forms.Form
 
 #Region "Windows Form Designer generated code "
+	Public Sub New()
+		MyBase.New()
+		InitializeComponent()
+	End Sub
+
+	''' <summary>
+	''' The drop table (diameter, cumulative weight, efficiency, outlet weight) in 20 lines on the
+	''' left; the other controls in a grid on the right with the frames below them. The graph frame
+	''' and the parametric frame start hidden. The curve combo lists 1 to 10 curves and the process
+	''' combo one entry for each of the 16 default drop tables (EfficParam.SetDefaultTabs).
+	''' </summary>
+	Private Sub InitializeComponent()
+		components = New System.ComponentModel.Container
+		ToolTip1 = New System.Windows.Forms.ToolTip(components)
+		SuspendLayout()
+		CreateControls(Me)
+		MoveInto(Me, fraHeader, "Label7 _Label4_0 txtQuote _Label4_1 txtRevision _Label4_2 txtCustomer _Label4_3 txtDate _Label4_4 txtUserID _Label4_5 txtCase txtTower")
+		MoveInto(Me, pnlHeader, "Label47 lblFolder Label51 lblDocument Label52 lblCustomerP Label54 lblVesselName Label55 lblCaseNameP Label56 lblUserIDP lblPLM")
+		MoveInto(Me, fraMinMax, "btnDes btnMin btnMax")
+		MoveInto(Me, fraGraphLimits, "lblGraph2 txtMaxX lblPartSize lblPct2 txtMinY _lblLabel1_38 lblGraph3 txtGraphPoints")
+		MoveInto(Me, fraGraphs, "lblGraphType optEfficiency optCombinedMinMax optCombinedZones optParametric lblGraphTitle txtGraphTitle btnOKGraph btnExitGraph fraGraphLimits")
+		MoveInto(Me, fraParametric, "Label3 cboCurves Label4 Label1 lblVelocUnit lblVelocUnit2")
+		For i As Short = 0 To 10
+			MoveInto(Me, fraParametric, "lblCurveNo" & i & " txtCurVel" & i)
+		Next
+		MoveInto(Me, fraEffResults, "txtInletLoad lblMistLoadUnit txtOutletLoad lblMistLoadUnit2 txtOverallEfficiency lblCorrFac txtCorrFac " & _
+			"txtDropSize0 txtDropSize1 txtDropSize2 txtDropSize3 txtDropSize4")
+		Grid(Me, 4, 414, 4)
+		ArrangeSets(Me, "txtDropDiameter txtCumWeight txtEfficiency txtOutletWeight", 19, False, 4, 4)
+		For i As Short = 1 To 16
+			If i <= 10 Then cboCurves.Items.Add(CStr(i))
+			cboProcessStyle.Items.Add(CStr(i))
+		Next
+		fraGraphs.Visible = False
+		fraParametric.Visible = False
+		Text = "Droplet Efficiency"
+		ClientSize = New System.Drawing.Size(840, 760)
+		AutoScroll = True
+		ResumeLayout()
+	End Sub
+#End Region
+
+#Region " Numbered Controls "
+	Public ReadOnly Property txtDropDiameter(ByVal intIndex As Short) As System.Windows.Forms.TextBox
+		Get
+			Return FindControl(Me, "txtDropDiameter" & intIndex)
+		End Get
+	End Property
+	Public ReadOnly Property txtCumWeight(ByVal intIndex As Short) As System.Windows.Forms.TextBox
+		Get
+			Return FindControl(Me, "txtCumWeight" & intIndex)
+		End Get
+	End Property
+	Public ReadOnly Property txtEfficiency(ByVal intIndex As Short) As System.Windows.Forms.TextBox
+		Get
+			Return FindControl(Me, "txtEfficiency" & intIndex)
+		End Get
+	End Property
+	Public ReadOnly Property txtOutletWeight(ByVal intIndex As Short) As System.Windows.Forms.TextBox
+		Get
+			Return FindControl(Me, "txtOutletWeight" & intIndex)
+		End Get
+	End Property
+	Public ReadOnly Property txtDropSize(ByVal intIndex As Short) As System.Windows.Forms.TextBox
+		Get
+			Return FindControl(Me, "txtDropSize" & intIndex)
+		End Get
+	End Property
+	Public ReadOnly Property txtCurVel(ByVal intIndex As Short) As System.Windows.Forms.TextBox
+		Get
+			Return FindControl(Me, "txtCurVel" & intIndex)
+		End Get
+	End Property
+	Public ReadOnly Property lblCurveNo(ByVal intIndex As Short) As System.Windows.Forms.Label
+		Get
+			Return FindControl(Me, "lblCurveNo" & intIndex)
+		End Get
+	End Property
 #End Region
 
 	Private Shared m_vb6FormDefInstance As frmEfficME
@@ -45,8 +123,8 @@ Partial Public Class frmEfficME
 		RaiseEvent OptChange(mnLIQUID_FUEL_GROUP, cboProcessStyle.SelectedIndex)
 	End Sub
 
-	Private Sub cboProcessStyle_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		RaiseEvent LoadFieldAction(mnLOADFLD_ACTION_SET_TXT, mnLOADFLD_EXCESS_AIR, CShort(CType(eventSender, System.Windows.Forms.TextBox).Tag), 0)
+	Private Sub cboProcessStyle_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboProcessStyle.Click
+		RaiseEvent LoadFieldAction(mnLOADFLD_ACTION_SET_TXT, mnLOADFLD_EXCESS_AIR, CShort(CType(eventSender, System.Windows.Forms.ComboBox).Tag), 0)
 	End Sub
 
 	Private Sub fraOutputmEng_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
@@ -75,8 +153,8 @@ Partial Public Class frmEfficME
 		RaiseEvent OptChange(mnCURVE_SET_GROUP, cboCurves.SelectedIndex + mnZERO_BASED)
 	End Sub
 
-	Private Sub cboCurves_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		RaiseEvent LoadFieldAction(mnLOADFLD_ACTION_SET_TXT, mnLOADFLD_CURVE_LIST, CShort(CType(eventSender, System.Windows.Forms.TextBox).Tag), 0)
+	Private Sub cboCurves_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboCurves.Click
+		RaiseEvent LoadFieldAction(mnLOADFLD_ACTION_SET_TXT, mnLOADFLD_CURVE_LIST, CShort(CType(eventSender, System.Windows.Forms.ComboBox).Tag), 0)
 	End Sub
 
 	Private Sub btnDes_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnDes.Click
@@ -93,7 +171,7 @@ Partial Public Class frmEfficME
 		RaiseEvent OptChange(mnPARAMETER_MAX, -1)
 	End Sub
 
-	Private Sub frmEfficME_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+	Private Sub frmEfficME_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.FormClosing
 		RaiseEvent ExitEfficiency(IntD2S(vbTrue))
 	End Sub
 
@@ -130,6 +208,22 @@ Partial Public Class frmEfficME
 			End If
 		End If
 
+	End Sub
+
+	''' <summary>
+	''' Asks the owner to show the graph frame (graph type, title, limits and OK).
+	''' </summary>
+	Private Sub btnGraph_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnGraph.Click
+		RaiseEvent DisplayGraphFrame()
+	End Sub
+
+	''' <summary>
+	''' Closes the graph frame, and the parametric frame with it, without drawing: the cancel
+	''' counterpart of btnOKGraph.
+	''' </summary>
+	Private Sub btnExitGraph_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnExitGraph.Click
+		fraGraphs.Visible = False
+		fraParametric.Visible = False
 	End Sub
 
 	''' <summary>

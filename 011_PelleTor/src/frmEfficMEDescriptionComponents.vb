@@ -11,40 +11,40 @@ Partial Public Class frmEfficME
 	''' clauses, and any class holding the form can reach it directly.
 	''' </summary>
 	Public ToolTip1 As System.Windows.Forms.ToolTip
-	Friend WithEvents txtCumWeight16 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight15 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight14 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight13 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight12 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight11 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight10 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight9 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight8 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight7 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight6 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight5 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight3 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight2 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight1 As System.Windows.Forms.TextBox
-	Friend WithEvents txtCumWeight0 As System.Windows.Forms.TextBox
-    Friend WithEvents txtDropDiameter16 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter15 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter14 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter13 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter12 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter11 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter10 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter9 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter8 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter7 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter6 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter5 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter3 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter2 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter1 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDropDiameter0 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight16 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight15 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight14 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight13 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight12 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight11 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight10 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight9 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight8 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight7 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight6 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight5 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight4 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight3 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight2 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight1 As System.Windows.Forms.TextBox
+	Public WithEvents txtCumWeight0 As System.Windows.Forms.TextBox
+    Public WithEvents txtDropDiameter16 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter15 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter14 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter13 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter12 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter11 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter10 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter9 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter8 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter7 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter6 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter5 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter4 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter3 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter2 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter1 As System.Windows.Forms.TextBox
+	Public WithEvents txtDropDiameter0 As System.Windows.Forms.TextBox
 #End Region
 
 #Region " Private Class Variables"

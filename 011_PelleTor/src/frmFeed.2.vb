@@ -5,6 +5,50 @@ Partial Public Class frmFeed
 
 #Region " Code for initialisation "
 
+  Public Sub New()
+    MyBase.New()
+    InitializeComponent()
+  End Sub
+
+  ''' <summary>
+  ''' Zone columns: one line per field, zone 0 on the form and zones 1 to 4 in their panels, which
+  ''' the owner hides for an empty zone. The other controls follow in a grid on the right, the
+  ''' frames below them. The vessel-design panel and the feed warning start hidden.
+  ''' </summary>
+  Private Sub InitializeComponent()
+    components = New System.ComponentModel.Container
+    ToolTip1 = New ToolTip(components)
+    SuspendLayout()
+    CreateControls(Me)
+    MoveInto(Me, fraHeader, "Label7 _Label4_0 txtQuote _Label4_1 txtRevision _Label4_2 txtCustomer _Label4_3 txtDate _Label4_4 txtUserID _Label4_5 txtCase txtTower")
+    MoveInto(Me, pnlHeader, "Label47 lblFolder Label51 lblDocument Label52 lblCustomerP Label54 lblVesselName Label55 lblCaseNameP Label56 lblUserIDP lblPLM")
+    MoveInto(Me, fraMinMax, "btnDes btnMin btnMax")
+    MoveInto(Me, fraFeedWarning, "Label14 cmdWarningOK")
+    MoveInto(Me, fraVesselDesign, "lblDPV1 txtDPV1 lblHeightUnit Label89 lblDPV2 txtDPV2 lblHeightUnit1 Label95 lblDPV3 txtDPV3 lblHeightUnit2 Label121 " & _
+      "lblDPV4 txtDPV4 lblHeightUnit3 Label68 lblDPV31 lblDPV32 lblLengthUnit2 lblLengthUnit3 Label124 Label72 Label73 Label114 Label119 " & _
+      "lblCFacUnit7 Label207 Label169 Label168 Label163 btnVesselDesignClose")
+    Grid(Me, 4, 514, 4)
+    ArrangeSets(Me, "lblColumnID", 4, True, 4, 4)
+    ArrangeSets(Me, "txtZone txtDescription txtDiameter txtArea txtK txtVapVeloc txtEquDia txtNozzleID txtPipeArea txtPipeVeloc txtInletDP " & _
+      "txtOutPipeID txtOutPipeArea txtOutPipeVeloc txtOutletDP txtFeedDens txtMomentum lblVapOutMomentum lblLiqOutMomentum txtDevice " & _
+      "txtEntFraction txtVEntr txtMaxSize txtFeedPipe txtFroudVap txtFroudLiq txtFlowType lblNozzleStyle btnGraph btnYEV btnVSL btnKGDS", 4, True, 4, 26, "pnlColumn")
+    fraVesselDesign.Visible = False
+    fraFeedWarning.Visible = False
+    Text = "Feed Inlet"
+    ClientSize = New Size(940, 760)
+    AutoScroll = True
+    ResumeLayout()
+  End Sub
+
+  ''' <summary>
+  ''' The export button of zone intZone.
+  ''' </summary>
+  Public ReadOnly Property btnKGDS(ByVal intZone As Short) As Button
+    Get
+      Return FindControl(Me, "btnKGDS" & intZone)
+    End Get
+  End Property
+
   ''' <summary>
   ''' Managed components are released only when disposing is True. When disposing is False, other
   ''' managed objects may already have been finalised, so they are left alone.

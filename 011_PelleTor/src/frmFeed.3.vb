@@ -133,9 +133,23 @@ Partial Public Class frmFeed
     ''' <summary>
     ''' Cancel is left alone, so the form still closes after the listeners return.
     ''' </summary>
-    Private Sub frmFeed_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+    Private Sub frmFeed_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.FormClosing
         ' The Exit button raises this same event.
         RaiseEvent ExitFeedCalc()
+    End Sub
+
+    ''' <summary>
+    ''' Hides the vessel-design panel that a zone's VSL button opens.
+    ''' </summary>
+    Private Sub btnVesselDesignClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVesselDesignClose.Click
+        fraVesselDesign.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Dismisses the feed warning.
+    ''' </summary>
+    Private Sub cmdWarningOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdWarningOK.Click
+        fraFeedWarning.Visible = False
     End Sub
 
     Private Sub VSLSpeedLoadField(ByVal sender As Object, ByVal e As System.EventArgs)

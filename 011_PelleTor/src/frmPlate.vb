@@ -9,11 +9,15 @@ Public Class frmPlate
 
     Private cboPctOpenAreaMustLoad As Boolean
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Private Sub cmdPlateOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPlateOK.Click
         RaiseEvent ClosePlateForm(True)
     End Sub
 
-    Private Sub txtPctOpenArea_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtPctOpenArea_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPctOpenArea.GotFocus
         If Not cboPctOpenAreaMustLoad Then
             Exit Sub
         End If
@@ -24,7 +28,7 @@ Public Class frmPlate
 
     Public Event UpdateOpenArea(ByVal PctOpenArea As Double)
 
-    Private Sub cboPctOpenArea_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboPctOpenArea_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPctOpenArea.GotFocus
         cboPctOpenArea.BringToFront()
     End Sub
 
@@ -33,7 +37,7 @@ Public Class frmPlate
         RaiseEvent ClosePlateForm(False)
     End Sub
 
-    Private Sub frmPlate_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmPlate_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.FormClosing
         RaiseEvent ClosePlateForm(True)
     End Sub
 
