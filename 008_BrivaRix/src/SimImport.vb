@@ -724,8 +724,8 @@ Partial Public Class SimImport
                                         If strariN(StateCodes.Num(1)) = TextTable.Text(19146) Then
 
                                             For i = StateCodes.Num(1) To intCnt
-                                                .StreamP(intarii(i)).LiqMW = GetNumber(strariN(i + StateCodes.Num(1))) * sngDens
-                                                .StreamP(intarii(i)).VapMW = GetNumber(strariN(i + StateCodes.Num(1))) * sngDens
+                                                .StreamP(intarii(i)).LiqMW = GetNumber(strariN(i + StateCodes.Num(1)))
+                                                .StreamP(intarii(i)).VapMW = GetNumber(strariN(i + StateCodes.Num(1)))
                                             Next
 
                                         End If
@@ -1223,12 +1223,11 @@ Partial Public Class SimImport
                 intNumTrays = SCase(intTwr).NumberOfTrays
                 For intTray = StateCodes.Num(1) To intNumTrays
                     ' CalcTrayLoads gets the tray and the trays numbered before and after it;
-                    ' an end tray passes itself in place of the missing neighbour. With a
-                    ' single tray the first Case is taken, because Select Case stops at the
-                    ' first match.
+                    ' an end tray passes itself in place of the missing neighbour, and a
+                    ' single tray passes itself for both.
                     Select Case intTray
                         Case StateCodes.Num(1)
-                            CalcTrayLoads(intTray, intNumTrays, SCase(intTwr).TrayD(intTray), SCase(intTwr).TrayD(intTray), SCase(intTwr).TrayD(intTray + StateCodes.Num(1)))
+                            CalcTrayLoads(intTray, intNumTrays, SCase(intTwr).TrayD(intTray), SCase(intTwr).TrayD(intTray), SCase(intTwr).TrayD(Math.Min(intTray + StateCodes.Num(1), intNumTrays)))
                         Case intNumTrays
                             CalcTrayLoads(intTray, intNumTrays, SCase(intTwr).TrayD(intTray), SCase(intTwr).TrayD(intTray - StateCodes.Num(1)), SCase(intTwr).TrayD(intTray))
                         Case Else
@@ -1255,7 +1254,7 @@ Partial Public Class SimImport
                         For intTray = StateCodes.Num(1) To intNumTrays
                             Select Case intTray
                                 Case StateCodes.Num(1)
-                                    CalcTrayLoads(intTray, intNumTrays, SCase(intTwr)(intStream)(intTray), SCase(intTwr)(intStream)(intTray), SCase(intTwr)(intStream)(intTray + StateCodes.Num(1)))
+                                    CalcTrayLoads(intTray, intNumTrays, SCase(intTwr)(intStream)(intTray), SCase(intTwr)(intStream)(intTray), SCase(intTwr)(intStream)(Math.Min(intTray + StateCodes.Num(1), intNumTrays)))
                                 Case intNumTrays
                                     CalcTrayLoads(intTray, intNumTrays, SCase(intTwr)(intStream)(intTray), SCase(intTwr)(intStream)(intTray - StateCodes.Num(1)), SCase(intTwr)(intStream)(intTray))
                                 Case Else

@@ -89,6 +89,23 @@ Public Class Stripper
         secStripper = New TwrSection
     End Sub
 
+    ''' <summary>
+    ''' The stripper's trays, numbered from 1; strp(i) is tray i.
+    ''' </summary>
+    Default Public ReadOnly Property TrayD(ByVal intI As Short) As TrayPar
+        Get
+            Return TrayP(intI)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Adds the next tray; the new tray is TrayD(intTrayNum).
+    ''' </summary>
+    Public Sub SetNewTray()
+        intTrNum = intTrNum + 1
+        TrayP(intTrNum) = New TrayPar
+    End Sub
+
     Public Property isTrayTower() As Boolean
         Get
             Return bTwr

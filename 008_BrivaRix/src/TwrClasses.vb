@@ -30,14 +30,17 @@ Partial Public Class TowerForm
         ' RaiseEvent runs the handlers before returning, so the panel is still visible while
         ' DivideSection is handled.
         Me.fraNewSection.Visible = False
+        RaiseEvent ShowTower(Me._currentSectionIndex)
     End Sub
     Private Sub RaiseJoinSectionsUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnuJoinUp.Click
         ' Joint selected section to the upper section
         RaiseEvent JoinSections(Me._currentSectionIndex, Me._currentTrayIndex - 1)
+        RaiseEvent ShowTower(Me._currentSectionIndex)
     End Sub
     Private Sub RaiseJoinSectionsDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmnuJoinDown.Click
         'Join selected section to the lower section
         RaiseEvent JoinSections(Me._currentSectionIndex, Me._currentTrayIndex)
+        RaiseEvent ShowTower(Me._currentSectionIndex)
     End Sub
     Private Sub RaiseSetTowerSaveFirst(ByVal sender As Object, ByVal e As System.EventArgs) Handles optPack.CheckedChanged
         ' CheckedChanged also fires when an option is unchecked, so switching between packing and
@@ -56,7 +59,7 @@ Partial Public Class TowerForm
             Me._isModified = value
         End Set
     End Property
-    Private Sub RaiseLoadSection(ByVal sender As Object, ByVal e As System.EventArgs) Handles ua.Click
+    Private Sub RaiseLoadSection(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionMenuItem.Click
         'Add a section
         RaiseEvent LoadSection(Me._currentSectionIndex, Me._currentTrayIndex)
     End Sub
@@ -180,6 +183,126 @@ Public Class MainTwr
             misTrayTower = Value
         End Set
     End Property
+#End Region
+#Region " Building "
+    Public Sub New()
+        ReDim mTrayD(SimConstants.intMAX_TRAYS_IN_TWR)
+        ReDim mSectD(SimConstants.intMAX_TRAYS_IN_TWR)
+        ReDim mStripperD(SimConstants.intMAX_STRIPPERS)
+    End Sub
+    ''' <summary>
+    ''' Adds the next tray; the new tray is TrayD(intTrayNum).
+    ''' </summary>
+    Public Sub SetNewTray()
+        mintTrayNum = mintTrayNum + 1
+        mTrayD(mintTrayNum) = New TrayPar()
+    End Sub
+    ''' <summary>
+    ''' Adds the next section; the new section is SectD(NumberOfSections).
+    ''' </summary>
+    Public Sub SetNewSection()
+        mintNumberOfSections = mintNumberOfSections + 1
+        mSectD(mintNumberOfSections) = New TwrSection()
+    End Sub
+    ''' <summary>
+    ''' Adds the next side stripper; the new stripper is StripperD(intStripperNum).
+    ''' </summary>
+    Public Sub SetNewStripper()
+        mintStripperNum = mintStripperNum + 1
+        mStripperD(mintStripperNum) = New Stripper()
+    End Sub
+    ''' <summary>
+    ''' Splits section intSect: its top intTraysUp trays stay in it and the rest become a new
+    ''' section below it. The streams that enter or leave at the top (liquid feeds, vapour
+    ''' product, pumparound return) stay above; the others go below.
+    ''' </summary>
+    Public Sub DivideSection(ByVal intSect As Short, ByVal intTraysUp As Short)
+        Dim intI As Short
+        Dim sectUp As TwrSection = mSectD(intSect)
+        Dim sectDown As New TwrSection()
+        If intTraysUp < 1 Or intTraysUp > sectUp.intLastTray - sectUp.intFirstTray Then Exit Sub
+        For intI = mintNumberOfSections To intSect + 1 Step -1
+            mSectD(intI + 1) = mSectD(intI)
+        Next
+        mSectD(intSect + 1) = sectDown
+        mintNumberOfSections = mintNumberOfSections + 1
+        With sectDown
+            .intType = sectUp.intType
+            .intFirstTray = sectUp.intFirstTray + intTraysUp
+            .intLastTray = sectUp.intLastTray
+            .VapFeedName = sectUp.VapFeedName
+            .LiqProductName = sectUp.LiqProductName
+            .StripProdName = sectUp.StripProdName
+            .StripFeedName = sectUp.StripFeedName
+            .WaterStrName = sectUp.WaterStrName
+            .isPumparoundOut = sectUp.isPumparoundOut
+            .isHeatStream = sectUp.isHeatStream
+        End With
+        With sectUp
+            .intLastTray = sectDown.intFirstTray - 1
+            .VapFeedName = ""
+            .LiqProductName = ""
+            .StripProdName = ""
+            .StripFeedName = ""
+            .WaterStrName = ""
+            .isPumparoundOut = False
+            .isPumparoundDown = False
+            .isHeatStream = False
+        End With
+        SetMaxLoadTrays(sectUp)
+        SetMaxLoadTrays(sectDown)
+    End Sub
+    ''' <summary>
+    ''' Joins section intUpperSect with the section below it into one.
+    ''' </summary>
+    Public Sub JoinSections(ByVal intUpperSect As Short)
+        Dim intI As Short
+        If intUpperSect < 1 Or intUpperSect >= mintNumberOfSections Then Exit Sub
+        Dim sectUp As TwrSection = mSectD(intUpperSect)
+        Dim sectDown As TwrSection = mSectD(intUpperSect + 1)
+        With sectUp
+            .intLastTray = sectDown.intLastTray
+            If sectDown.intType > .intType Then .intType = sectDown.intType
+            If sectDown.isVapFeed Then .VapFeedName = sectDown.VapFeedName
+            If sectDown.isLiqProduct Then .LiqProductName = sectDown.LiqProductName
+            If sectDown.StripProdName <> "" Then .StripProdName = sectDown.StripProdName
+            If sectDown.isStripFeed Then .StripFeedName = sectDown.StripFeedName
+            If sectDown.WaterStrName <> "" Then .WaterStrName = sectDown.WaterStrName
+            .isPumparoundOut = .isPumparoundOut Or sectDown.isPumparoundOut
+            .isPumparoundDown = .isPumparoundDown Or sectDown.isPumparoundDown
+            .isHeatStream = .isHeatStream Or sectDown.isHeatStream
+        End With
+        For intI = intUpperSect + 1 To mintNumberOfSections - 1
+            mSectD(intI) = mSectD(intI + 1)
+        Next
+        mSectD(mintNumberOfSections) = Nothing
+        mintNumberOfSections = mintNumberOfSections - 1
+        SetMaxLoadTrays(sectUp)
+    End Sub
+    ''' <summary>
+    ''' Finds the trays with the highest liquid and vapour loads of a section by the import's rule:
+    ''' a bottom load above the load entering the section, not on its last tray, and the vapour
+    ''' tray not the liquid tray; 0 means none.
+    ''' </summary>
+    Private Sub SetMaxLoadTrays(ByVal sect As TwrSection)
+        Dim intTray, intMaxLiqTray, intMaxVapTray As Short
+        Dim dblMaxLiq As Double = mTrayD(sect.intFirstTray).TopLiqLoad
+        Dim dblMaxVap As Double = mTrayD(sect.intFirstTray).TopVapLoad
+        For intTray = sect.intFirstTray To sect.intLastTray
+            If mTrayD(intTray).BtmLiqLoad > dblMaxLiq Then
+                dblMaxLiq = mTrayD(intTray).BtmLiqLoad
+                intMaxLiqTray = intTray
+            End If
+            If mTrayD(intTray).BtmVapLoad > dblMaxVap Then
+                dblMaxVap = mTrayD(intTray).BtmVapLoad
+                intMaxVapTray = intTray
+            End If
+        Next
+        If intMaxLiqTray >= sect.intLastTray Then intMaxLiqTray = 0
+        If intMaxVapTray >= sect.intLastTray Or intMaxVapTray = intMaxLiqTray Then intMaxVapTray = 0
+        sect.intTrayWithMaxLiquid = intMaxLiqTray
+        sect.intTrayWithMaxVapor = intMaxVapTray
+    End Sub
 #End Region
 End Class
 Public Class SimCase
@@ -322,5 +445,19 @@ Public Class SimCase
             CutX = CutD(intI)
         End Get
     End Property
+#End Region
+#Region " Building "
+    Public Sub New()
+        ReDim mTowerP(SimConstants.intMAX_TOWERS)
+        ReDim mStreamP(SimConstants.intMAX_STREAMS)
+        ReDim CutD(SimConstants.NumberOfCutsInSimFiles)
+    End Sub
+    ''' <summary>
+    ''' Adds an empty tower after the last one; the new tower is TowerP(intNumberOfTowers).
+    ''' </summary>
+    Public Sub SetNewTower()
+        mintNumberOfTowers = mintNumberOfTowers + 1
+        mTowerP(mintNumberOfTowers) = New MainTwr()
+    End Sub
 #End Region
 End Class
