@@ -39,7 +39,7 @@ Public Class clsGasCalc
         C3(0, 2) = 0
         C3(1, 0) = 0.08390104328
         C3(1, 1) = 0.02614670893
-        C3(1, 2) = 0.03373439453
+        C3(1, 2) = -0.03373439453
         C3(2, 0) = 0.4520918904
         C3(2, 1) = 0.1069036614
         C3(2, 2) = 0
@@ -102,7 +102,7 @@ Public Class clsGasCalc
         C5(0) = 1
         C5(1) = -7.691234564
         C5(2) = -26.08023696
-        C5(3) = 168.1706546
+        C5(3) = -168.1706546
         C5(4) = 64.23285504
         C5(5) = -118.9646225
         C5(6) = 4.16711732
@@ -230,7 +230,7 @@ Line200:
         Next
 Done:
 
-        BoilingTemp = (T0 - 273.16) * 1.8 + 32.0#
+        BoilingTemp = (T0 - 273.15) * 1.8 + 32.0#
     End Function
     ''' <summary>
     ''' Solves A*BO^3 - B*BO^2 + C*BO - D = 0 for BO in place. The starting BO must be nonzero

@@ -10,13 +10,13 @@ Partial Class frmGasDensity
     Friend WithEvents mnuPropertiesView As System.Windows.Forms.MenuItem
     Friend WithEvents mnuOptionsView As System.Windows.Forms.MenuItem
     Friend WithEvents mnuOutput As System.Windows.Forms.MenuItem
-    Friend WithEvents grbPRateType As System.Windows.Forms.GroupBox
-    Friend WithEvents rdoWaterMassRate As System.Windows.Forms.RadioButton
-    Friend WithEvents rdoDryMassRate As System.Windows.Forms.RadioButton
+    Friend WithEvents fraSelection As System.Windows.Forms.GroupBox
+    Friend WithEvents optSelection1 As System.Windows.Forms.RadioButton
+    Friend WithEvents optSelection0 As System.Windows.Forms.RadioButton
     Public WithEvents txtWaterMassRate As System.Windows.Forms.TextBox
     Public WithEvents lblWaterMassRate As System.Windows.Forms.Label
     Public WithEvents lblWMassUnit As System.Windows.Forms.Label
-    Friend WithEvents grbPRateExpress As System.Windows.Forms.GroupBox
+    Friend WithEvents fraComposition As System.Windows.Forms.GroupBox
     Public WithEvents optDryRate As System.Windows.Forms.RadioButton
     Public WithEvents optWeightFrac As System.Windows.Forms.RadioButton
     Public WithEvents optMoleFrac As System.Windows.Forms.RadioButton

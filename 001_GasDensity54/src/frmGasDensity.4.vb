@@ -23,7 +23,6 @@ Partial Public Class frmGasDensity
         End Set
     End Property
 #End Region
-    Private Shared m_vb6FormDefInstance As frmGasDensity
 
 #Region "Upgrade Support "
 

@@ -43,6 +43,23 @@ Partial Public Class frmGasDensity
     Friend WithEvents mnuUnitsCustom4 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuUnitsCustom5 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuHelpSep As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFileItem0 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFileItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuFileItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuUnitsItem0 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuUnitsItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuUnitsItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuUnitsItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem0 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem9 As System.Windows.Forms.MenuItem
 #End Region
 
 #Region "Default Instance"
@@ -50,7 +67,7 @@ Partial Public Class frmGasDensity
     ''' Shared, so there is one value for the whole process rather than one for each form
     ''' instance.
     ''' </summary>
-    Private Shared m_DefaultInstance As frmGasDensity
+    Private Shared m_vb6FormDefInstance As frmGasDensity
     Private Shared m_InitializingDefInstance As Boolean
 #End Region
 
