@@ -1,4 +1,4 @@
-Namespace CoalStageCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 
 

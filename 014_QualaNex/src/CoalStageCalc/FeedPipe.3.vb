@@ -23,7 +23,7 @@ Imports PelleTor.clsPressureClassDefinition
 Imports PelleTor.clsSpecialPad
 Imports PelleTor.clsUtilityItemCatalog
 Imports PelleTor.clsValveHubDia
-Namespace CoalStageCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 
 #Region "  B31.3 Check"

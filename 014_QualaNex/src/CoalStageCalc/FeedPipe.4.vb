@@ -4,7 +4,7 @@ Option Explicit On
 Imports AlleRio
 Imports App
 
-Namespace CoalStageCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 
     '******************Private Properties****************
@@ -162,7 +162,10 @@ Partial Public Class FeedPipe
         End Get
     End Property
 
-    WriteOnly Property HoodHoleDiaM(ByVal intDIndex As Short, ByVal intSIndex As Short) As Double
+    Property HoodHoleDiaM(ByVal intDIndex As Short, ByVal intSIndex As Short) As Double
+        Get
+            Return _pipeRecords(intDIndex).SkewValues(intSIndex)
+        End Get
         Set(ByVal Value As Double)
             _pipeRecords(intDIndex).SkewValues(intSIndex) = Value
         End Set
@@ -244,7 +247,7 @@ Partial Public Class FeedPipe
     '*
     '*****************************************************************************************************************************
 
-    ReadOnly Property WrapTotalHoleAreaM2(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
+    Property WrapTotalHoleAreaM2(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
         Get
             ' Order matters. A trough record's split agu(2) takes the stored WallHeight directly,
             ' before the slot check.
@@ -260,6 +263,9 @@ Partial Public Class FeedPipe
                 WrapTotalHoleAreaM2 = intNumOfHolesOrSlots(intDIndex, intSplitIndex) * _unitConverter.Pi * ConstantLookup.agy(602) * WrapHoleDiaM(intDIndex, intSplitIndex) * HoleDiaM(intDIndex, intSplitIndex)
             End If
         End Get
+        Set(ByVal Value As Double)
+            _pipeRecords(intDIndex).WallHeight = Value
+        End Set
     End Property
 
     '******************************************************************************************************************************

@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Namespace CoalStageCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 
 #Region "Flow Properties"
@@ -133,17 +133,17 @@ Partial Public Class FeedPipe
     ' Used to calculate DP across restriction
     Public ReadOnly Property isFittingDownstream(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Boolean
         Get
-            isFittingDownstream = _pipeRecords(intDIndex).FittingFlags(intSplitIndex)
+            isFittingDownstream = _pipeRecords(intDIndex).SegmentFlags(intSplitIndex)
         End Get
     End Property
 
     ''' <summary>
-    ''' This writes the same FittingFlags entry that isFittingDownstream reads. The read and write
+    ''' This writes the same SegmentFlags entry that isFittingDownstream reads. The read and write
     ''' sides have separate names.
     ''' </summary>
     Public WriteOnly Property isFittingDownstreamSet(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Boolean
         Set(ByVal Value As Boolean)
-            _pipeRecords(intDIndex).FittingFlags(intSplitIndex) = Value
+            _pipeRecords(intDIndex).SegmentFlags(intSplitIndex) = Value
         End Set
     End Property
 
@@ -237,11 +237,14 @@ Partial Public Class FeedPipe
 #Region "Discharge Coefficient"
 
     'Restriction nose mis-alignment and Imperfection Coefficient, C.  (Dimensionless)
-    Public ReadOnly Property DischargedCoefficient(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
+    Public Property DischargedCoefficient(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
         Get
             ' The coefficient is kept in RollAngles and written through DischargedCoefficientCalc.
             DischargedCoefficient = _pipeRecords(intDIndex).RollAngles(intSplitIndex)
         End Get
+        Set(ByVal Value As Double)
+            _pipeRecords(intDIndex).RollAngles(intSplitIndex) = Value
+        End Set
     End Property
 
 
@@ -332,7 +335,7 @@ Partial Public Class FeedPipe
     End Property
 
     'Orifice Diameter for the split lateral in m
-    Public ReadOnly Property OrificeDiaM(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
+    Public Property OrificeDiaM(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
         Get
             ' Zero or negative stored values are not copied, so the result stays at the Double
             ' default of 0. Callers see 0 for "not set".
@@ -340,6 +343,9 @@ Partial Public Class FeedPipe
                 OrificeDiaM = _pipeRecords(intDIndex).TiltAngles(intSplitIndex)
             End If
         End Get
+        Set(ByVal Value As Double)
+            _pipeRecords(intDIndex).TiltAngles(intSplitIndex) = Value
+        End Set
     End Property
 
 
@@ -510,7 +516,11 @@ Partial Public Class FeedPipe
 
 
     'Indicates if there are down tubes above restriction
-    Public ReadOnly Property isDowntubesThere(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Boolean
+    ''' <summary>
+    ''' The setter acts only on a change. VB compares left to right, so the test reads (stored =
+    ''' value) &lt;&gt; True. Assigning the current value writes nothing and raises no event.
+    ''' </summary>
+    Public Property isDowntubesThere(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Boolean
         Get
             Dim isOneRestriction As Boolean
 
@@ -529,6 +539,20 @@ Partial Public Class FeedPipe
                 isDowntubesThere = True
             End If
         End Get
+        Set(ByVal value As Boolean)
+            'Downcomers
+            If _pipeRecords(intDIndex).LiftFlags(intSplitIndex) = value <> True Then
+                If value Then
+                    ' Switching a downtube on resets its nominal size to nps36 before the flag is
+                    ' stored. Switching it off keeps the last size.
+                    DowntubesNominalDiaInSet(intDIndex, intSplitIndex) = KGDefinitions47.D4.NominalPipeSizes.nps36
+                End If
+                isDowntubesSet(intDIndex, intSplitIndex) = value
+                ' This is raised after both assignments, so listeners see the new size and flag
+                ' together.
+                RaiseEvent UpdateValues()
+            End If
+        End Set
     End Property
 
 

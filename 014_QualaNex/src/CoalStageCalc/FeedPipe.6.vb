@@ -1,37 +1,11 @@
 Imports KGDefinitions47
 
-Namespace CoalStageCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 
 
 #Region "FeedPipe"
 
-
-
-    ''' <summary>
-    ''' The setter acts only on a change. VB compares left to right, so the test reads (stored =
-    ''' value) &lt;&gt; True. Assigning the current value writes nothing and raises no event.
-    ''' </summary>
-    Public Property isDowntubesThere(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Boolean
-        Get
-            Return _pipeRecords(intDIndex).LiftFlags(intSplitIndex)
-        End Get
-
-        Set(ByVal value As Boolean)
-            'Downcomers
-            If _pipeRecords(intDIndex).LiftFlags(intSplitIndex) = value <> True Then
-                If value Then
-                    ' Switching a downtube on resets its nominal size to nps36 before the flag is
-                    ' stored. Switching it off keeps the last size.
-                    DowntubesNominalDiaInSet(intDIndex, intSplitIndex) = KGDefinitions47.D4.NominalPipeSizes.nps36
-                End If
-                isDowntubesSet(intDIndex, intSplitIndex) = value
-                ' This is raised after both assignments, so listeners see the new size and flag
-                ' together.
-                RaiseEvent UpdateValues()
-            End If
-        End Set
-    End Property
 
 
     Public WriteOnly Property isSlotsSet(ByVal intDIndex As Short) As Boolean
@@ -59,7 +33,10 @@ Partial Public Class FeedPipe
         End Set
     End Property
 
-    Public WriteOnly Property isFlashTrough(ByVal intDIndex As Short, ByVal intSIndex As Short) As Boolean
+    Public Property isFlashTrough(ByVal intDIndex As Short, ByVal intSIndex As Short) As Boolean
+        Get
+            Return _pipeRecords(intDIndex).GasketFlags(intSIndex)
+        End Get
         Set(ByVal value As Boolean)
             _pipeRecords(intDIndex).GasketFlags(intSIndex) = value
         End Set
@@ -132,7 +109,10 @@ Partial Public Class FeedPipe
         End Set
     End Property
 
-    Public WriteOnly Property isDrainHole(ByVal intDIndex As Short) As Boolean
+    Public Property isDrainHole(ByVal intDIndex As Short) As Boolean
+        Get
+            Return _pipeRecords(intDIndex).PipeChecked
+        End Get
         Set(ByVal value As Boolean)
             _pipeRecords(intDIndex).PipeChecked = value
         End Set
@@ -189,7 +169,10 @@ Partial Public Class FeedPipe
         End Set
     End Property
 
-    Public WriteOnly Property strNozzleHWBy(ByVal intDIndex As Short) As String
+    Public Property strNozzleHWBy(ByVal intDIndex As Short) As String
+        Get
+            Return _pipeRecords(intDIndex).TeeTag
+        End Get
         Set(ByVal value As String)
             _pipeRecords(intDIndex).TeeTag = value
         End Set

@@ -3,7 +3,7 @@ Imports App
 Imports PelleTor
 Imports VelteRio
 
-Namespace CoalStageCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 
     Public Property TroughSumpDepthM(ByVal intDIndex As Short, ByVal intSIndex As Short) As Double
@@ -127,13 +127,16 @@ Partial Public Class FeedPipe
     End Property
 
     ''' <summary>
-    ''' Read-only here. The value lives in ValveOffsets and is shown through the length factor
-    ''' rather than the height factor.
+    ''' The value lives in ValveOffsets and is shown through the length factor rather than the
+    ''' height factor.
     ''' </summary>
-    Public ReadOnly Property DowntubeLengthM(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
+    Public Property DowntubeLengthM(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
         Get
             Return _pipeRecords(intDIndex).ValveOffsets(intSplitIndex)
         End Get
+        Set(ByVal Value As Double)
+            _pipeRecords(intDIndex).ValveOffsets(intSplitIndex) = Value
+        End Set
     End Property
 
     Public ReadOnly Property DowntubeLength(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double

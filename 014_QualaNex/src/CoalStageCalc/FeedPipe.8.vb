@@ -1,7 +1,7 @@
 Imports PelleTor47.ACSolver47
 Imports PelleTor47.Non_Linear_Solver47
 
-Namespace CoalStageCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 
 

@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Math
 Imports PelleTor
 Imports VelteRio
-Namespace CoalStageCalc
+Namespace QualaNex
 
 Partial Public Class FeedPipe
 
@@ -210,6 +210,15 @@ Partial Public Class FeedPipe
         Public GasketNames() As String
         Public GasketNotes() As String
         Public GasketFlags() As Boolean
+        Public SegmentFlags() As Boolean
+        Public SegmentOffsets() As Double
+        Public SegmentRadii() As Double
+        Public VentCoverSet As Boolean
+        Public PipeFlipped As Boolean
+        Public ConstructionTag As String
+        Public PatternTag As String
+        Public ThreadNote As String
+        Public HeaderNote As String
 
         Public Sub AllocateBuffers()
             ReDim FittingNames(App.ConstantLookup.agu(38) - 1)
@@ -286,6 +295,9 @@ Partial Public Class FeedPipe
             ReDim RollValues(5)
             ReDim RollIndices(5)
             ReDim YawValues(5)
+            ReDim SegmentFlags(5)
+            ReDim SegmentOffsets(5)
+            ReDim SegmentRadii(5)
         End Sub
     End Structure
 

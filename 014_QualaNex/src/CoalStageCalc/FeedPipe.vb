@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 
-Namespace CoalStageCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 
     Private _unitConverter As VelteRio.UConv
@@ -10,10 +10,6 @@ Partial Public Class FeedPipe
     Private _trayFunctions As AlleRio.TrayFunc
 
     Private _valueBuffer() As Double
-
-    Private _pipeRecords() As PipeRecord
-
-    Private _pendingIndex As Short
 
     Public Event UpdateValues As UpdateValuesEventHandler
 
@@ -52,8 +48,8 @@ Partial Public Class FeedPipe
         If _pipeRecords(0).BranchLabel = "Basic Design" Then
             ' This check happens before anything is changed, so a rejected save leaves the working
             ' design still named "Basic Design".
-            If intTotalDesigns > 43 Then
-                MsgBox("PipeCalc can save 200 designs only.  Rename the design you wish to save to one of the 200.")
+            If intTotalDesigns >= UBound(_pipeRecords) Then
+                MsgBox("PipeCalc can save 30 designs only.  Rename the design you wish to save to one of the 30.")
                 Exit Sub
             End If
             InitFeedPipeDesign(strNewDesignName)
@@ -108,8 +104,8 @@ Partial Public Class FeedPipe
             .TroughNote = strFeedPipeType(intFrom, False)
 
             ' Header fields are copied only for the "Header" and "TBLH" types. For other types,
-            ' "X" and cleared flags mark them as unset, while LevelOffset and LevelLabel keep
-            ' their old values.
+            ' the unset size and cleared flags mark them as unset, while LevelOffset and LevelLabel
+            ' keep their old values.
             If .TroughNote = "Header" Or .TroughNote = "TBLH" Then
                 .LevelHeight = HeaderNominalDiaIn(intFrom)
                 .LevelHeightSet = isHeaderNominalDiaF(intFrom)
@@ -118,7 +114,7 @@ Partial Public Class FeedPipe
                 .LevelLabel = strHeaderSchedule(intFrom)
                 .LevelLabelSet = isHeaderScheduleF(intFrom)
             Else
-                .LevelHeight = "X"
+                .LevelHeight = App.ConstantLookup.agy(492)
                 .LevelHeightSet = False
                 .LevelOffsetSet = False
                 .LevelLabelSet = False
@@ -134,7 +130,7 @@ Partial Public Class FeedPipe
                 .SumpLabel = strTPipeSchedule(intFrom)
                 .SumpLabelSet = isTPipeScheduleF(intFrom)
             Else
-                .SumpDepth = "X"
+                .SumpDepth = App.ConstantLookup.agy(492)
                 .SumpDepthSet = False
                 .SumpWidthSet = False
                 .SumpLabelSet = False
@@ -193,7 +189,7 @@ Partial Public Class FeedPipe
             .PipeEnabled = isDirectionAngled(intFrom)
             .PipeVisible = isHydrInfo(intFrom)
             .PipeLocked = isUpliftResistance(intFrom)
-            .VentCover = isVentCover(intFrom)
+            .VentCoverSet = isVentCover(intFrom)
             .PipeChecked = isDrainHole(intFrom)
             .PipePrimed = isVentHole(intFrom)
 
@@ -211,11 +207,11 @@ Partial Public Class FeedPipe
             .ReducerTag = strGasketSupplier(intFrom)
 
             .ThreadTag = strPipeConnection(intFrom)
-            .PipeConstruction = strPipeConstruction(intFrom)
+            .ConstructionTag = strPipeConstruction(intFrom)
 
             .HeaderLabel = strFlashDevice(intFrom)
 
-            .FloorPattern = strFloorPattern(intFrom)
+            .PatternTag = strFloorPattern(intFrom)
 
             .HeaderGrade = _pipeRecords(intFrom).HeaderGrade
             .HeaderFinish = _pipeRecords(intFrom).HeaderFinish

@@ -15,6 +15,7 @@ Namespace QualaNex
         ''' </summary>
         Private Structure VesselRecord
             Public VesselType As Short
+            Public VesselType2 As Short
             Public FlowThroughVertical As Boolean
             Public PrimaryInterfaceAbove As Boolean
             Public VesselNotFull As Boolean

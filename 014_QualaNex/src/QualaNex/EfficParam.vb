@@ -175,10 +175,13 @@ Partial Public Class EfficParam
         End Set
     End Property
 
-    Public ReadOnly Property strGraphTitle() As String
+    Public Property strGraphTitle() As String
         Get
             Return strGraph
         End Get
+        Set(ByVal Value As String)
+            strGraph = Value
+        End Set
     End Property
 
     Public Property MaxDiaAt100Mic(ByVal intIndex As Short) As Double
@@ -215,9 +218,9 @@ Partial Public Class EfficParam
     End Property
 
     ''' <summary>
-    ''' Fills the droplet-size and outlet-weight tables with the defaults for the current process
-    ''' type. Rows past the defaults get the "------" marker, which intLastDia searches for to find
-    ''' the end of the table.
+    ''' Fills the droplet-size and inlet cumulative weight tables with the defaults for the current
+    ''' process type, as numbers (a text entry reads as 0). Rows past the defaults are emptied to 0,
+    ''' which intLastDia searches for to find the end of the table.
     ''' </summary>
     Public Sub SetDefaultTabs()
         Dim nText As Object
@@ -306,15 +309,15 @@ Partial Public Class EfficParam
         ' Rows 0 to shtMaxIndex - 1 take the defaults. For example, process 3 has shtMaxIndex =
         ' 10, which fills rows 0 to 9.
         For intIndex = 0 To shtMaxIndex - 1
-            dblDropDia(intIndex) = nText(intIndex)
-            dblOutCumWt(intIndex) = nValue(intIndex)
+            dblDropDia(intIndex) = Val(nText(intIndex))
+            dblInCumWtF(intIndex) = Val(Replace(nValue(intIndex), ",", ""))
         Next
 
-        ' The remaining rows up to 36 get the marker. For process 3 that is rows 10 to 36, which
-        ' is 27 rows.
+        ' The remaining rows up to 36 are emptied. For process 3 that is rows 10 to 36, which is
+        ' 27 rows.
         For intIndex = shtMaxIndex To 36
-            dblDropDia(intIndex) = "------"
-            dblOutCumWt(intIndex) = "------"
+            dblDropDia(intIndex) = 0
+            dblInCumWtF(intIndex) = 0
         Next
     End Sub
 
@@ -343,12 +346,15 @@ Partial Public Class EfficParam
     End Property
 
     ''' <summary>
-    ''' This is read-only here, and SetDefaultTabs chooses its table from this value.
+    ''' SetDefaultTabs chooses its table from this value.
     ''' </summary>
-    Public ReadOnly Property intProcessID() As Short
+    Public Property intProcessID() As Short
         Get
             Return shtProcessID
         End Get
+        Set(ByVal Value As Short)
+            shtProcessID = Value
+        End Set
     End Property
 
     Public Property intDeviceID(ByVal intIndex As Short) As Short
@@ -369,10 +375,13 @@ Partial Public Class EfficParam
         End Set
     End Property
 
-    Public ReadOnly Property intBasicStyle(ByVal intIndex As Short) As Short
+    Public Property intBasicStyle(ByVal intIndex As Short) As Short
         Get
             Return shtBasicStyle(intIndex)
         End Get
+        Set(ByVal Value As Short)
+            shtBasicStyle(intIndex) = Value
+        End Set
     End Property
 
     Public Property isEffModel() As Boolean
@@ -394,16 +403,16 @@ Partial Public Class EfficParam
     End Property
 
     ''' <summary>
-    ''' Returns the last used row, which is the index just before the first row whose DropDiaMic
-    ''' equals the "------" marker.
+    ''' Returns the last used row, which is the index just before the first empty row (DropDiaMic
+    ''' 0).
     ''' </summary>
     Public ReadOnly Property intLastDia() As Short
         Get
-            ' If no row is marked, the whole table is in use and 36 is returned.
+            ' If no row is empty, the whole table is in use and 36 is returned.
             intLastDia = 36
             For intIndex As Short = 0 To 36
-                If DropDiaMic(intIndex) = "------" Then
-                    ' A marker at row 0 gives -1, so a For loop from 0 to this value runs zero
+                If DropDiaMic(intIndex) = 0 Then
+                    ' An empty row 0 gives -1, so a For loop from 0 to this value runs zero
                     ' times.
                     intLastDia = intIndex - 1
                     Exit For

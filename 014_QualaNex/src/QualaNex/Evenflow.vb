@@ -321,7 +321,10 @@ Partial Public Class Evenflow
             VaneLengthEntranceMm = VaneLengthEntranceM * ConstantLookup.agy(627)
         End Get
     End Property
-    Public WriteOnly Property VaneLengthEntranceM() As Double
+    Public Property VaneLengthEntranceM() As Double
+        Get
+            Return mdblVaneLengthEntranceM
+        End Get
         Set(ByVal Value As Double)
             mdblVaneLengthEntranceM = Value
         End Set
@@ -379,7 +382,10 @@ Partial Public Class Evenflow
             VaneThickness = VaneThicknessM / objUConv.SmallDimConversionFactor
         End Get
     End Property
-    Public WriteOnly Property VaneThicknessM() As Double
+    Public Property VaneThicknessM() As Double
+        Get
+            Return mdblVaneThicknessM
+        End Get
         Set(ByVal Value As Double)
             mdblVaneThicknessM = Value
         End Set
@@ -394,7 +400,10 @@ Partial Public Class Evenflow
             BeamThickness = BeamThicknessM / objUConv.SmallDimConversionFactor
         End Get
     End Property
-    Public WriteOnly Property BeamThicknessM() As Double
+    Public Property BeamThicknessM() As Double
+        Get
+            Return mdblBeamThicknessM
+        End Get
         Set(ByVal Value As Double)
             mdblBeamThicknessM = Value
         End Set
@@ -525,7 +534,10 @@ Partial Public Class Evenflow
             NozzleToInletClearanceMm = NozzleToInletClearanceM * ConstantLookup.agy(627)
         End Get
     End Property
-    Public WriteOnly Property NozzleToInletClearanceM() As Double
+    Public Property NozzleToInletClearanceM() As Double
+        Get
+            Return mdblNozzleToInletClearanceM
+        End Get
         Set(ByVal Value As Double)
             mdblNozzleToInletClearanceM = Value
         End Set
@@ -1686,7 +1698,10 @@ Partial Public Class Evenflow
             PlateLtoMLength = PlateLtoMLengthM / objUConv.LengthConversionFactor
         End Get
     End Property
-    Public WriteOnly Property PlateLtoMLengthM() As Double
+    Public Property PlateLtoMLengthM() As Double
+        Get
+            Return mdblPlateLtoMLengthM
+        End Get
         Set(ByVal Value As Double)
             mdblPlateLtoMLengthM = Value
         End Set
@@ -1744,7 +1759,10 @@ Partial Public Class Evenflow
             PlateMWidth = PlateMWidthM / objUConv.LengthConversionFactor
         End Get
     End Property
-    Public WriteOnly Property PlateMWidthM() As Double
+    Public Property PlateMWidthM() As Double
+        Get
+            Return mdblPlateMWidthM
+        End Get
         Set(ByVal Value As Double)
             mdblPlateMWidthM = Value
         End Set
@@ -1778,7 +1796,10 @@ Partial Public Class Evenflow
             FlangeHeightFrontEnd = FlangeHeightFrontEndM / objUConv.LengthConversionFactor
         End Get
     End Property
-    Public WriteOnly Property FlangeHeightFrontEndM() As Double
+    Public Property FlangeHeightFrontEndM() As Double
+        Get
+            Return mdblFlangeHeightFrontEndM
+        End Get
         Set(ByVal Value As Double)
             mdblFlangeHeightFrontEndM = Value
         End Set
@@ -1793,7 +1814,10 @@ Partial Public Class Evenflow
             FlangeHeightMPlate = FlangeHeightMPlateM / objUConv.LengthConversionFactor
         End Get
     End Property
-    Public WriteOnly Property FlangeHeightMPlateM() As Double
+    Public Property FlangeHeightMPlateM() As Double
+        Get
+            Return mdblFlangeHeightMPlateM
+        End Get
         Set(ByVal Value As Double)
             mdblFlangeHeightMPlateM = Value
         End Set
@@ -1808,7 +1832,10 @@ Partial Public Class Evenflow
             FlangeHeightLPlate = FlangeHeightLPlateM / objUConv.LengthConversionFactor
         End Get
     End Property
-    Public WriteOnly Property FlangeHeightLPlateM() As Double
+    Public Property FlangeHeightLPlateM() As Double
+        Get
+            Return mdblFlangeHeightLPlateM
+        End Get
         Set(ByVal Value As Double)
             mdblFlangeHeightLPlateM = Value
         End Set
@@ -1823,7 +1850,10 @@ Partial Public Class Evenflow
             FlangeHeightKPlate = FlangeHeightKPlateM / objUConv.LengthConversionFactor
         End Get
     End Property
-    Public WriteOnly Property FlangeHeightKPlateM() As Double
+    Public Property FlangeHeightKPlateM() As Double
+        Get
+            Return mdblFlangeHeightKPlateM
+        End Get
         Set(ByVal Value As Double)
             mdblFlangeHeightKPlateM = Value
         End Set

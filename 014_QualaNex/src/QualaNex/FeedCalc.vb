@@ -208,12 +208,12 @@ Partial Public Class FeedCalc
     End Property
 
 
-    Private Sub RaiseDisplayEffGraph(ByVal pntr As Short)
+    Private Sub RaiseDisplayEffGraph(ByVal pntr As Short) Handles frmFeedForm.DisplayGraph
 
         RaiseEvent DisplayEffGraph(pntr)
 
     End Sub
-    Private Sub FieldEvent(ByVal intMsg As Short, ByVal intFld As Short, ByVal intCol As Short, ByVal KeyCode As Short)
+    Private Sub FieldEvent(ByVal intMsg As Short, ByVal intFld As Short, ByVal intCol As Short, ByVal KeyCode As Short) Handles frmFeedForm.LoadFieldAction
 
         Dim objFeedPar As clsFeedPar
         Dim blnVertical As Boolean
@@ -341,9 +341,9 @@ Partial Public Class FeedCalc
                 ' sheet dirty, even when clicked twice.
                 blnVertical = Me.FeedPar.isPipeVertical(intCol)
                 If blnVertical Then
-                    Me.FeedPar.isPipeVertical(intCol) = False
+                    Me.FeedPar.isPipeVerticalSet(intCol) = False
                 Else
-                    Me.FeedPar.isPipeVertical(intCol) = True
+                    Me.FeedPar.isPipeVerticalSet(intCol) = True
                 End If
                 isDirty = True
 

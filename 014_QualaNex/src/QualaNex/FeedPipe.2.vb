@@ -15,7 +15,6 @@ Partial Public Class FeedPipe
 
 #Region "Private Variables"
 
-    Private _unitConverter As VelteRio.UConv
 
 #End Region
 
@@ -26,19 +25,6 @@ Partial Public Class FeedPipe
 
 
 #Region "Nozzles"
-
-    '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-    'Here is the new property created for making Dia  field editable. Condition respective to this property
-    'is designed in form.
-    '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-    Public Property isDowntubesNominalDiaF(ByVal intDIndex As Short, intSplitIndex As Short) As Boolean
-        Get
-            isDowntubesNominalDiaF = _pipeRecords(intDIndex).PeakFlags(intSplitIndex)
-        End Get
-        Set(ByVal Value As Boolean)
-            _pipeRecords(intDIndex).PeakFlags(intSplitIndex) = Value
-        End Set
-    End Property
 
     '------For Nozzle--------
 
@@ -129,7 +115,7 @@ Partial Public Class FeedPipe
 
     '-------For Laterals----------
 
-    Public ReadOnly Property strLateralSchedule(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As String
+    Public Property strLateralSchedule(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As String
         Get
             ' VB's Or is not short-circuiting, so both isLateralDiaF and isPipeWallthkF are always
             ' evaluated. Either flag being set returns the fixed marker and skips any schedule
@@ -166,6 +152,9 @@ Partial Public Class FeedPipe
             End If
 
         End Get
+        Set(ByVal Value As String)
+            _pipeRecords(intDIndex).DropLabels(intSplitIndex) = Value
+        End Set
     End Property
 
     Public Property isLateralScheduleF(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Boolean
@@ -179,7 +168,7 @@ Partial Public Class FeedPipe
     End Property
 
     '------For Downtubes----------
-    Public ReadOnly Property strDowntubesSchedule(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As String
+    Public Property strDowntubesSchedule(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As String
         Get
             ' Downtube schedules never fall back to the header. The order is this split's label,
             ' then split 0's label, then "+N/A+".
@@ -197,6 +186,9 @@ Partial Public Class FeedPipe
                 End If
             End If
         End Get
+        Set(ByVal Value As String)
+            _pipeRecords(intDIndex).PeakLabels(intSplitIndex) = Value
+        End Set
     End Property
 
     Public Property isDowntubesScheduleF(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Boolean
@@ -256,7 +248,10 @@ Partial Public Class FeedPipe
             _pipeRecords(intDIndex).GapNorthSet = value
         End Set
     End Property
-    Public WriteOnly Property TwrDiaM(ByVal intDIndex As Short) As Double
+    Public Property TwrDiaM(ByVal intDIndex As Short) As Double
+        Get
+            Return _pipeRecords(intDIndex).GapNorth
+        End Get
         Set(ByVal Value As Double)
             ' This sets only GapNorth. GapNorthSet, the flag NozzleDiaM checks, is not changed
             ' here.

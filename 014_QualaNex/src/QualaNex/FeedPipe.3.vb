@@ -4,7 +4,6 @@ Imports VB = Microsoft.VisualBasic
 Namespace QualaNex
 Partial Public Class FeedPipe
 
-	Private _trayFunctions As AlleRio.TrayFunc
 
 #Region "Trop Pipe"
 	'-----------------------------------------------------------------
@@ -48,7 +47,7 @@ Partial Public Class FeedPipe
 		End Get
 	End Property
 
-	Public ReadOnly Property LateralDiaM(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
+	Public Property LateralDiaM(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
 		Get
 			' When the flag is set, the diameter comes straight from DropOffsets for this split
 			' and is not derived from schedule or parent pipe. When it is clear, the value is
@@ -81,6 +80,9 @@ Partial Public Class FeedPipe
 					LateralDiaM = _pipeRecords(intDIndex).DropOffsets(intSplitIndex)
 			End Select
 		End Get
+		Set(ByVal Value As Double)
+			_pipeRecords(intDIndex).DropOffsets(intSplitIndex) = Value
+		End Set
 	End Property
 
 	''' <summary>
@@ -240,10 +242,10 @@ Partial Public Class FeedPipe
 	Public Property isHPipeLateralOffsetFromNozzleCLF(ByVal intDIndex As Short, _
 														ByVal intSIndex As Short) As Boolean
 		Get
-			isHPipeLateralOffsetFromNozzleCLF = _pipeRecords(intDIndex).HPipeLateralOffsetFlags(intSIndex)
+			isHPipeLateralOffsetFromNozzleCLF = _pipeRecords(intDIndex).HPipeLateralOffsetFixed(intSIndex)
 		End Get
 		Set(ByVal Value As Boolean)
-			_pipeRecords(intDIndex).HPipeLateralOffsetFlags(intSIndex) = Value
+			_pipeRecords(intDIndex).HPipeLateralOffsetFixed(intSIndex) = Value
 		End Set
 	End Property
 #End Region
@@ -261,10 +263,10 @@ Partial Public Class FeedPipe
 
     Public Property isLateralLengthF(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Boolean
         Get
-            isLateralLengthF = _pipeRecords(intDIndex).LateralLengthFlags(intSplitIndex)
+            isLateralLengthF = _pipeRecords(intDIndex).LateralLengthFixed(intSplitIndex)
         End Get
         Set(ByVal Value As Boolean)
-            _pipeRecords(intDIndex).LateralLengthFlags(intSplitIndex) = Value
+            _pipeRecords(intDIndex).LateralLengthFixed(intSplitIndex) = Value
         End Set
     End Property
 #End Region

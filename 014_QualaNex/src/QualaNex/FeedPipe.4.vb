@@ -53,7 +53,7 @@ Partial Public Class FeedPipe
             If isHeaderToTPipeReducer(intDIndex) Then
                 ' Included angle in degrees: twice the half-angle whose tangent is half the ze
                 ' result over the reducer length.
-                Return 2 * Math.Atan(0.5 * ze(HeaderClosestNominalDiaIn(intDIndex), TPipeClosestNominalDiaIn(intDIndex), _
+                Return 2 * Math.Atan(0.5 * ReducerInnerDiaDiffIn(HeaderClosestNominalDiaIn(intDIndex), TPipeClosestNominalDiaIn(intDIndex), _
                     strHeaderSchedule(intDIndex), strTPipeSchedule(intDIndex)) / HeaderToTPipeReducerLgtIn(intDIndex)) * 180 / _unitConverter.Pi
             Else
                 ' Without a reducer the transition is reported as an abrupt 180-degree step.
@@ -66,7 +66,7 @@ Partial Public Class FeedPipe
     Public ReadOnly Property HeaderToLateralEnlargementAngle(ByVal intDIndex As Short) As Double
         Get
             If isHeaderToLateralReducer(intDIndex) Then
-                Return 2 * Math.Atan(0.5 * ze(HeaderClosestNominalDiaIn(intDIndex), LateralClosestNominalDiaIn(intDIndex, HEADER), _
+                Return 2 * Math.Atan(0.5 * ReducerInnerDiaDiffIn(HeaderClosestNominalDiaIn(intDIndex), LateralClosestNominalDiaIn(intDIndex, HEADER), _
                     strHeaderSchedule(intDIndex), strLateralSchedule(intDIndex, HEADER)) / HeaderToLateralReducerLgtIn(intDIndex)) * 180 / _unitConverter.Pi
             Else
                 Return 180
@@ -78,7 +78,7 @@ Partial Public Class FeedPipe
     Public ReadOnly Property TPipeToLateralEnlargementAngle(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
         Get
             If isTPipeToLateralReducer(intDIndex, intSplitIndex) Then
-                Return 2 * Math.Atan(0.5 * ze(TPipeClosestNominalDiaIn(intDIndex), LateralClosestNominalDiaIn(intDIndex, intSplitIndex), _
+                Return 2 * Math.Atan(0.5 * ReducerInnerDiaDiffIn(TPipeClosestNominalDiaIn(intDIndex), LateralClosestNominalDiaIn(intDIndex, intSplitIndex), _
                     strTPipeSchedule(intDIndex), strLateralSchedule(intDIndex, intSplitIndex)) / TPipeToLateralReducerLgtIn(intDIndex, intSplitIndex)) * 180 / _unitConverter.Pi
             Else
                 Return 180

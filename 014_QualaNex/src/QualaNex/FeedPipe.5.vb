@@ -301,13 +301,5 @@ Partial Public Class FeedPipe
     '--------------------------------------------------------------------------------
     ' Drawing Units for Critical Dimensions
     '--------------------------------------------------------------------------------
-    Public ReadOnly Property strDrawingUnits(ByVal intDIndex As Short) As String
-        Get
-            ' This property is read-only here. The units come from whatever LinerTag already
-            ' holds.
-            strDrawingUnits = _pipeRecords(intDIndex).LinerTag
-        End Get
-    End Property
-
 End Class
 End Namespace

@@ -332,7 +332,10 @@ Partial Public Class FeedPipe
             _pipeRecords(intDIndex).RollIndices(intSIndex) = Value
         End Set
     End Property
-    Public WriteOnly Property intPipeQuantity(ByVal intDIndex As Int16) As Int16
+    Public Property intPipeQuantity(ByVal intDIndex As Int16) As Int16
+        Get
+            Return _pipeRecords(intDIndex).SegmentCount
+        End Get
         Set(ByVal Value As Int16)
             _pipeRecords(intDIndex).SegmentCount = Value
         End Set

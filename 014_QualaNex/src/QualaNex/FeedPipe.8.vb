@@ -14,7 +14,7 @@ Partial Public Class FeedPipe
             ' When there is no reducer the lateral runs straight through at its own diameter, so
             ' no nozzle-diameter section exists.
             If isNozzleToLateralReducer(intDIndex) Then
-                LengthOfLateralSectionAtNozzleDiaIn = (_unitConverter.SReducerLenIn(NozzleDiaIn(intDIndex), LateralDiaIn(intDIndex, 0)))
+                LengthOfLateralSectionAtNozzleDiaIn = (SReducerLenIn(NozzleDiaIn(intDIndex), LateralDiaIn(intDIndex, 0)))
             Else
                 LengthOfLateralSectionAtNozzleDiaIn = 0
             End If
@@ -26,27 +26,27 @@ Partial Public Class FeedPipe
         Get
             'a/ Transition Section
             'GET THE NEXT LARGER DIAMETER, THEN THE LENGTH OF TRANSITION SECTION IF ANY
-            Dim ThisLgtIn As Double = mNextDiaIn / _unitConverter.InToMm
+            Dim ThisLgtIn As Double = mNextDiaIn / InToMm
 
             ' Any transition method not listed here leaves the property at its Double default, so
             ' unknown methods give a length of 0.
             Select Case strTransMethod
-                Case _unitConverter.Taper_39_19, _unitConverter.Taper_39_0
+                Case Taper_39_19, Taper_39_0
                     ' A taper adds half the next diameter, e.g. a next diameter of 10 in gives 5
                     ' in.
                     Return mNextDiaIn / 2.0
 
-                Case _unitConverter.Reducer_19_0, _unitConverter.Reducer_39_0
+                Case Reducer_19_0, Reducer_39_0
                     'For purchased pipe, the estimate is 3X the difference in half diameters.
                     'Arbitrarily use distance to next larger multiple of selection diameter
                     'below this reducer diameter
                     If isPurchasedFittings(intDIndex) Then
-                        Return _unitConverter.SReducerLenIn(mNextDiaIn)
+                        Return SReducerLenIn(mNextDiaIn)
                     Else
                         ' Fabricated reducers add half the next diameter on top of the reducer
                         ' length, so they always come out longer than purchased ones of the same
                         ' size.
-                        Return _unitConverter.SReducerLenIn(mNextDiaIn) + mNextDiaIn / 2.0
+                        Return SReducerLenIn(mNextDiaIn) + mNextDiaIn / 2.0
                     End If
             End Select
 
@@ -54,7 +54,7 @@ Partial Public Class FeedPipe
     End Property
     Public ReadOnly Property EstimatedVerticalPipeLgtIn(ByVal intDIndex As Short) As Double
         Get
-            If strFeedPipeType(intDIndex, False) = _unitConverter.VerticalPipe Then
+            If strFeedPipeType(intDIndex, False) = VerticalPipe Then
                 'Will work for estimating length to next support
                 EstimatedVerticalPipeLgtIn = (Me.FinalNozzleCLToPipeBtmM(intDIndex) / _unitConverter.MtoInCFac - _
                                                 Me.MinDistNozzleToPipeBtmIn(intDIndex))
@@ -78,7 +78,7 @@ Partial Public Class FeedPipe
             If isMountExternal(intDIndex) = False And isNozzleAndLateralDiaEqual(intDIndex) = False Then
                 ' This allowance is added after the base distance is chosen, so it applies to both
                 ' purchased and fabricated fittings.
-                If strTransitionMethodToLateral(intDIndex, 0) = _unitConverter.Reducer_19_0 Or strTransitionMethodToLateral(intDIndex, 0) = _unitConverter.Reducer_39_0 Then
+                If strTransitionMethodToLateral(intDIndex, 0) = Reducer_19_0 Or strTransitionMethodToLateral(intDIndex, 0) = Reducer_39_0 Then
                     ' The allowance is half the diameter step, e.g. a 12 in nozzle onto an 8 in
                     ' lateral adds 2 in.
                     MinDistNozzleToPipeBtmIn += (NozzleDiaIn(intDIndex) - LateralDiaIn(intDIndex, 0)) / 2
@@ -133,9 +133,11 @@ Partial Public Class FeedPipe
 
 
     'Property Procedure for the Lateral Thk
-    Public WriteOnly Property AttThicknessM(ByVal intDIndex As Short) As Double
+    Public Property AttThicknessM(ByVal intDIndex As Short) As Double
+        Get
+            Return _pipeRecords(intDIndex).ValveScale
+        End Get
         Set(ByVal value As Double)
-            ' Write-only, so the thickness cannot be read back through this class.
             _pipeRecords(intDIndex).ValveScale = value
         End Set
     End Property
@@ -179,7 +181,10 @@ Partial Public Class FeedPipe
         End Set
     End Property
 
-    Public WriteOnly Property TroughTAMaterialThkM(ByVal intDIndex As Short) As Double
+    Public Property TroughTAMaterialThkM(ByVal intDIndex As Short) As Double
+        Get
+            Return _pipeRecords(intDIndex).HeaderTemp
+        End Get
         Set(ByVal value As Double)
             _pipeRecords(intDIndex).HeaderTemp = value
         End Set
@@ -225,7 +230,10 @@ Partial Public Class FeedPipe
         End Set
     End Property
 
-    Public WriteOnly Property TroughTACorrAllowanceM(ByVal intDIndex As Short) As Double
+    Public Property TroughTACorrAllowanceM(ByVal intDIndex As Short) As Double
+        Get
+            Return _pipeRecords(intDIndex).HeaderVelocity
+        End Get
         Set(ByVal value As Double)
             ' This is the fallback returned by CorrAllowanceM when no corrosion allowance has been
             ' set for the record.

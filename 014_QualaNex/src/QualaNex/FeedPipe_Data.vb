@@ -13,10 +13,10 @@ Partial Public Class FeedPipe
 #Region "Property Procedures"
 
 
-    ''' <summary>
-    ''' Values written through write-only properties cannot be read back through this property.
-    ''' </summary>
-    Public WriteOnly Property strDrawingUnits(ByVal intDIndex As Short) As String
+    Public Property strDrawingUnits(ByVal intDIndex As Short) As String
+        Get
+            strDrawingUnits = _pipeRecords(intDIndex).LinerTag
+        End Get
         Set(ByVal Value As String)
             _pipeRecords(intDIndex).LinerTag = Value
         End Set
@@ -61,13 +61,19 @@ Partial Public Class FeedPipe
         End Set
     End Property
 
-    Public WriteOnly Property strPipeConstruction(ByVal intDIndex As Short) As String
+    Public Property strPipeConstruction(ByVal intDIndex As Short) As String
+        Get
+            Return _pipeRecords(intDIndex).ConstructionTag
+        End Get
         Set(ByVal Value As String)
             _pipeRecords(intDIndex).ConstructionTag = Value
         End Set
     End Property
 
-    Public WriteOnly Property strFlashDevice(ByVal intDIndex As Short) As String
+    Public Property strFlashDevice(ByVal intDIndex As Short) As String
+        Get
+            Return _pipeRecords(intDIndex).HeaderLabel
+        End Get
         Set(ByVal Value As String)
             _pipeRecords(intDIndex).HeaderLabel = Value
         End Set
@@ -143,7 +149,10 @@ Partial Public Class FeedPipe
         End Get
     End Property
 
-    Public WriteOnly Property strAttSupplier(ByVal intDIndex As Short) As String
+    Public Property strAttSupplier(ByVal intDIndex As Short) As String
+        Get
+            Return _pipeRecords(intDIndex).CapTag
+        End Get
         Set(ByVal Value As String)
             _pipeRecords(intDIndex).CapTag = Value
         End Set
@@ -194,7 +203,10 @@ Partial Public Class FeedPipe
         End Set
     End Property
 
-    Public WriteOnly Property strFlangeDescription(ByVal intDIndex As Short) As String
+    Public Property strFlangeDescription(ByVal intDIndex As Short) As String
+        Get
+            Return _pipeRecords(intDIndex).GasketTag
+        End Get
         Set(ByVal Value As String)
             _pipeRecords(intDIndex).GasketTag = Value
         End Set
@@ -254,7 +266,10 @@ Partial Public Class FeedPipe
         End Set
     End Property
 
-    Public WriteOnly Property strTransitionMethodToLateral(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As String
+    Public Property strTransitionMethodToLateral(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As String
+        Get
+            Return _pipeRecords(intDIndex).PeakNames(intSplitIndex)
+        End Get
         Set(ByVal Value As String)
             ' The split index selects the entry within the record's per-split arrays and must lie
             ' inside their bounds.

@@ -6,6 +6,10 @@ Public Class FiberBedPressureCalc
     Private UConv As VelteRio.UConv
     Private TrayFunc As AlleRio.TrayFunc
 #End Region
+    Public Sub New()
+        UConv = New VelteRio.UConv
+        TrayFunc = New AlleRio.TrayFunc
+    End Sub
     ''' <summary>
     ''' Sizes the bed and its outlets. PressureDropAW and PDrop90 are read as inputs on the branches
     ''' that solve for velocity and are written on the branches that solve for pressure drop.

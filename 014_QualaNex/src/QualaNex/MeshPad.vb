@@ -257,7 +257,10 @@ Partial Public Class MeshPad
             mPad(intLIndex).PctLiqLoadCapacity = Value
         End Set
     End Property
-    Public WriteOnly Property PctDPCapacity(ByVal intLIndex As Short) As Double
+    Public Property PctDPCapacity(ByVal intLIndex As Short) As Double
+        Get
+            PctDPCapacity = mPad(intLIndex).PctDPCapacity
+        End Get
         Set(ByVal Value As Double)
             mPad(intLIndex).PctDPCapacity = Value
         End Set
@@ -666,10 +669,13 @@ Partial Public Class MeshPad
             MeshThicknessX = Me.MeshThicknessMx(intDIndex) / mUConv.SmallDimConversionFactor
         End Get
     End Property
-    Public ReadOnly Property MeshThicknessIn(ByVal intDIndex As Short) As Double
+    Public Property MeshThicknessIn(ByVal intDIndex As Short) As Double
         Get
             MeshThicknessIn = Me.MeshThicknessMx(intDIndex) / mUConv.MtoInCFac
         End Get
+        Set(ByVal Value As Double)
+            Me.MeshThicknessMx(intDIndex) = Value * mUConv.MtoInCFac
+        End Set
     End Property
     Public Property isMeshThicknessFx(ByVal intDIndex As Short) As Boolean
         Get

@@ -5,7 +5,7 @@ Imports QualaNex.QuanoTro
 
 Namespace QualaNex
 Partial Public Class clsCoalStage
-    Private y As UConv
+    Private y As VelteRio.UConv
     Private dg As Short    'Stages' type
     Private dh As Short    'MeteringSilo's device ID
     Private di As Double   'Sheet thickness
@@ -24,13 +24,16 @@ Partial Public Class clsCoalStage
         ReDim dr(Nom_BagFilter)
         ' Every unit-converting property goes through y, so it must exist before any of them is
         ' used.
-        y = New UConv()
+        y = New VelteRio.UConv()
     End Sub
 
-    Public ReadOnly Property intStageType() As Short
+    Public Property intStageType() As Short
         Get
             Return Me.dg
         End Get
+        Set(ByVal Value As Short)
+            Me.dg = Value
+        End Set
     End Property
 
     Public Property intDeviceID() As Short

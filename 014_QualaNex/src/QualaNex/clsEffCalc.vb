@@ -503,7 +503,7 @@ Partial Public Class clsEffCalc
                     ' whether the device has an efficiency model.
                     frEff = ChevEffCalc(ConstantLookup.GetDouble(560), .intDeviceID(intEffIndex), .intWashOption(intEffIndex), mLoading.VapVisc(intLoadIndex, StringTable.GetString(16918)), mLoading.LiqDensLbFt3(intLoadIndex, StringTable.GetString(16918)), GasVelocityFtS, False)
                 Case 1 'Fiber Bed
-                    frEff = FbedEffCalc(ConstantLookup.GetDouble(560), mLoading.VapVisc(intLoadIndex, StringTable.GetString(16915)), GasVelocityFtS, .FiberDia(intEffIndex), mLoading.VapTemperature(intLoadIndex), mLoading.PressurePsia(intLoadIndex) / ConstantLookup.GetDouble(1306), mLoading.VapDensLbFt3(intLoadIndex, StringTable.GetString(16915)), mLoading.LiqDensLbFt3(intLoadIndex, StringTable.GetString(16915)), .BedThicknessIn(intEffIndex), .BedDensity(intEffIndex), isEffD(pEffPar, intEffIndex), .intDeviceID(intEffIndex))
+                    frEff = FbedEffCalc(ConstantLookup.GetDouble(560), mLoading.VapVisc(intLoadIndex, StringTable.GetString(16915)), GasVelocityFtS, .FiberDia(intEffIndex), mLoading.VapTemperatureF(intLoadIndex), mLoading.PressurePsia(intLoadIndex) / ConstantLookup.GetDouble(1306), mLoading.VapDensLbFt3(intLoadIndex, StringTable.GetString(16915)), mLoading.LiqDensLbFt3(intLoadIndex, StringTable.GetString(16915)), .BedThicknessIn(intEffIndex), .BedDensity(intEffIndex), isEffD(pEffPar, intEffIndex), .intDeviceID(intEffIndex))
                 Case 2 'Mesh Pads
                     ' For a chevron call, slot 0 of mPadCalc is loaded with this device's ID,
                     ' thickness and velocity, so DesignIndex 0 refers to them. Otherwise the
@@ -761,11 +761,11 @@ Partial Public Class clsEffCalc
         End If
     End Sub
 
-    Public Sub PrintReport(ByVal isPreview As Boolean)
+    Public Sub PrintReport(ByVal isPreview As Boolean) Handles frmEff.PrintEffReport
         RaiseEvent PrintEffReport(isPreview)
     End Sub
 
-    Private Sub ProcessFormAction(ByVal intAction As Short, ByVal intValue As Short)
+    Private Sub ProcessFormAction(ByVal intAction As Short, ByVal intValue As Short) Handles frmEff.OptChange
         Dim i As Short
         Select Case intAction
             Case ConstantLookup.GetInt(122)
@@ -894,7 +894,7 @@ Partial Public Class clsEffCalc
         End With
     End Sub
 
-    Private Sub RefreshCurveVelocities()
+    Private Sub RefreshCurveVelocities() Handles frmEff.RefreshParamFrame
         Dim i As Short
         Dim isLastCurve As Boolean
         intCurveCount = 1
@@ -953,7 +953,7 @@ Partial Public Class clsEffCalc
         End Select
     End Sub
 
-    Private Sub CloseEffForm(ByVal isUnload As Boolean)
+    Private Sub CloseEffForm(ByVal isUnload As Boolean) Handles frmEff.ExitEfficiency
         ' A save is offered only for changed data outside feed mode. Declining keeps isDataChanged
         ' set, so the prompt returns on the next close.
         If isDataChanged And isFeedMode = False Then
@@ -971,7 +971,7 @@ Partial Public Class clsEffCalc
         End If
     End Sub
 
-    Private Sub ProcessFieldEvent(ByVal intEventType As Short, ByVal intField As Short, ByVal intIndex As Short, ByVal intKey As Short)
+    Private Sub ProcessFieldEvent(ByVal intEventType As Short, ByVal intField As Short, ByVal intIndex As Short, ByVal intKey As Short) Handles frmEff.LoadFieldAction
         With frmEff
             Select Case intEventType - ConstantLookup.GetInt(25)
                 Case 0

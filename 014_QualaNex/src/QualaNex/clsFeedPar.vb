@@ -52,10 +52,16 @@ Partial Public Class clsFeedPar
     ''' <summary>
     ''' Indexes are not range-checked here. An index outside L throws IndexOutOfRangeException.
     ''' </summary>
-    Public ReadOnly Property ZoneName(ByVal intIndex As Int16) As String
+    Public Property ZoneName(ByVal intIndex As Int16) As String
         Get
             ZoneName = L(intIndex).ZoneName
         End Get
+        Set(ByVal Value As String)
+            ' Replacing a given name marks it as changed; the first name does not.
+            If Len(L(intIndex).ZoneName) > 0 Then L(intIndex).ZoneNameChanged = True
+            L(intIndex).ZoneName = Value
+            RaiseEvent UpdateAndCalculate(intIndex)
+        End Set
     End Property
     Public ReadOnly Property isZoneNameChanged(ByVal intIndex As Int16) As Boolean
         Get
@@ -64,10 +70,15 @@ Partial Public Class clsFeedPar
     End Property
 #End Region
 #Region " Description "
-    Public ReadOnly Property Description(ByVal intIndex As Int16) As String
+    Public Property Description(ByVal intIndex As Int16) As String
         Get
             Description = L(intIndex).Description
         End Get
+        Set(ByVal Value As String)
+            If Len(L(intIndex).Description) > 0 Then L(intIndex).DescriptionChanged = True
+            L(intIndex).Description = Value
+            RaiseEvent UpdateAndCalculate(intIndex)
+        End Set
     End Property
     Public ReadOnly Property isDescriptionChanged(ByVal intIndex As Int16) As Boolean
         Get
@@ -93,9 +104,9 @@ Partial Public Class clsFeedPar
             VapMassRateKgHr = L(intIndex).VapMassRateKgHr
         End Get
         Set(ByVal Value As Double)
-            ' Setters only store the SI value and never raise UpdateAndCalculate. Every derived
-            ' property recomputes from the stored fields on each read, so nothing cached can go
-            ' stale.
+            ' The load setters only store the SI value and never raise UpdateAndCalculate. Every
+            ' derived property recomputes from the stored fields on each read, so nothing cached
+            ' can go stale.
             L(intIndex).VapMassRateKgHr = Value
         End Set
     End Property
@@ -250,10 +261,15 @@ Partial Public Class clsFeedPar
     End Property
 #End Region
 #Region " Inlet and Outlet Nozzle Diameter "
-    Public ReadOnly Property InletNozzleDia(ByVal intIndex As Int16) As Double
+    Public Property InletNozzleDia(ByVal intIndex As Int16) As Double
         Get
             InletNozzleDia = InletNozzleDiaM(intIndex) / UConv.TwrDiaConversionFactor
         End Get
+        Set(ByVal Value As Double)
+            L(intIndex).InletNozzleDiaM = Value * UConv.TwrDiaConversionFactor
+            L(intIndex).InletNozzleIdf = True
+            RaiseEvent UpdateAndCalculate(intIndex)
+        End Set
     End Property
     Public ReadOnly Property InletNozzleDiaM(ByVal intIndex As Int16) As Double
         Get
@@ -268,10 +284,15 @@ Partial Public Class clsFeedPar
             L(intIndex).InletNozzleIdf = Value
         End Set
     End Property
-    Public ReadOnly Property OutletNozzleDia(ByVal intIndex As Int16) As Double
+    Public Property OutletNozzleDia(ByVal intIndex As Int16) As Double
         Get
             OutletNozzleDia = OutletNozzleDiaM(intIndex) / UConv.TwrDiaConversionFactor
         End Get
+        Set(ByVal Value As Double)
+            L(intIndex).OutletNozzleDiaM = Value * UConv.TwrDiaConversionFactor
+            L(intIndex).OutletNozzleIdf = True
+            RaiseEvent UpdateAndCalculate(intIndex)
+        End Set
     End Property
     Public ReadOnly Property OutletNozzleDiaM(ByVal intIndex As Int16) As Double
         Get
@@ -300,10 +321,15 @@ Partial Public Class clsFeedPar
     End Property
 #End Region
 #Region " Tower Diameter "
-    Public ReadOnly Property TwrDia(ByVal intIndex As Int16) As Double
+    Public Property TwrDia(ByVal intIndex As Int16) As Double
         Get
             TwrDia = TwrDiaM(intIndex) / UConv.TwrDiaConversionFactor
         End Get
+        Set(ByVal Value As Double)
+            L(intIndex).TwrDiaM = Value * UConv.TwrDiaConversionFactor
+            L(intIndex).TwrDiaFlag = True
+            RaiseEvent UpdateAndCalculate(intIndex)
+        End Set
     End Property
     Public ReadOnly Property TwrDiaM(ByVal intIndex As Int16) As Double
         Get
@@ -320,10 +346,15 @@ Partial Public Class clsFeedPar
     End Property
 #End Region
 #Region " Tower Area "
-    Public ReadOnly Property TwrArea(ByVal intIndex As Int16) As Double
+    Public Property TwrArea(ByVal intIndex As Int16) As Double
         Get
             TwrArea = TwrAreaM2(intIndex) / UConv.AreaConversionFactor
         End Get
+        Set(ByVal Value As Double)
+            L(intIndex).TwrAreaM2 = Value * UConv.AreaConversionFactor
+            L(intIndex).TwrAreaFlag = True
+            RaiseEvent UpdateAndCalculate(intIndex)
+        End Set
     End Property
     Public Property isTwrAreaF(ByVal intIndex As Int16) As Boolean
         Get
@@ -351,15 +382,16 @@ Partial Public Class clsFeedPar
     Public WriteOnly Property isPipeVerticalSet(ByVal intIndex As Short) As Boolean
         Set(ByVal Value As Boolean)
             L(intIndex).PipeVertical = Value
+            RaiseEvent UpdateAndCalculate(intIndex)
         End Set
     End Property
     Public ReadOnly Property strPipeStyle(ByVal intIndex As Short) As String
         Get
             Dim strTemp As String = ""
             If L(intIndex).PipeVertical Then
-                strTemp = "Horizontal"
-            Else
                 strTemp = "Vertical"
+            Else
+                strTemp = "Horizontal"
             End If
             Return strTemp
         End Get

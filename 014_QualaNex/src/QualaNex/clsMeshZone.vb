@@ -59,7 +59,7 @@ Partial Public Class clsMeshZone
             Else
                 ' The device default is taken in lb/ft3 and scaled to kg/m3 with the same factor
                 ' BulkDensLbFt3 divides by.
-                Return Me(intDeviceID) * y.KgM3toLbFt3CFac
+                Return DefaultBulkDensLbFt3(intDeviceID) * y.KgM3toLbFt3CFac
             End If
         End Get
     End Property
@@ -512,13 +512,15 @@ Partial Public Class clsMeshZone
     End Property
 
     ''' <summary>
-    ''' Read-only here; the value is set through intDeviceIDSet. It picks every device default used
-    ''' when a flag is False.
+    ''' Also set through intDeviceIDSet. It picks every device default used when a flag is False.
     ''' </summary>
-    Public ReadOnly Property intDeviceID() As Short
+    Public Property intDeviceID() As Short
         Get
             Return ik.DeviceId
         End Get
+        Set(ByVal value As Short)
+            ik.DeviceId = value
+        End Set
     End Property
     Public WriteOnly Property intDeviceIDSet() As Short
         Set(ByVal value As Short)

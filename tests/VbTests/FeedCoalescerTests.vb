@@ -1,0 +1,167 @@
+Imports System.Linq
+Imports QualaNex
+
+''' <summary>
+''' 014 QualaNex: feed inlet, feed pipe designs, Evenflow, coalescer stages and fibre beds.
+''' Hidden constants answer 1 here, so these check structure and trends, not figures.
+''' </summary>
+Public Class FeedCoalescerTests
+
+    ''' <summary> Five zones whose feed momentum rises from zone to zone. </summary>
+    Private Shared Function FiveZones() As clsFeedPar
+        Dim par As New clsFeedPar
+        For z As Short = 0 To 4
+            par.VapMassRateKgHr(z) = 5000 * (z + 1)
+            par.VapDensKgM3(z) = 5
+            par.VapVolRateM3Hr(z) = 1000 * (z + 1)
+            par.LiqMassRateKgHr(z) = 8000
+            par.LiqDensKgM3(z) = 800
+            par.LiqVolRateM3Hr(z) = 10
+            par.SurfTensionDynCm2(z) = 20
+            par.pctMinLoadVap(z) = 50
+            par.pctMinLoadLiq(z) = 50
+            par.pctMaxLoadVap(z) = 120
+            par.pctMaxLoadLiq(z) = 120
+            par.TwrDia(z) = 2
+            par.InletNozzleDia(z) = 0.3
+            par.OutletNozzleDia(z) = 0.4
+        Next
+        Return par
+    End Function
+
+    <Fact>
+    Public Sub FeedInletGivesNozzleFlowsMomentumDeviceAndSwitchesRateCase()
+        Dim par As clsFeedPar = FiveZones()
+        Dim strBands() As String = {"NULL", "Deflector Baffle", "Half-Pipe", "Perferated Pipe Distributor"}
+        Dim intLastBand As Integer = 0
+        For z As Short = 0 To 4
+            Dim dblArea As Double = Math.PI / 4 * par.InletNozzleDiaM(z) ^ 2
+            Dim dblVel As Double = par.InletNozzleVelocityMS(z, False, False)
+            Assert.Equal((par.VapVolRateM3Hr(z) + par.LiqVolRateM3Hr(z)) / 3600 / dblArea, dblVel, 6)
+            Assert.Equal(par.VapVolRateM3Hr(z) / 3600 / (Math.PI / 4 * par.OutletNozzleDiaM(z) ^ 2), par.OutletVapVelocityMS(z, False, False), 6)
+            Assert.Equal((5000.0 * (z + 1) + 8000) / (1000.0 * (z + 1) + 10), par.AvgFeedDensityKgM3(z, False, False), 6)
+            Assert.Equal(par.AvgFeedDensityKgM3(z, False, False) * dblVel ^ 2, par.FeedMomentumKgMS2(z, False, False), 6)
+            Assert.True(par.InletNozzleDPMmHg(z, False, False) > 0 And par.OutletNozzleDPMmHg(z, False, False) > 0)
+            Assert.InRange(par.EntrainmentFraction(z, False, False), 0.0, 1.0)
+            ' The device follows the momentum bands 225 / 1400 / 4500 and never steps back.
+            Dim dblMom As Double = par.FeedMomentumKgMS2(z, False, False)
+            Dim intBand As Integer = If(dblMom > 4500, 3, If(dblMom > 1400, 2, If(dblMom > 225, 1, 0)))
+            Assert.Equal(strBands(intBand), par.strInletDevice(z, False, False))
+            Assert.True(intBand >= intLastBand)
+            intLastBand = intBand
+            ' Min and max rates scale the flows, so the nozzle pressure drop falls and rises.
+            Assert.True(par.InletNozzleDPMmHg(z, True, False) < par.InletNozzleDPMmHg(z, False, False))
+            Assert.True(par.InletNozzleDPMmHg(z, False, True) > par.InletNozzleDPMmHg(z, False, False))
+        Next
+        Assert.True(intLastBand > 0)
+
+        ' The sheet: Des/Min/Max on the form switch the rate case shown in every column.
+        Dim calc As New FeedCalc
+        calc.FeedPar = par
+        calc.InitializeFeedCalc(New AlleRio.Quote, New AlleRio.GlobalInfo, "")
+        Dim frm As PelleTor.frmFeed = Application.OpenForms.OfType(Of PelleTor.frmFeed).Last
+        Assert.Equal(par.strInletDevice(4, False, False), frm.txtDevice4.Text)
+        Dim strDes As String = frm.txtPipeVeloc2.Text
+        Assert.Equal(Format(par.InletNozzleVelocity(2, False, False), "##,##0.00"), strDes)
+        frm.btnMin.PerformClick()
+        Assert.True(calc.isMinLoad)
+        Assert.Equal(Format(par.InletNozzleVelocity(2, True, False), "##,##0.00"), frm.txtPipeVeloc2.Text)
+        frm.btnMax.PerformClick()
+        Assert.True(calc.isMaxLoad And Not calc.isMinLoad)
+        frm.btnDes.PerformClick()
+        Assert.Equal(strDes, frm.txtPipeVeloc2.Text)
+        Dim isExit As Boolean = False
+        AddHandler calc.ExitFeed, Sub(isChange) isExit = True
+        frm.cmdExit.PerformClick()
+        Assert.True(isExit)
+    End Sub
+
+    ''' <summary>
+    ''' Under the stand-in a millimetre is a metre (agy(627) = 1), the thresholds are 1 and the
+    ''' vane-count format gives 21366 vanes a ladder, so the sizes are given in millimetres and the
+    ''' wall offset takes up the inlet depth.
+    ''' </summary>
+    Private Shared Function SizedEvenflow(ByVal dblNozzle As Double) As Evenflow
+        Dim ev As New Evenflow
+        ev.isVesselHorizontalSet = True
+        ev.VesselDiaM = 3000
+        ev.InletNozzleDiaM = dblNozzle
+        ev.ManwayDiaM = 600
+        ev.OffsetFromWallM = 3000
+        ev.VaneRadiusM = 50
+        ev.VaneThicknessM = 2
+        ev.VaneLengthEntranceM = 30
+        ev.VaneChordAngleDegSet = 0.5
+        ev.PitchChordRatioSet = 0.5
+        ev.PlateLWidthM = 150
+        ev.PlateMWidthM = 100
+        ev.CalcEvenflow()
+        Return ev
+    End Function
+
+    <Fact>
+    Public Sub EvenflowSizesVanesLaddersAndPlatesForVesselAndNozzle()
+        Dim ev As Evenflow = SizedEvenflow(600)
+        Assert.Equal(Math.Min(ev.AutoCalcYEVLength, ev.MaxYEVLengthFromLDRatio), ev.ActualDistanceYEVBlades, 6)
+        Assert.True(ev.intNumOfVanes > 0 And ev.ActualVanePitch > 0)
+        Assert.Equal(ev.intNumOfVaneLaddersStacked, ev.intNumOfVaneLaddersPerSide)
+        Assert.True(ev.intNumOfLPlates > 0 And ev.intNumOfMPlates > 0)
+        Assert.True(ev.intFinalNumOfLPlates <= ev.intNumOfLPlates And ev.intFinalNumOfMPlates <= ev.intNumOfMPlates)
+        Assert.Equal(ev.TotalWeightOfVanes + ev.TotalWeightOfLadderPlates, ev.WeightOfLadderPlusVanes, 6)
+        ' A larger nozzle needs a longer vane row and more vanes.
+        Dim ev2 As Evenflow = SizedEvenflow(700)
+        Assert.True(ev2.ActualDistanceYEVBlades > ev.ActualDistanceYEVBlades)
+        Assert.True(ev2.EstimatedNumOfVanes > ev.EstimatedNumOfVanes)
+    End Sub
+
+    <Fact>
+    Public Sub CoalescerStagesGiveTheirPressureDrops()
+        Dim coal As New Coalescer
+        Dim d As Short = CShort(App.ConstantLookup.agu(2)) ' the working design
+        For s As Short = 1 To 4
+            coal.mCoalStage(d, s).intStageType = s
+            coal.mCoalStage(d, s).ThicknessM = 0.05 * s
+        Next
+        For s As Short = 1 To 4
+            Dim stage As clsCoalStage = coal.mCoalStage(d, s)
+            Assert.Equal(s, CInt(stage.intStageType))
+            Assert.True(stage.PressureDrop(0.2, 50, 1) > 0)
+            Assert.Equal(2 * stage.PressureDrop(0.1, 50, 1), stage.PressureDrop(0.2, 50, 1), 9)
+        Next
+        ' Thicker stages of the same media lose more.
+        Assert.True(coal.mCoalStage(d, 2).PressureDrop(0.2, 50, 1) > coal.mCoalStage(d, 1).PressureDrop(0.2, 50, 1))
+        ' A copied design keeps stages of its own.
+        coal.CopyDesign(d, coal.intTotalDesigns)
+        coal.mCoalStage(d, 1).ThicknessM = 1
+        Assert.Equal(0.05, coal.mCoalStage(coal.intTotalDesigns, 1).ThicknessM, 9)
+        ' EfficiencyCalcPct cannot run here: its drop arrays end at agu(84) - 1 = 0 while it
+        ' writes their entry agu(2) = 1.
+    End Sub
+
+    <Fact>
+    Public Sub FiberBedGivesAreaVelocityAndPressureDropForItsElements()
+        Dim load As New KGLoadings.clsLoadings
+        load.VapMassRateKgHr(0) = 20000
+        load.VapDensKgM3(0) = 1.2
+        load.VapVisc(0) = 0.018
+        Dim bed As New clsFBED
+        Dim d As Short = CShort(App.ConstantLookup.agu(2)) ' the working design
+        bed.intDeviceIDx(d) = 1
+        bed.TwrDiaM(d) = 3
+        bed.intBaseNoOfElements(d) = 10
+        bed.CalcFiberBed(load, d, 0, False, False)
+        Dim dblArea As Double = bed.EffAreaFt2(d)
+        Dim dblVel As Double = bed.FBVelFtMin1(d)
+        Dim dblDP As Double = bed.DPinW(d)
+        Assert.True(dblArea > 0 And dblVel > 0 And dblDP > 0)
+        Assert.Equal(load.VapVolRateFt3S(0) * 60 / dblArea, dblVel, 6)
+        Assert.True(bed.BedThickInX(d, 1) > 0)
+        ' More elements: more area, a slower bed and less pressure drop.
+        bed.intBaseNoOfElements(d) = 20
+        bed.CalcFiberBed(load, d, 0, False, False)
+        Assert.True(bed.EffAreaFt2(d) > dblArea)
+        Assert.True(bed.FBVelFtMin1(d) < dblVel)
+        Assert.True(bed.DPinW(d) < dblDP)
+    End Sub
+
+End Class
