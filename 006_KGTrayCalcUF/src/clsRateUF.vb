@@ -17,6 +17,7 @@ Public Class clsRateUF
         Dim DiaList As Object = New Object() {1, 2, 0, 1, 2, 3, 4, 5, 6, 7, 8, 10, 12, 14, 16, 18, 20, 22, 24, 26, 28, 30, 32, 34, 36, 38, 39, 40, 42, 44, 46, 48, 12, 60, 0}
         Const cc As Double = 0.006
         Dim iindex As Short
+        TwrDiaIn = TwrDiaIn * 25.4 ' the breakpoints are in mm
 
         If TwrDiaIn < JTList(1) Then
             NoOfSeparatorsCalcNew = 2
@@ -38,6 +39,7 @@ Public Class clsRateUF
                         1500, 1600, 1700, 1800, 1900, 2000, 2100, 2200, 2300, 2400, 2450, 2500, 2600, 2700, 2800, 2900, 3000, 4000}
 
         Dim kk As Short
+        TwrDiaIn = TwrDiaIn * 25.4 ' the breakpoints are in mm
         For kk = 1 To 34
             If TwrDiaIn + 1 < JTList(kk) And TwrDiaIn + 1 > JTList(kk) - 2 Then
                 isTwrDiaUFWarning = True

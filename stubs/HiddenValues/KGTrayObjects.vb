@@ -17,4 +17,17 @@ Namespace KGTrayObjects
             Return CStr(intKey)
         End Function
     End Module
+
+    ''' <summary> Hidden numbers of 004 KGTrayObjects (Panel.3: c.h7, c.cj, c.ck). </summary>
+    Public NotInheritable Class c
+        Public Shared ReadOnly Property h7 As Double = 1
+        Public Shared ReadOnly Property cj As Double = 1
+        Public Shared ReadOnly Property ck As Double = 1
+    End Class
+
+    ''' <summary> Hidden numbers of 004 KGTrayObjects (Downcomer.6: sampledef.inb, sampledef.inch). </summary>
+    Public NotInheritable Class sampledef
+        Public Shared ReadOnly Property inb As Double = 1
+        Public Shared ReadOnly Property inch As Double = 1
+    End Class
 End Namespace

@@ -139,5 +139,24 @@ Public Class DcmDesign
 
     Public Property isAntiJumpBaffles As Boolean
 
+    ''' <summary>
+    ''' Clears the saved design values as Downcomer.DeleteDesignParameters clears the downcomer's:
+    ''' sizes, areas and counts to 0, the seal type to none and the seal pan flags off. The type,
+    ''' positions, name of the tray above and the box, notch and baffle choices stay; isNew
+    ''' changes nothing here.
+    ''' </summary>
+    Public Sub DeleteDesignParameters(ByVal isNew As Boolean)
+        StraightLgtM = 0 : KickBackM = 0 : InlWeirHtM = 0 : SmpDepthM = 0 : BtmWdtM = 0 : TopWdtM = 0
+        TopOffcCtoCDistM = 0 : TopNetAreaM2 = 0 : TopGrossAreaM2 = 0 : BtmNetAreaM2 = 0 : GapAreaM2 = 0
+        EscAreaM2 = 0 : CurtainAreaM2 = 0 : SealPanTotalOpenLgtM = 0 : SealPanSubmergedLgtM = 0
+        DcmEscVelocMS = 0 : TrussDepthM = 0 : DcmNetLgtM = 0 : ClearanceM = 0 : FWClearanceM = 0
+        OffcOffsetToWM = 0 : GapWdtM = 0 : TopWeirLgtM = 0 : ReceiveWdtM = 0 : NyeInsertWdtM = 0
+        BtmEfChordLgtM = 0 : ChordalLossM = 0 : PctBlTopWeir = 0 : PctBlBtmChord = 0 : RadiusM = 0
+        WeirHtM = 0 : CenterHoleDiaM = 0 : OpeningAreaM2 = 0 : SupportPipeDiaM = 0 : SealPanBtmWdtM = 0
+        SealPanClearanceHorizM = 0 : SealPanClearanceVertM = 0 : SealPanSpacingM = 0 : SealPanWeirHtM = 0
+        PlateHtM = 0 : NyeInsertHtM = 0 : intNumberOfChords = 0 : GapLgtM = 0 : SealPanDamHtM = 0
+        intSFType = 0 : NumOfCLHoles = 0 : isSealPan = False : isSealPanDam = False
+    End Sub
+
 End Class
 End Namespace

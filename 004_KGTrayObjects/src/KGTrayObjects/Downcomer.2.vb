@@ -186,8 +186,8 @@ Partial Public Class Downcomer
             End If
         End Get
         Set(ByVal Value As Double)
-            ' Stores the value only and leaves dq.hc untouched, so the getter may still ignore it.
-            dq.hb = Value
+            ' A positive width is the user's (isReceiveWdtF); zero or less hands it back to the rules.
+            dq.SetUserValue(Value)
         End Set
     End Property
     Public ReadOnly Property ReceiveWdt() As Double
@@ -204,7 +204,7 @@ Partial Public Class Downcomer
 #End Region
 
 #Region " DC/RCVG/SFrWdtM "
-    Public ReadOnly Property SFrReceiveWdtM() As Double
+    Public Property SFrReceiveWdtM() As Double
         Get
             ' Type 2 trays always report zero, whatever dr holds.
             If (Me.isSFType2) Then
@@ -213,6 +213,9 @@ Partial Public Class Downcomer
                 SFrReceiveWdtM = dr.hb
             End If
         End Get
+        Set(ByVal Value As Double)
+            dr.SetUserValue(Value)
+        End Set
     End Property
     Public Sub ResetSFrReceiveWdt()
         dr.hc = False
@@ -245,10 +248,20 @@ Partial Public Class Downcomer
 
 #Region " BtmEffChrdLgt "
 
-    Public ReadOnly Property BtmEfChordLgt() As Double
+    Public Property BtmEfChordLgt() As Double
         Get
             BtmEfChordLgt = BtmEfChordLgtM / cz.LengthConversionFactor
         End Get
+        Set(ByVal Value As Double)
+            If ds.hc = False And bd.hc = False Then
+                If Value <= 0 Then
+                    dt = False
+                Else
+                    ds.hb = Value * cz.LengthConversionFactor
+                    dt = True
+                End If
+            End If
+        End Set
     End Property
 
 #End Region

@@ -37,7 +37,7 @@ Partial Public Class Downcomer
         End Set
     End Property
 
-    ReadOnly Property BtmEfChordLgtM() As Double 'Downcomer effective bottom chord length
+    Property BtmEfChordLgtM() As Double 'Downcomer effective bottom chord length
         Get
             ' The order matters: a fixed or entered length (ds.hc or dt) comes first, then
             ' BtmChordLgtM when fp or fq is set, and only then the geometric calculation.
@@ -87,6 +87,9 @@ Partial Public Class Downcomer
             End If
 
         End Get
+        Set(ByVal Value As Double)
+            ds.SetUserValue(Value)
+        End Set
     End Property 'BtmEfChordLgtM
 
     ReadOnly Property ReceiveChordLgtM() As Double 'Length of the chord features of the side of the downcomer downstream of the flow line

@@ -165,6 +165,11 @@ Partial Public Class Downcomer
 	Public WriteOnly Property TwrDiaM() As Double
 		Set(value As Double)
 			db = value
+			' The other pieces read the tower diameter as dColumnDiaM and mTopWdtM, and its
+			' radius (the crest distance of the round chords) as mvartopCrDistM.
+			dColumnDiaM = value
+			mTopWdtM = value
+			mvartopCrDistM = value / 2
 		End Set
 	End Property
 	Public WriteOnly Property RingWdtM() As Double
@@ -187,10 +192,13 @@ Partial Public Class Downcomer
 			fd = value
 		End Set
 	End Property
-	Public ReadOnly Property NyeInsertHtM() As Double
+	Public Property NyeInsertHtM() As Double
 		Get
 			NyeInsertHtM = fe.hb
 		End Get
+		Set(ByVal Value As Double)
+			fe.SetUserValue(Value)
+		End Set
 	End Property
 	Public Property NyeInsertHtIn() As Double
 		Get
@@ -232,10 +240,13 @@ Partial Public Class Downcomer
 			DcmEscVelocFpS = fg.hb / cz.MtoFtCFac
 		End Get
 	End Property
-	Public ReadOnly Property DcmEscVelocMS() As Double
+	Public Property DcmEscVelocMS() As Double
 		Get
 			DcmEscVelocMS = fg.hb
 		End Get
+		Set(ByVal Value As Double)
+			fg.SetUserValue(Value)
+		End Set
 	End Property
 	Public ReadOnly Property DcmEscVeloc() As Double
 		Get
@@ -274,7 +285,7 @@ Partial Public Class Downcomer
 			fl = value
 		End Set
 	End Property
-	Public ReadOnly Property intSFType() As Short
+	Public Property intSFType() As Short
 		Get
 			' NoSeal unless fk is set. ChainLinksSealType when fm is False, otherwise cm.
 			If fk = False Then
@@ -287,6 +298,9 @@ Partial Public Class Downcomer
 				End If
 			End If
 		End Get
+		Set(ByVal Value As Short)
+			SetintSFType = value
+		End Set
 	End Property
 	Public Property ClampingBarWdtM() As Double
 		Get

@@ -107,8 +107,8 @@ Partial Public Class Downcomer
                     If MsgBox(ms(34062), vbQuestion + vbYesNo) = vbYes Then
                         FWClearanceM = cDbl0
                     Else
-                        FWClearanceVar.Value = cDbl0
-                        FWClearanceVar.IsSet = True
+                        ek.Value = cDbl0
+                        ek.IsSet = True
                     End If
                 Case Else
                     FWClearanceM = Value * uconvdc.HeightConversionFactor
@@ -160,7 +160,7 @@ Partial Public Class Downcomer
         End Get
     End Property
 
-    Public ReadOnly Property PlateHtM() As Double
+    Public Property PlateHtM() As Double
         Get
             Select Case True
                 ' A Nye insert uses the stored value even when it is not marked as set.
@@ -184,6 +184,9 @@ Partial Public Class Downcomer
                     PlateHtM = cDbl0
             End Select
         End Get
+        Set(ByVal Value As Double)
+            PlateHtVar.SetUserValue(Value)
+        End Set
     End Property
 
     Public ReadOnly Property PlateHtIn() As Double

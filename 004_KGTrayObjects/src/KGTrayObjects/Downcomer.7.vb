@@ -204,7 +204,7 @@ Partial Public Class Downcomer
     End Property
 
     ''' <summary>Property statement.</summary>
-    Public ReadOnly Property SealPanWeirHtM() As Double
+    Public Property SealPanWeirHtM() As Double
         Get
             ' A user-entered height wins. Otherwise the height is the vertical clearance plus an
             ' offset, raised to a floor if it falls below it.
@@ -223,6 +223,9 @@ Partial Public Class Downcomer
                 Return dHtIn * UnitConv.MtoInCFac
             End If
         End Get
+        Set(ByVal Value As Double)
+            dSealPanWeirHt.SetUserValue(Value)
+        End Set
     End Property
 
     ''' <summary>Property statement.</summary>

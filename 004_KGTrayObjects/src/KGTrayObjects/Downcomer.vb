@@ -161,7 +161,7 @@ Partial Public Class Downcomer
 	''' Top width of downcomer in meters
 	''' </summary>
 	''' <value></value>
-	ReadOnly Property TopWdtM() As Double
+	Property TopWdtM() As Double
 		Get
             ' When the flat top width is fixed, the top width is derived from it through the tray
             ' points rather than read from clsTopWdth, so a stored top width is ignored in that
@@ -178,6 +178,9 @@ Partial Public Class Downcomer
                 Return clsTopWdth.Value
             End If
 		End Get
+		Set(ByVal Value As Double)
+			clsTopWdth.SetUserValue(Value)
+		End Set
 	End Property
 	
 	''' <summary>
@@ -424,19 +427,19 @@ Partial Public Class Downcomer
 
     ReadOnly Property isTopGrossAreaF() As Boolean
         Get
-            Return clsGrossArea.Fixed
+            Return fy.hc
         End Get
     End Property
 
     ReadOnly Property isTopNetAreaF() As Boolean
         Get
-            Return clsNetArea.Fixed
+            Return fx.hc
         End Get
     End Property
 
     ReadOnly Property isBtmAreaF() As Boolean
         Get
-            Return clsDCArea.Fixed
+            Return ga.hc
         End Get
     End Property
 
@@ -451,10 +454,13 @@ Partial Public Class Downcomer
     ''' <summary>
     ''' Weir length in current measurement system
     ''' </summary>
-    ReadOnly Property TopWeirLgt() As Double
+    Property TopWeirLgt() As Double
         Get
             Return TopWeirLgtM / m_Convert.LengthConversionFactor
         End Get
+        Set(ByVal Value As Double)
+            SetTopWeirLgt = Value * m_Convert.LengthConversionFactor
+        End Set
     End Property
 
     ReadOnly Property TopWeirLgtFt() As Double
@@ -478,7 +484,7 @@ Partial Public Class Downcomer
             ' Types 2 and 3 are checked before the chord options, so those options never apply to
             ' them here.
             If intType = 2 Or intType = 3 Then
-                Return clsTray.SgmLgtCalc(mvartopCrDistM, TopEtoWDistM, WallDistanceM)
+                Return clsTray.SgmLgtCalc(db, TopEtoWDistM, WallDistanceM)
             ElseIf fisMultiChordDCOptF = True Or fisSingleChordDCOptF = True Then
                 If intType = 1 Then
                     ' The single-chord option takes the arc form even when a chord count is set. A
@@ -507,7 +513,7 @@ Partial Public Class Downcomer
             Else
                 ' Other types measure the segment at the inner edge, which is the edge-to-wall
                 ' distance plus the top width.
-                Return clsTray.SgmLgtCalc(mvartopCrDistM, TopEtoWDistM + TopWdtM, WallDistanceM)
+                Return clsTray.SgmLgtCalc(db, TopEtoWDistM + TopWdtM, WallDistanceM)
             End If
         End Get
     End Property
@@ -562,9 +568,9 @@ Partial Public Class Downcomer
 			ElseIf intType = 2 Or intType = 3 Then
                 ' Types 2 and 3 use the bottom edge-to-wall distance alone, with no bottom width
                 ' added.
-                BtmChordLgt_M = clsTray.SgmLgtCalc(mvartopCrDistM, BtmEtoWDistM, WallDistanceM)
+                BtmChordLgt_M = clsTray.SgmLgtCalc(db, BtmEtoWDistM, WallDistanceM)
             Else
-                BtmChordLgt_M = clsTray.SgmLgtCalc(mvartopCrDistM, BtmEtoWDistM + BtmWdtM, WallDistanceM)
+                BtmChordLgt_M = clsTray.SgmLgtCalc(db, BtmEtoWDistM + BtmWdtM, WallDistanceM)
             End If
             Return BtmChordLgt_M
 		End Get

@@ -10,15 +10,6 @@ Partial Public Class Downcomer
 
 #Region "Sealpan Variables used for the sealpan calculations"
     ''' <summary>
-    ''' Pairs a value with a flag saying it was entered by the user. When IsFixed is set, getters
-    ''' return Value instead of computing a default.
-    ''' </summary>
-    Private Structure SealPanVar
-        Public Value As Double
-        Public IsFixed As Boolean
-    End Structure
-
-    ''' <summary>
     ''' These are fields holding a structure, so members such as eb.IsFixed are assigned in place.
     ''' </summary>
     Dim dx, dz, ea, eb, ec, ed As SealPanVar
@@ -46,7 +37,7 @@ Partial Public Class Downcomer
     Dim cy As Boolean
 #End Region
 
-    Public ReadOnly Property SealPanClearanceHorizM() As Double
+    Public Property SealPanClearanceHorizM() As Double
         Get
             ' A fixed override is returned as stored. Otherwise the horizontal clearance is
             ' derived from the vertical clearance plus a margin, in metres when eu is set and in
@@ -63,6 +54,9 @@ Partial Public Class Downcomer
                 End If
             End If
         End Get
+        Set(ByVal Value As Double)
+            dz.SetUserValue(Value)
+        End Set
     End Property
 
     Public ReadOnly Property SealPanClearanceHorizIn() As Double
@@ -93,7 +87,7 @@ Partial Public Class Downcomer
         End Get
     End Property
 
-    Public ReadOnly Property SealPanSpacingM() As Double
+    Public Property SealPanSpacingM() As Double
         Get
             If ea.IsFixed Then
                 Return ea.Value
@@ -107,6 +101,9 @@ Partial Public Class Downcomer
                 End If
             End If
         End Get
+        Set(ByVal Value As Double)
+            ea.SetUserValue(Value)
+        End Set
     End Property
 
     Public ReadOnly Property SealPanSpacingIn() As Double

@@ -229,10 +229,14 @@ Partial Public Class Panel
             NyeInsertHt1 = fe / cz.HeightConversionFactor
         End Get
     End Property
-    Public ReadOnly Property NyeInsertHtIn() As Double ' _Ht
+    Public Property NyeInsertHtIn() As Double ' _Ht
         Get
             NyeInsertHtIn = ht
         End Get
+        Set(ByVal Value As Double)
+            ht = Value
+            fe = Value * cz.MtoInCFac
+        End Set
     End Property
 
     Public ReadOnly Property NyeFaceRows() As Short
@@ -290,11 +294,14 @@ Partial Public Class Panel
         End Set
     End Property
 
-    Public ReadOnly Property EffNyeInsertAreaM2() As Double ' _EffArea
+    Public Property EffNyeInsertAreaM2() As Double ' _EffArea
         Get
             ' local Insert Effective Area, m^2
             EffNyeInsertAreaM2 = hv.hb
         End Get
+        Set(ByVal Value As Double)
+            hv.SetUserValue(Value)
+        End Set
     End Property
 
     Public WriteOnly Property NyeInsertAreaM2() As Double ' _Area
@@ -328,10 +335,14 @@ Partial Public Class Panel
             NyeInsertFaceLgtM = hy
         End Get
     End Property
-    Public ReadOnly Property NyeInsertFaceLgtFt() As Double ' _FaceLgtFt
+    Public Property NyeInsertFaceLgtFt() As Double ' _FaceLgtFt
         Get
             NyeInsertFaceLgtFt = hz
         End Get
+        Set(ByVal Value As Double)
+            hz = Value
+            hy = Value * cz.MtoFtCFac
+        End Set
     End Property
 
     Public ReadOnly Property FaceUnitHoles() As Double  'A_unit_holes_in

@@ -12,21 +12,21 @@ Partial Public Class Panel
     Private hx As Boolean ' 09/04/07  isNyeBtmPunchDownF
     Private t As Boolean ' 09/07/07  isNyeFacePunchOut
 
-    Private id As Panel.a ' 09/10/07  NyeBtmHoleDiaM/In/F
+    Private id As a ' 09/10/07  NyeBtmHoleDiaM/In/F
     Private ie As Double ' 09/10/07  DcmEscVelocFtS
     Private ig As Boolean ' 09/10/07  isDcmEscVelocF
     Private ih As Double ' 09/10/07  DcmInBtmEfChordLgtFt
     Private ii As Boolean ' 09/10/07  isBtmEfChordLgtF
     Private cm As Short ' 09/10/07  intSFType
 
-    Private ij As Panel.a ' 09/10/07  MSDLgtM/F
-    Private ik As Panel.a ' 09/10/07  MSDTopWdtM/F
+    Private ij As a ' 09/10/07  MSDLgtM/F
+    Private ik As a ' 09/10/07  MSDTopWdtM/F
     Private iv As Boolean ' 09/10/07  isLowSFInletLoad
-    Private ix As Panel.a ' 10/16/07  isClampingBarWdtF
+    Private ix As a ' 10/16/07  isClampingBarWdtF
     Private iy As Double ' 10/16/07  DefaultBarWdtIn
     Private je As Boolean ' 03/21/14
 
-    Private kh As Panel.a ' 03/17/17
+    Private kh As a ' 03/17/17
 
     Private kt As Boolean ' 06/01/08
 #End Region
@@ -215,7 +215,10 @@ Partial Public Class Panel
             Return Me.MSDLgtM / Me.cz.LengthConversionFactor
         End Get
     End Property
-    Public WriteOnly Property MSDLgtM() As Double ' 03/17/17
+    Public Property MSDLgtM() As Double ' 03/17/17
+        Get
+            Return Me.ij.hb
+        End Get
         Set(ByVal Value As Double)
 
             If Value > 0 Then
@@ -237,7 +240,10 @@ Partial Public Class Panel
             Return Me.MSDTopWdtM / Me.cz.LengthConversionFactor
         End Get
     End Property
-    Public WriteOnly Property MSDTopWdtM() As Double ' 03/17/17
+    Public Property MSDTopWdtM() As Double ' 03/17/17
+        Get
+            Return Me.ik.hb
+        End Get
         Set(ByVal Value As Double)
 
             If Value > 0 Then

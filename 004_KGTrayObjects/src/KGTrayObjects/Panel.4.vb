@@ -274,10 +274,13 @@ Partial Public Class Panel
     Private iu As Double 'MSU ONLY
     Private iw As Int16 'MSU ONLY
 
-    ReadOnly Property intBubblePromotersType() As Int16
+    Property intBubblePromotersType() As Int16
         Get
             Return iw
         End Get
+        Set(ByVal Value As Int16)
+            iw = Value
+        End Set
     End Property
 
     ReadOnly Property isBubblePromF() As Boolean
@@ -339,7 +342,6 @@ Partial Public Class Panel
             kv = value
         End Set
     End Property
-    Event UnitsUpdate As UnitsUpdateEventHandler
 #End Region
 
 

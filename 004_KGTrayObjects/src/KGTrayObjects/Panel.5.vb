@@ -218,10 +218,18 @@ Partial Public Class Panel
         End Set
     End Property
 
-    Public ReadOnly Property rtLiqFlow() As Double
+    Public Property rtLiqFlow() As Double
         Get
             Return ai.hb
         End Get
+        Set(ByVal Value As Double)
+            If Value = 0 Then
+                ai.hc = 0
+            Else
+                ai.hb = Value
+                ai.hc = 1
+            End If
+        End Set
     End Property
 
     Public ReadOnly Property isrtLiqFlowF() As Boolean
@@ -362,7 +370,10 @@ Partial Public Class Panel
         End Set
     End Property
 
-    Public WriteOnly Property PushValvesOpenAreaFt2() As Double
+    Public Property PushValvesOpenAreaFt2() As Double
+        Get
+            Return jm
+        End Get
         Set(ByVal Value As Double)
             jm = Value
         End Set
@@ -386,11 +397,14 @@ Partial Public Class Panel
         End Set
     End Property
 
-    Public ReadOnly Property WidthM() As Double
+    Public Property WidthM() As Double
         Get
             ' A negative or zero la is reported as 0.
             WidthM = IIf(la > 0, la, 0)    '  This one for Dig Corner panel wdth
         End Get
+        Set(ByVal Value As Double)
+            la = Value
+        End Set
     End Property
 
 

@@ -364,10 +364,14 @@ Public Class wDcmRes
         End Get
     End Property
 
-    Public ReadOnly Property NyeInsertHtIn() As Double
+    Public Property NyeInsertHtIn() As Double
         Get
             Return Me.pcNyeInsertHtIn
         End Get
+        Set(ByVal Value As Double)
+            Me.pcNyeInsertHtIn = value
+            Me.pcNyeInsertHtM = value * pcUConv.MtoInCFac
+        End Set
     End Property
 
     Public ReadOnly Property DcmVelocity() As Double

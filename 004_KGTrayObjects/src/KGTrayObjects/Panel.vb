@@ -15,12 +15,12 @@ Partial Public Class Panel
 	''' Each of these pairs a value (hb) with a flag (hc); a set flag marks the value as user-fixed,
 	''' and the Set… writers then leave it alone.
 	''' </summary>
-	Private ej, e As Panel.a
+	Private ej, e As a
 	Private hh, bx As Double
   Private hi, hj As Double
 	Private fb, fc As Double
-  Private w As Panel.a
-	Private ac, ji, f, kk, kl, kn, ko As Panel.a
+  Private w As a
+	Private ac, ji, f, kk, kl, kn, ko As a
 	Private jq, jr, kj As Double
   Private kp, kq As Double
 	Private kr, ks, km, k, fo As Boolean
@@ -58,10 +58,13 @@ Partial Public Class Panel
   End Property
 
 
-  Public ReadOnly Property UnitsDenspM2() As Double
+  Public Property UnitsDenspM2() As Double
     Get
       UnitsDenspM2 = Me.kk.hb
     End Get
+      Set(ByVal Value As Double)
+          kk.SetUserValue(Value)
+      End Set
   End Property
 
   Public WriteOnly Property SetUnitsDens() As Double
@@ -163,10 +166,13 @@ Partial Public Class Panel
       End If
     End Set
   End Property
-  Public ReadOnly Property RowPitchIn() As Double
+  Public Property RowPitchIn() As Double
     Get
       RowPitchIn = Me.RowPitchM / Me.cz.MtoInCFac
     End Get
+      Set(ByVal Value As Double)
+          If Me.kn.hc = False Then Me.kn.hb = Value * Me.cz.MtoInCFac
+      End Set
   End Property
   Public Property isRowPitchF() As Boolean
     Get
@@ -247,7 +253,7 @@ Partial Public Class Panel
 
   Public ReadOnly Property WeirLgtOutletIn() As Double
     Get
-      WeirLgtOutletIn = hf * 36.0#
+      WeirLgtOutletIn = hf * 12.0#
     End Get
   End Property
 
@@ -303,10 +309,13 @@ Partial Public Class Panel
       FWClearanceIn = Me.bx / Me.cz.MtoInCFac
     End Get
   End Property
-  Public ReadOnly Property ClearanceIn() As Double
+  Public Property ClearanceIn() As Double
     Get
       ClearanceIn = Me.hh
     End Get
+      Set(ByVal Value As Double)
+          Me.hh = Value
+      End Set
   End Property
   Public ReadOnly Property Clearance() As Double
     Get

@@ -7,13 +7,13 @@ Partial Public Class Panel
     Dim da As TrayFunc
 
     Private hd As Double
-    Private jx As Panel.a
-    Private jy As Panel.a
-    Private jz As Panel.a
-    Private ka As Panel.a
+    Private jx As a
+    Private jy As a
+    Private jz As a
+    Private ka As a
     Private kb As Boolean
-    Private kc As Panel.a
-    Private kd As Panel.a
+    Private kc As a
+    Private kd As a
     Private go, an As Double
     Private lc, ld, le, lf As Double
     Private lg As Boolean
@@ -285,13 +285,19 @@ Partial Public Class Panel
             kc.hb = value
         End Set
     End Property
-    Public ReadOnly Property RowPitchFPIn As Double
+    Public Property RowPitchFPIn As Double
         Get
             Return (RowPitchFPM / cz.MtoInCFac)
         End Get
+        Set(ByVal Value As Double)
+            If kc.hc = False Then kc.hb = Value * cz.MtoInCFac
+        End Set
     End Property
 
-    Public WriteOnly Property RowPitchFPM As Double
+    Public Property RowPitchFPM As Double
+        Get
+            Return kc.hb
+        End Get
         Set(value As Double)
             ' Both branches reset ji.ho and e.ho. A zero or negative value marks kc fixed and
             ' leaves the old row pitch in place.

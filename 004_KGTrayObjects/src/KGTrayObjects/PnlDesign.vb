@@ -91,6 +91,24 @@ Public Class PnlDesign
     Public Property PctOpenAreaUnderPlate As Double
 
     Public Property pctHeavys As Double
+
+    ''' <summary>
+    ''' Clears the saved design values as Panel.DeleteDesignParameters clears the panel's: numbers
+    ''' to 0, the punch-down and face punch-out flags and the bubble promoter type to their
+    ''' defaults (True, True, 1). The type, flow ratios and heavies share stay; isNew changes
+    ''' nothing here.
+    ''' </summary>
+    Public Sub DeleteDesignParameters(ByVal isNew As Boolean)
+        pctCoverage = 0 : GrossActiveAreaM2 = 0 : OpenAreaM2 = 0 : pctOpenArea = 0
+        Units = 0 : UnitsDenspM2 = 0 : PitchM = 0 : BasePitchM = 0 : RowPitchM = 0
+        isPunchDownX = True : NumberOfRowsPerPath = 0 : intNumberOfLouvres = 0
+        pctNyeBalFlow = 0 : NyeFaceHoles = 0 : NyeBtmHoles = 0 : NyeFaceHoleDiaM = 0 : NyeBtmHoleDiaM = 0
+        isNyeBtmPunchDown = False : isNyeFacePunchOut = True : NyeRatio = 0 : EffNyeInsertAreaM2 = 0
+        pctPushOverall = 0 : MSDLgtM = 0 : MSDTopWdtM = 0 : MSDBtmWdtM = 0 : MSDHtM = 0
+        MSDpctBtmOpen = 0 : MSDpctBypass = 0 : intBubblePromType = 1 : intNumberOfBubbleProm = 0
+        intNumberOfPushValvesOverall = 0 : LouvreDiaM = 0 : FlowPathLgtM = 0
+        ClampingBarWdtM = 0 : PushValvesUnderPlate = 0 : PctOpenAreaUnderPlate = 0
+    End Sub
 End Class
 
 End Namespace

@@ -988,7 +988,10 @@ Partial Public Class wPnlRes
     ''' <summary>
     ''' This is write-only. The value is reachable only as part of PDropMTR123 and PDropTR123.
     ''' </summary>
-    Public WriteOnly Property PDropWetInTR123() As Double
+    Public Property PDropWetInTR123() As Double
+        Get
+            Return mPDropWetInTR123 / Me.mcz.MtoInCFac
+        End Get
         Set(value As Double)
             mPDropWetInTR123 = Value * Me.mcz.MtoInCFac
         End Set
@@ -1297,10 +1300,13 @@ Partial Public Class wPnlRes
         End Set
     End Property
 
-    Public ReadOnly Property rtVapFlow() As Double
+    Public Property rtVapFlow() As Double
         Get
             Return mVapRate
         End Get
+        Set(ByVal Value As Double)
+            mVapRate = Value
+        End Set
     End Property
 
     Public Property LiqRateGPM() As Double
@@ -1847,10 +1853,13 @@ Partial Public Class wPnlRes
         End Set
     End Property
 
-    Public ReadOnly Property pctEntrainmentKittel() As Double
+    Public Property pctEntrainmentKittel() As Double
         Get
             Return mPctEntrainKittel
         End Get
+        Set(ByVal Value As Double)
+            mPctEntrainKittel = Value
+        End Set
     End Property
 
     Public ReadOnly Property EntrainmentBCap() As Double
@@ -1964,34 +1973,49 @@ Partial Public Class wPnlRes
         End Set
     End Property
 
-    Public ReadOnly Property pctWeepFinalCurr() As Double
+    Public Property pctWeepFinalCurr() As Double
         Get
             Return mPctWeepFinalCurr
         End Get
+        Set(ByVal Value As Double)
+            mPctWeepFinalCurr = Value
+        End Set
     End Property
 
-    Public ReadOnly Property pctWeepFRIKER() As Double
+    Public Property pctWeepFRIKER() As Double
         Get
             Return mPctWeepFRIKER
         End Get
+        Set(ByVal Value As Double)
+            mPctWeepFRIKER = Value
+        End Set
     End Property
 
-    Public ReadOnly Property pctWeepBiFrac() As Double
+    Public Property pctWeepBiFrac() As Double
         Get
             Return mPctWeepBiFrac
         End Get
+        Set(ByVal Value As Double)
+            mPctWeepBiFrac = Value
+        End Set
     End Property
 
-    Public ReadOnly Property pctWeepNorPro1() As Double
+    Public Property pctWeepNorPro1() As Double
         Get
             Return mPctWeepNorPro1
         End Get
+        Set(ByVal Value As Double)
+            mPctWeepNorPro1 = Value
+        End Set
     End Property
 
-    Public ReadOnly Property pctWeepKittel() As Double
+    Public Property pctWeepKittel() As Double
         Get
             Return mPctWeepKittel
         End Get
+        Set(ByVal Value As Double)
+            mPctWeepKittel = Value
+        End Set
     End Property
 
     Public ReadOnly Property pctWeepSF() As Double
@@ -2000,10 +2024,13 @@ Partial Public Class wPnlRes
         End Get
     End Property
 
-    Public ReadOnly Property pctWeepSFNewX() As Double
+    Public Property pctWeepSFNewX() As Double
         Get
             Return mPctWeepSFNewX
         End Get
+        Set(ByVal Value As Double)
+            mPctWeepSFNewX = Value
+        End Set
     End Property
 
     Public ReadOnly Property WeepRateSFNew() As Double
@@ -2787,7 +2814,10 @@ Partial Public Class wPnlRes
         End Set
     End Property
 
-    Public WriteOnly Property NyeRatio() As Double
+    Public Property NyeRatio() As Double
+        Get
+            Return mUnitRatio
+        End Get
         Set(value As Double)
             mUnitRatio = Value
         End Set

@@ -1,19 +1,13 @@
-Namespace SylaVo
+Namespace KGTrayObjects
 Partial Public Class Downcomer
 
-    Private cz As VelteRio.UConv
     Private ap As Boolean
-    Private db, dl As Double
-    Private aw As Double
-    Private dx As sngl_dbl_boolean
-    Private ej, ez, fa As sngl_dbl_boolean
+    Private dl As Double
+    Private ez, fa As sngl_dbl_boolean
     Private cj, ci, fi, ck As Short
-    Private fh, fj, cl, fm, fn, fo, fp, fq, fr As Boolean
-    Private cm As Short
-    Private cn As Boolean
-    Private ft As Double
+    Private fh, fj, cl, fn, fr As Boolean
     Private fw As sngl_dbl_boolean
-    Private gh, gi, gj, gm As Double
+    Private gh, gi, gj As Double
 
 
     ''' <summary>
@@ -82,12 +76,11 @@ Partial Public Class Downcomer
     End Sub
 
     ''' <summary>
-    ''' Reading multiplies by LengthConversionFactor. The length readers below divide by their
-    ''' factors.
+    ''' Held in metres. The length readers below divide by their factors.
     ''' </summary>
     Public Property StraightLgtM As Double
         Get
-            Return cz.LengthConversionFactor * ez.Dbl
+            Return ez.Dbl
         End Get
         Set(ByVal value As Double)
             ' A zero or negative value clears the flag but leaves the last stored length in

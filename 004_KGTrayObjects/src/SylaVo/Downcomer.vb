@@ -1,6 +1,6 @@
 Imports VelteRio.UConv
 
-Namespace SylaVo
+Namespace KGTrayObjects
 Partial Public Class Downcomer
 
     Private _UnitConv As VelteRio.UConv
@@ -10,9 +10,6 @@ Partial Public Class Downcomer
     Private _BtmChordLock As objNumVar
     Private _numpctBlBtmChord As objNumVar
     Private _EscArea As objNumVar
-
-    Public Event WeirLgtUpdate As WeirLgtUpdateEventHandler
-    Public Event EscAreaUpdate As EscAreaUpdateEventHandler
 
     Public Property EscAreaSqFt() As Double
         Get
@@ -72,7 +69,10 @@ Partial Public Class Downcomer
     ''' <summary>
     ''' %Blockage at the bottom chord.
     ''' </summary>
-    Public WriteOnly Property PctBlBtmChord() As Double
+    Public Property PctBlBtmChord() As Double
+        Get
+            Return _numpctBlBtmChord.Value
+        End Get
         Set(ByVal value As Double)
             If value = 0 Then
                 If isSFTrays3T Or isSFTraysWithMF Then

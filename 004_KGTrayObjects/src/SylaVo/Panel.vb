@@ -2,7 +2,7 @@ Imports VelteRio
 Imports System.Math
 Imports AlleRio
 
-Namespace SylaVo
+Namespace KGTrayObjects
 Partial Public Class Panel
 
     Dim mUnitConv As UConv
@@ -18,6 +18,9 @@ Partial Public Class Panel
         mdblSupports = New Double(10) {}
         mUnitConv = New UConv
         mTrayFunc = New TrayFunc
+        ' The other pieces of Panel reach the same converter and functions as cz and da.
+        cz = mUnitConv
+        da = mTrayFunc
         mblnAux12 = True
         mblnAux7 = True
         mblnAux4 = False

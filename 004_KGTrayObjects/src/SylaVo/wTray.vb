@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Imports AlleRio
 Imports VelteRio
-Namespace SylaVo
+Namespace KGTrayObjects
 Partial Public Class wTray
     ''' <summary>
     ''' Imperial and SI values live in separate fields, such as TwrDiaFt and TwrDiaM, LiqRateLbHr
@@ -858,7 +858,10 @@ Partial Public Class wTray
             m_isRoundA = Value
         End Set
     End Property
-    Public WriteOnly Property isSFMethod() As Boolean
+    Public Property isSFMethod() As Boolean
+        Get
+            isSFMethod = m_isSFMethod
+        End Get
         Set(ByVal Value As Boolean)
             m_isSFMethod = Value
         End Set

@@ -247,5 +247,15 @@ namespace GarvoNor
             }
             return result;
         }
+
+        /// <summary>
+        /// Percent of the liquid that weeps at the panel's present load (the weep model of
+        /// TurnDownCalculator): the hole velocity short of the weep point, in percent of it.
+        /// </summary>
+        internal double GetSellavikWeepNDProValve(Panel panel_pf_pointer, wPnlRes pnl_res_pf_pointer, wTray tray_pf_pointer)
+        {
+            double holeVelFtS = pnl_res_pf_pointer.VapRateCFS / panel_pf_pointer.OpenAreaSqFt;
+            return (double)100M * Math.Max((double)0M, (double)1M - holeVelFtS / TurnDownCalculator.WeepPointHoleVelFtS(tray_pf_pointer, panel_pf_pointer, pnl_res_pf_pointer));
+        }
     }
 }

@@ -14,6 +14,11 @@ namespace GarvoNor
     {
         TrayFunc tfunc;
         UConv udisp;
+        public WpDFRIC()
+        {
+            this.tfunc = new AlleRio.TrayFunc();
+            this.udisp = new UConv();
+        }
         internal void ComputeWeepFriction(wTray tray_pf_pointer, Panel panel_pf_pointer, ref wPnlRes pnl_res_pf_pointer)
         {
             double fmif = 0;

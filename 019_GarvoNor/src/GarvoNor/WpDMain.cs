@@ -128,11 +128,11 @@ namespace GarvoNor
                 fWpDGli = new LiquidLoadSolver();
                 local_PnlRes.pctLoadsAtWeepPointSellavik = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(129), ref isWorking, p(4) != 0);
                 isOK = p(4) != 0;
-                if (isWorking)
+                if (!isWorking)
                 {
                     local_PnlRes.pctLeak25Sellavik = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(37), ref isWorking, p(4) != 0);
                     local_PnlRes.pctDumpSellavik = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(9), ref isWorking, p(4) != 0);
-                    if (isWorking)
+                    if (!isWorking)
                     {
                         isOK = p(0) != 0;
                         if ((local_PnlRes.pctLoadsAtWeepPointSellavik <= t(15) ? 0 : 1) == p(4))

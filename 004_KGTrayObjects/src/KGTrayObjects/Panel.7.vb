@@ -1,0 +1,242 @@
+Option Strict Off
+Option Explicit On
+
+Namespace KGTrayObjects
+Partial Public Class Panel
+
+#Region "Metric values over the stored fields"
+    ''' <summary>
+    ''' The M writers are the user's input: a positive value is kept and flagged, zero or less frees
+    ''' the value for the Set… writers of the calculation again (see a.SetUserValue).
+    ''' </summary>
+    Public Property RowPitchM() As Double
+        Get
+            Return kn.hb
+        End Get
+        Set(ByVal Value As Double)
+            kn.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public Property BasePitchM() As Double
+        Get
+            Return ko.hb
+        End Get
+        Set(ByVal Value As Double)
+            ko.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public Property BasePitchFPM() As Double
+        Get
+            Return kd.hb
+        End Get
+        Set(ByVal Value As Double)
+            kd.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public Property ClampingBarWdtM() As Double
+        Get
+            Return ix.hb
+        End Get
+        Set(ByVal Value As Double)
+            ix.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public Property MSDHtM() As Double
+        Get
+            Return im.Val
+        End Get
+        Set(ByVal Value As Double)
+            im.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public Property GrossActiveAreaM2() As Double
+        Get
+            Return mpvGrossActiveArea.dblV
+        End Get
+        Set(ByVal Value As Double)
+            mpvGrossActiveArea.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public Property FlowPathLgtM() As Double
+        Get
+            Return mpvFlowPathLgt.dblV
+        End Get
+        Set(ByVal Value As Double)
+            mpvFlowPathLgt.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public ReadOnly Property MSDTopAreaM2() As Double
+        Get
+            Return ir.Val
+        End Get
+    End Property
+
+    Public ReadOnly Property MSDBtmAreaM2() As Double
+        Get
+            Return [is].Val
+        End Get
+    End Property
+
+    Public ReadOnly Property MSDExitAreaM2() As Double
+        Get
+            Return iq.Val
+        End Get
+    End Property
+#End Region
+
+#Region "Counts and percents"
+    Public ReadOnly Property PushValvesUnderPlate() As Double
+        Get
+            Return mpvPushValvesUnderPlate.dblV
+        End Get
+    End Property
+
+    Public ReadOnly Property BubbleProm() As Double
+        Get
+            Return it.Val
+        End Get
+    End Property
+
+    Public ReadOnly Property NoOfRowsPerPath() As Double
+        Get
+            Return jb.hb
+        End Get
+    End Property
+
+    Public ReadOnly Property NoOfRowsPerPathFP() As Double
+        Get
+            Return jx.hb
+        End Get
+    End Property
+
+    Public ReadOnly Property intNoOfLouvres() As Short
+        Get
+            Return kx
+        End Get
+    End Property
+
+    Public ReadOnly Property pctPushOverall() As Double
+        Get
+            Return w.hb
+        End Get
+    End Property
+
+    ''' <summary>Calculated coverage: kept (but still capped at 40) until pctCoverageSet frees it.</summary>
+    Public WriteOnly Property SetpctCoverage() As Double
+        Set(ByVal Value As Double)
+            If b.hc = False Then
+                b.hb = Value
+                hk = True
+            End If
+        End Set
+    End Property
+
+    ''' <summary>User's writers: a positive value is kept and flagged, zero or less frees it.</summary>
+    Public WriteOnly Property UnitsSet() As Double
+        Set(ByVal Value As Double)
+            mpvUnits.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public WriteOnly Property PushValvesUnderPlateSet() As Double
+        Set(ByVal Value As Double)
+            mpvPushValvesUnderPlate.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public WriteOnly Property PctOpenAreaUnderPlateSet() As Double
+        Set(ByVal Value As Double)
+            mpvPctOpenAreaUnderPlate.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public WriteOnly Property NyeRatioSet() As Double
+        Set(ByVal Value As Double)
+            u.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public WriteOnly Property BubblePromSet() As Double
+        Set(ByVal Value As Double)
+            it.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public WriteOnly Property MSDpctBtmOpenSet() As Double
+        Set(ByVal Value As Double)
+            ab.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public WriteOnly Property MSDpctBypassSet() As Double
+        Set(ByVal Value As Double)
+            ac.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public WriteOnly Property NoOfRowsPerPathSet() As Double
+        Set(ByVal Value As Double)
+            jb.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public WriteOnly Property NyeBtmHolesSet() As Double
+        Set(ByVal Value As Double)
+            p.SetUserValue(Value)
+        End Set
+    End Property
+
+    Public WriteOnly Property pctNyeBalFlowSet() As Double
+        Set(ByVal Value As Double)
+            n.SetUserValue(Value)
+        End Set
+    End Property
+#End Region
+
+#Region "Derived geometry"
+    ''' <summary>Chord at the panel's far edge (EtoWDistM + WidthM), the twin of Chord1Lgt.</summary>
+    Public ReadOnly Property Chord2Lgt() As Double
+        Get
+            If WidthM > 0 And hd > 0 Then
+                Return da.SgmLgtCalc(hd, EtoWDistM + WidthM, Me.WallDistanceM)
+            Else
+                Return 0
+            End If
+        End Get
+    End Property
+
+    ''' <summary>The outlet chord is the one the outlet weir lies on.</summary>
+    Public ReadOnly Property ChordLgtOutletM() As Double
+        Get
+            Return WeirLgtOutletM
+        End Get
+    End Property
+
+    ''' <summary>Gross active area less the area the bubble promoters take (ActiveAreaBAC in sq ft).</summary>
+    Public ReadOnly Property CorrectedActiveAreaSqFt() As Double
+        Get
+            Return GrossActiveAreaSqFt - ActiveAreaBPromSqFt
+        End Get
+    End Property
+
+    ''' <summary>Open area of one louvre: a round opening of LouvreDiaM, whatever the plate hole type.</summary>
+    Public ReadOnly Property LouvreAreaM2(ByVal intPlateHoleType As Short) As Double
+        Get
+            Return da.CircleAreaCalc(LouvreDiaM)
+        End Get
+    End Property
+
+    ''' <summary>Bubble promoter length (in) and hole count, as the design gives them.</summary>
+    Public Property BPromLgtIn() As Double
+    Public Property BPromHoles() As Double
+#End Region
+
+End Class
+End Namespace

@@ -1,0 +1,2 @@
+// Windows Forms under Mono is not thread-safe: the test classes run one after another.
+[assembly: Xunit.CollectionBehavior(DisableTestParallelization = true)]
