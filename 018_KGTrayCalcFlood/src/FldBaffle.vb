@@ -406,8 +406,79 @@ Public Class FldBaffle
 
     End Sub
 
+    ''' <summary>
+    ''' Baffle and dual-flow jet flood (TR102): the vapour load through the panel's free area as a
+    ''' percent of Fair's capacity at the panel's spacing and the tray's flow parameter.
+    ''' </summary>
+    Public Function FldBaffTR102(ByVal Tray As wTray, ByVal Pnl As KGTrayObjects.Panel, ByRef PnlRes As wPnlRes) As Double
+        FldBaffTR102 = 100 * PnlRes.VapLoadCFS / Pnl.FreeAreaSqFt _
+            / FairCsbFtS(Pnl.SpacingAboveIn, FlowParameter(Tray), Tray.SurfTen) / Tray.SystemFactor
+    End Function
+
+    ''' <summary>
+    ''' Baffle tray flood of the older form (TR115, written to pctFldBaffleTR76): as TR102 with the
+    ''' liquid left out, that is Fair's capacity at the lowest flow parameter (0.01).
+    ''' </summary>
+    Public Sub CalcFieldBaff_TR115(ByVal Tray As wTray, ByVal Pnl As KGTrayObjects.Panel, ByRef PnlRes As wPnlRes)
+        PnlRes.pctFldBaffleTR76 = 100 * PnlRes.VapLoadCFS / Pnl.FreeAreaSqFt _
+            / FairCsbFtS(Pnl.SpacingAboveIn, 0.01, Tray.SurfTen) / Tray.SystemFactor
+    End Sub
+
+    ''' <summary>
+    ''' Flood without baffles (TR130): on a baffle tray, the same vapour over the whole corrected
+    ''' active area against Fair's capacity; on any other tray, its final jet flood.
+    ''' </summary>
+    Public Sub CalcFieldBaff_TR130(ByVal Tray As wTray, ByVal Pnl As KGTrayObjects.Panel, ByRef PnlRes As wPnlRes)
+        If Tray.isBaffleTray = True Then
+            PnlRes.pctFldWithoutBaffles = 100 * PnlRes.VapLoadCFS / Pnl.CorrectedActiveAreaSqFt _
+                / FairCsbFtS(Pnl.SpacingAboveIn, FlowParameter(Tray), Tray.SurfTen) / Tray.SystemFactor
+        Else
+            PnlRes.pctFldWithoutBaffles = PnlRes.pctJetFldFinal
+        End If
+    End Sub
+
 End Class 'FldBaffle
 
+''' <summary>
+''' Weep rate (blow) of one panel from its hole velocity: the weep point velocity Uw, the dump
+''' velocity taken at Uw / 2, the safety factors against both, the percent of the present vapour
+''' at which the panel weeps, and the weep rate as a percent of the liquid, rising linearly from 0
+''' at Uw to 100 at the dump velocity.
+''' </summary>
 Public Class FldBlow
+
+    ''' <summary>
+    ''' Sieve trays: weep point from Eduljee's form, Uw (m/s) = (K2 - 0.90 * (25.4 - dh(mm))) / Sqrt(RhoV),
+    ''' with K2 taken as 30.
+    ''' </summary>
+    Public Sub CalcBlow_CV(ByVal Tray As wTray, ByVal Pnl As KGTrayObjects.Panel, ByRef PnlRes As wPnlRes)
+        Dim UwMS As Double
+        UwMS = (30 - 0.9 * (25.4 - Tray.HoleDiaIn * 25.4)) / Math.Sqrt(Tray.VapDensLbFt3 * 16.0185)
+        FillBlow(Pnl, PnlRes, UwMS)
+    End Sub
+
+    ''' <summary>
+    ''' Other trays: weep point where the dry orifice head, 51 * (Uh / 0.75) ^ 2 * RhoV / RhoL (mm),
+    ''' equals the clear liquid head, weir height plus Francis' crest 750 * (Q / lw) ^ (2/3) (mm).
+    ''' </summary>
+    Public Sub CalcBlow_Others(ByVal Tray As wTray, ByVal Pnl As KGTrayObjects.Panel, ByRef PnlRes As wPnlRes)
+        Dim HeadMM As Double, UwMS As Double
+        HeadMM = Pnl.WeirHtIn * 25.4 + 750 * (PnlRes.LiqRateWithoutMSDGPM * 0.0000630902 / (Pnl.WeirLgtOutletFt * 0.3048)) ^ (2 / 3)
+        UwMS = 0.75 * Math.Sqrt(HeadMM * Tray.LiqDensLbFt3 / (51 * Tray.VapDensLbFt3))
+        FillBlow(Pnl, PnlRes, UwMS)
+    End Sub
+
+    Private Sub FillBlow(ByVal Pnl As KGTrayObjects.Panel, ByRef PnlRes As wPnlRes, ByVal UwMS As Double)
+        Dim UhMS As Double, UdMS As Double, pctBlow As Double
+        UhMS = PnlRes.VapRateCFS / Pnl.OpenAreaSqFt * 0.3048
+        UdMS = UwMS / 2
+        pctBlow = 100 * (UwMS - UhMS) / (UwMS - UdMS)
+        If pctBlow < 0 Then pctBlow = 0
+        If pctBlow > 100 Then pctBlow = 100
+        PnlRes.WeepSafFact = UhMS / UwMS
+        PnlRes.DumpSafFact = UhMS / UdMS
+        PnlRes.WeepTurnDown = 100 * UwMS / UhMS
+        PnlRes.pctBlowRate = pctBlow
+    End Sub
 
 End Class 'FldBlow

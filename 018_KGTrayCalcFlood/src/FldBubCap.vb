@@ -123,7 +123,7 @@ Public Class FldBubCap
     ''' </summary>
     Friend Function CalculateEntrainment(ByVal wT As KGTrayObjects.wTray, ByVal wP As KGTrayObjects.Panel, _
                                ByRef wPanelResults As KGTrayObjects.wPnlRes, _
-                               ByVal CritLq As Boolean) As Double
+                               ByRef CritLq As Boolean) As Double
 
         Dim result, blockageFactor, densityFactor, spacingFactor, areaFactor, _
             riserFactor, openingFactor, heightFactor, capFactor, _
@@ -141,6 +141,7 @@ Public Class FldBubCap
         capFactor = ConstantTable.GetDouble(2)
         iterC = ConstantTable.GetDouble(3)
         iterD = ConstantTable.GetDouble(4)
+        CritLq = ConstantTable.GetInteger(0) <> 0
 
         With wT
             ' These factors do not depend on capFactor, so they are computed once outside the
@@ -200,7 +201,6 @@ Public Class FldBubCap
                 End If
             Next
 
-            CritLq = ConstantTable.GetInteger(0) <> 0
             result = ConstantTable.GetDouble(20) / capFactor / .SystemFactor
         End With
 

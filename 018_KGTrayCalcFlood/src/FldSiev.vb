@@ -81,8 +81,7 @@ Public Class FldSiev
             IterCnt = 0
             XOld = 0
 
-            ' With Step 0, j never moves from 1, so the loop ends only through Exit For.
-            For j = 1 To 2 Step 0
+            For j = 1 To 2 Step 1
 
                 ' Written as Not <=, the test sends a NaN weir load into this first branch.
                 If (Not XIter <= D13) = True Then
@@ -117,6 +116,7 @@ Public Class FldSiev
                 FRes = Uen / QcbBubFluxCFS - 1
 
                 If tf.Iterate(XIter, FRes, XOld, XTol, XMin, XMax, IterCnt, FOld, XLast) > 1 Then
+                    SieveFldCalc = True
                     Exit For
                 End If
                 If j = 2 Then
@@ -139,7 +139,7 @@ Public Class FldSiev
                 IterCnt = 0
                 XOld = 0
 
-                For j = 1 To 2 Step 0
+                For j = 1 To 2 Step 1
                     FRes = XIter / (Cs + Exp3 * Log(Exp3E / XIter)) - 1
                     If tf.Iterate(XIter, FRes, XOld, XTol, XMin, XMax, IterCnt, FOld, XLast) > 1 Then
                         Exit For

@@ -19,7 +19,7 @@ Public Class fldMain
     Private BrcKerFld As BrandXCalculator
     Private BellaviaFld As New FldBELLAVIA
     Private BaffFld As FldBaffle
-    Private Baffle As FldWBaff
+    Private Baffle As FldBaffle
     Private SiveFld As FldSiev
     Private BlowFld As FldBlow
     Private NorProFLd As ProValveFloodModel
@@ -103,7 +103,7 @@ Public Class fldMain
                 PnlRes.isGTFFldOK = GTFFLd.ComputeGtfFlood(Tray, Pnl, PnlRes)
                 GTFFLd = Nothing
                 'Calculate BELLAVIA results.
-                BellaviaFld.CalcBELLAVIA(Tray, Pnl, PnlRes)
+                BellaviaFld.ComputeBellaviaFlood(Tray, Pnl, PnlRes)
                 If .isNyeTrays = True Then
                     ' The percent is copied out here because the next call overwrites pctFldBELLAVIA.
                     BellaviaFld.ComputeBellaviaFlood(Tray, Pnl, PnlRes, False)
@@ -305,7 +305,7 @@ Public Class fldMain
 
 
                 ' Block of code for Baffle calcs
-                Baffle = New FldWBaff
+                Baffle = New FldBaffle
                 ' TR130 baffle results are computed for every tray that reaches this point,
                 ' whatever the tray type.
                 Baffle.CalcFieldBaff_TR130(Tray, Pnl, PnlRes)

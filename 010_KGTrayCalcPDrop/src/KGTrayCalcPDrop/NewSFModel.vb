@@ -200,10 +200,10 @@ Namespace KGTrayCalcPDrop
                     ValveOP = ConstantTable.ci(3) / FloodSFNew
                     ' A valve type that matches no case leaves valveK and valveK1 at 0.
                     Select Case .intValveTypeNum
-                        Case ConstantTable.ce(0), ConstantTable.ce(0) + 1, ConstantTable.ce(3)
+                        Case ConstantTable.ce(0), CShort(ConstantTable.ce(0) + 1), ConstantTable.ce(3)
                             valveK = Pnl.ValveEqDiaIn
                             valveK1 = ConstantTable.ci(10)
-                        Case ConstantTable.ce(0) + 2
+                        Case CShort(ConstantTable.ce(0) + 2)
                             valveK = Pnl.ValveEqDiaIn
                             valveK1 = ConstantTable.ci(11)
                         Case ConstantTable.ce(8), ConstantTable.ce(7)
@@ -213,7 +213,7 @@ Namespace KGTrayCalcPDrop
                             Else
                                 valveK1 = ConstantTable.ci(13)
                             End If
-                        Case ConstantTable.ce(0) + 4
+                        Case CShort(ConstantTable.ce(0) + 4)
                             valveK = .HoleDiaIn
                             valveK1 = ConstantTable.ci(14)
                     End Select
@@ -301,14 +301,14 @@ Namespace KGTrayCalcPDrop
             ' isStdValve selects the dr form below. Valve type ce(6) is tested first, then the
             ' standard form, then the Cb/CbRef form.
             Select Case Tray.intValveTypeNum
-                Case ConstantTable.ce(5) + 2, ConstantTable.ce(5) + 3, ConstantTable.ce(3)
+                Case CShort(ConstantTable.ce(5) + 2), CShort(ConstantTable.ce(5) + 3), ConstantTable.ce(3)
                     valveK = ConstantTable.ci(24)
                     CbRef = ConstantTable.ci(25)
                     isStdValve = True
                 Case ConstantTable.ce(5)
                     valveK = ConstantTable.ci(26)
                     CbRef = ConstantTable.ci(25)
-                Case ConstantTable.ce(5) + 4
+                Case CShort(ConstantTable.ce(5) + 4)
                     valveK = ConstantTable.ci(27)
                     CbRef = ConstantTable.ci(28)
                 Case ConstantTable.ce(8), ConstantTable.ce(7)
@@ -319,7 +319,7 @@ Namespace KGTrayCalcPDrop
                         isStdValve = True
                     End If
                     CbRef = ConstantTable.ci(31)
-                Case ConstantTable.ce(5) + 6
+                Case CShort(ConstantTable.ce(5) + 6)
                     valveK = ConstantTable.ci(3)
             End Select
 

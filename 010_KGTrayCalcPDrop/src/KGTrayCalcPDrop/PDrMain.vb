@@ -7,6 +7,12 @@ Public Class PDrMain
     Private tr123Calc As TrayDesignCalculator
     Private trayFunc As AlleRio.TrayFunc
 
+    Public Sub New()
+        dryCalc = New DryPressureDrop
+        wetCalc = New PressureDropWetCalc
+        trayFunc = New AlleRio.TrayFunc
+    End Sub
+
     ''' <summary>
     ''' Fills PnlRes in place with pressure drop, clear liquid height and vibration results for one
     ''' panel. An early exit leaves only the sieve ParS6 set by this call.
@@ -122,10 +128,10 @@ Public Class PDrMain
         '*********************************
         '********* Liq Ht Start here*************
         '*********************************
-        ParS4 = Me.trayFunc.CalcLiqHtColwellM(Tray.VapDensFact, Pnl.pctOpenArea * 90.0#, Pnl.WeirHtM, PnlRes.VapRatePnlOnlyM3S / Pnl.GrossActiveAreaM2, Tray.LiqRateM3S * PnlRes.rtLiqFlow / Pnl.WeirLgtOutletM, liqHtDivR, 3)
+        ParS4 = Me.trayFunc.CalcLiqHtColwellM(Tray.VapDensFact, Pnl.pctOpenArea * App.Dynamic.ConstantTable.ci(90), Pnl.WeirHtM, PnlRes.VapRatePnlOnlyM3S / Pnl.GrossActiveAreaM2, Tray.LiqRateM3S * PnlRes.rtLiqFlow / Pnl.WeirLgtOutletM, liqHtDivR, 3)
 
         ' ChForVibration and VapDensLbFt3 must be nonzero.
-        PnlRes.CriticalHoleVelocityFtS = 1735.49 * Tray.DensDiffLbFt3 * ParS4 / 32.0# * Pnl.pctOpenArea * 90.0# / (PnlRes.ChForVibration * System.Math.Sqrt(Tray.VapDensLbFt3))
+        PnlRes.CriticalHoleVelocityFtS = 1735.49 * Tray.DensDiffLbFt3 * ParS4 / 32.0# * Pnl.pctOpenArea * App.Dynamic.ConstantTable.ci(90) / (PnlRes.ChForVibration * System.Math.Sqrt(Tray.VapDensLbFt3))
 
         ' Example: with 100 cfs, rtVapFlow 0.5 and 5 sq ft of open area, the hole velocity is 10
         ' ft/s.

@@ -1,6 +1,6 @@
 Imports App.Dynamic
 
-Namespace LorriLio
+Namespace KGTrayCalcPDrop
 Partial Public Class TrayDesignCalculator
     Private TF As New AlleRio.TrayFunc
     Private U As New VelteRio.UConv
