@@ -25,16 +25,16 @@ Partial Public Class frmTrayDesign
 	Private Sub mnuSavedFile1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSavedFile1.Click
 		' The four saved-file entries reuse code 12 from New Case and differ only in the second
 		' argument.
-		RaiseEvent MenuClick(12, ct)
+		RaiseEvent MenuClick(12, Me.mnuSavedFile1.Text)
 	End Sub
 	Private Sub mnuSavedFile2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSavedFile2.Click
-		RaiseEvent MenuClick(12, cw)
+		RaiseEvent MenuClick(12, Me.mnuSavedFile2.Text)
 	End Sub
 	Private Sub mnuSavedFile3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSavedFile3.Click
-		RaiseEvent MenuClick(12, cz)
+		RaiseEvent MenuClick(12, Me.mnuSavedFile3.Text)
 	End Sub
 	Private Sub mnuSavedFile4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSavedFile4.Click
-		RaiseEvent MenuClick(12, cdd)
+		RaiseEvent MenuClick(12, Me.mnuSavedFile4.Text)
 	End Sub
 	Private Sub mnuPreviewTrayDesign_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPreviewTrayDesign.Click
 		' The Boolean picks preview (True) or print (False), and 11 or 26 picks the report.
@@ -52,7 +52,7 @@ Partial Public Class frmTrayDesign
 	Private Sub mnuWindowPacking_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowPacking.Click
 		RaiseEvent ActivatePackings()
 	End Sub
-	Private Sub ceg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ceg.Click
+	Private Sub ceg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPopupItem6.Click
 		RaiseEvent ActivateMeshpad()
 	End Sub
 	Private Sub mnuWindowTrayResults_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowTrayResults.Click
@@ -115,10 +115,10 @@ Partial Public Class frmTrayDesign
 	Private Sub mnuHelpAssistance_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpAssistance.Click
 		RaiseEvent ActivateHelp(&H76, 11)
 	End Sub
-	Private Sub cee_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cee.Click
+	Private Sub cee_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPopupItem3.Click
 		RaiseEvent ActivateHelp(&HF2, 11)
 	End Sub
-	Private Sub cef_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cef.Click
+	Private Sub cef_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPopupItem4.Click
 		RaiseEvent ActivateHelp(&HF1, 11)
 	End Sub
 	Private Sub mnuHelpAbout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpAbout.Click

@@ -47,7 +47,7 @@ Partial Public Class frmTrayDesign
         Me.Left = 24
 	End Sub
 	
-    Private Sub Form_QueryUnload(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub Form_QueryUnload(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' The host is told to close before trays are erased, because handlers run one after
         ' another in this order. True marks a close that comes from unloading the form; the Exit
         ' menu sends False.
@@ -199,7 +199,7 @@ Partial Public Class frmTrayDesign
 		RaiseEvent TestDLL()
 	End Sub
 	
-	Private Sub ced_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ced.Click
+	Private Sub ced_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPopupItem2.Click
 		' The help code and module number are sent as fixed values.
 		RaiseEvent ActivateHelp(162, 11)
 	End Sub

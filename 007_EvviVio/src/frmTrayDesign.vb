@@ -42,6 +42,19 @@ Partial Public Class frmTrayDesign
     Private Shared initializingDefaultInstance As Boolean
 
     ''' <summary>
+    ''' The controls and menus the form declares, laid out by modLayout.LayOutTrayDesign.
+    ''' </summary>
+    Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container
+        ToolTip1 = New System.Windows.Forms.ToolTip(components)
+        MainMenu1 = New System.Windows.Forms.MainMenu(components)
+        SuspendLayout()
+        CreateControls(Me)
+        LayOutTrayDesign(Me, MainMenu1, "mnuPopupItem1 mnuPopupItem2 mnuPopupItem3 mnuPopupItem4 mnuPopupItem5 mnuPopupItem6")
+        ResumeLayout()
+    End Sub
+
+    ''' <summary>
     ''' Each event below is raised for other code to act on. RaiseEvent calls the attached handlers
     ''' one after another on the raising thread and returns only after the last one finishes. If no
     ''' handler is attached, it does nothing. Handler arguments follow the delegate type named on

@@ -33,16 +33,16 @@ Partial Public Class frmTrayDesignXL
 
     Private Sub mnuSavedFile1_Click(sender As Object, e As System.EventArgs) Handles mnuSavedFile1.Click
         ' The text names the recent-file slot, 1 to 4, that was clicked.
-        RaiseEvent MenuClick(12, "mru_mnuSave1.Click")
+        RaiseEvent MenuClick(12, Me.mnuSavedFile1.Text)
     End Sub
     Private Sub mnuSavedFile2_Click(sender As Object, e As System.EventArgs) Handles mnuSavedFile2.Click
-        RaiseEvent MenuClick(12, "mru_mnuSave2.Click")
+        RaiseEvent MenuClick(12, Me.mnuSavedFile2.Text)
     End Sub
     Private Sub mnuSavedFile3_Click(sender As Object, e As System.EventArgs) Handles mnuSavedFile3.Click
-        RaiseEvent MenuClick(12, "mru_mnuSave3.Click")
+        RaiseEvent MenuClick(12, Me.mnuSavedFile3.Text)
     End Sub
     Private Sub mnuSavedFile4_Click(sender As Object, e As System.EventArgs) Handles mnuSavedFile4.Click
-        RaiseEvent MenuClick(12, "mru_mnuSave4.Click")
+        RaiseEvent MenuClick(12, Me.mnuSavedFile4.Text)
     End Sub
 
     Private Sub mnuPreviewTrayDesign_Click(sender As Object, e As System.EventArgs) Handles mnuPreviewTrayDesign.Click

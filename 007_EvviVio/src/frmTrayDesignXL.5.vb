@@ -62,7 +62,7 @@ Partial Public Class frmTrayDesignXL
     ''' request before the trays are erased. True marks a window close, while the Exit menu sends
     ''' False.
     ''' </summary>
-    Private Sub frmTrayDesignXL_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+    Private Sub frmTrayDesignXL_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         RaiseEvent CloseApplication(True)
         RaiseEvent EraseTrays()
     End Sub
@@ -222,7 +222,7 @@ Partial Public Class frmTrayDesignXL
     End Sub
 
 
-    Private Sub mnuHelpContents_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cej.Click
+    Private Sub cej_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cej.Click
         ' All help requests pass module 11. Only the first code picks the topic: 162 contents, 242
         ' search, 241 about.
         RaiseEvent ActivateHelp(162, 11)
@@ -240,7 +240,7 @@ Partial Public Class frmTrayDesignXL
         RaiseEvent ActivateHelp(242, 11)
     End Sub
 
-    Private Sub mnuHelpAbout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cel.Click
+    Private Sub cel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cel.Click
         RaiseEvent ActivateHelp(241, 11)
     End Sub
 End Class

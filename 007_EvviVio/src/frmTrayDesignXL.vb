@@ -24,6 +24,20 @@ Partial Public Class frmTrayDesignXL
     Friend WithEvents __mnuMRUFile_3 As System.Windows.Forms.MenuItem
     Friend WithEvents __mnuMRUFile_4 As System.Windows.Forms.MenuItem
     Friend WithEvents __mnuMRUFile_5 As System.Windows.Forms.MenuItem
+
+    ''' <summary>
+    ''' The controls and menus of frmTrayDesign in a larger font.
+    ''' </summary>
+    Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container
+        ToolTip1 = New System.Windows.Forms.ToolTip(components)
+        MainMenu1 = New System.Windows.Forms.MainMenu(components)
+        SuspendLayout()
+        Font = New System.Drawing.Font(Font.FontFamily, 10)
+        CreateControls(Me)
+        LayOutTrayDesign(Me, MainMenu1, "cei cej cek cel cem cen")
+        ResumeLayout()
+    End Sub
 #End Region
 
     ''' <summary>

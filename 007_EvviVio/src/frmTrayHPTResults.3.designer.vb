@@ -34,4 +34,5 @@ Partial Class frmTrayHPTResults
     Friend WithEvents mnuEnglishUnits As MenuItem
     Friend WithEvents mnuWorkingUnits As MenuItem
     Public WithEvents mnuWindow As MenuItem
+    Friend WithEvents mnuHelpItem2, mnuHelpItem5, mnuHelpSeparator8, mnuHelpItem9 As MenuItem
 End Class

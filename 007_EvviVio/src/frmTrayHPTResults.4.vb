@@ -187,7 +187,7 @@ Partial Public Class frmTrayHPTResults
 		Me.Top = MyTop
 		Me.Left = 72
 	End Sub
-	Private Sub frmHPTendResults_FormClosing(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+	Private Sub frmHPTendResults_FormClosing(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 		RaiseEvent EraseResults()
 	End Sub
 	
@@ -230,17 +230,17 @@ Partial Public Class frmTrayHPTResults
 		RaiseEvent DisplayPicture(CShort(CType(eventSender, System.Windows.Forms.Button).Tag))
 	End Sub
 	
-	Private Sub cep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cep.Click
+	Private Sub cep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem9.Click
 		RaiseEvent ActivateHelp(162, 27)
 	End Sub
 
 
-	Private Sub ceq_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ceq.Click
+	Private Sub ceq_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem5.Click
 		RaiseEvent ActivateHelp(242, 27)
 	End Sub
 
 
-	Private Sub cer_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cer.Click
+	Private Sub cer_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem2.Click
 		RaiseEvent ActivateHelp(241, 27)
 	End Sub
 

@@ -3,8 +3,6 @@ Partial Class frmTrayHPTResults
 #Region "Windows Form Designer generated code "
 	Public Sub New()
 		MyBase.New()
-		If mInstance Is Nothing Then
-		End If
 
 		'This call is required by the Windows Form Designer.
         InitializeComponent()

@@ -29,4 +29,5 @@ Partial Class frmTrayHPTResultsXL
     Friend WithEvents mnuOption3 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuOption4 As System.Windows.Forms.MenuItem
     Public WithEvents mnuWindow As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuHelpItem2, mnuHelpItem5, mnuHelpSeparator8, mnuHelpItem9 As System.Windows.Forms.MenuItem
 End Class

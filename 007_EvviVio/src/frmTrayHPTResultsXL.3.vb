@@ -172,9 +172,8 @@ Partial Public Class frmTrayHPTResultsXL
     End Sub
 
     Private Sub cmdPrintRep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPrintRep.Click
-        ' This button raises PrintReport, while the Print menu raises ActivateReport, with the
-        ' same arguments.
-        RaiseEvent PrintReport(27, False)
+        ' Same call as the print menu item, so the button prints without preview.
+        RaiseEvent ActivateReport(27, False)
     End Sub
 
     Private Sub btnWarning0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnWarning0.Click, btnWarning1.Click, btnWarning2.Click, btnWarning3.Click, btnWarning4.Click
@@ -199,10 +198,7 @@ Partial Public Class frmTrayHPTResultsXL
         Left = 72
     End Sub
 
-    ''' <summary>
-    ''' This method has no Handles clause, so it runs only if it is attached with AddHandler.
-    ''' </summary>
-    Private Sub frmTrayHPTResultsXL_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+    Private Sub frmTrayHPTResultsXL_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         RaiseEvent EraseResults()
     End Sub
 
@@ -243,15 +239,15 @@ Partial Public Class frmTrayHPTResultsXL
         RaiseEvent DisplayPicture(CShort(CType(eventSender, System.Windows.Forms.Button).Tag))
     End Sub
 
-    Private Sub cet_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cet.Click
+    Private Sub cet_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem9.Click
         RaiseEvent ActivateHelp(162, 27)
     End Sub
 
-    Private Sub ceu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ceu.Click
+    Private Sub ceu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem5.Click
         RaiseEvent ActivateHelp(242, 27)
     End Sub
 
-    Private Sub cev_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cev.Click
+    Private Sub cev_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem2.Click
         RaiseEvent ActivateHelp(241, 27)
     End Sub
 

@@ -27,10 +27,10 @@ Partial Public Class frmTrayHPTResultsXL
 	''' <summary>
 	''' Names declared on one line share the WithEvents modifier and the MenuItem type.
 	''' </summary>
-	Friend WithEvents mnuPreviewTrayResults, mnuPrintTrayResults As System.Windows.Forms.MenuItem
-	Friend WithEvents mnuHelpContents, mnuHelpOffices, mnuHelpAssistance, mnuHelpAbout As System.Windows.Forms.MenuItem
-	Friend WithEvents mnuUnitsEnglish, mnuUnitsMetric, mnuUnitsDefault, mnuUnitsCustom As System.Windows.Forms.MenuItem
-	Friend WithEvents mnuWindowLoadings, mnuWindowTrayDesign As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuPreviewTrayResults As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuHelpContents As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuUnitsEnglish As System.Windows.Forms.MenuItem
+	Friend WithEvents mnuWindowLoadings As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuFile As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuUnits As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuHelp As System.Windows.Forms.MenuItem

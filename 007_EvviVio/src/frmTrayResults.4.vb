@@ -117,7 +117,7 @@ partial public class frmTrayResults
 
     End Sub
 
-    Private Sub cfd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cfd.Click
+    Private Sub cfd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra5.Click
         RaiseEvent ActivateMeshpad()
 
     End Sub
@@ -330,7 +330,7 @@ partial public class frmTrayResults
 
     End Sub
 
-    Private Sub frmTrayResults_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmTrayResults_FormClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         RaiseEvent EraseResults()
 
     End Sub
@@ -365,17 +365,17 @@ partial public class frmTrayResults
 
     End Sub
 
-    Private Sub cex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cex.Click
+    Private Sub cex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra1.Click
         RaiseEvent ActivateHelp(162, 26)
 
     End Sub
 
-    Private Sub cey_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cey.Click
+    Private Sub cey_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra2.Click
         RaiseEvent ActivateHelp(242, 26)
 
     End Sub
 
-    Private Sub cez_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cez.Click
+    Private Sub cez_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra3.Click
         RaiseEvent ActivateHelp(241, 26)
 
     End Sub

@@ -15,5 +15,18 @@ Partial Public Class frmTrayResults
     Friend WithEvents mnuExtra5 As System.Windows.Forms.MenuItem
     Private Shared m_vb6FormDefInstance As frmTrayResults
     Private Shared m_InitializingDefInstance As Boolean
+
+    ''' <summary>
+    ''' The controls and menus the form declares, laid out by modLayout.LayOutTrayResults.
+    ''' </summary>
+    Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container
+        ToolTip1 = New System.Windows.Forms.ToolTip(components)
+        MainMenu1 = New System.Windows.Forms.MainMenu(components)
+        SuspendLayout()
+        CreateControls(Me)
+        LayOutTrayResults(Me, MainMenu1, "mnuExtra0 mnuExtra1 mnuExtra2 mnuExtra3 mnuExtra4 mnuExtra5")
+        ResumeLayout()
+    End Sub
 #End Region
 End Class

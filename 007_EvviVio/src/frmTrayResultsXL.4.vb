@@ -34,17 +34,156 @@ Partial Public Class frmTrayResultsXL
 		RaiseEvent ActivateTrays()
 	End Sub
 	
-	Private Sub mnuHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelp.Click
+	Private Sub mnuHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExtra2.Click
         ' All three help menus send module 26, and only the topic code differs between them.
         RaiseEvent ActivateHelp(162, 26)
 	End Sub
-	Private Sub mnuLoading_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuLoading.Click
+	Private Sub mnuLoading_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExtra3.Click
         RaiseEvent ActivateHelp(242, 26)
     End Sub
-    Private Sub mnuPacking_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPacking.Click
+    Private Sub mnuPacking_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExtra4.Click
         RaiseEvent ActivateHelp(241, 26)
 
     End Sub
+
+#Region "Handlers as in frmTrayResults"
+    Private Sub frmTrayResultsXL_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        ' The window opens at the top of the screen, 36 pixels from the left edge.
+        Me.Top = 0
+        Me.Left = 36
+    End Sub
+    Private Sub frmTrayResultsXL_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        RaiseEvent EraseResults()
+    End Sub
+    Private Sub mnuNewCase_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuNewCase.Click
+        RaiseEvent MenuClick(12, "")
+    End Sub
+    Private Sub mnuSaveCaseAs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSaveCaseAs.Click
+        RaiseEvent MenuClick(15, "")
+    End Sub
+    Private Sub mnuSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSave.Click
+        RaiseEvent MenuClick(17, "")
+    End Sub
+    Private Sub mnuSelectPrinter_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSelectPrinter.Click
+        RaiseEvent MenuClick(18, "")
+    End Sub
+    Private Sub mnuSavedFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSavedFile1.Click, mnuSavedFile2.Click, mnuSavedFile3.Click, mnuSavedFile4.Click
+        ' Each saved file entry sends its caption with the New Case code.
+        RaiseEvent MenuClick(12, CType(eventSender, System.Windows.Forms.MenuItem).Text)
+    End Sub
+    Private Sub mnuOpenCase_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuOpenCase.Click, mnuWindowMain.Click
+        RaiseEvent CloseApplication(False)
+    End Sub
+    Private Sub mnuPreviewTrayDesign_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPreviewTrayDesign.Click
+        RaiseEvent ActivateReport(11, True)
+    End Sub
+    Private Sub cmdPrintRep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPrintTrayDesign.Click, cmdPrintRep.Click
+        RaiseEvent ActivateReport(11, False)
+    End Sub
+    Private Sub mnuPreviewTrayResults_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPreviewTrayResults.Click
+        RaiseEvent ActivateReport(26, True)
+    End Sub
+    Private Sub cmdPrintRes_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPrintTrayResults.Click, cmdPrintRes.Click
+        RaiseEvent ActivateReport(26, False)
+    End Sub
+    Private Sub mnuWindowPacking_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowPacking.Click
+        RaiseEvent ActivatePackings()
+    End Sub
+    Private Sub mnuWindowMeshpad_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExtra6.Click
+        RaiseEvent ActivateMeshpad()
+    End Sub
+    Private Sub mnuWindowTrayDesign_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowTrayDesign.Click
+        RaiseEvent ActivateTrays()
+    End Sub
+    Private Sub mnuWindowLoadings_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowLoadings.Click
+        RaiseEvent ActivateLoadings()
+    End Sub
+    Private Sub mnuUnitsEnglish_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUnitsEnglish.Click
+        RaiseEvent UpdateUnits(7, "1")
+    End Sub
+    Private Sub mnuUnitsMetric_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUnitsMetric.Click
+        RaiseEvent UpdateUnits(8, "0")
+    End Sub
+    Private Sub mnuUnitsDefault_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUnitsDefault.Click
+        RaiseEvent UpdateUnits(10, "0")
+    End Sub
+    Private Sub mnuUnitsCustom_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUnitsCustom.Click
+        RaiseEvent UpdateUnits(9, "0")
+    End Sub
+    Private Sub mnuHelpContents_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpContents.Click
+        RaiseEvent ActivateHelp(115, 26)
+    End Sub
+    Private Sub mnuHelpOffices_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpOffices.Click
+        RaiseEvent ActivateHelp(117, 26)
+    End Sub
+    Private Sub mnuHelpAssistance_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpAssistance.Click
+        RaiseEvent ActivateHelp(118, 26)
+    End Sub
+    Private Sub mnuHelpAbout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpAbout.Click
+        RaiseEvent ActivateHelp(116, 26)
+    End Sub
+    Private Sub btnDes_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnDes.Click
+        ' Design, minimum and maximum cases are 104, 105 and 106.
+        RaiseEvent OptChange(104, 0)
+    End Sub
+    Private Sub btnMin_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnMin.Click
+        RaiseEvent OptChange(105, 0)
+    End Sub
+    Private Sub btnMax_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnMax.Click
+        RaiseEvent OptChange(106, 0)
+    End Sub
+    Private Sub btnSF_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnSF.Click
+        RaiseEvent SelectHPTResult(3)
+    End Sub
+    Private Sub btnUF_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnUF.Click
+        RaiseEvent SelectHPTResult(4)
+    End Sub
+    Private Sub btnTriton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnTriton.Click
+        RaiseEvent SelectHPTResult(6)
+    End Sub
+    Private Sub btnWarning_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnWarning0.Click, btnWarning1.Click, btnWarning2.Click, btnWarning3.Click, btnWarning4.Click
+        RaiseEvent DisplayWarning(CShort(CType(eventSender, System.Windows.Forms.Button).Tag))
+    End Sub
+    Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
+        Me.Hide()
+        RaiseEvent ActivateTrays()
+    End Sub
+    Private Sub cmdComment_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdComment.Click
+        RaiseEvent DisplayComment()
+    End Sub
+    Private Sub cmdRegimes_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRegimes.Click
+        RaiseEvent DisplayPicture(3)
+    End Sub
+    Private Sub cmdWClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdWClose.Click
+        Me.fraWarn.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' The load field of a zone line box: 1 zone name, 2 description, 92 tray number.
+    ''' </summary>
+    Private Function intZoneField(ByVal eventSender As System.Object) As Short
+        Select Case CType(eventSender, System.Windows.Forms.TextBox).Name.TrimEnd("01234".ToCharArray)
+            Case "txtZoneName"
+                intZoneField = 1
+            Case "txtDescription"
+                intZoneField = 2
+            Case Else
+                intZoneField = 92
+        End Select
+    End Function
+    Private Sub txtZone_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZoneName0.Enter, txtDescription0.Enter, txtTrayNumber0.Enter, txtZoneName1.Enter, txtDescription1.Enter, txtTrayNumber1.Enter, txtZoneName2.Enter, txtDescription2.Enter, txtTrayNumber2.Enter, txtZoneName3.Enter, txtDescription3.Enter, txtTrayNumber3.Enter, txtZoneName4.Enter, txtDescription4.Enter, txtTrayNumber4.Enter
+        RaiseEvent SetCursor(CShort(CType(eventSender, System.Windows.Forms.TextBox).Tag))
+    End Sub
+    Private Sub txtZone_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles txtZoneName0.KeyDown, txtDescription0.KeyDown, txtTrayNumber0.KeyDown, txtZoneName1.KeyDown, txtDescription1.KeyDown, txtTrayNumber1.KeyDown, txtZoneName2.KeyDown, txtDescription2.KeyDown, txtTrayNumber2.KeyDown, txtZoneName3.KeyDown, txtDescription3.KeyDown, txtTrayNumber3.KeyDown, txtZoneName4.KeyDown, txtDescription4.KeyDown, txtTrayNumber4.KeyDown
+        RaiseEvent LoadFieldAction(73, intZoneField(eventSender), CShort(CType(eventSender, System.Windows.Forms.TextBox).Tag), CShort(eventArgs.KeyCode))
+    End Sub
+    Private Sub txtZone_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtZoneName0.KeyPress, txtDescription0.KeyPress, txtTrayNumber0.KeyPress, txtZoneName1.KeyPress, txtDescription1.KeyPress, txtTrayNumber1.KeyPress, txtZoneName2.KeyPress, txtDescription2.KeyPress, txtTrayNumber2.KeyPress, txtZoneName3.KeyPress, txtDescription3.KeyPress, txtTrayNumber3.KeyPress, txtZoneName4.KeyPress, txtDescription4.KeyPress, txtTrayNumber4.KeyPress
+        RaiseEvent LoadFieldAction(72, intZoneField(eventSender), CShort(CType(eventSender, System.Windows.Forms.TextBox).Tag), CShort(Asc(eventArgs.KeyChar)))
+    End Sub
+    Private Sub txtZone_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZoneName0.Leave, txtDescription0.Leave, txtTrayNumber0.Leave, txtZoneName1.Leave, txtDescription1.Leave, txtTrayNumber1.Leave, txtZoneName2.Leave, txtDescription2.Leave, txtTrayNumber2.Leave, txtZoneName3.Leave, txtDescription3.Leave, txtTrayNumber3.Leave, txtZoneName4.Leave, txtDescription4.Leave, txtTrayNumber4.Leave
+        RaiseEvent LoadFieldAction(71, intZoneField(eventSender), CShort(CType(eventSender, System.Windows.Forms.TextBox).Tag), 0)
+    End Sub
+#End Region
 
 End Class
 

@@ -33,6 +33,20 @@ Partial Public Class frmTrayResultsXL
 	Friend WithEvents cmdPrintReport As System.Windows.Forms.Button
 	Friend WithEvents cmdPrintResult As System.Windows.Forms.Button
 	Friend WithEvents mnuFileExit As System.Windows.Forms.MenuItem
+
+    ''' <summary>
+    ''' The controls and menus of frmTrayResults in a larger font.
+    ''' </summary>
+    Private Sub InitializeComponent()
+        components = New System.ComponentModel.Container
+        ToolTip1 = New System.Windows.Forms.ToolTip(components)
+        MainMenu1 = New System.Windows.Forms.MainMenu(components)
+        SuspendLayout()
+        Font = New System.Drawing.Font(Font.FontFamily, 10)
+        CreateControls(Me)
+        LayOutTrayResults(Me, MainMenu1, "mnuExtra1 mnuExtra2 mnuExtra3 mnuExtra4 mnuExtra5 mnuExtra6")
+        ResumeLayout()
+    End Sub
 	''' <summary>
 	''' Shared, so every instance of this form sees the same value, and at most one default instance
 	''' is held however many forms are created.

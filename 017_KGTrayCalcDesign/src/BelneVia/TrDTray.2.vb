@@ -1,27 +1,10 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
-Namespace BelneVia
+Namespace KGTrayCalcDesign
 Partial Public Class TrDTray
 
-    Dim _unitConverter As TelriNoConversion.UConv
-
 #Region "Declare Variables"
-
-    Private _trayType As Short
-    Private _ocRule As Short
-    Private _intValveTypeValue As Short
-    Private CapFlags As Short
-    Private _notchWeirHeightSpec As TrayState
-    Private _capThkSpec As TrayState
-    Private _slotAreaSpec As TrayState
-    Private _riserHtSpec As TrayState
-    Private _riserThkSpec As TrayState
-    Private _isCnFlag As Boolean
-    Private _topWidthFlat As Boolean
-    Private _isCaSet As Boolean
-    Private _isCbSet As Boolean
-    Private _isInchUnits As Boolean
 
 #End Region
 
@@ -153,12 +136,15 @@ Partial Public Class TrDTray
     ''' <value>Riser Height</value>
     ''' <returns>Riser Height based on m</returns>
     ''' <remarks>No Remark</remarks>
-    Public ReadOnly Property RiserHtM() As Double
+    Public Property RiserHtM() As Double
         Get
             ' This is the inverse of the division in RiserHtIn. It depends on MtoInCFac being
             ' non-zero there.
             RiserHtM = RiserHtIn * _unitConverter.MtoInCFac
         End Get
+        Set(ByVal value As Double)
+            SetDimension(_riserHtSpec, value)
+        End Set
     End Property
 
     ''' <summary>
@@ -208,7 +194,7 @@ Partial Public Class TrDTray
     ''' <value>Riser Thickness</value>
     ''' <returns>Riser Thickness based on m</returns>
     ''' <remarks>No Remark</remarks>
-    Public ReadOnly Property RiserThkM() As Double
+    Public Property RiserThkM() As Double
         Get
             ' A user-fixed value wins outright. Without one, the default depends on the unit
             ' setting.
@@ -226,6 +212,9 @@ Partial Public Class TrDTray
                     End Select
             End Select
         End Get
+        Set(ByVal value As Double)
+            SetDimension(_riserThkSpec, value)
+        End Set
     End Property
 
 
@@ -267,7 +256,7 @@ Partial Public Class TrDTray
     ''' <value>Cap Thickness</value>
     ''' <returns>Cap Thickness based on m</returns>
     ''' <remarks>No Remark</remarks>
-    Public ReadOnly Property CapThkM() As Double
+    Public Property CapThkM() As Double
         Get
             ' This uses the same rule as RiserThkM. A fixed value wins; otherwise it is 1.0 in
             ' inch units, else the tray thickness.
@@ -283,6 +272,9 @@ Partial Public Class TrDTray
                     End Select
             End Select
         End Get
+        Set(ByVal value As Double)
+            SetDimension(_capThkSpec, value)
+        End Set
     End Property
 
     ''' <summary>
@@ -321,7 +313,7 @@ Partial Public Class TrDTray
     ''' <value>Slot Area</value>
     ''' <returns>Slot Area based on m2</returns>
     ''' <remarks>No Remark</remarks>
-    Public ReadOnly Property SlotAreaM2() As Double
+    Public Property SlotAreaM2() As Double
         Get
             ' The slot count is checked before the flag. With no slots the area is 0 even when the
             ' user has fixed a value.
@@ -340,6 +332,9 @@ Partial Public Class TrDTray
                     SlotAreaM2 = 0.0!
             End Select
         End Get
+        Set(ByVal value As Double)
+            SetDimension(_slotAreaSpec, value)
+        End Set
     End Property
 
 

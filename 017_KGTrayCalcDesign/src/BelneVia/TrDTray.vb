@@ -7,7 +7,7 @@ Imports AlleRio
 Imports CyriVikCalcUF
 Imports Bootstrap
 
-Namespace BelneVia
+Namespace KGTrayCalcDesign
 Partial Public Class TrDTray
     Public ReadOnly Property isLowDPStyle() As Boolean
         'Indicates low dP style trays... airless trays or erlo type trays
@@ -204,7 +204,7 @@ Partial Public Class TrDTray
                 ' is then raised once, whatever intCalcCode is.
                 For Indx = 0 To 4
                     If Me.LoadByNumber(Indx).isLoadPresent Then
-                        DesignTray(LoadByNumber(Indx), intCalcCode, isEstimation, 23, 23)
+                        DesignTray(LoadByNumber(Indx), intCalcCode, isEstimation, ConstantTable.GetDouble(23), ConstantTable.GetDouble(23))
                     End If
                 Next
 
@@ -213,7 +213,7 @@ Partial Public Class TrDTray
                 ' Code 2 designs EighthZone alone. Every other code goes through
                 ' RunDesignCalculations.
                 If intCalcCode = 2 Then
-                    DesignTray(EighthZone, intCalcCode, isEstimation, 23, 23)
+                    DesignTray(EighthZone, intCalcCode, isEstimation, ConstantTable.GetDouble(23), ConstantTable.GetDouble(23))
                 Else
                     RunDesignCalculations(intCalcCode)
                 End If

@@ -61,9 +61,9 @@ Partial Public Class TrDTray
                     If intValveTypeNum = 0 Then
                         intValveTypeNum = CShort(ConstantTable.[to](8))
                     End If
-                Case ConstantTable.[to](3) + 4, ConstantTable.[to](3) + 5
+                Case CShort(ConstantTable.[to](3) + 4), CShort(ConstantTable.[to](3) + 5)
                     _isHoleFlag = True
-                Case ConstantTable.[to](3) + 6
+                Case CShort(ConstantTable.[to](3) + 6)
                     _isDrawnFd = True
             End Select
 
@@ -385,7 +385,7 @@ Partial Public Class TrDTray
         End Get
     End Property
 
-    ReadOnly Property DCClearanceM() As Double
+    Property DCClearanceM() As Double
         Get
             Dim h As Double
 
@@ -402,6 +402,10 @@ Partial Public Class TrDTray
 
             DCClearanceM = h
         End Get
+        Set(ByVal value As Double)
+            _dcClearanceInput = value
+            _dcClearanceFlag = value > 0
+        End Set
     End Property
 
     ReadOnly Property isDCClearanceF() As Boolean

@@ -128,7 +128,7 @@ Partial Public Class TrDTray
                             ' and target 10.04 differ by 0.4%, which counts as converged.
                             If Math.Abs(segmentArea - targetArea) / segmentArea <= 0.005 Then Exit For
 
-                            areaSlope = jh(.TopCtoWDistM - .ReceiveWdtM / 3)
+                            areaSlope = _trayFunc.SgmLgtCalc(TowerDiameterM, .TopCtoWDistM - .ReceiveWdtM / 3, WallDistanceActM)
 
                             ' Newton-type correction: the area error divided by areaSlope gives
                             ' the change in wall distance.

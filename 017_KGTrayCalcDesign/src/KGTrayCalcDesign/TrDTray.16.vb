@@ -107,7 +107,7 @@ Partial Public Class TrDTray
                         End If
                     End If
                 Else
-                    If ps Then
+                    If isSquarePitch Then
                         x18 = pitchIn
                         x19 = pitchIn
                         x09 = 4.125 - pitchIn
@@ -219,7 +219,7 @@ Partial Public Class TrDTray
                     End If
                 End If
             Else
-                If ps Then
+                If isSquarePitch Then
                     x09 = 4.125 - basePitchIn
                     x10 = 4.5 - HoleDiaIn
                 Else

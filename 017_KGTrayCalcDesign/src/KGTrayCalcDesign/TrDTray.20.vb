@@ -137,6 +137,9 @@ Partial Public Class TrDTray
                 .intSFType = 0
             End If
             .isBubbleCapTrays = isBubbleCapTray
+            .isBaffleTray = isBaffleTray
+            .isDiscAndDonutTray = isDiscAndDonutTray
+            .isProValve = isProValveTray
             .isNewSieveModel = _isCfSet
             .isSFMethod = _isCnFlag
             .isSquarePitch = _isCbSet

@@ -349,10 +349,13 @@ Partial Public Class TrDTray
         End Get
     End Property
 
-    Public ReadOnly Property isCapIDF() As Boolean
+    Public Property isCapIDF() As Boolean
         Get
             isCapIDF = _capIdSpec.IsFlagged
         End Get
+        Set(ByVal value As Boolean)
+            _capIdSpec.IsFlagged = value
+        End Set
     End Property
 
     Public ReadOnly Property CapOD() As Double
@@ -375,11 +378,14 @@ Partial Public Class TrDTray
         End Get
     End Property
 
-    Public ReadOnly Property CapHtM() As Double
+    Public Property CapHtM() As Double
         Get
             ' The base value is derived from the inch value, so CapHtIn is the stored source.
             CapHtM = CapHtIn * _unitConverter.MtoInCFac
         End Get
+        Set(ByVal value As Double)
+            SetDimension(CapHtDim, value)
+        End Set
     End Property
 
 #End Region

@@ -222,12 +222,15 @@ Namespace KGTrayCalcDesign
 #End Region
 
 #Region " Slot height "
-        Public ReadOnly Property SlotHtM() As Double
+        Public Property SlotHtM() As Double
             Get
 
                 Return SlotHtIn * _unitConverter.MtoInCFac
 
             End Get
+            Set(ByVal value As Double)
+                SetDimension(SlotHtDim, value)
+            End Set
         End Property
 
         Public ReadOnly Property SlotHt() As Double
@@ -254,12 +257,15 @@ Namespace KGTrayCalcDesign
 #End Region
 
 #Region " Slot width (top) "
-        Public ReadOnly Property SlotWdtTopM() As Double
+        Public Property SlotWdtTopM() As Double
             Get
 
                 Return SlotWdtTopIn * _unitConverter.MtoInCFac
 
             End Get
+            Set(ByVal value As Double)
+                SetDimension(SlotWdtTopDim, value)
+            End Set
         End Property
 
         ''' <summary> Returns true if user has provided the slot width (top). </summary>
@@ -274,12 +280,15 @@ Namespace KGTrayCalcDesign
 
 #Region " Slot width (bottom) "
 
-        Public ReadOnly Property SlotWdtBtmM() As Double
+        Public Property SlotWdtBtmM() As Double
             Get
 
                 Return SlotWdtBtmIn * _unitConverter.MtoInCFac
 
             End Get
+            Set(ByVal value As Double)
+                SetDimension(SlotWdtBtmDim, value)
+            End Set
         End Property
 
 
@@ -294,12 +303,15 @@ Namespace KGTrayCalcDesign
 
 #Region " Skirt clearance "
 
-        Public ReadOnly Property SkirtClearanceM() As Double
+        Public Property SkirtClearanceM() As Double
             Get
 
                 Return SkirtClearanceIn * _unitConverter.MtoInCFac
 
             End Get
+            Set(ByVal value As Double)
+                SetDimension(SkirtClearanceDim, value)
+            End Set
         End Property
 
 

@@ -435,25 +435,25 @@ Partial Public Class TrDTray
         End If
         '-----------------------------------------------------------------------------
 
-        Call ok(Tray, PanelA, PnlARes)
+        Call _floodModel.FloodsCalc(Tray, PanelA, PnlARes)
 
         If Tray.intPasses > CONE Then
             ' The per-panel calls run in the same order and under the same pass limits as the
             ' leakage calls above.
-            Call ok(Tray, PanelB, PnlBRes)
+            Call _floodModel.FloodsCalc(Tray, PanelB, PnlBRes)
         End If
 
         If Tray.intPasses > CTWO Then
-            Call ok(Tray, PanelC, PnlCRes)
+            Call _floodModel.FloodsCalc(Tray, PanelC, PnlCRes)
         End If
 
         If Tray.intPasses > CTHREE Then
-            Call ok(Tray, PanelD, PnlDRes)
+            Call _floodModel.FloodsCalc(Tray, PanelD, PnlDRes)
         End If
 
         If Tray.intPasses > CFOUR Then
-            Call ok(Tray, PanelE, PnlERes)
-            Call ok(Tray, PanelF, PnlFRes)
+            Call _floodModel.FloodsCalc(Tray, PanelE, PnlERes)
+            Call _floodModel.FloodsCalc(Tray, PanelF, PnlFRes)
         End If
 
         'Entrainment and flood for Kittel Tray

@@ -310,7 +310,7 @@ Namespace KGTrayCalcDesign
 
 #Region " Tray Thickness"
 
-        Public ReadOnly Property TrayThkM() As Double
+        Public Property TrayThkM() As Double
             Get
                 ' A flagged thickness override is used only outside the isCompBDDesign design.
                 ' That design always takes its thickness from the gauge.
@@ -319,7 +319,7 @@ Namespace KGTrayCalcDesign
                 Else
                     If isCompBDDesign Then
                         ' Get the Tray Thickness Gauge
-                        Select Case TrayThkGaComp
+                        Select Case intTrayThkGaComp
 
                             Case 7
                                 TrayThkM = TrayHalfIn
@@ -354,6 +354,9 @@ Namespace KGTrayCalcDesign
                     End If
                 End If
             End Get
+            Set(ByVal value As Double)
+                SetDimension(_trayThkState, value)
+            End Set
         End Property
 
         ''' <summary>
@@ -392,7 +395,7 @@ Namespace KGTrayCalcDesign
         ''' With the gauge flag set, the isCompBDDesign gauge wins over the stored default.
         ''' Otherwise the override chooses the input gauge over the default.
         ''' </summary>
-        Public ReadOnly Property intTrayThkGa() As Short
+        Public Property intTrayThkGa() As Short
             Get
                 If isTrayThkGAF Then
                     If isCompBDDesign Then
@@ -408,6 +411,9 @@ Namespace KGTrayCalcDesign
                     End If
                 End If
             End Get
+            Set(ByVal value As Short)
+                _trayThkGaDefault = value
+            End Set
         End Property
 
         Public ReadOnly Property HoleDiaIn() As Double

@@ -35,7 +35,7 @@ Namespace KGTrayCalcDesign
             If Me.isMaxFrac Or Me.isSFrType3Trays Or Me.isSieveTray Then
                 RunDesignCalculations(1)
             Else
-                DesignTray(Load, 1, False, 0, 0)
+                DesignTray(Load, 1, False)
             End If
             ' Listeners are notified after either path, but never when no calculation was needed,
             ' because of the early exit above.
@@ -158,7 +158,7 @@ Namespace KGTrayCalcDesign
             Dim strCompInfo As String
             If isCompBDDesign Then
                 If LegLgtComp > 0 Then
-                    strCompInfo = "Supports " & Format(TrayThkGaComp, "0.00") & "" & Chr(34) & " Thick, " & Format(LegLgtComp, "0.00") & " ft Long"
+                    strCompInfo = "Supports " & Format(intTrayThkGaComp, "0.00") & "" & Chr(34) & " Thick, " & Format(LegLgtComp, "0.00") & " ft Long"
                 Else
                     strCompInfo = "Supports " & Format(intTrayThkGaComp, "0.00") & "ga" & Chr(34) & " Thick, " & Format(LegLgtComp, "0.00") & " ft Long"
                 End If

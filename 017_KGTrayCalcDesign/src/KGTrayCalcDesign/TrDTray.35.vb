@@ -213,7 +213,7 @@ Partial Public Class TrDTray
                     End If
                 End If
             Else
-                If ps Then
+                If isSquarePitch Then
                     sectionGap = ConstantTable.ts(308) - valvePitch
                     edgeAllowance = ConstantTable.ts(57) - valveDia
                 Else

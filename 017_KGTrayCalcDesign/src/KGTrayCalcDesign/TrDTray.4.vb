@@ -20,7 +20,7 @@ Partial Public Class TrDTray
     '-----------------------------------------------
     ' Hole Diameter
     '-----------------------------------------------
-    Public ReadOnly Property HoleDiaM() As Double
+    Public Property HoleDiaM() As Double
         Get
             Dim holeDia As Double
             If isHoleDiaF Then
@@ -35,6 +35,9 @@ Partial Public Class TrDTray
             End If
             Return holeDia
         End Get
+        Set(ByVal value As Double)
+            SetDimension(_holeData, value)
+        End Set
     End Property
 
     'Hole Diameter In Engineering Units
@@ -87,8 +90,8 @@ Partial Public Class TrDTray
                 _manholeData.ZoneLoad = ConstantTable.ts(0)
                 _manholeData.IsFlagged = ConstantTable.[to](7) <> 0
             End If
-            ' iz always receives the stored value, after capping or reset.
-            Me.iz(_manholeData.ZoneLoad)
+            ' The downcomers always receive the stored value, after capping or reset.
+            Me.ManholeDiaInputStructure(_manholeData.ZoneLoad)
         End Set
     End Property 'Manhole Diameter In SI Units
 

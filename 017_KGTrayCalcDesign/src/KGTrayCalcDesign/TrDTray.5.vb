@@ -36,7 +36,10 @@ Partial Public Class TrDTray
         End Get
     End Property
 
-    Public WriteOnly Property ispctOpenAreaF As Boolean
+    Public Property ispctOpenAreaF As Boolean
+        Get
+            Return CapSizeDim.IsFlagged
+        End Get
         Set(Value As Boolean)
             CapSizeDim.IsFlagged = Value
         End Set
@@ -96,10 +99,13 @@ Partial Public Class TrDTray
         End Get
     End Property
 
-    Public ReadOnly Property UnitsDensPM2() As Double
+    Public Property UnitsDensPM2() As Double
         Get
             Return UnitsDenspSqFt / _unitConverter.M2toFt2CFac
         End Get
+        Set(ByVal value As Double)
+            SetDimension(_panelSettingX, value * _unitConverter.M2toFt2CFac)
+        End Set
     End Property
 
 
@@ -177,10 +183,13 @@ Partial Public Class TrDTray
 
     End Property
 
-    Public ReadOnly Property PitchM As Double
+    Public Property PitchM As Double
         Get
             Return PitchIn * _unitConverter.MtoInCFac
         End Get
+        Set(ByVal value As Double)
+            PitchIn = value / _unitConverter.MtoInCFac
+        End Set
     End Property
 
     Public ReadOnly Property PitchStepM As Double

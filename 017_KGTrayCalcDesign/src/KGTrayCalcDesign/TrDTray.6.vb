@@ -162,7 +162,7 @@ Namespace KGTrayCalcDesign
             End Get
         End Property
 
-        ReadOnly Property NetRiseM(ByVal Pnl As KGTrayObjects.Panel) As Double
+        Property NetRiseM(ByVal Pnl As KGTrayObjects.Panel) As Double
             Get
                 Dim ntrstd As Double
                 Dim rise As Double
@@ -231,9 +231,9 @@ Namespace KGTrayCalcDesign
                                     ' heavies values by weight. Example: 25 with lights 0.5 in and
                                     ' heavies 1.0 in gives 0.75*0.5 + 0.25*1.0 = 0.625 in, before
                                     ' conversion to meters.
-                                    rise = (1 - 0.01 * Pnl.pctHeavys) * NetRiseLightsIn + Pnl.pctHeavys * 0.01 * NetRiseHeaviesIn
+                                    rise = (1 - 0.01 * Pnl.pctHeavys) * LightUnitNetRiseIn + Pnl.pctHeavys * 0.01 * HeavyUnitNetRiseIn
                                 Else
-                                    rise = NetRiseLightsIn
+                                    rise = LightUnitNetRiseIn
                                 End If
                                 ntrstd = rise * _unitConverter.MtoInCFac
                             Case 7, 8, 9, 10, 24
@@ -252,6 +252,9 @@ Namespace KGTrayCalcDesign
 
                 NetRiseM = ntrstd
             End Get
+            Set(ByVal value As Double)
+                SetDimension(_netRiseStdSetting, value)
+            End Set
 
         End Property
 

@@ -40,15 +40,15 @@ Partial Public Class TrDTray
 
     Public ReadOnly Property LUnitNetRise() As Double
         Get
-            ' Uses the same scaling as LUnitThk, applied to pj.
-            LUnitNetRise = pj * _unitConverter.MtoInCFac / _unitConverter.SmallDimConversionFactor
+            ' Uses the same scaling as LUnitThk, applied to the light unit rise.
+            LUnitNetRise = LightUnitNetRiseIn * _unitConverter.MtoInCFac / _unitConverter.SmallDimConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property HUnitNetRise() As Double
         Get
-            ' Uses the same scaling as LUnitThk, applied to pk.
-            HUnitNetRise = pk * _unitConverter.MtoInCFac / _unitConverter.SmallDimConversionFactor
+            ' Uses the same scaling as LUnitThk, applied to the heavy unit rise.
+            HUnitNetRise = HeavyUnitNetRiseIn * _unitConverter.MtoInCFac / _unitConverter.SmallDimConversionFactor
         End Get
     End Property
 
@@ -329,7 +329,7 @@ Partial Public Class TrDTray
     'SUBR: pm()
     'DSCR: Calculates the tray net free area per tray superficial area.
     'DSCR: Handles both SI and Metric inputs.
-    'CALS: pi(), NetRiseM(), NetRiseStdIn()
+    'CALS: NetRiseInches(), NetRiseM(), NetRiseStdIn()
     '===============================================================================================
     Private ReadOnly Property pm(ByVal Pnl As KGTrayObjects.Panel, Optional ByVal isCalcForHydrDia As Boolean = False) As Double
         Get
@@ -368,7 +368,7 @@ Partial Public Class TrDTray
                 Case 11, 31, 32, 40, 41, 43
                     netArea = po
                 Case 7
-                    workLength = pi(Pnl)
+                    workLength = NetRiseInches(Pnl)
                     ' Caps workLength at ConstantTable.ts(62) / MtoInCFac, so the polynomial below
                     ' never sees a longer length.
                     If workLength > ConstantTable.ts(62) / _unitConverter.MtoInCFac Then workLength = ConstantTable.ts(62) / _unitConverter.MtoInCFac
@@ -404,7 +404,7 @@ Partial Public Class TrDTray
                     ' The area is a squared length, so it is divided by MtoInCFac twice.
                     netArea = openArea / ConstantTable.ts(162) / _unitConverter.MtoInCFac / _unitConverter.MtoInCFac / ConstantTable.ts(154)
                 Case 8, 36
-                    workLength = pi(Pnl)
+                    workLength = NetRiseInches(Pnl)
                     If workLength > ConstantTable.ts(62) / _unitConverter.MtoInCFac Then workLength = ConstantTable.ts(62) / _unitConverter.MtoInCFac
                     netArea = ConstantTable.ts(163) * workLength + ConstantTable.ts(3) * Math.Pow(workLength, ConstantTable.ts(3)) / ConstantTable.ts(164)
                     scaledArea = netArea / ConstantTable.ts(154) * _unitConverter.M2toFt2CFac * ConstantTable.ts(162)
@@ -460,7 +460,7 @@ Partial Public Class TrDTray
                     netArea = netArea / ConstantTable.ts(154)
                 Case 10
                     perimeter = _unitConverter.Pi * ConstantTable.ts(43)
-                    netArea = perimeter * pi(Pnl) / ConstantTable.ts(154)
+                    netArea = perimeter * NetRiseInches(Pnl) / ConstantTable.ts(154)
                 Case 1, 2, 13
                     ' Each gap is the leg length minus that unit's thickness. The heavies blend
                     ' below weights them the same way as case 23.
@@ -517,11 +517,11 @@ Partial Public Class TrDTray
             '* Valves whose open area follows the unit net rise
             If useRiseHeight Then
                 If isHeavies Then
-                    ' This is the same heavies weighting as case 23, blending pj and pk. It
+                    ' This is the same heavies weighting as case 23, blending the light and heavy unit rises. It
                     ' overrides any netArea set earlier for these cases.
-                    height = (ConstantTable.ts(23) - ConstantTable.ts(63) * Pnl.pctHeavys) * pj + Pnl.pctHeavys * ConstantTable.ts(63) * pk
+                    height = (ConstantTable.ts(23) - ConstantTable.ts(63) * Pnl.pctHeavys) * LightUnitNetRiseIn + Pnl.pctHeavys * ConstantTable.ts(63) * HeavyUnitNetRiseIn
                 Else
-                    height = pj
+                    height = LightUnitNetRiseIn
                 End If
                 netArea = perimeter * height / ConstantTable.ts(154)
             End If
@@ -580,15 +580,15 @@ Partial Public Class TrDTray
                     perimeterPart = ConstantTable.ts(3) * _unitConverter.Pi * ConstantTable.ts(44)
                     wetPerimeter = perimeterPart * _unitConverter.MtoInCFac * ConstantTable.ts(161)
                 Case 5
-                    perimeterPart = ConstantTable.ts(3) * (_unitConverter.Pi * ConstantTable.ts(39) - ConstantTable.ts(190) - ConstantTable.ts(191)) + ConstantTable.ts(21) * pi(Pnl)
+                    perimeterPart = ConstantTable.ts(3) * (_unitConverter.Pi * ConstantTable.ts(39) - ConstantTable.ts(190) - ConstantTable.ts(191)) + ConstantTable.ts(21) * NetRiseInches(Pnl)
                     wetPerimeter = perimeterPart * _unitConverter.MtoInCFac * ConstantTable.ts(161)
                 Case 23
                     ' A lower unit gauge below ConstantTable.to(31) selects a different base
-                    ' perimeter. Both branches add pi(Pnl) the same way.
+                    ' perimeter. Both branches add NetRiseInches(Pnl) the same way.
                     If intLUnitGa < ConstantTable.[to](31) Then
-                        perimeterPart = ConstantTable.ts(192) + ConstantTable.ts(21) * pi(Pnl)
+                        perimeterPart = ConstantTable.ts(192) + ConstantTable.ts(21) * NetRiseInches(Pnl)
                     Else
-                        perimeterPart = ConstantTable.ts(193) + ConstantTable.ts(21) * pi(Pnl)
+                        perimeterPart = ConstantTable.ts(193) + ConstantTable.ts(21) * NetRiseInches(Pnl)
                     End If
                     wetPerimeter = perimeterPart * _unitConverter.MtoInCFac * ConstantTable.ts(161)
                 Case 10

@@ -286,10 +286,13 @@ Namespace KGTrayCalcDesign
                 SpacingBelowIn = SpacingBelowM / _unitConverter.MtoInCFac
             End Get
         End Property
-        Public ReadOnly Property SpacingBelowM() As Double
+        Public Property SpacingBelowM() As Double
             Get
                 Return _spacingBelowState.ZoneLoad
             End Get
+            Set(ByVal Value As Double)
+                _spacingBelowState.ZoneLoad = Value
+            End Set
         End Property
         Public ReadOnly Property SpacingAbove() As Double
             Get
@@ -326,10 +329,13 @@ Namespace KGTrayCalcDesign
         ''' <summary>
         ''' Indicates Super Fractionation trays
         ''' </summary>
-        Public ReadOnly Property isSuperFracTrays() As Boolean
+        Public Property isSuperFracTrays() As Boolean
             Get
                 Return _superFracFlag
             End Get
+            Set(ByVal Value As Boolean)
+                _superFracFlag = Value
+            End Set
         End Property
         Public Property isNewSieveModel() As Boolean
             Get

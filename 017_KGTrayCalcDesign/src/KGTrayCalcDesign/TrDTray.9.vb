@@ -174,13 +174,19 @@ Partial Public Class TrDTray
     ''' <summary>
     ''' This is write-only, so the value cannot be read back through this property.
     ''' </summary>
-    Public WriteOnly Property isDetailDesign As Boolean     'If we make Detail Design, then we can change parameters
+    Public Property isDetailDesign As Boolean     'If we make Detail Design, then we can change parameters
+        Get
+            Return _detailDesignFlag
+        End Get
         Set(value As Boolean)
             _detailDesignFlag = value
         End Set
     End Property
 
-    Public WriteOnly Property isDesignSet As Boolean        'If this design set is active
+    Public Property isDesignSet As Boolean        'If this design set is active
+        Get
+            Return _designSetFlag
+        End Get
         Set(sh1 As Boolean)
             _designSetFlag = sh1
         End Set
@@ -284,10 +290,13 @@ Partial Public Class TrDTray
         End Get
     End Property
 
-    Public ReadOnly Property intRatesType As Short
+    Public Property intRatesType As Short
         Get
             Return _ratesTypeValue
         End Get
+        Set(value As Short)
+            _ratesTypeValue = value
+        End Set
     End Property
 #End Region
 

@@ -211,9 +211,12 @@ Partial Public Class TrDTray
 
     Dim _trayType As Int16
     ''' <summary>
-    ''' The pass count sets the tray type, and no getter is exposed.
+    ''' The pass count is the tray type.
     ''' </summary>
-    Public WriteOnly Property intPasses() As Int16
+    Public Property intPasses() As Int16
+        Get
+            Return _trayType
+        End Get
         Set(ByVal value As Int16)
             _trayType = value
         End Set
@@ -266,10 +269,14 @@ Partial Public Class TrDTray
     ''' <summary>
     ''' The diameter state holds meters. Every other diameter property converts from this value.
     ''' </summary>
-    Public ReadOnly Property TowerDiameterM() As Double
+    Public Property TowerDiameterM() As Double
         Get
             Return _towerDiameter.ZoneLoad
         End Get
+        Set(ByVal value As Double)
+            _towerDiameter.ZoneLoad = value
+            _towerDiameter.IsFlagged = value > 0
+        End Set
     End Property
 
     ''' <summary>
@@ -434,10 +441,13 @@ Partial Public Class TrDTray
     ''' <summary>
     ''' Reads go through RingWdtIn, so they carry the same write-back of the default width.
     ''' </summary>
-    Public ReadOnly Property RingWdtM() As Double
+    Public Property RingWdtM() As Double
         Get
             Return RingWdtIn * _unitConverter.MtoInCFac
         End Get
+        Set(ByVal value As Double)
+            SetDimension(_ringWidth, value)
+        End Set
     End Property
 
     Public ReadOnly Property RingWdt() As Double

@@ -149,7 +149,10 @@ Partial Public Class TrDZone
         End Set
     End Property
 
-    Public WriteOnly Property SystemFactor() As Double
+    Public Property SystemFactor() As Double
+        Get
+            Return dblSystemFactor
+        End Get
         Set(ByVal Value As Double)
             dblSystemFactor = Value
         End Set
@@ -1326,13 +1329,27 @@ Partial Public Class TrDZone
             dblPctVpRtMin = Value
         End Set
     End Property
-    Public WriteOnly Property PctMaxVapRate() As Double
+    Public Property PctMaxVapRate() As Double
+        Get
+            ' Zero counts as "not set" and returns the table default, as in PctMinVapRate.
+            If dblPctVpRtMax = 0 Then
+                Return Bootstrap.ConstantTable.ts(14)
+            Else
+                Return dblPctVpRtMax
+            End If
+        End Get
         Set(ByVal Value As Double)
-            ' Unlike PctMinVapRate, this value has no default substitution and no getter here.
             dblPctVpRtMax = Value
         End Set
     End Property
-    Public WriteOnly Property PctMinLiqRate() As Double
+    Public Property PctMinLiqRate() As Double
+        Get
+            If dblPctLiqRtMin = 0 Then
+                Return Bootstrap.ConstantTable.ts(14)
+            Else
+                Return dblPctLiqRtMin
+            End If
+        End Get
         Set(ByVal Value As Double)
             dblPctLiqRtMin = Value
         End Set
@@ -1369,10 +1386,13 @@ Partial Public Class TrDZone
             dblPDropUFVSHAbs = Value * dm.PDropmmHgCfac(dblLiqDensKgM3)
         End Set
     End Property
-    Public ReadOnly Property isLoadPresent() As Boolean
+    Public Property isLoadPresent() As Boolean
         Get
             Return booIsLoadPresent
         End Get
+        Set(ByVal Value As Boolean)
+            booIsLoadPresent = Value
+        End Set
     End Property
     Public ReadOnly Property isErrorInResults() As Boolean
         Get
