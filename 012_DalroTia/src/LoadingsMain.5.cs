@@ -49,7 +49,7 @@ namespace DalroTia
                 mAreaCalc = null;
             }
             RefreshAllZones(true);
-            txtAreaMesh(intScreenIndex).Focus();
+            txtAreaMesh(mintScreenIndex).Focus();
         }
 
         private bool isMeshCapacityOK(short intZ)

@@ -439,10 +439,9 @@ namespace DalroTia
 
         private double mPctDCArea = 0;
         /// <summary>
-        /// This holds three warning messages. An index outside 0 to 2 throws
-        /// IndexOutOfRangeException.
+        /// This holds the texts of warnings 1 to 3; warning 3 is slots 2 and 3 together.
         /// </summary>
-        private string[] msgWarning = new string[3];
+        private string[] msgWarning = new string[4];
 
         // messaging flags
         private short mintScreenIndex;           // used for determining where to display user messages
@@ -590,8 +589,8 @@ namespace DalroTia
         public string strOverallDPName;
         public string strTotalDPNote;
         /// <summary>
-        /// The per-row report arrays are declared without a size and stay null until they are
-        /// allocated. Their lengths are expected to match the number of rows being reported.
+        /// The per-row report arrays are made by the constructor, 16 slots each, as the reports
+        /// use index 1 to 15.
         /// </summary>
         public string[] strComments;
         public string[] strZoneName;
@@ -681,31 +680,14 @@ namespace DalroTia
         #region Events
 
         /// <summary>
-        /// The delegate types are nested in this class. Subscribers outside it name them as
-        /// LoadingsMain.ActivateHelpEventHandler and so on.
+        /// The delegate types are the ones in piece 5, which the callers use. The events carry the
+        /// plain names, so a Visual Basic Handles clause such as mLoadings.ActivateReportNew binds.
         /// </summary>
-        public event ActivateHelpEventHandler ActivateHelpEvent;
-
-        public delegate void ActivateHelpEventHandler(object HelpFormType, object TopicId);
-        public event ActivateReportNewEventHandler ActivateReportNewEvent;
-
-        /// <summary>
-        /// The module to report on is identified by a short ModuleID.
-        /// </summary>
-        public delegate void ActivateReportNewEventHandler(short ModuleID);
-        public event SelectPrinterEventHandler SelectPrinterEvent;
-
-        public delegate void SelectPrinterEventHandler();
-        public event RefreshQuotesEventHandler RefreshQuotesEvent;
-
-        public delegate void RefreshQuotesEventHandler();
-        public event ModuleReturnEventHandler ModuleReturnEvent;
-
-        /// <summary>
-        /// Raised to hand control back with the module object and the file menu item that was
-        /// chosen.
-        /// </summary>
-        public delegate void ModuleReturnEventHandler(object Module, AlleRio.FileToolStripMenuItems MenuItem);
+        public event ActivateHelpEventHandler ActivateHelp;
+        public event ActivateReportNewEventHandler ActivateReportNew;
+        public event SelectPrinterEventHandler SelectPrinter;
+        public event RefreshQuotesEventHandler RefreshQuotes;
+        public event ModuleReturnEventHandler ModuleReturn;
 
         #endregion
 

@@ -6,7 +6,7 @@ namespace DalroTia
 {
 	// This form is used to report the loadings and the gas density and to enter gas and liq.
 	//  properties that are not database-dependent or that are manually overridden.
-	public partial class LoadsForm : System.Windows.Forms.Form
+	public partial class LoadsForm : LoadsScreen
 	{
 
 		#region "Events"

@@ -6,7 +6,7 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace DalroTia
 {
-    public partial class frmLoadsKGT50 : Form
+    public partial class frmLoadsKGT50 : LoadsScreen
     {
         private void TrayNumber_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
