@@ -399,6 +399,8 @@ namespace DalroTia
             if (mfrmGlobalMenus == null) mfrmGlobalMenus = new frmGlobalMenus();
             KGLoadings.clsLoadings loading = mLoading;
             mMeshMain.ShowMesh(ref loading, intLoadIndex, new Quote { strQuoteNumber = strProjectName, strRevision = strRevision }, mGlobalInfo, mfrmGlobalMenus);
+            // The screen's area boxes open the area calculator on their zone.
+            if (mMeshMain.frmMeshScreen != frmMesh) WireEvents(frmMesh, mMeshMain.frmMeshScreen, "SetCursor=SetCursorIndex ActivateAreaCalc");
             if (mGlobalInfo.isLargeFonts) _mfrmMeshXL = (KGTMeshMain54.frmMeshXL)mMeshMain.frmMeshScreen; else _mfrmMesh = mMeshMain.frmMeshScreen;
             isMeshDefined = true;
         }

@@ -160,6 +160,9 @@ namespace CsTests
                 || mesh.mMeshCalc.get_DesignCFactorFtS(0) > mesh.mMeshCalc.LimitKValue(1) + 1e-4
                 || mesh.mMeshCalc.get_PctLiqLoadCapacity(0) > 100.005 || mesh.mMeshCalc.get_PctDPCapacity(0) > 100.005;
             Assert.Equal(isOver, load.get_isDemisterOverLimitx(0));
+            Call(lm, "RefreshAllZones", true);
+            Assert.Equal("Rectifying", Find(frmMesh, "txtDescription0").Text);
+            Assert.Equal("Bottom", Find(frmMesh, "txtZoneName1").Text);
             // The area calculator (ActivateAreaCalc, back through AreaExit) cannot be shown here:
             // 011's frmCalcArea makes its fonts from hidden values, and the stand-in's 1 is no
             // unit a font takes.

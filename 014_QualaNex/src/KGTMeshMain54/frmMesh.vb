@@ -31,6 +31,8 @@ Public Class frmMesh
     ''' False from the Exit button, True when the window is closing.
     ''' </summary>
     Public Event ExitMesh(ByVal isClosed As Boolean)
+    Public Event SetCursor(ByVal intIndex As Short)
+    Public Event ActivateAreaCalc()
 
     Public Sub New()
         MyBase.New()
@@ -60,8 +62,18 @@ Public Class frmMesh
         cmdPreview = Place(New Button, "Preview", 116, 304, 100, 28)
         cmdPrint = Place(New Button, "Print", 224, 304, 100, 28)
         cmdExit = Place(New Button, "Exit", 428, 304, 100, 28)
+        ' The five zones' names, descriptions and area boxes, which the loadings hub finds by name.
+        For i As Short = 0 To 4
+            Place(New TextBox, "", 8 + i * 104, 340, 100, 22).Name = "txtZoneName" & i
+            Place(New TextBox, "", 8 + i * 104, 366, 100, 22).Name = "txtDescription" & i
+            With Place(New TextBox, "", 8 + i * 104, 392, 100, 22)
+                .Name = "txtArea" & i
+                .Tag = i
+                AddHandler .Click, AddressOf txtArea_Click
+            End With
+        Next i
         Text = "Mesh Pad"
-        ClientSize = New Size(536, 340)
+        ClientSize = New Size(536, 422)
         ResumeLayout()
     End Sub
 
@@ -93,8 +105,25 @@ Public Class frmMesh
         RaiseEvent ExitMesh(False)
     End Sub
 
+    ''' <summary>
+    ''' A zone's area box opens the area calculator on that zone; the hub's AreaExit brings the
+    ''' cursor back to the box.
+    ''' </summary>
+    Private Sub txtArea_Click(ByVal sender As Object, ByVal e As EventArgs)
+        RaiseEvent SetCursor(CShort(CType(sender, TextBox).Tag))
+        RaiseEvent ActivateAreaCalc()
+    End Sub
+
+    ''' <summary>
+    ''' The window's close box leaves the screen as Exit does: hidden, so the hub can still refresh it.
+    ''' </summary>
     Private Sub frmMesh_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        RaiseEvent ExitMesh(True)
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            RaiseEvent ExitMesh(False)
+        Else
+            RaiseEvent ExitMesh(True)
+        End If
     End Sub
 End Class
 
