@@ -45,6 +45,8 @@ Public Class UConvTests
         Assert.Equal(u.MtoFtCFac ^ 2, u.M2toFt2CFac, 12)
         Assert.Equal(Math.PI, u.Pi, 12)
         Assert.Equal(1.0, 2.20462262 * u.KgHrtoLbHrCFac, 6)
+        Assert.Equal(u.KgHrtoLbHrCFac / u.M3toFt3CFac, u.KgM3toLbFt3CFac, 9)
+        Assert.Equal(3600 * u.M3toFt3CFac, u.M3HtoFt3SCFac, 9)
     End Sub
 
     ''' <summary>
