@@ -8,7 +8,7 @@ Partial Module ObdeFenMain
 		Dim ii As Integer = 0
 		Dim ZoneName As String = ""
 		Dim QuoteNR As String = ""
-		strFileNameGenericImport = mTextFilesPath & "\" & strFileNameGenericImport
+		strFileNameGenericImport = mTextFilesPath & "/" & strFileNameGenericImport
 		If _fileUtility.isFile(strFileNameGenericImport) = False Then
 			Dim fs As System.IO.FileStream = System.IO.File.Create(strFileNameGenericImport)
 			fs.Close()
@@ -25,9 +25,7 @@ Partial Module ObdeFenMain
 				WriteLine(FileOutID, "VERSION = EVROVEL-DESIGN 4.8.2")
 
 			End If
-			Console.WriteLine(ROW.Item(11))
 			For cc As Integer = 0 To ImportedData.Columns.Count - 1
-				Console.WriteLine(ROW.Item(11))
 
 				' Header keys come only from the first row and are written in the table's column
 				' order. Unmatched column names are skipped.
@@ -76,9 +74,7 @@ Partial Module ObdeFenMain
 					Case "Order"
 						WriteLine(FileOutID, "ZSOR = " & ROW(cc).ToString)
 					Case "Zone"
-						' The zone number is the row's 0-based position, not the cell value, so
-						' the first row is always zone 0.
-						WriteLine(FileOutID, "ZONE = " & ImportedData.Rows.IndexOf(ROW).ToString)
+						WriteLine(FileOutID, "ZONE = " & ROW(cc).ToString)
 					Case "ZoneBed"
 						WriteLine(FileOutID, "ZOID = " & ROW(cc).ToString)
 					Case "VaporMassRate"

@@ -12,17 +12,6 @@ Imports BravaRen
 
 Partial Module ObdeFenMain
 
-    ''' <summary>
-    ''' Normal-size quotes form used when isLargeFonts is False. It stays Nothing until assigned,
-    ''' and all lookups in the Else branches depend on it being set first.
-    ''' </summary>
-    Private Property mfrmQuotes As frmQuotes
-
-    ''' <summary>
-    ''' Large-font quotes form used when isLargeFonts is True. It must expose the same label names
-    ''' as the normal form, because both branches of each lookup mirror one another case for case.
-    ''' </summary>
-    Private Property mfrmQuotesXL As frmQuotesXL
 
     ''' <summary>
     ''' Maps a row number of the saved-quotes list to that row's user label, taking it from

@@ -238,8 +238,7 @@ Partial Module ObdeFenMain
 					.optEnglish.Checked = True
 				End If
 				If isA4Paper Then
-					.optA4.Checked = False
-					.optLetter.Checked = True
+					.optA4.Checked = True
 				Else
 					.optLetter.Checked = True
 				End If
@@ -271,6 +270,7 @@ Partial Module ObdeFenMain
 			strCompany = VB.Trim(.txtCompany.Text)
 			SaveSetting("KGHPCV", "Param", "CompanyName", strCompany)
 
+			isMetricDefaultUnits = .optMetric.Checked
 			If .optMetric.Checked Then
 				' Units are stored as 1 for metric and 2 for English.
 				intUnitID = 1
@@ -279,6 +279,7 @@ Partial Module ObdeFenMain
 			End If
 			SaveSetting("KGHPCV", "Param", "Units", CStr(intUnitID))
 			SaveSetting("KGHPUsId1", "Pack1", "KGHPUserUnits", CStr(intUnitID))
+			isA4Paper = .optA4.Checked
 			If .optA4.Checked Then
 				' Paper size is stored as 1 for A4 and 2 for Letter.
 				mintPaperSizeID = 1

@@ -1,7 +1,7 @@
 #Region "Imports statements"
 
 
-Imports BrivaRix47
+Imports BrivaRix
 
 #End Region
 

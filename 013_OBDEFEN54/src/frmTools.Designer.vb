@@ -104,6 +104,7 @@ Partial Class frmTools
 		'
 		Me.fraPaperSize.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
 		Me.fraPaperSize.Controls.Add(Me.optLetter)
+		Me.fraPaperSize.Controls.Add(Me.optA4)
 		Me.fraPaperSize.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		Me.fraPaperSize.ForeColor = System.Drawing.SystemColors.ControlText
 		Me.fraPaperSize.Location = New System.Drawing.Point(67, 236)
