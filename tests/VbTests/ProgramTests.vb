@@ -306,4 +306,20 @@ Public Class ProgramTests
         End Using
         File.Delete(strExe)
     End Sub
+    <Fact>
+    Public Sub ReportFromAnOpenCaseOpensTheViewerWithTheZoneValues()
+        Dim lm As New DalroTia.LoadingsMain
+        lm.strZoneName(1) = "Top zone"
+        lm.strReportFile = "TrayReport.rpt"
+        ObdeFenMain.ActivateReportNew(11, True, lm)
+        Dim frm As frmTelerikReportViewer = Application.OpenForms.OfType(Of frmTelerikReportViewer)().Last()
+        Assert.Equal("TRAY DESIGN OUTPUT REPORT", frm.Text)
+        Assert.Contains(frm.ReportViewer1.Items.Cast(Of ListViewItem)(), Function(r) r.SubItems(0).Text = "lblZone1" And r.SubItems(1).Text = "Top zone")
+        frm.Close()
+        lm.strReportFile = "Other.rpt"
+        ObdeFenMain.ActivateReportNew(11, False, lm)
+        frm = Application.OpenForms.OfType(Of frmTelerikReportViewer)().Last()
+        Assert.Equal("NO CASE FOUND", frm.Text)
+        frm.Close()
+    End Sub
 End Class
