@@ -1,5 +1,5 @@
 Partial Friend Class frmQuotes
-    Inherits System.Windows.Forms.Form
+    Inherits frmQuotesBase
 #Region "Windows Form Designer generated code "
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart2()
 		'NOTE: The following procedure is required by the Windows Form Designer

@@ -1,5 +1,5 @@
 Partial Class frmQuotes
-	Inherits System.Windows.Forms.Form
+	Inherits frmQuotesBase
 
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponentPart3()

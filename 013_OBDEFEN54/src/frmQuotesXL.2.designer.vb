@@ -1,5 +1,5 @@
 Friend Partial Class frmQuotesXL
-	Inherits System.Windows.Forms.Form
+	Inherits frmQuotesBase
 #Region "Windows Form Designer generated code "
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart2()
 		Me.lblCustomer19.ForeColor = System.Drawing.SystemColors.WindowText

@@ -1,5 +1,5 @@
 Partial Class frmQuotesXL
-    Inherits System.Windows.Forms.Form
+    Inherits frmQuotesBase
 #Region "Windows Form Designer generated code "
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart4()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmQuotesXL))

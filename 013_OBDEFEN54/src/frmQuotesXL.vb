@@ -1,5 +1,5 @@
 Partial Friend Class frmQuotesXL
-    Inherits System.Windows.Forms.Form
+    Inherits frmQuotesBase
 
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart3()
 		'
