@@ -377,6 +377,9 @@ Partial Public Class clsQinfo
                                             Case 11 'Equip. Type
                                                 strNewObject = UCase(.EquipType & "      ")
 
+                                            Case 12, -12 'Revision
+                                                strNewObject = UCase(.strRevision & "      ")
+
                                             ' Criterion 9 falls through to case name. For 2, 3 and
                                             ' their negatives this value is built but not
                                             ' compared.
@@ -394,7 +397,7 @@ Partial Public Class clsQinfo
                                             strOldString = .strQuoteNumber
                                             strOldFileName = .TxFileName
                                             Select Case intCriterion
-                                                Case -10 To -4, -1, 1, 4 To 11
+                                                Case -10 To -4, -12, -1, 1, 4 To 12
                                                     intLastC1 = Asc(Left(strNewObject, 1))
                                                     intLastC2 = Asc(Right(Left(strNewObject, 2), 1))
                                                     intLastC3 = Asc(Right(Left(strNewObject, 3), 1))
@@ -477,7 +480,7 @@ Partial Public Class clsQinfo
                                                 End If
                                             Else
                                                 Select Case intCriterion
-                                                    Case 1, 4 To 11
+                                                    Case 1, 4 To 12
                                                         If isNewStringSmaller(intLastC1, intLastC2, intLastC3, intLastC4, intLastC5, intLastC6, strNewObject, isEqual) Then
                                                             strOldString = .strQuoteNumber
                                                             strOldFileName = Trim(.TxFileName)
@@ -493,7 +496,7 @@ Partial Public Class clsQinfo
                                                             intLastQLoop = intQLoop
                                                         End If
 
-                                                    Case -10 To -4, -1
+                                                    Case -10 To -4, -12, -1
                                                         If Not isNewStringSmaller(intLastC1, intLastC2, intLastC3, intLastC4, intLastC5, intLastC6, strNewObject, isEqual) Then
                                                             strOldString = .strQuoteNumber
                                                             strOldFileName = Trim(.TxFileName)
