@@ -674,7 +674,7 @@ Partial Class frmQuotes
         Me.lblUserID24.Cursor = System.Windows.Forms.Cursors.Default
         Me.lblUserID24.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblUserID24.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.lblUserID24.Location = New System.Drawing.Point(806, 453)
+        Me.lblUserID24.Location = New System.Drawing.Point(806, 512)
         Me.lblUserID24.Name = "lblUserID24"
         Me.lblUserID24.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblUserID24.Size = New System.Drawing.Size(80, 22)
