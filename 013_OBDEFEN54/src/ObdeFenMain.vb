@@ -340,11 +340,13 @@ Partial Module ObdeFenMain
                     End If
                     strActiveFileName = lblFile(mintRowIndex).Text
                 Else
-                    ' Past the bottom of the page, only the active file name moves to the next
-                    ' quote, and no row is selected.
+                    ' Past the bottom of the page, the list scrolls one line and the next case is
+                    ' selected.
                     If mintQuoteIndex < intMaxCases - 1 Then
                         misAutomaticScrollAction = False
-                        strActiveFileName = mTextFilesPath & "/" & mQuotes.TxFileName(mintQuoteIndex + 1)
+                        strActiveFileName = mTextFilesPath & "/" & mQuotes.TxFileName(mQuotes(mintQuoteIndex + 1))
+                        mintTopIndex = mintTopIndex + 1
+                        LoadAndRefreshQuotes(False, System.IO.Path.GetFileName(strActiveFileName))
                     End If
                 End If
 
@@ -368,7 +370,8 @@ Partial Module ObdeFenMain
                 Else
                     misAutomaticScrollAction = False
                     If mintQuoteIndex > 0 Then
-                        strActiveFileName = mTextFilesPath & "/" & mQuotes.TxFileName(mintQuoteIndex - 1)
+                        strActiveFileName = mTextFilesPath & "/" & mQuotes.TxFileName(mQuotes(mintQuoteIndex - 1))
+                        LoadAndRefreshQuotes(False, System.IO.Path.GetFileName(strActiveFileName))
                     End If
                 End If
 
