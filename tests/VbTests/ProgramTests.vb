@@ -166,6 +166,31 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub RevisionHeadingSortsByRevisionAndAgainReverses()
+        Dim frm As frmQuotes = Start()
+        frm.btnRev.PerformClick()
+        Assert.Equal({"0", "A", "B"}, Column(frm, "lblRevision"))
+        frm.btnRev.PerformClick()
+        Assert.Equal({"B", "A", "0"}, Column(frm, "lblRevision"))
+    End Sub
+
+    <Fact>
+    Public Sub DownPastThePageScrollsOneLineAndEnterOpensTheNextCase()
+        For i As Integer = 1 To 27
+            MakeCase("n" & i.ToString("00") & ".kgt", "C", "T", "K", "A", "u", "1 1 2020", "1 1 2020")
+        Next
+        Dim frm As frmQuotes = Start()
+        frm.btnFile.PerformClick()
+        Do Until Selected(frm).EndsWith("26")
+            Press(frm, Keys.Down)
+        Loop
+        Press(frm, Keys.Down)
+        Assert.Equal({"b.kgt", "n25.kgt"}, {Column(frm, "lblFile")(0), Column(frm, "lblFile")(26)})
+        Press(frm, Keys.Enter)
+        Assert.Contains("[n25.kgt]", Hub().Text)
+    End Sub
+
+    <Fact>
     Public Sub OpenedCaseShowsInTheLoadingsHubAndClosingItReturnsToTheList()
         Dim frm As frmQuotes = Start()
         ' Enter and Load open the line selected, a double-click the line clicked.
