@@ -679,7 +679,7 @@ Partial Class frmQuotes
         Me.lblUserID24.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.lblUserID24.Size = New System.Drawing.Size(80, 22)
         Me.lblUserID24.TabIndex = 66
-        Me.lblUserID24.Tag = "21"
+        Me.lblUserID24.Tag = "24"
         Me.lblUserID24.Text = "By"
         Me.lblUserID24.Visible = False
         '
