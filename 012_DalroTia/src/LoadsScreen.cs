@@ -91,6 +91,7 @@ namespace DalroTia
         /// </summary>
         private const string MENUS = "&File:mnuNewCase=&New Case|mnuOpenCase=&Open Case|mnuSave=&Save|mnuSaveCaseAs=Save Case &As...|-|mnuPrintPreview=>Print Pre&view|mnuPrint=>&Print|mnuPrinterSetup=Printer Set&up...|-|mnuSavedFile1=|mnuSavedFile2=|mnuSavedFile3=|mnuSavedFile4=|-|mnuExit=E&xit;"
             + "&Units:mnuUnitsEnglish=&English|mnuUnitsMetric=&Metric;"
+            + "&Tools:mnuGasDensity=&Gas Density...|mnuCopyLoads=&Copy Loads...;"
             + "&Window:mnuWindowMain=&Main|mnuWindowTrayDesign=Tray &Design|mnuWindowTrayResults=Tray &Results|mnuWindowPacking=&Packing|mnuWindowMeshpad=Mesh Pa&d;"
             + "&Help:mnuHelpContents=&Contents|mnuHelpOffices=Sales &Offices|mnuHelpAssistance=Technical &Assistance|mnuSchool=Mass Transfer &School|mnuKGWebSite=&Web Site|mnuHelpAbout=A&bout";
         private const string SUBMENUS = "mnuPrintPreview:mnuPreviewPacking=Packing|mnuPreviewTrayDesign=Tray Design|mnuPreviewTrayResults=Tray Results|mnuPreviewMeshpad=Mesh Pad;"
@@ -154,6 +155,20 @@ namespace DalroTia
                 CloseApplicationEvent?.Invoke(false);
             }
             base.OnFormClosing(e);
+        }
+
+        /// <summary>
+        /// Tools menu: the gas density calculator for the zone whose box had the cursor last, and
+        /// copy loads from one zone to others.
+        /// </summary>
+        protected void mnuGasDensity_Click(object eventSender, EventArgs eventArgs)
+        {
+            CalculateGasDensityEvent?.Invoke();
+        }
+
+        protected void mnuCopyLoads_Click(object eventSender, EventArgs eventArgs)
+        {
+            EditLoadsEvent?.Invoke();
         }
 
         internal MenuItem[] mnuSavedFiles
