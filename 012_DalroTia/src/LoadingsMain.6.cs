@@ -435,16 +435,24 @@ namespace DalroTia
         private void CloseLoadings(bool isExit)
         {
             if (!isCaseLeft()) return;
-            mfrmLoadings.Dispose();
-            mfrmLoadingsXL.Dispose();
+            // The case's screens close with it; the gas density calculator is parted from the
+            // hub first.
+            if (mGasDensity != null)
+            {
+                mGasDensity = null;
+                GasDensity54.frmGasDensity.DefInstance.Dispose();
+            }
+            foreach (Form frm in new Form[] { mfrmLoadings, mfrmLoadingsXL, _mfrmTrayDesign, _mfrmTrayDesignXL, _mfrmTrayResults, _mfrmTrayResultsXL,
+                _mfrmTrayHPTResults, _mfrmTrayHPTResultsXL, _mfrmTrayDetails, _mfrmPacking, _mfrmPackingXL, _mfrmPictures, _mfrmMesh, _mfrmMeshXL, _mfrmComment })
+                frm?.Dispose();
             ModuleReturn?.Invoke(0, (short)(isExit ? 1 : 0), Path.GetFileName(strActiveFileName ?? ""));
         }
 
         /// <summary>
-        /// Key press (screened as on the tray page; the name and text fields take any key), key
-        /// down (F5 units, F2 edit, Enter and the arrows move: up and down through the fields of a
-        /// zone, left and right through the zones while nothing is typed) and leaving a box, which
-        /// stores what was typed.
+        /// Key press (screened as on the tray page; the name and text fields take any key but
+        /// Enter), key down (F5 units, F2 edit, Enter and the arrows move: up and down through the
+        /// fields of a zone, left and right through the zones while nothing is typed) and leaving a
+        /// box, which stores what was typed.
         /// </summary>
         private void LoadingFieldAction(short intActionCode, short intLoadFieldCode, short intIndex, short KeyCode)
         {
@@ -453,7 +461,9 @@ namespace DalroTia
             {
                 case modGeneral.MC_ACTIONS.GOTFOCUS:
                     if (intLoadFieldCode == 1 || intLoadFieldCode == 2 || intLoadFieldCode == 92)
-                        isChange = true;
+                    {
+                        if (KeyCode != (short)KeyValue.ENTER) isChange = true;
+                    }
                     else
                     {
                         bool blnChange = isChange;

@@ -403,6 +403,7 @@ namespace DalroTia
             if (mMeshMain.frmMeshScreen != frmMesh) WireEvents(frmMesh, mMeshMain.frmMeshScreen, "SetCursor=SetCursorIndex ActivateAreaCalc");
             if (mGlobalInfo.isLargeFonts) _mfrmMeshXL = (KGTMeshMain54.frmMeshXL)mMeshMain.frmMeshScreen; else _mfrmMesh = mMeshMain.frmMeshScreen;
             isMeshDefined = true;
+            RefreshZoneHeaders();
         }
 
         /// <summary>
