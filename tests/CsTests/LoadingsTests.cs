@@ -130,6 +130,22 @@ namespace CsTests
         }
 
         [Fact]
+        public void EnterThroughBoxesWithoutTypingKeepsTheSavedRates()
+        {
+            string strFile = MakeCase("enter.kgt");
+            Open(strFile);
+            TextBox txt = Box("txtTrayNumber0");
+            txt.Focus();
+            Application.DoEvents();
+            // Enter moves on, and its key press comes after, to the box it was typed in.
+            Call(txt, "OnKeyDown", new KeyEventArgs(Keys.Enter));
+            Call(txt, "OnKeyPress", new KeyPressEventArgs('\r'));
+            Call(Screen.ActiveControl, "OnKeyDown", new KeyEventArgs(Keys.Enter));
+            Menu("mnuSave").PerformClick();
+            Assert.Equal(10000, Open(strFile).mLoading.get_VapMassRateKgHr(0, ""));
+        }
+
+        [Fact]
         public void Job4_UnitsEnglishMetricAndCustomConvertTheLoads()
         {
             LoadingsMain lm = Open(MakeCase("units.kgt"));

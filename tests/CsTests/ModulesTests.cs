@@ -125,21 +125,24 @@ namespace CsTests
             LoadingsMain lm = Open();
             KGLoadings.clsLoadings load = (KGLoadings.clsLoadings)Get(lm, "mLoading");
 
-            // The gas density of zone 1: a gas of molecular weight 28.85 at the calculator's conditions.
+            // The gas density of zone 1 from the loads screen's menu, by the natural gas table:
+            // a temperature outside the table is refused, and Close puts the density into zone 1.
+            Form frmLoads = Last<frmLoadsKGT50>();
             Call(lm, "SetCursorIndex", (short)1);
-            Call(lm, "CalculateGasDensity");
-            GasDensity54.GasDensityMain gas = (GasDensity54.GasDensityMain)Get(lm, "mGasDensity");
+            Menu(frmLoads, "mnuGasDensity").PerformClick();
             GasDensity54.frmGasDensity frmGas = GasDensity54.frmGasDensity.DefInstance;
             Assert.Equal("Bottom", frmGas.lblZone.Text);
-            gas.SetGasIndex(0, false);
-            frmGas.lstGasNames.SelectedIndex = 0;
-            gas.SelectionChange(126, 0);
-            frmGas.mskUserGasMW.Text = "28.85";
-            gas.SetUserGas();
-            frmGas.txtMoleFrac0.Text = "1";
-            gas.CloseGasDensModule();
+            frmGas.cboCalcModel.SelectedIndex = 1;
+            frmGas.txtTemperature.Text = "600";
+            Raise(frmGas.txtTemperature, "Leave", EventArgs.Empty);
+            Assert.Contains("outside the natural gas table", frmGas.lblMessage.Text);
+            frmGas.txtTemperature.Text = "150";
+            Raise(frmGas.txtTemperature, "Leave", EventArgs.Empty);
+            frmGas.btnClose.PerformClick();
+            GasDensity54.GasDensityMain gas = (GasDensity54.GasDensityMain)Get(lm, "mGasDensity");
             Assert.True(gas.isDensityDefined);
             Assert.Equal(gas.dblVapDensKgM3, load.get_VapDensKgM3(1), 9);
+            Assert.Equal(3, load.get_VapDensKgM3(0), 9);
 
             // A comment goes into the case and is saved with it.
             Call(lm, "DisplayComment");
@@ -160,7 +163,6 @@ namespace CsTests
                 || mesh.mMeshCalc.get_DesignCFactorFtS(0) > mesh.mMeshCalc.LimitKValue(1) + 1e-4
                 || mesh.mMeshCalc.get_PctLiqLoadCapacity(0) > 100.005 || mesh.mMeshCalc.get_PctDPCapacity(0) > 100.005;
             Assert.Equal(isOver, load.get_isDemisterOverLimitx(0));
-            Call(lm, "RefreshAllZones", true);
             Assert.Equal("Rectifying", Find(frmMesh, "txtDescription0").Text);
             Assert.Equal("Bottom", Find(frmMesh, "txtZoneName1").Text);
             // The area calculator (ActivateAreaCalc, back through AreaExit) cannot be shown here:
@@ -207,7 +209,7 @@ namespace CsTests
                 frmCopy.chkDesign.Checked = false;
                 frmCopy.cmdOK.PerformClick();
             });
-            Call(lm, "EditLoads");
+            Menu(Last<frmLoadsKGT50>(), "mnuCopyLoads").PerformClick();
             KGLoadings.clsLoadings load = (KGLoadings.clsLoadings)Get(lm, "mLoading");
             foreach (short z in new short[] { 1, 2 })
             {
@@ -216,6 +218,26 @@ namespace CsTests
             }
             Assert.Equal("Bottom", load.get_ZoneName(1));
             Assert.Equal(Last<frmLoadsKGT50>().Controls.Find("txtVaporMassRate0", true)[0].Text, Last<frmLoadsKGT50>().Controls.Find("txtVaporMassRate2", true)[0].Text);
+            // The loads screen is usable again once the dialog is gone.
+            Assert.True(Last<frmLoadsKGT50>().Enabled);
+            Menu(Last<frmLoadsKGT50>(), "mnuSave").PerformClick();
+            Assert.Equal(20000, ((KGLoadings.clsLoadings)Get(Open(true), "mLoading")).get_VapMassRateKgHr(2), 9);
+        }
+
+        [Fact]
+        public void ClosingTheCaseClosesItsScreens()
+        {
+            Open();
+            Form frmLoads = Last<frmLoadsKGT50>();
+            Menu(frmLoads, "mnuWindowTrayDesign").PerformClick();
+            Menu(frmLoads, "mnuWindowMeshpad").PerformClick();
+            Form[] frmCase = { Last<EvviVio.frmTrayDesign>(), Last<KGTMeshMain54.frmMesh>() };
+            Menu(frmLoads, "mnuSave").PerformClick();
+            Menu(frmLoads, "mnuWindowMain").PerformClick();
+            Assert.All(frmCase, f => Assert.True(f.IsDisposed));
+            Open(true);
+            Menu(Last<frmLoadsKGT50>(), "mnuWindowMeshpad").PerformClick();
+            Assert.Equal("Top", Find(Last<KGTMeshMain54.frmMesh>(), "txtZoneName0").Text);
         }
 
         [Fact]
