@@ -44,6 +44,11 @@ Namespace Microsoft.Office.Interop.Excel
     <ProgId("Excel.Sheet")>
     Public Class ExcelSheetObject
         Public ReadOnly Property Application As New Application()
+
+        ''' <summary>Closes the sheet, and with it the Excel that was started for it.</summary>
+        Public Sub Close()
+            Application.Quit()
+        End Sub
     End Class
 
     Public Class Workbooks
