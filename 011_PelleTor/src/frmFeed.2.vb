@@ -32,6 +32,29 @@ Partial Public Class frmFeed
     ArrangeSets(Me, "txtZone txtDescription txtDiameter txtArea txtK txtVapVeloc txtEquDia txtNozzleID txtPipeArea txtPipeVeloc txtInletDP " & _
       "txtOutPipeID txtOutPipeArea txtOutPipeVeloc txtOutletDP txtFeedDens txtMomentum lblVapOutMomentum lblLiqOutMomentum txtDevice " & _
       "txtEntFraction txtVEntr txtMaxSize txtFeedPipe txtFroudVap txtFroudLiq txtFlowType lblNozzleStyle btnGraph btnYEV btnVSL btnKGDS", 4, True, 4, 26, "pnlColumn")
+    ' The entry fields of each zone: its load handler when the box is left, its cursor handlers
+    ' on a key or a double click, and each key sent on with the field's code (action 1), so
+    ' that the owner takes the typed value when the box is left.
+    Dim strField() As String = {"txtZone", "txtDescription", "txtDiameter", "txtArea", "txtNozzleID", "txtOutPipeID"}
+    Dim intField() As Short = {0, 12, 2, 7, 123, 85}
+    For i As Short = 0 To 4
+      AddHandler FindControl(Me, "txtZone" & i).Leave, AddressOf LoadField
+      AddHandler FindControl(Me, "txtZone" & i).KeyDown, AddressOf BeforeKeyDown
+      AddHandler FindControl(Me, "txtZone" & i).DoubleClick, AddressOf BeforeDouble
+      AddHandler FindControl(Me, "txtDescription" & i).Leave, AddressOf TotalTonnesLoadField
+      AddHandler FindControl(Me, "txtDescription" & i).KeyDown, AddressOf BeforeKeyDownTT
+      AddHandler FindControl(Me, "txtDiameter" & i).Leave, AddressOf XF50LoadField
+      AddHandler FindControl(Me, "txtDiameter" & i).DoubleClick, AddressOf BeforeDoubleXF50
+      AddHandler FindControl(Me, "txtArea" & i).Leave, AddressOf VSLTPALoadField
+      AddHandler FindControl(Me, "txtArea" & i).DoubleClick, AddressOf BeforeDoubleVSLTPA
+      AddHandler FindControl(Me, "txtNozzleID" & i).Leave, AddressOf VSLTPHLoadField
+      AddHandler FindControl(Me, "txtNozzleID" & i).DoubleClick, AddressOf BeforeDoubleVSLTPH
+      AddHandler FindControl(Me, "txtOutPipeID" & i).Leave, AddressOf VSLSpeedLoadField
+      For k As Integer = 0 To UBound(strField)
+        Dim intCode As Short = intField(k)
+        AddHandler FindControl(Me, strField(k) & i).KeyDown, Sub(sender As Object, e As KeyEventArgs) RaiseEvent LoadFieldAction(1, intCode, CShort(CType(sender, TextBox).Tag), CShort(e.KeyCode))
+      Next
+    Next
     fraVesselDesign.Visible = False
     fraFeedWarning.Visible = False
     Text = "Feed Inlet"

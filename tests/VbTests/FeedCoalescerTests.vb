@@ -1,4 +1,5 @@
 Imports System.Linq
+Imports System.Reflection
 Imports QualaNex
 
 ''' <summary>
@@ -30,7 +31,7 @@ Public Class FeedCoalescerTests
     End Function
 
     <Fact>
-    Public Sub FeedInletGivesNozzleFlowsMomentumDeviceAndSwitchesRateCase()
+    Public Sub FeedInletGivesNozzleFlowsMomentumAndDevice()
         Dim par As clsFeedPar = FiveZones()
         Dim strBands() As String = {"NULL", "Deflector Baffle", "Half-Pipe", "Perferated Pipe Distributor"}
         Dim intLastBand As Integer = 0
@@ -54,26 +55,69 @@ Public Class FeedCoalescerTests
             Assert.True(par.InletNozzleDPMmHg(z, False, True) > par.InletNozzleDPMmHg(z, False, False))
         Next
         Assert.True(intLastBand > 0)
+    End Sub
 
-        ' The sheet: Des/Min/Max on the form switch the rate case shown in every column.
-        Dim calc As New FeedCalc
-        calc.FeedPar = par
-        calc.InitializeFeedCalc(New AlleRio.Quote, New AlleRio.GlobalInfo, "")
+    ''' <summary>
+    ''' A two-zone case on the mesh screen opens the feed inlet, and zone 1 takes a tower diameter
+    ''' and a nozzle as a user types them (a key, the text, leaving the box).
+    ''' </summary>
+    Private Shared Function FeedFromMeshScreen(ByVal mesh As KGTMeshMain54.MeshSupport, ByVal strDia As String, ByVal strNozzle As String) As PelleTor.frmFeed
+        Dim load As New KGLoadings.clsLoadings
+        For z As Short = 0 To 1
+            load.ZoneName(z) = "Z" & z
+            load.VapMassRateKgHr(z) = 20000
+            load.VapDensKgM3(z) = 5
+            load.LiqMassRateKgHr(z) = 30000
+            load.LiqDensKgM3(z) = 800
+            load.SurfTension(z) = 20
+            load.pctMinLoadVap(z) = 50
+            load.pctMinLoadLiq(z) = 50
+            load.pctMaxLoadVap(z) = 120
+            load.pctMaxLoadLiq(z) = 120
+            load.TwrDiaM(z) = 2.4
+        Next
+        mesh.ShowMesh(load, 0, New AlleRio.Quote, New AlleRio.GlobalInfo, New AlleRio.frmGlobalMenus)
+        mesh.frmMeshScreen.cmdFeed.PerformClick()
         Dim frm As PelleTor.frmFeed = Application.OpenForms.OfType(Of PelleTor.frmFeed).Last
-        Assert.Equal(par.strInletDevice(4, False, False), frm.txtDevice4.Text)
-        Dim strDes As String = frm.txtPipeVeloc2.Text
-        Assert.Equal(Format(par.InletNozzleVelocity(2, False, False), "##,##0.00"), strDes)
+        For Each txt As TextBox In {frm.txtDiameter1, frm.txtNozzleID1}
+            txt.GetType.GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(txt, {New KeyEventArgs(Keys.D3)})
+            txt.Text = If(txt Is frm.txtDiameter1, strDia, strNozzle)
+            txt.GetType.GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(txt, {EventArgs.Empty})
+        Next
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub FeedInletFromTheMeshScreenTakesZoneEntriesAndReturnsChanged()
+        Dim mesh As New KGTMeshMain54.MeshSupport, intUpdates As Integer
+        Dim frm As PelleTor.frmFeed = FeedFromMeshScreen(mesh, "3.2", "0.1")
+        Assert.False(frm.pnlColumn2.Visible)
+        Assert.Equal("3.20", frm.txtDiameter1.Text)
+        Assert.Equal("2.40", frm.txtDiameter0.Text)
+        Assert.Equal("NULL", frm.txtDevice0.Text)
+        Assert.NotEqual("NULL", frm.txtDevice1.Text)
+        Dim strDes As String = frm.txtMomentum1.Text
         frm.btnMin.PerformClick()
-        Assert.True(calc.isMinLoad)
-        Assert.Equal(Format(par.InletNozzleVelocity(2, True, False), "##,##0.00"), frm.txtPipeVeloc2.Text)
+        Assert.True(Val(frm.txtMomentum1.Text.Replace(",", "")) < Val(strDes.Replace(",", "")))
         frm.btnMax.PerformClick()
-        Assert.True(calc.isMaxLoad And Not calc.isMinLoad)
-        frm.btnDes.PerformClick()
-        Assert.Equal(strDes, frm.txtPipeVeloc2.Text)
-        Dim isExit As Boolean = False
-        AddHandler calc.ExitFeed, Sub(isChange) isExit = True
+        Assert.True(Val(frm.txtMomentum1.Text.Replace(",", "")) > Val(strDes.Replace(",", "")))
+        AddHandler mesh.UpdateLoadings, Sub(z) intUpdates += 1
         frm.cmdExit.PerformClick()
-        Assert.True(isExit)
+        Assert.Equal(1, intUpdates)
+        Assert.True(mesh.frmMeshScreen.Visible)
+        mesh.frmMeshScreen.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EvenflowFromTheFeedInletSizesTheZonesDevice()
+        Dim mesh As New KGTMeshMain54.MeshSupport
+        SizedEvenflow(600, mesh.mEvenflow)
+        Dim frm As PelleTor.frmFeed = FeedFromMeshScreen(mesh, "3000", "700")
+        frm.btnYEV1.PerformClick()
+        Assert.Contains("Z1", mesh.frmMeshScreen.lblZone.Text)
+        Assert.Contains("Vane length: " & Format(SizedEvenflow(700).ActualDistanceYEVBlades, "0.0"), mesh.frmMeshScreen.txtResults.Text)
+        frm.Close()
+        mesh.frmMeshScreen.Close()
     End Sub
 
     ''' <summary>
@@ -81,8 +125,8 @@ Public Class FeedCoalescerTests
     ''' vane-count format gives 21366 vanes a ladder, so the sizes are given in millimetres and the
     ''' wall offset takes up the inlet depth.
     ''' </summary>
-    Private Shared Function SizedEvenflow(ByVal dblNozzle As Double) As Evenflow
-        Dim ev As New Evenflow
+    Private Shared Function SizedEvenflow(ByVal dblNozzle As Double, Optional ByVal ev As Evenflow = Nothing) As Evenflow
+        If ev Is Nothing Then ev = New Evenflow
         ev.isVesselHorizontalSet = True
         ev.VesselDiaM = 3000
         ev.InletNozzleDiaM = dblNozzle

@@ -9,13 +9,20 @@ Namespace KGTMeshMain54
 ''' z + 1 serves zone z (the hub reads LimitKValue(z + 1) beside the zone's results), its screen
 ''' (frmMesh, or frmMeshXL for large fonts), the hub's mist-eliminator menus for the chevron and
 ''' the efficiency screen. After each calculation the zone's results stand in mMeshCalc under the
-''' zone's index, the zone's area in the loadings, and UpdateLoadings tells the hub.
+''' zone's index, the zone's area in the loadings, and UpdateLoadings tells the hub. The mesh screen
+''' also opens the feed inlet sheet on the case's zones, with its Evenflow device.
 ''' </summary>
 Public Class MeshSupport
     Public WithEvents mMeshCalc As MeshPad
     Private WithEvents mfrmMesh As frmMesh
     Private WithEvents mGlobalMenus As AlleRio.frmGlobalMenus
     Private WithEvents mEffCalc As clsEffCalc
+    Private WithEvents mFeedCalc As FeedCalc
+    ''' <summary>
+    ''' The module's Evenflow inlet vane device: each request from the feed inlet gives it a zone's
+    ''' tower and nozzle; its other design inputs stay as they were set.
+    ''' </summary>
+    Public mEvenflow As Evenflow
     Private mLoading As KGLoadings.clsLoadings
     Private mQuote As AlleRio.Quote
     Private mGlobalInfo As AlleRio.GlobalInfo
@@ -27,6 +34,7 @@ Public Class MeshSupport
     Public Sub New()
         mMeshCalc = New MeshPad
         mEffCalc = New clsEffCalc
+        mEvenflow = New Evenflow
         For i As Short = 1 To 5
             mMeshCalc.InitMeshDesign("Zone " & i)
         Next i
@@ -130,7 +138,16 @@ Public Class MeshSupport
     ''' process's default drop table when none is entered.
     ''' </summary>
     Private Sub mfrmMesh_ShowEfficiency() Handles mfrmMesh.ShowEfficiency
-        Dim d As Short = intDesign, l As Short = intLoadIndex
+        SetZoneEffPar(intLoadIndex)
+        mEffCalc.InitializeEfficiencyForm(mGlobalInfo.strKGDesignPath, mQuote, Format(Now, "d"), mGlobalInfo.isA4Paper, mGlobalInfo.isPLMMode, _
+                                          "", "", mLoading, mMeshCalc, intLoadIndex, False)
+    End Sub
+
+    ''' <summary>
+    ''' Slot 0 of the efficiency data takes zone l's pad (design l + 1).
+    ''' </summary>
+    Private Sub SetZoneEffPar(ByVal l As Short)
+        Dim d As Short = CShort(l + 1)
         With mEffCalc.EffPar
             .intBasicStyle(0) = CShort(ConstantLookup.GetInt(35) + 2)
             .intDeviceID(0) = mMeshCalc.intDeviceIDx(d)
@@ -143,8 +160,6 @@ Public Class MeshSupport
             .strStyleName = mMeshCalc.strProductNamex(d, False)
             If .intLastDia < 0 Then .SetDefaultTabs()
         End With
-        mEffCalc.InitializeEfficiencyForm(mGlobalInfo.strKGDesignPath, mQuote, Format(Now, "d"), mGlobalInfo.isA4Paper, mGlobalInfo.isPLMMode, _
-                                          "", "", mLoading, mMeshCalc, l, False)
     End Sub
 
     ''' <summary>
@@ -160,6 +175,77 @@ Public Class MeshSupport
 
     Private Sub mfrmMesh_ExitMesh(ByVal isClosed As Boolean) Handles mfrmMesh.ExitMesh
         If Not isClosed Then mfrmMesh.Hide()
+    End Sub
+#End Region
+
+#Region " Feed inlet "
+    ''' <summary>
+    ''' Opens the feed inlet sheet on the case's zones: their loads, turndown and tower diameters.
+    ''' </summary>
+    Private Sub mfrmMesh_ShowFeed() Handles mfrmMesh.ShowFeed
+        Dim par As New clsFeedPar, objUConv As New VelteRio.UConv
+        For z As Short = 0 To clsFeedPar.ConstNTraySize - 1
+            par.ZoneName(z) = mLoading.ZoneName(z)
+            par.Description(z) = mLoading.Description(z)
+            par.VapMassRateKgHr(z) = mLoading.VapMassRateKgHr(z)
+            par.VapDensKgM3(z) = mLoading.VapDensKgM3(z)
+            par.LiqMassRateKgHr(z) = mLoading.LiqMassRateKgHr(z)
+            par.LiqDensKgM3(z) = mLoading.LiqDensKgM3(z)
+            par.VapVolRateM3Hr(z) = mLoading.VapMassRateKgHr(z) / mLoading.VapDensKgM3(z)
+            par.LiqVolRateM3Hr(z) = mLoading.LiqMassRateKgHr(z) / mLoading.LiqDensKgM3(z)
+            par.VapViscCp(z) = mLoading.VapVisc(z)
+            par.LiqViscCp(z) = mLoading.LiqVisc(z)
+            par.SurfTensionDynCm2(z) = mLoading.SurfTension(z)
+            par.pctMinLoadVap(z) = mLoading.pctMinLoadVap(z)
+            par.pctMaxLoadVap(z) = mLoading.pctMaxLoadVap(z)
+            par.pctMinLoadLiq(z) = mLoading.pctMinLoadLiq(z)
+            par.pctMaxLoadLiq(z) = mLoading.pctMaxLoadLiq(z)
+            If mLoading.TwrDiaM(z) > 0 Then par.TwrDia(z) = mLoading.TwrDiaM(z) / objUConv.TwrDiaConversionFactor
+        Next z
+        mFeedCalc = New FeedCalc
+        mFeedCalc.FeedPar = par
+        mFeedCalc.InitializeFeedCalc(mQuote, mGlobalInfo, Format(Now, "d"))
+    End Sub
+
+    ''' <summary>
+    ''' Back to the mesh screen, unless the program is closing it; a changed sheet marks the case
+    ''' changed.
+    ''' </summary>
+    Private Sub mFeedCalc_ExitFeed(ByVal isChange As Boolean) Handles mFeedCalc.ExitFeed
+        If isChange Then RaiseEvent UpdateLoadings(intLoadIndex)
+        If mfrmMesh.IsDisposed Then Exit Sub
+        mfrmMesh.Show()
+        mfrmMesh.BringToFront()
+    End Sub
+
+    Private Sub mFeedCalc_DisplayEffGraph(ByVal intZone As Short) Handles mFeedCalc.DisplayEffGraph
+        SetZoneEffPar(intZone)
+        mEffCalc.DisplayEfficiencyGraph(mLoading, mMeshCalc, intZone, PelleTor.LoadFields.mnGRAPH_TYPE_EFF, mEffCalc.EffPar.strGraphTitle, mGlobalInfo, mQuote)
+    End Sub
+
+    ''' <summary>
+    ''' Sizes the Evenflow inlet vane device for the zone's tower and inlet nozzle and shows it on
+    ''' the mesh screen with the zone's feed momentum.
+    ''' </summary>
+    Private Sub mFeedCalc_ActivateEvenflowForm(ByVal intZone As Short, ByVal TwrDiaM As Double, ByVal NozzleIDM As Double, ByVal FeedMomentumKgMS2 As Double) Handles mFeedCalc.ActivateEvenflowForm
+        With mEvenflow
+            .ZoneName = mLoading.ZoneName(intZone)
+            .Description = mLoading.Description(intZone)
+            .VesselDiaM = TwrDiaM
+            .InletNozzleDiaM = NozzleIDM
+            .CalcEvenflow()
+            mfrmMesh.lblZone.Text = "Evenflow: " & .ZoneName & "  " & .Description
+            mfrmMesh.txtResults.Text = "Tower diameter, m: " & Format(TwrDiaM, "0.000") & vbCrLf & _
+                "Inlet nozzle, m: " & Format(NozzleIDM, "0.000") & vbCrLf & _
+                "Feed momentum, kg/m s2: " & Format(FeedMomentumKgMS2, "0.0") & vbCrLf & _
+                "Vane length: " & Format(.ActualDistanceYEVBlades, "0.0") & vbCrLf & _
+                "Vanes per ladder: " & .intNumOfVanesPerLadder & vbCrLf & _
+                "Vane pitch: " & Format(.ActualVanePitch, "0.0") & vbCrLf & _
+                "Ladders stacked: " & .intNumOfVaneLaddersStacked & vbCrLf & _
+                "L plates: " & .intFinalNumOfLPlates & ", M plates: " & .intFinalNumOfMPlates
+        End With
+        mfrmMesh.Show()
+        mfrmMesh.BringToFront()
     End Sub
 #End Region
 

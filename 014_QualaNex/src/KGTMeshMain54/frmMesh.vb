@@ -4,8 +4,8 @@ Option Explicit On
 Namespace KGTMeshMain54
 ''' <summary>
 ''' The mesh-pad screen of one zone: its design (mesh style, chevron) and results, with buttons for
-''' the chevron menus, the efficiency screen and the report. The form does no work: every action
-''' goes to the owning MeshSupport as an event.
+''' the chevron menus, the efficiency screen, the feed inlet and the report. The form does no work:
+''' every action goes to the owning MeshSupport as an event.
 ''' </summary>
 Public Class frmMesh
     Inherits System.Windows.Forms.Form
@@ -18,6 +18,7 @@ Public Class frmMesh
     Public WithEvents cmdSize As Button
     Public WithEvents txtResults As TextBox
     Public WithEvents cmdEfficiency As Button
+    Public WithEvents cmdFeed As Button
     Public WithEvents cmdPreview As Button
     Public WithEvents cmdPrint As Button
     Public WithEvents cmdExit As Button
@@ -26,6 +27,7 @@ Public Class frmMesh
     Public Event ChooseDevice()
     Public Event ChooseSize()
     Public Event ShowEfficiency()
+    Public Event ShowFeed()
     Public Event PrintMesh(ByVal isPreview As Boolean)
     ''' <summary>
     ''' False from the Exit button, True when the window is closing.
@@ -61,6 +63,7 @@ Public Class frmMesh
         cmdEfficiency = Place(New Button, "Efficiency", 8, 304, 100, 28)
         cmdPreview = Place(New Button, "Preview", 116, 304, 100, 28)
         cmdPrint = Place(New Button, "Print", 224, 304, 100, 28)
+        cmdFeed = Place(New Button, "Feed Inlet", 332, 304, 88, 28)
         cmdExit = Place(New Button, "Exit", 428, 304, 100, 28)
         ' The five zones' names, descriptions and area boxes, which the loadings hub finds by name.
         For i As Short = 0 To 4
@@ -91,6 +94,10 @@ Public Class frmMesh
 
     Private Sub cmdEfficiency_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdEfficiency.Click
         RaiseEvent ShowEfficiency()
+    End Sub
+
+    Private Sub cmdFeed_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdFeed.Click
+        RaiseEvent ShowFeed()
     End Sub
 
     Private Sub cmdPreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdPreview.Click

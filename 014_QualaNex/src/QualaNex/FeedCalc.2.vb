@@ -6,7 +6,6 @@ Partial Public Class FeedCalc
 
     Private UtFunc As New AlleRio.UtType
     Private intExportZone As Short
-    Private m_Evenflow As Evenflow
 
 #Region " Opening the sheet "
     ''' <summary>
@@ -43,24 +42,6 @@ Partial Public Class FeedCalc
         frmFeedForm.Show()
     End Sub
 
-    ''' <summary> The Evenflow device of the zone last sent to it (see frmFeedForm_ActivateEvenflow). </summary>
-    Public ReadOnly Property objEvenflow() As Evenflow
-        Get
-            Return m_Evenflow
-        End Get
-    End Property
-
-    Public ReadOnly Property isMinLoad() As Boolean
-        Get
-            Return blnMinLoad
-        End Get
-    End Property
-
-    Public ReadOnly Property isMaxLoad() As Boolean
-        Get
-            Return blnMaxLoad
-        End Get
-    End Property
 #End Region
 
 #Region " Form events "
@@ -99,18 +80,10 @@ Partial Public Class FeedCalc
     End Sub
 
     ''' <summary>
-    ''' Sizes the Evenflow inlet vane device for the zone's vessel and inlet nozzle, then asks the
-    ''' owner to show it.
+    ''' Asks the owner for the Evenflow inlet vane device of the zone's vessel, inlet nozzle and
+    ''' feed momentum.
     ''' </summary>
     Private Sub frmFeedForm_ActivateEvenflow(ByVal intZone As Short) Handles frmFeedForm.ActivateEvenflow
-        m_Evenflow = New Evenflow
-        With m_Evenflow
-            .ZoneName = Me.FeedPar.ZoneName(intZone)
-            .Description = Me.FeedPar.Description(intZone)
-            .VesselDiaM = Me.FeedPar.TwrDiaM(intZone)
-            .InletNozzleDiaM = Me.FeedPar.InletNozzleDiaM(intZone)
-            .CalcEvenflow()
-        End With
         RaiseEvent ActivateEvenflowForm(intZone, Me.FeedPar.TwrDiaM(intZone), Me.FeedPar.InletNozzleDiaM(intZone), Me.FeedPar.FeedMomentumKgMS2(intZone, blnMinLoad, blnMaxLoad))
     End Sub
 
@@ -353,9 +326,9 @@ Partial Public Class FeedCalc
 End Class
 
 ''' <summary>
-''' Codes of the feed sheet. The lost-focus action (5), the click action (107) and the rate-case
-''' options (123 design, 122 min, 121 max) are the codes frmFeed raises; the rest only need to
-''' differ from one another.
+''' Codes of the feed sheet. The key action (1), the lost-focus action (5), the click action (107),
+''' the rate-case options (123 design, 122 min, 121 max) and the field codes are the codes frmFeed
+''' raises; the rest only need to differ from one another.
 ''' </summary>
 Public NotInheritable Class c
     Public Const M_KeyDown As Short = 1
@@ -375,12 +348,12 @@ Public NotInheritable Class c
     Public Const KEY_DownArrow As Short = 40
     Public Const KEY_F2 As Short = 113
 
-    Public Const FEEDTOF_NewZoneName As Short = 1
-    Public Const FEEDTOF_NewDescription As Short = 2
-    Public Const FEEDTOF_TwrDia As Short = 3
-    Public Const FEEDTOF_NewTwrArea As Short = 4
-    Public Const FEEDTOF_NewInletNozzle As Short = 5
-    Public Const FEEDTOF_NewOutletNozzle As Short = 6
+    Public Const FEEDTOF_NewZoneName As Short = 0
+    Public Const FEEDTOF_NewDescription As Short = 12
+    Public Const FEEDTOF_TwrDia As Short = 2
+    Public Const FEEDTOF_NewTwrArea As Short = 7
+    Public Const FEEDTOF_NewInletNozzle As Short = 123
+    Public Const FEEDTOF_NewOutletNozzle As Short = 85
 
     ''' <summary> Printed fields, in print order from PR_strST to PR_MaxEntrainment. </summary>
     Public Const PR_strST As Short = 1
