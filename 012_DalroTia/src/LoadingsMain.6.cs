@@ -40,10 +40,6 @@ namespace DalroTia
             mLoading = new KGLoadings.clsLoadings();
             mfrmLoadings = new frmLoadsKGT50();
             mfrmLoadingsXL = new LoadsForm();
-            TrayStd = new KGTrayCalcDesign.TrDTray();
-            TrayHP = new KGTrayCalcDesign.TrDTray();
-            TrayStd.isObdeFenCall = true;
-            TrayHP.isObdeFenCall = true;
             mTrayMain = new EvviVio.TraySupport();
             mPackMain = new AlleVan.PackSupport();
             for (int n = 0; n <= 3; n++)
@@ -96,7 +92,9 @@ namespace DalroTia
         /// Reads a case file, one KEY(n)=value line each: the header, then the zones, each ended by
         /// $ENDZONE (ZONE=n names a zone's index), the file by $OUT and $ENDF. Rates, densities,
         /// viscosities and surface tension are in kg/hr, kg/m3, cP and dyn/cm, the min and max
-        /// rates in percent of design. A file that does not exist yet gives an empty case.
+        /// rates in percent of design. The tray design (diameter, passes, type, valve, the
+        /// downcomers' keys WriteDcmInput writes, each zone's tray spacing) comes back on a new
+        /// standard and HP tray. A file that does not exist yet gives an empty case.
         /// </summary>
         private void ReadCase(string strFile)
         {
@@ -106,6 +104,11 @@ namespace DalroTia
             mDayCreated = mMonthCreated = mYearCreated = 0;
             mstrOtherLines = NewOtherLines();
             mstrComments = new string[8];
+            TrayStd = new KGTrayCalcDesign.TrDTray();
+            TrayHP = new KGTrayCalcDesign.TrDTray();
+            TrayStd.isObdeFenCall = true;
+            TrayHP.isObdeFenCall = true;
+            mintTrayTypeIndex = 0;
             string[] strLines = File.Exists(strFile) ? File.ReadAllLines(strFile) : new string[0];
             foreach (string strLine in strLines)
             {
@@ -149,6 +152,24 @@ namespace DalroTia
                     case "LMIN": pLoad.set_pctMinLoadLiq(intZ, dblValue); break;
                     case "ZPID": pLoad.set_intPackingID(intZ, intValue); break;
                     case "CMMX": if (intI >= 0 && intI <= 7) mstrComments[intI] = strValue; break;
+                    case "TSPX":
+                        pLoad.set_TraySpacingM(intZ, dblValue);
+                        pLoad.set_isTraySpacingF(intZ, true);
+                        break;
+                    case "DTWX": TrayStd.TowerDiameterM = TrayHP.TowerDiameterM = dblValue; break;
+                    case "NPAS": TrayStd.intPasses = TrayHP.intPasses = intValue; break;
+                    case "TTYX":
+                        mintTrayTypeIndex = intValue;
+                        if (isHPTChosen) TrayHP.SetTrayType = intValue; else TrayStd.SetTrayType = intValue;
+                        break;
+                    case "VTYX": TrayStd.intValveTypeNum = TrayHP.intValveTypeNum = intValue; break;
+                    case "DCWT": case "DCWB": case "DCKB": case "WLOR": case "WTBL": case "DCRX": case "DCWS":
+                    case "WLBE": case "WBBL": case "HWOT": case "DCLX": case "INLW": case "DSUM":
+                        foreach (string strField in DCM_FIELDS)
+                            if (strField.StartsWith(strKey) && intI >= 0 && intI <= 5)
+                                foreach (KGTrayCalcDesign.TrDTray pTray in new[] { TrayStd, TrayHP })
+                                    SetDcmValue(Downcomers(pTray)[intI], strField.Split(' '), dblValue);
+                        break;
                     case "ZONE": case "VERS": case "NDDD": case "NDDM": case "NDDY": break;
                     default: mstrOtherLines[intZ].Add(strText); break;
                 }
@@ -158,7 +179,7 @@ namespace DalroTia
 
         /// <summary>
         /// Writes the case in the form ReadCase reads, with today as the modified date; a zone is
-        /// written when it holds a name or a load.
+        /// written when it holds a name or a load; the tray design once one is given.
         /// </summary>
         private void WriteCase(string strFile)
         {
@@ -185,6 +206,16 @@ namespace DalroTia
             WriteKey(intFile, "NDDY", DateTime.Today.Year);
             for (int i = 0; i <= 7; i++)
                 if (!string.IsNullOrEmpty(mstrComments[i])) WriteKey(intFile, "CMMX(" + i + ")", mstrComments[i]);
+            if (isTrayDefined || TrayStd.TowerDiameterM > 0)
+            {
+                // The tray design: its diameter (m), passes, type, valve and downcomers.
+                WriteKey(intFile, "DTWX", TrayStd.TowerDiameterM);
+                WriteKey(intFile, "NPAS", TrayStd.intPasses);
+                WriteKey(intFile, "TTYX", mintTrayTypeIndex);
+                WriteKey(intFile, "VTYX", TrayStd.intValveTypeNum);
+                KGTrayObjects.Downcomer[] dcms = Downcomers(TrayStd);
+                for (short i = 0; i < dcms.Length; i++) WriteDcmInput(ref dcms[i], intFile, i);
+            }
             for (short z = 0; z <= 4; z++)
             {
                 bool isUsed = (p.get_ZoneName(z) ?? "") + p.get_Description(z) + p.get_TrayBedNo(z) != ""
@@ -208,6 +239,7 @@ namespace DalroTia
                 WriteKey(intFile, "LMAX", p.get_pctMaxLoadLiq(z));
                 WriteKey(intFile, "LMIN", p.get_pctMinLoadLiq(z));
                 WriteKey(intFile, "ZPID", p.get_intPackingID(z));
+                if (p.get_isTraySpacingF(z)) WriteKey(intFile, "TSPX", p.get_TraySpacingM(z));
                 FileSystem.WriteLine(intFile, "$ENDZONE");
             }
             FileSystem.WriteLine(intFile, "$OUT");
@@ -331,7 +363,9 @@ namespace DalroTia
 
         /// <summary>
         /// File menu: 12 opens a new case (no name), a recent case ("1" to "4") or the named file;
-        /// 14 saves as, 17 saves, 18 asks the quote list for the printer setup.
+        /// 14 and 15 (the module screens' Save Case As) save as, 17 saves, 18 asks the quote list
+        /// for the printer setup; the tray design's Tools: 40 Estimate Diameter, 41 Estimate
+        /// Downcomers.
         /// </summary>
         private void MenuClick(short intMenuID, string strFileName)
         {
@@ -348,6 +382,7 @@ namespace DalroTia
                         OpenCase(strFileName);
                     break;
                 case 14:
+                case 15:
                     SaveCaseAs(strAskFileName());
                     break;
                 case 17:
@@ -355,6 +390,10 @@ namespace DalroTia
                     break;
                 case 18:
                     SelectPrinter?.Invoke();
+                    break;
+                case 40:
+                case 41:
+                    EstimateDowncomers(intMenuID == 40);
                     break;
             }
         }

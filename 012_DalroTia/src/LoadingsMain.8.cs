@@ -19,6 +19,7 @@ namespace DalroTia
         #region Module screens and their events
 
         private const string TRAY_DESIGN_EVENTS = "LoadFieldAction=TrayFieldAction InputFromTray OptChange=TrayOptChange ActivateTrays ActivateReport=ActivateReportModules "
+            + "InputFromDcm CloseApplication DisplayPicture UpdateProperty ActivateNetRiseField ActivateOCPosition EraseTrays SetCursor=SetCursorIndex "
             + "ActivateLoadings ActivatePackings ActivateMeshpad DisplayComment MenuClick UpdateUnits=UpdateCaseUnits ActivateHelp=ActivateHelpModules ActivateTrayDetails";
         private const string TRAY_RESULTS_EVENTS = "OptChange=TrayOptChange ActivateTrays=ShowTrayDesign ActivateReport=ActivateReportModules ActivateLoadings ActivatePackings "
             + "ActivateMeshpad DisplayComment MenuClick UpdateUnits=UpdateCaseUnits ActivateHelp=ActivateHelpModules SetCursor=SetCursorIndex";
@@ -53,7 +54,7 @@ namespace DalroTia
         private EvviVio.frmTrayDetails mfrmTrayDetails
         {
             get { return _mfrmTrayDetails; }
-            set { _mfrmTrayDetails = value; }
+            set { WireEvents(_mfrmTrayDetails, value, TRAY_DETAILS_EVENTS); _mfrmTrayDetails = value; }
         }
 
         #endregion
@@ -117,16 +118,20 @@ namespace DalroTia
         /// <summary>
         /// Puts the loads to the trays and rates each zone present on the standard tray (and on
         /// the HP tray when an HP type is chosen) at the rates chosen, the tray's geometry worked
-        /// out again first when isGeometry, then shows the results; there is nothing to rate
+        /// out again first when isGeometry, then shows the tray and the results; there is nothing to rate
         /// before the tower has a diameter.
         /// </summary>
         private void CalculateTrays(bool isGeometry)
         {
             PutAllLoadsToTray();
-            if (TrayStd.TowerDiameterM <= 0) return;
+            if (TrayStd.TowerDiameterM <= 0)
+            {
+                RefreshTrayDesign();
+                return;
+            }
             foreach (TrDTray pTray in isHPTChosen ? new[] { TrayStd, TrayHP } : new[] { TrayStd })
             {
-                if (isGeometry) pTray.Recalculate(1);
+                if (isGeometry) pTray.Recalculate(1, misTwrDiaEstimation);
                 pTray.isCalculationNeed = true;
                 for (short z = 0; z <= 4; z++)
                 {
@@ -134,6 +139,7 @@ namespace DalroTia
                     if (pLoad.isLoadPresent) pTray.HydrCalcForLoad(ref pLoad);
                 }
             }
+            RefreshTrayDesign();
             DisplayTrayResults();
         }
 

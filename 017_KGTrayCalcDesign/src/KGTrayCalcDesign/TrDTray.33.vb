@@ -43,10 +43,13 @@ Namespace KGTrayCalcDesign
         End Sub
 
 #Region "Tray Mech Properties"
-        Public ReadOnly Property isPunchDown() As Boolean
+        Public Property isPunchDown() As Boolean
             Get
                 Return (_punchDownFlag = False)
             End Get
+            Set(ByVal Value As Boolean)
+                _punchDownFlag = (Value = False)
+            End Set
         End Property
         Public WriteOnly Property isDividedWallSet() As Boolean
             Set(ByVal Value As Boolean)

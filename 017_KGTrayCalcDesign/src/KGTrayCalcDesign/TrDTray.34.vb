@@ -61,7 +61,7 @@ Partial Public Class TrDTray
     ''' Only a pctHeavys equal to one of the listed table values is replaced. Each branch overwrites
     ''' the other branch's value, so any other user entry is kept.
     ''' </summary>
-    Private Sub UpdateHeavyPct(ByRef panel As KGTrayObjects.Panel)
+    Public Sub UpdateHeavyPct(ByRef panel As KGTrayObjects.Panel)
         If intLUnitGa = ConstantTable.IntValue(21) Then
             If panel.pctHeavys = ConstantTable.DoubleValue(0) Or panel.pctHeavys = ConstantTable.DoubleValue(6) Then
                 panel.pctHeavysSet = ConstantTable.DoubleValue(467)

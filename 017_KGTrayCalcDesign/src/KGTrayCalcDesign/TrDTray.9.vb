@@ -271,10 +271,13 @@ Partial Public Class TrDTray
         End Get
     End Property
 
-    Public ReadOnly Property intMatDensIndex As Short    'Index material density selection
+    Public Property intMatDensIndex As Short    'Index material density selection
         Get
             Return _bkIndex
         End Get
+        Set(value As Short)
+            _bkIndex = value
+        End Set
     End Property
 
 

@@ -1,0 +1,336 @@
+using System;
+using System.Windows.Forms;
+using Microsoft.VisualBasic;
+using KGTrayCalcDesign;
+
+namespace DalroTia
+{
+    /// <summary>
+    /// The tray design screen's downcomer boxes, tools, pictures and close, the tray details
+    /// screen, and the design message that says why the geometry or the design of the tray stopped.
+    /// </summary>
+    public partial class LoadingsMain
+    {
+        #region Downcomers
+
+        /// <summary>
+        /// The downcomer dimensions, each as "key row property unit": the case file's key (the keys
+        /// WriteDcmInput writes), the row of the design screen's downcomer boxes, the downcomer's
+        /// property in metres (a percent is written through its Set property) and the units it is
+        /// shown in: L length, H height, S small dimension, P percent.
+        /// </summary>
+        private static readonly string[] DCM_FIELDS = { "DCWT 0 TopWdtM L", "DCWB 1 BtmWdtM L", "HWOT 2 WeirHtM H", "INLW 3 InlWeirHtM H",
+            "DCKB 5 KickBackM L", "DCRX 6 RadiusM S", "WLOR 7 TopWeirLgtM L", "WTBL 8 PctBlTopWeir P", "WLBE 9 BtmEfChordLgtM L",
+            "DCLX 16 ClearanceM H", "DCWS 17 ReceiveWdtM L", "WBBL 19 PctBlBtmChord P", "DSUM 20 SmpDepthM H" };
+
+        /// <summary>
+        /// The six downcomers of a tray in the order of the case file's index: side, center, the
+        /// off-center downcomer's faces to the center and to the side, the 3-pass off-side ones.
+        /// </summary>
+        private static KGTrayObjects.Downcomer[] Downcomers(TrDTray pTray)
+        {
+            return new[] { pTray.DcmSide, pTray.DcmCenter, pTray.DcmOffCenterToC, pTray.DcmOffCenterToS, pTray.DcmOffSideToC, pTray.DcmOffSideToS };
+        }
+
+        private string[] DcmField(short intRow)
+        {
+            foreach (string strField in DCM_FIELDS)
+                if (strField.Split(' ')[1] == intRow.ToString()) return strField.Split(' ');
+            return null;
+        }
+
+        private double DcmFactor(string strUnit)
+        {
+            switch (strUnit)
+            {
+                case "L": return mUConv.LengthConversionFactor;
+                case "H": return mUConv.HeightConversionFactor;
+                case "S": return mUConv.SmallDimConversionFactor;
+            }
+            return 1;
+        }
+
+        /// <summary>
+        /// Stores a dimension in metres (a percent as it is) in the downcomer, as the user's value.
+        /// </summary>
+        private static void SetDcmValue(KGTrayObjects.Downcomer Dcm, string[] strField, double dblValue)
+        {
+            Interaction.CallByName(Dcm, strField[2] + (strField[3] == "P" ? "Set" : ""), CallType.Let, dblValue);
+        }
+
+        /// <summary>
+        /// Leaving a downcomer box after typing: intDCType 1 side, 2 center, 3 off-center; the
+        /// off-center box of a row faces the center, its partner box (33 on, TraySupport.OffcIndex2)
+        /// the side, and a row without a partner is both faces. The value, in the units shown, goes
+        /// to the downcomer of the standard and the HP tray, and the trays are rated again.
+        /// </summary>
+        private void InputFromDcm(short intDCType, short intFieldIndex)
+        {
+            if (!isChange) return;
+            isChange = false;
+            short intRow = intFieldIndex < 33 ? intFieldIndex : mTrayMain.OffcIndex2(intFieldIndex);
+            string[] strField = DcmField(intRow);
+            if (strField == null) return;
+            TextBox txtBox = intDCType == 1 ? txtDcmSide(intFieldIndex) : intDCType == 2 ? txtDcmCenter(intFieldIndex) : txtDcmOffCenter(intFieldIndex);
+            double dblValue = Conversion.Val(txtBox.Text) * DcmFactor(strField[3]);
+            foreach (TrDTray pTray in new[] { TrayStd, TrayHP })
+            {
+                if (intDCType == 1) SetDcmValue(pTray.DcmSide, strField, dblValue);
+                if (intDCType == 2) SetDcmValue(pTray.DcmCenter, strField, dblValue);
+                if (intDCType == 3 && intFieldIndex < 33) SetDcmValue(pTray.DcmOffCenterToC, strField, dblValue);
+                if (intDCType == 3 && (intFieldIndex >= 33 || mTrayMain.OffcIndex2(intFieldIndex) == 0)) SetDcmValue(pTray.DcmOffCenterToS, strField, dblValue);
+            }
+            isTrayDesignChange = true;
+            CalculateTrays(true);
+            ResetMenuOptions();
+        }
+
+        /// <summary>
+        /// Shows the tray on the design screen: its diameter and passes, its downcomers in the
+        /// units shown, and where the geometry or the design stopped the tray's design message,
+        /// with the design checks that fail as the warning lines.
+        /// </summary>
+        private void RefreshTrayDesign()
+        {
+            if (!isTrayDesignActivated) return;
+            bool isUser = isUsersInput;
+            isUsersInput = false;
+            TrDTray pTray = isHPTChosen ? TrayHP : TrayStd;
+            txtTray(0).Text = Strings.Format(TrayStd.TowerDiameterM / mUConv.TwrDiaConversionFactor, "0.000");
+            ((ComboBox)ctlOn(frmTray, "cboPasses")).SelectedIndex = pTray.intPasses >= 1 && pTray.intPasses <= 4 ? pTray.intPasses - 1 : -1;
+            foreach (string strLine in DCM_FIELDS)
+            {
+                string[] strField = strLine.Split(' ');
+                short intRow = short.Parse(strField[1]);
+                string strGet = strField[2];
+                double dblFactor = DcmFactor(strField[3]);
+                txtDcmSide(intRow).Text = strDcmValue(pTray.DcmSide, strGet, dblFactor);
+                txtDcmCenter(intRow).Text = strDcmValue(pTray.DcmCenter, strGet, dblFactor);
+                txtDcmOffCenter(intRow).Text = strDcmValue(pTray.DcmOffCenterToC, strGet, dblFactor);
+                if (mTrayMain.OffcIndex2(intRow) > 0) txtDcmOffCenter(mTrayMain.OffcIndex2(intRow)).Text = strDcmValue(pTray.DcmOffCenterToS, strGet, dblFactor);
+            }
+            ctlOn(frmTray, "txtMessage").Text = pTray.strDesignMsg;
+            bool[] isOK = { pTray.isTopSideChordOK, pTray.isBtmSideChordOK, pTray.isFlowPathOK, pTray.isPctOpenAreaOK, pTray.isValveDensityObdeFenOK };
+            string[] strWarning = { "Side downcomer top chord is not valid.", "Side downcomer bottom chord is not valid.", "Flow path length is not valid.",
+                "Open area is not valid.", "Valve density is not valid." };
+            short intLine = 0;
+            for (int k = 0; k < isOK.Length; k++)
+                if (!isOK[k]) ctlOn(frmTray, "lblWarning" + intLine++).Text = strWarning[k];
+            while (intLine <= 7) ctlOn(frmTray, "lblWarning" + intLine++).Text = "";
+            ctlOn(frmTray, "cmdWarning").Visible = pTray.isDesignWarning;
+            isUsersInput = isUser;
+        }
+
+        private static string strDcmValue(KGTrayObjects.Downcomer Dcm, string strProperty, double dblFactor)
+        {
+            double dblValue = Convert.ToDouble(Interaction.CallByName(Dcm, strProperty, CallType.Get)) / dblFactor;
+            return dblValue == 0 ? "" : Strings.Format(dblValue, "0.000");
+        }
+
+        #endregion
+
+        #region Tools, pictures and close
+
+        /// <summary>
+        /// Tools > Estimate Diameter (40, a tower diameter estimation, which the geometry is worked
+        /// out for) and Estimate Downcomers (41): the center downcomer from the net panel areas
+        /// where the tray has one, the clearance from the largest liquid rate of the zones at its
+        /// spacing, and the weirs; then the trays are rated again.
+        /// </summary>
+        private void EstimateDowncomers(bool isDiameter)
+        {
+            misTwrDiaEstimation = isDiameter;
+            PutAllLoadsToTray();
+            foreach (TrDTray pTray in isHPTChosen ? new[] { TrayStd, TrayHP } : new[] { TrayStd })
+            {
+                if (pTray.TowerDiameterM <= 0) continue;
+                pTray.Recalculate(1, misTwrDiaEstimation);
+                TrDZone pMax = null;
+                for (short z = 0; z <= 4; z++)
+                {
+                    TrDZone pLoad = pTray.get_LoadByNumber(z);
+                    if (pLoad.isLoadPresent && (pMax == null || pLoad.LiqRateGPM > pMax.LiqRateGPM)) pMax = pLoad;
+                }
+                if (pMax == null) continue;
+                if (pTray.intPasses > 1) pTray.EstimateCenterDcmNew(true, false);
+                pTray.EstimateClearanceObdeFen(pMax.LiqRateGPM, pMax.SpacingIn, false);
+                pTray.EstimateWeirs();
+            }
+            isTrayDesignChange = true;
+            CalculateTrays(true);
+            misTwrDiaEstimation = false;
+            ResetMenuOptions();
+        }
+
+        /// <summary>
+        /// Close, File > Exit, Open Case and Window > Main of the tray screens send isExit false;
+        /// the design screen's close box sends true and then EraseTrays. From the design screen the
+        /// tray screens are put away and the loadings come back; from a results screen in front the
+        /// case is closed to the quote list, as the loadings' own Close does.
+        /// </summary>
+        private void CloseApplication(bool isExit)
+        {
+            Form frmFront = Form.ActiveForm;
+            bool isResults = frmFront != null && (frmFront == frmTrayRes || frmFront == frmTrayHPT);
+            RemoveTrayResults();
+            if (!isExit) frmTray.Hide();
+            if (isResults && !isExit)
+                CloseLoadings(false);
+            else
+                ActivateLoadings();
+        }
+
+        /// <summary>
+        /// The design screen was closed: both its forms go, and the next Tray Design makes them
+        /// again; the tray itself stays with the case.
+        /// </summary>
+        private void EraseTrays()
+        {
+            Form frmOther = mGlobalInfo.isLargeFonts ? (Form)mfrmTrayDesign : mfrmTrayDesignXL;
+            frmOther.Dispose();
+            mfrmTrayDesign = null;
+            mfrmTrayDesignXL = null;
+            isTrayDefined = false;
+        }
+
+        private EvviVio.frmSketch mfrmSketch
+        {
+            get { return _mfrmSketch; }
+            set { WireEvents(_mfrmSketch, value, "ClosePicture=CloseTrayPicture"); _mfrmSketch = value; }
+        }
+
+        /// <summary>
+        /// Shows picture intPictureIndex of the tray pictures: 3 the regimes, 4 the sketch, 8 to 10
+        /// the tray types, 11 to 18 the valves.
+        /// </summary>
+        private void DisplayPicture(short intPictureIndex)
+        {
+            if (!isTraySketchDefined || mfrmSketch.IsDisposed) mfrmSketch = new EvviVio.frmSketch();
+            isTraySketchDefined = true;
+            for (int i = 0; i <= 19; i++)
+            {
+                Control fra = ctlOn(mfrmSketch, "fraPicTray" + i);
+                if (fra != null) fra.Visible = i == intPictureIndex;
+            }
+            mfrmSketch.Show();
+            mfrmSketch.BringToFront();
+        }
+
+        private void CloseTrayPicture()
+        {
+            mfrmSketch.Hide();
+        }
+
+        /// <summary>
+        /// A check box of the design screen: 21 the sieve holes punched down.
+        /// </summary>
+        private void UpdateProperty(short intCode, bool isValue)
+        {
+            if (!isUsersInput || intCode != 21) return;
+            TrayStd.isPunchDown = isValue;
+            TrayHP.isPunchDown = isValue;
+            isTrayDesignChange = true;
+            CalculateTrays(true);
+        }
+
+        /// <summary>
+        /// The net rise button gives way to its list while the list has the cursor.
+        /// </summary>
+        private void ActivateNetRiseField()
+        {
+            ctlOn(frmTray, "cmdNetRise").Visible = false;
+            Control cboNetRise = ctlOn(frmTray, "cboNetRise");
+            cboNetRise.Visible = true;
+            cboNetRise.Focus();
+        }
+
+        private EvviVio.frmOCPosition mfrmOCPosition
+        {
+            get { return _mfrmOCPosition; }
+            set { WireEvents(_mfrmOCPosition, value, "SetOCRule"); _mfrmOCPosition = value; }
+        }
+
+        /// <summary>
+        /// Opens the off-center position screen on the tray's rule.
+        /// </summary>
+        private void ActivateOCPosition()
+        {
+            if (!isOCPositionDefined) mfrmOCPosition = new EvviVio.frmOCPosition();
+            isOCPositionDefined = true;
+            bool isUser = isUsersInput;
+            isUsersInput = false;
+            mfrmOCPosition.cboOCDPosition.SelectedIndex = TrayStd.intOCRule < mfrmOCPosition.cboOCDPosition.Items.Count ? TrayStd.intOCRule : -1;
+            isUsersInput = isUser;
+            mfrmOCPosition.Show();
+        }
+
+        /// <summary>
+        /// The off-center downcomers' position rule picked: 0 above, 1 below the hypotenuse, 2
+        /// above the flange.
+        /// </summary>
+        private void SetOCRule(short intRuleCode)
+        {
+            if (!isUsersInput || intRuleCode < 0) return;
+            TrayStd.SetOCRule = intRuleCode;
+            TrayHP.SetOCRule = intRuleCode;
+            isTrayDesignChange = true;
+            CalculateTrays(true);
+        }
+
+        #endregion
+
+        #region Tray details
+
+        private const string TRAY_DETAILS_EVENTS = "ChangeMaterial SetTrayThickness SetHeavies SetNorproType";
+
+        /// <summary>
+        /// The valve material picked: its index in the material list.
+        /// </summary>
+        private void ChangeMaterial(short Index)
+        {
+            if (Index < 0) return;
+            TrayStd.intMatDensIndex = Index;
+            TrayHP.intMatDensIndex = Index;
+            isTrayDesignChange = true;
+        }
+
+        /// <summary>
+        /// The deck thickness picked, in inches.
+        /// </summary>
+        private void SetTrayThickness(string strTxt)
+        {
+            TrayStd.TrayThkM = Conversion.Val(strTxt) * mUConv.MtoInCFac;
+            TrayHP.TrayThkM = TrayStd.TrayThkM;
+            isTrayDesignChange = true;
+            CalculateTrays(true);
+        }
+
+        /// <summary>
+        /// Heavy valves on the panels or not: with them each panel takes the heavies' share the
+        /// tray's valve gauge gives, without them none.
+        /// </summary>
+        private void SetHeavies(bool isThere)
+        {
+            foreach (KGTrayObjects.Panel pnl in new[] { TrayStd.PanelA, TrayStd.PanelB, TrayStd.PanelC, TrayStd.PanelD, TrayStd.PanelE, TrayStd.PanelF })
+            {
+                KGTrayObjects.Panel pPanel = pnl;
+                if (isThere) TrayStd.UpdateHeavyPct(ref pPanel); else pPanel.pctHeavysSet = 0;
+            }
+            isTrayDesignChange = true;
+            CalculateTrays(true);
+        }
+
+        /// <summary>
+        /// The NOR-PRO style picked: 0 LowDP, 1 Standard.
+        /// </summary>
+        private void SetNorproType(short intIndex)
+        {
+            TrayStd.isLowDPStyleSet = intIndex == 0;
+            TrayHP.isLowDPStyleSet = intIndex == 0;
+            isTrayDesignChange = true;
+            CalculateTrays(true);
+        }
+
+        #endregion
+    }
+}

@@ -1,0 +1,113 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using AlleRio;
+using DalroTia;
+using KGTrayCalcDesign;
+using Xunit;
+
+namespace CsTests
+{
+    /// <summary>
+    /// 012 DalroTia with 007's tray design screen: a tray given on the screen is rated and kept
+    /// with its case.
+    /// </summary>
+    public class TrayDesignTests
+    {
+        private readonly string strFolder = Path.Combine(Path.GetTempPath(), "traydesign-" + Guid.NewGuid().ToString("N"));
+        private string strFile => Path.Combine(strFolder, "case.kgt");
+
+        private LoadingsMain Open()
+        {
+            if (!File.Exists(strFile))
+            {
+                Directory.CreateDirectory(strFolder);
+                string[] strLines = { "NMPX = Q-300", "ZONE = 0", "ZOID = Top", "WVXX = 20000", "DVXX = 3", "VLXX = 30000", "DLXX = 700", "XMUV = 0.01",
+                    "LVIX = 0.3", "STNX = 20", "$ENDZONE", "ZONE = 1", "ZOID = Bottom", "WVXX = 12000", "DVXX = 2", "VLXX = 15000", "DLXX = 800",
+                    "STNX = 25", "$ENDZONE", "$OUT", "$ENDF" };
+                File.WriteAllLines(strFile, strLines.Select(s => "\"" + s + "\""));
+            }
+            LoadingsMain lm = new LoadingsMain { mGlobalInfo = new GlobalInfo { strActiveFileName = strFile, strVersionNumber = "5.4" } };
+            lm.InitializeMain(strFolder);
+            frmLoads.Menu.MenuItems.Cast<MenuItem>().SelectMany(m => m.MenuItems.Cast<MenuItem>()).First(m => m.Name == "mnuWindowTrayDesign").PerformClick();
+            Application.DoEvents();
+            return lm;
+        }
+
+        private static Form frmLoads => Application.OpenForms.OfType<frmLoadsKGT50>().Last();
+        private static EvviVio.frmTrayDesign frmDesign => Application.OpenForms.OfType<EvviVio.frmTrayDesign>().Last();
+        private static TrDTray Tray(LoadingsMain lm) => (TrDTray)typeof(LoadingsMain).GetProperty("TrayStd", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(lm);
+
+        /// <summary>
+        /// Types a value into a box of the design screen and leaves it, as a user does.
+        /// </summary>
+        private static void Type(string strBox, string strText)
+        {
+            TextBox txt = (TextBox)frmDesign.Controls.Find(strBox, true)[0];
+            txt.Focus();
+            typeof(Control).GetMethod("OnKeyPress", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(txt, new object[] { new KeyPressEventArgs(strText[0]) });
+            txt.Text = strText;
+            typeof(Control).GetMethod("OnLeave", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(txt, new object[] { EventArgs.Empty });
+        }
+
+        /// <summary>
+        /// A one-pass valve tray with its side downcomer, as the screen gives it.
+        /// </summary>
+        private void GiveTray()
+        {
+            Type("txtTray0", "2");
+            Type("txtTray5", "0.6");
+            frmDesign.cboPasses.SelectedIndex = 0;
+            frmDesign.cboTrayType.SelectedIndex = 0;
+            frmDesign.cboValveType.SelectedIndex = 1;
+            Assert.Equal("8736", frmDesign.txtMessage.Text);
+            Type("txtDcmSide0", "0.3");
+            Type("txtDcmSide1", "0.3");
+            Type("txtDcmSide7", "1.4");
+            Type("txtDcmSide2", "0.05");
+            Type("txtDcmSide16", "0.04");
+        }
+
+        [Fact]
+        public void Job1_ATrayGivenOnTheDesignScreenIsRated()
+        {
+            LoadingsMain lm = Open();
+            GiveTray();
+            TrDTray tray = Tray(lm);
+            Assert.True(tray.isGeometryOK);
+            Assert.NotEqual("8736", frmDesign.txtMessage.Text);
+            Assert.Equal(0.3, tray.DcmSide.TopWdtM / lm.mUConv.LengthConversionFactor, 6);
+            Assert.Equal(0.04, tray.DcmSide.ClearanceM / lm.mUConv.HeightConversionFactor, 6);
+            Assert.Equal(1, tray.intPasses);
+
+            frmDesign.mnuEstimateDowncomers.PerformClick();
+            Assert.True(tray.DcmSide.ClearanceM > 0);
+
+            frmDesign.Activate();
+            frmDesign.cmdClose.PerformClick();
+            Assert.False(frmDesign.Visible);
+            Assert.True(frmLoads.Visible);
+        }
+
+        [Fact]
+        public void Job3_ATrayDesignIsKeptWithItsCase()
+        {
+            LoadingsMain lm = Open();
+            GiveTray();
+            frmDesign.mnuSave.PerformClick();
+            typeof(LoadingsMain).GetMethod("CloseLoadings", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(lm, new object[] { false });
+
+            LoadingsMain lmAgain = Open();
+            TrDTray tray = Tray(lmAgain);
+            Assert.Equal(2, tray.TowerDiameterM / lmAgain.mUConv.TwrDiaConversionFactor, 6);
+            Assert.Equal("0.300", frmDesign.txtDcmSide0.Text);
+            Assert.Equal("1.400", frmDesign.txtDcmSide7.Text);
+            Assert.Equal("0.040", frmDesign.txtDcmSide16.Text);
+            Assert.Equal("0.60", frmDesign.txtTray5.Text);
+            Assert.Equal(0, frmDesign.cboPasses.SelectedIndex);
+            Assert.True(tray.isGeometryOK);
+        }
+    }
+}
