@@ -34,13 +34,14 @@ Public Class clsLoadings
     End Structure
 
     ''' <summary>
-    ''' Every zone starts as a circle (area type 1) with no loads.
+    ''' Every zone starts as a circle (area type 1) with no loads and a system factor of 1.
     ''' </summary>
     Public Sub New()
         mUConv = New UConv
         mTrayFunc = New TrayFunc
         For i As Short = 0 To 4
             L(i).AreaType = 1
+            L(i).SystemFactor = 1
         Next
     End Sub
 

@@ -168,7 +168,7 @@ namespace DalroTia
                         foreach (string strField in DCM_FIELDS)
                             if (strField.StartsWith(strKey) && intI >= 0 && intI <= 5)
                                 foreach (KGTrayCalcDesign.TrDTray pTray in new[] { TrayStd, TrayHP })
-                                    SetDcmValue(Downcomers(pTray)[intI], strField.Split(' '), dblValue);
+                                    SetDcmValue(Downcomers(pTray)[intI], strField.Split(new[] { ' ' }, 5), dblValue);
                         break;
                     case "ZONE": case "VERS": case "NDDD": case "NDDM": case "NDDY": break;
                     default: mstrOtherLines[intZ].Add(strText); break;

@@ -14,14 +14,16 @@ namespace DalroTia
         #region Downcomers
 
         /// <summary>
-        /// The downcomer dimensions, each as "key row property unit": the case file's key (the keys
-        /// WriteDcmInput writes), the row of the design screen's downcomer boxes, the downcomer's
-        /// property in metres (a percent is written through its Set property) and the units it is
-        /// shown in: L length, H height, S small dimension, P percent.
+        /// The downcomer dimensions, each as "key row property unit caption": the case file's key
+        /// (the keys WriteDcmInput writes), the row of the design screen's downcomer boxes, the
+        /// downcomer's property in metres (a percent is written through its Set property), the
+        /// units it is shown in (L length, H height, S small dimension, P percent) and the row's
+        /// caption.
         /// </summary>
-        private static readonly string[] DCM_FIELDS = { "DCWT 0 TopWdtM L", "DCWB 1 BtmWdtM L", "HWOT 2 WeirHtM H", "INLW 3 InlWeirHtM H",
-            "DCKB 5 KickBackM L", "DCRX 6 RadiusM S", "WLOR 7 TopWeirLgtM L", "WTBL 8 PctBlTopWeir P", "WLBE 9 BtmEfChordLgtM L",
-            "DCLX 16 ClearanceM H", "DCWS 17 ReceiveWdtM L", "WBBL 19 PctBlBtmChord P", "DSUM 20 SmpDepthM H" };
+        private static readonly string[] DCM_FIELDS = { "DCWT 0 TopWdtM L Top width", "DCWB 1 BtmWdtM L Bottom width", "HWOT 2 WeirHtM H Weir height",
+            "INLW 3 InlWeirHtM H Inlet weir height", "DCKB 5 KickBackM L Kick-back", "DCRX 6 RadiusM S Radius", "WLOR 7 TopWeirLgtM L Weir length",
+            "WTBL 8 PctBlTopWeir P Weir blocked %", "WLBE 9 BtmEfChordLgtM L Bottom chord", "DCLX 16 ClearanceM H Clearance",
+            "DCWS 17 ReceiveWdtM L Receiving width", "WBBL 19 PctBlBtmChord P Bottom chord blocked %", "DSUM 20 SmpDepthM H Sump depth" };
 
         /// <summary>
         /// The six downcomers of a tray in the order of the case file's index: side, center, the
@@ -35,7 +37,7 @@ namespace DalroTia
         private string[] DcmField(short intRow)
         {
             foreach (string strField in DCM_FIELDS)
-                if (strField.Split(' ')[1] == intRow.ToString()) return strField.Split(' ');
+                if (strField.Split(' ')[1] == intRow.ToString()) return strField.Split(new[] { ' ' }, 5);
             return null;
         }
 
@@ -86,9 +88,9 @@ namespace DalroTia
         }
 
         /// <summary>
-        /// Shows the tray on the design screen: its diameter and passes, its downcomers in the
-        /// units shown, and where the geometry or the design stopped the tray's design message,
-        /// with the design checks that fail as the warning lines.
+        /// Shows the tray on the design screen: its diameter and passes, its downcomers (each row
+        /// captioned) in the units shown, and the tray's design message, which says where the
+        /// geometry or the design stopped, with the design checks that fail as the warning lines.
         /// </summary>
         private void RefreshTrayDesign()
         {
@@ -100,8 +102,9 @@ namespace DalroTia
             ((ComboBox)ctlOn(frmTray, "cboPasses")).SelectedIndex = pTray.intPasses >= 1 && pTray.intPasses <= 4 ? pTray.intPasses - 1 : -1;
             foreach (string strLine in DCM_FIELDS)
             {
-                string[] strField = strLine.Split(' ');
+                string[] strField = strLine.Split(new[] { ' ' }, 5);
                 short intRow = short.Parse(strField[1]);
+                ctlOn(frmTray, "lblDcm" + intRow).Text = strField[4];
                 string strGet = strField[2];
                 double dblFactor = DcmFactor(strField[3]);
                 txtDcmSide(intRow).Text = strDcmValue(pTray.DcmSide, strGet, dblFactor);

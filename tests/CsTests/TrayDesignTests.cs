@@ -53,7 +53,7 @@ namespace CsTests
         }
 
         /// <summary>
-        /// A one-pass valve tray with its side downcomer, as the screen gives it.
+        /// A one-pass valve tray with its side downcomer but no clearance, as the screen gives it.
         /// </summary>
         private void GiveTray()
         {
@@ -67,7 +67,6 @@ namespace CsTests
             Type("txtDcmSide1", "0.3");
             Type("txtDcmSide7", "1.4");
             Type("txtDcmSide2", "0.05");
-            Type("txtDcmSide16", "0.04");
         }
 
         [Fact]
@@ -77,13 +76,21 @@ namespace CsTests
             GiveTray();
             TrDTray tray = Tray(lm);
             Assert.True(tray.isGeometryOK);
-            Assert.NotEqual("8736", frmDesign.txtMessage.Text);
             Assert.Equal(0.3, tray.DcmSide.TopWdtM / lm.mUConv.LengthConversionFactor, 6);
-            Assert.Equal(0.04, tray.DcmSide.ClearanceM / lm.mUConv.HeightConversionFactor, 6);
             Assert.Equal(1, tray.intPasses);
+            // The design stops on the valves of this valve type, and the screen says why.
+            Assert.Equal(tray.strDesignMsg, frmDesign.txtMessage.Text);
+            Assert.NotEqual("9214", frmDesign.txtMessage.Text);
 
+            double dblClearanceM = tray.DcmSide.ClearanceM;
             frmDesign.mnuEstimateDowncomers.PerformClick();
-            Assert.True(tray.DcmSide.ClearanceM > 0);
+            Assert.NotEqual(dblClearanceM, tray.DcmSide.ClearanceM);
+            Assert.Equal(Microsoft.VisualBasic.Strings.Format(tray.DcmSide.ClearanceM / lm.mUConv.HeightConversionFactor, "0.000"), frmDesign.txtDcmSide16.Text);
+
+            // The first valve type goes on into the hydraulics, where the hidden-value stand-in
+            // stops the wet pressure drop (README).
+            Exception e = Assert.Throws<IndexOutOfRangeException>(() => frmDesign.cboValveType.SelectedIndex = 0);
+            Assert.Contains("TrayHydrCalc", e.StackTrace);
 
             frmDesign.Activate();
             frmDesign.cmdClose.PerformClick();
@@ -96,6 +103,7 @@ namespace CsTests
         {
             LoadingsMain lm = Open();
             GiveTray();
+            Type("txtDcmSide16", "0.04");
             frmDesign.mnuSave.PerformClick();
             typeof(LoadingsMain).GetMethod("CloseLoadings", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(lm, new object[] { false });
 

@@ -178,8 +178,9 @@ Partial Public Class TrDTray
 
     ''' <summary>
     ''' This is the same estimate as EstimateClearance, with three differences. Spacing comes from
-    ''' SpacingIn, zero-weir heights are written straight to WeirHtM, and only types 1 to 4 are
-    ''' handled; any other type leaves ClearanceMax at 0.
+    ''' SpacingIn, zero-weir heights (in metres) and the clearances are written straight to WeirHtM
+    ''' and ClearanceM, so the standard values of the geometry that follows keep them, and only
+    ''' types 1 to 4 are handled; any other type leaves ClearanceMax at 0.
     ''' </summary>
     Public Sub EstimateClearanceObdeFen(ByVal LiqRateGPM As Double, ByVal SpacingIn As Double, ByVal isOverride As Boolean)
         Dim ClearanceMax2, ClearanceMax, ClearanceTemp, WeirFlowRateGPM As Double
@@ -189,7 +190,6 @@ Partial Public Class TrDTray
         If SpacingIn < 20 Then ClearanceZeroWeirBoxed = 0.01
         If SpacingIn < 18 Then ClearanceZeroWeirBoxed = 0.015
 
-        ClearanceZeroWeirBoxed = _unitConverter.MtoInCFac * ClearanceZeroWeirBoxed
         CenterDowncomer.WeirHtM = ClearanceZeroWeirBoxed
 
         Select Case _trayType
@@ -207,7 +207,7 @@ Partial Public Class TrDTray
                 ClearanceMax2 = ClearanceCalc(CenterDowncomer2.WeirHtIn, WeirFlowRateGPM, CenterDowncomer2.TopWeirLgtFt)
                 If ClearanceMax < ClearanceMax2 Then ClearanceMax = ClearanceMax2
 
-                CenterDowncomer2.SetClearance = ClearanceMax * _unitConverter.MtoInCFac
+                CenterDowncomer2.ClearanceM = ClearanceMax * _unitConverter.MtoInCFac
 
             Case 3
                 Downcomer.WeirHtM = ClearanceZeroWeirBoxed
@@ -224,8 +224,8 @@ Partial Public Class TrDTray
                 ClearanceTemp = ClearanceCalc(Downcomer.WeirHtIn, WeirFlowRateGPM, Downcomer.TopWeirLgtFt)
                 If ClearanceMax < ClearanceTemp Then ClearanceMax = ClearanceTemp
 
-                Downcomer.SetClearance = ClearanceMax * _unitConverter.MtoInCFac
-                SecondaryDowncomer.SetClearance = ClearanceMax * _unitConverter.MtoInCFac
+                Downcomer.ClearanceM = ClearanceMax * _unitConverter.MtoInCFac
+                SecondaryDowncomer.ClearanceM = ClearanceMax * _unitConverter.MtoInCFac
 
             Case 4
                 CenterDowncomer2.WeirHtM = ClearanceZeroWeirBoxed
@@ -248,12 +248,12 @@ Partial Public Class TrDTray
                 ClearanceTemp = ClearanceCalc(Downcomer.WeirHtIn, WeirFlowRateGPM, Downcomer.TopWeirLgtFt)
                 If ClearanceMax < ClearanceTemp Then ClearanceMax = ClearanceTemp
 
-                CenterDowncomer2.SetClearance = ClearanceMax * _unitConverter.MtoInCFac
-                Downcomer.SetClearance = ClearanceMax * _unitConverter.MtoInCFac
-                SecondaryDowncomer.SetClearance = ClearanceMax * _unitConverter.MtoInCFac
+                CenterDowncomer2.ClearanceM = ClearanceMax * _unitConverter.MtoInCFac
+                Downcomer.ClearanceM = ClearanceMax * _unitConverter.MtoInCFac
+                SecondaryDowncomer.ClearanceM = ClearanceMax * _unitConverter.MtoInCFac
         End Select
 
-        CenterDowncomer.SetClearance = ClearanceMax * _unitConverter.MtoInCFac
+        CenterDowncomer.ClearanceM = ClearanceMax * _unitConverter.MtoInCFac
         Recalculate(1, False, False)
 
     End Sub
