@@ -149,12 +149,12 @@ Friend Module modLayout
     ''' (label, field, units), then the loads, the tray and valve types and the buttons; on the
     ''' right the downcomer frame with one line per downcomer field: its label, the side, center
     ''' and off-center fields (the second off-center column holds each field's partner, see
-    ''' TraySupport.OffcIndex2) and its units. The warning frame and the net rise list start
+    ''' TraySupport.OffcIndex2) and its units, each label on the line of its fields. The warning frame and the net rise list start
     ''' hidden; the passes list holds 1 to 4 passes and the valve list one entry for each valve
     ''' picture button.
     ''' </summary>
     Friend Sub LayOutTrayDesign(ByVal frm As Form, ByVal mnuMain As MainMenu, ByVal strExtra As String)
-        Dim strTray(11), strSide(25), strCenter(25), strOffc(25), strDcm(26) As String
+        Dim strTray(11), strSide(25), strCenter(25), strOffc(25), strDcm(25) As String
         Dim intPartner As Short
         Dim intTop As Integer
         Dim mTray As New TraySupport
@@ -164,19 +164,19 @@ Friend Module modLayout
         strSide(0) = "lblSide"
         strCenter(0) = "lblCenter"
         strOffc(0) = "LabelOffc cmdOCPos"
-        strDcm(0) = "lblDowncomers fraSide fraCntr fraOffCntr - lblDcmAreas"
         For k As Short = 0 To 24
             intPartner = mTray.OffcIndex2(k)
             strSide(k + 1) = "txtDcmSide" & k
             strCenter(k + 1) = "txtDcmCenter" & k
             strOffc(k + 1) = "txtDcmOffcenter" & k & IIf(intPartner > 0, " txtDcmOffcenter" & intPartner, "")
-            strDcm(k + 1) = "lblDcm" & k & " - - - - lblDcmUnits" & k
+            strDcm(k) = "lblDcm" & k & " - - - - lblDcmUnits" & k
         Next
-        strDcm(26) = "lblWeirs lblInletWeirs lblCPanel lbl2pass lbl3Pass lbl4Pass"
+        strDcm(25) = "lblWeirs lblInletWeirs lblCPanel lbl2pass lbl3Pass lbl4Pass"
         Table(frm, FindControl(frm, "fraSide"), 0, 0, strSide)
         Table(frm, FindControl(frm, "fraCntr"), 0, 0, strCenter)
         Table(frm, FindControl(frm, "fraOffCntr"), 0, 0, strOffc)
-        Table(frm, FindControl(frm, "fraDcDt"), 4, 16, strDcm)
+        Table(frm, FindControl(frm, "fraDcDt"), 4, 16, "lblDowncomers fraSide fraCntr fraOffCntr - lblDcmAreas")
+        Table(frm, FindControl(frm, "fraDcDt"), 4, 16 + CELL_H, strDcm)
         For k As Short = 0 To 10
             strTray(k) = "lblTray" & k & " txtTray" & k & IIf(k = 8, "", " lblTrayUnits" & k)
         Next

@@ -23,7 +23,7 @@ namespace DalroTia
         private static readonly string[] DCM_FIELDS = { "DCWT 0 TopWdtM L Top width", "DCWB 1 BtmWdtM L Bottom width", "HWOT 2 WeirHtM H Weir height",
             "INLW 3 InlWeirHtM H Inlet weir height", "DCKB 5 KickBackM L Kick-back", "DCRX 6 RadiusM S Radius", "WLOR 7 TopWeirLgtM L Weir length",
             "WTBL 8 PctBlTopWeir P Weir blocked %", "WLBE 9 BtmEfChordLgtM L Bottom chord", "DCLX 16 ClearanceM H Clearance",
-            "DCWS 17 ReceiveWdtM L Receiving width", "WBBL 19 PctBlBtmChord P Bottom chord blocked %", "DSUM 20 SmpDepthM H Sump depth" };
+            "DCWS 17 ReceiveWdtM L Receiving width", "WBBL 19 PctBlBtmChord P Chord blocked %", "DSUM 20 SmpDepthM H Sump depth" };
 
         /// <summary>
         /// The six downcomers of a tray in the order of the case file's index: side, center, the
@@ -167,17 +167,18 @@ namespace DalroTia
 
         /// <summary>
         /// Close, File > Exit, Open Case and Window > Main of the tray screens send isExit false;
-        /// the design screen's close box sends true and then EraseTrays. From the design screen the
-        /// tray screens are put away and the loadings come back; from a results screen in front the
-        /// case is closed to the quote list, as the loadings' own Close does.
+        /// the design screen's close box sends true, and EraseTrays follows. The tray screens are
+        /// put away; from the design screen the loadings come back, from a results screen in front
+        /// the case is closed to the quote list, as the loadings' own Close does.
         /// </summary>
         private void CloseApplication(bool isExit)
         {
             Form frmFront = Form.ActiveForm;
             bool isResults = frmFront != null && (frmFront == frmTrayRes || frmFront == frmTrayHPT);
             RemoveTrayResults();
-            if (!isExit) frmTray.Hide();
-            if (isResults && !isExit)
+            if (isExit) return;
+            if (isTrayDesignActivated) frmTray.Hide();
+            if (isResults)
                 CloseLoadings(false);
             else
                 ActivateLoadings();
@@ -284,7 +285,25 @@ namespace DalroTia
 
         #region Tray details
 
-        private const string TRAY_DETAILS_EVENTS = "ChangeMaterial SetTrayThickness SetHeavies SetNorproType";
+        private const string TRAY_DETAILS_EVENTS = "ChangeMaterial SetTrayThickness SetHeavies SetNorproType LoadFieldAction=TrayDetailsFieldAction";
+
+        /// <summary>
+        /// A box of the tray details screen (its Tag is intIndex): keys are screened as in the
+        /// tray page's boxes, and leaving the box ends the entry.
+        /// </summary>
+        private void TrayDetailsFieldAction(short intActionCode, short intLoadFieldCode, short intIndex, short KeyCode)
+        {
+            if (intActionCode == modGeneral.MC_ACTIONS.LOSTFOCUS) isChange = false;
+            if (intActionCode != modGeneral.MC_ACTIONS.GOTFOCUS) return;
+            foreach (TextBox txt in new[] { mfrmTrayDetails.txtDetails0, mfrmTrayDetails.txtDetails1, mfrmTrayDetails.txtDetails2, mfrmTrayDetails.txtDetails3, mfrmTrayDetails.txtDetails4 })
+            {
+                if (Convert.ToString(txt.Tag) != intIndex.ToString()) continue;
+                TextBox txtBox = txt;
+                bool blnChange = isChange;
+                MySup.vbKeyPrs(ref blnChange, ref KeyCode, ref txtBox);
+                isChange = blnChange;
+            }
+        }
 
         /// <summary>
         /// The valve material picked: its index in the material list.
