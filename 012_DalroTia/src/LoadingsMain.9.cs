@@ -168,13 +168,14 @@ namespace DalroTia
         /// <summary>
         /// Close, File > Exit, Open Case and Window > Main of the tray screens send isExit false;
         /// the design screen's close box sends true, and EraseTrays follows. The tray screens are
-        /// put away; from the design screen the loadings come back, from a results screen in front
-        /// the case is closed to the quote list, as the loadings' own Close does.
+        /// put away; from the design screen (the one holding the cursor) the loadings come back,
+        /// from a results screen shown the case is closed to the quote list, as the loadings' own
+        /// Close does.
         /// </summary>
         private void CloseApplication(bool isExit)
         {
-            Form frmFront = Form.ActiveForm;
-            bool isResults = frmFront != null && (frmFront == frmTrayRes || frmFront == frmTrayHPT);
+            bool isResults = !(isTrayDesignActivated && frmTray.ContainsFocus)
+                && ((isTrayResultsActivated && frmTrayRes.Visible) || (isTrayHPTResultsActivated && frmTrayHPT.Visible));
             RemoveTrayResults();
             if (isExit) return;
             if (isTrayDesignActivated) frmTray.Hide();
