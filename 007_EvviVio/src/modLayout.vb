@@ -149,9 +149,10 @@ Friend Module modLayout
     ''' (label, field, units), then the loads, the tray and valve types and the buttons; on the
     ''' right the downcomer frame with one line per downcomer field: its label, the side, center
     ''' and off-center fields (the second off-center column holds each field's partner, see
-    ''' TraySupport.OffcIndex2) and its units, each label on the line of its fields. The warning frame and the net rise list start
-    ''' hidden; the passes list holds 1 to 4 passes and the valve list one entry for each valve
-    ''' picture button.
+    ''' TraySupport.OffcIndex2) and its units, each label on the line of its fields. The warning
+    ''' frame and the net rise list start hidden; the passes list holds 1 to 4 passes and the
+    ''' valve list one entry for each valve picture button. The design message box spans the
+    ''' width of the buttons above it.
     ''' </summary>
     Friend Sub LayOutTrayDesign(ByVal frm As Form, ByVal mnuMain As MainMenu, ByVal strExtra As String)
         Dim strTray(11), strSide(25), strCenter(25), strOffc(25), strDcm(25) As String
@@ -194,6 +195,7 @@ Friend Module modLayout
         Next
         FindControl(frm, "fraWarn").Visible = False
         FindControl(frm, "cboNetRise").Visible = False
+        FindControl(frm, "txtMessage").Width = 4 * CELL_W - 4
         TrayMenus(frm, mnuMain, strExtra, "mnuWindowTrayResults=Tray &Results", "mnuPrintPreview", "mnuPrint")
         AddMenu(frm, mnuMain, "", "mnuToolsMain=&Tools")
         AddMenu(frm, mnuMain, "mnuToolsMain", "mnuEstimateDiameter=Estimate &Diameter|mnuEstimateDowncomers=Estimate D&owncomers")

@@ -118,8 +118,8 @@ namespace DalroTia
         /// <summary>
         /// Puts the loads to the trays and rates each zone present on the standard tray (and on
         /// the HP tray when an HP type is chosen) at the rates chosen, the tray's geometry worked
-        /// out again first when isGeometry, then shows the tray and the results; there is nothing to rate
-        /// before the tower has a diameter.
+        /// out again first when isGeometry, then shows the tray and the results; there is nothing
+        /// to rate before the tower has a diameter.
         /// </summary>
         private void CalculateTrays(bool isGeometry)
         {
