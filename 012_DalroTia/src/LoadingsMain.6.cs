@@ -331,7 +331,7 @@ namespace DalroTia
 
         /// <summary>
         /// File menu: 12 opens a new case (no name), a recent case ("1" to "4") or the named file;
-        /// 14 saves as, 17 saves, 18 asks the quote list for the printer setup.
+        /// 14 (the loadings) and 15 (the tray screens) save as, 17 saves, 18 asks the quote list for the printer setup.
         /// </summary>
         private void MenuClick(short intMenuID, string strFileName)
         {
@@ -348,6 +348,7 @@ namespace DalroTia
                         OpenCase(strFileName);
                     break;
                 case 14:
+                case 15:
                     SaveCaseAs(strAskFileName());
                     break;
                 case 17:

@@ -21,7 +21,8 @@ namespace DalroTia
         private const string TRAY_DESIGN_EVENTS = "LoadFieldAction=TrayFieldAction InputFromTray OptChange=TrayOptChange ActivateTrays ActivateReport=ActivateReportModules "
             + "ActivateLoadings ActivatePackings ActivateMeshpad DisplayComment MenuClick UpdateUnits=UpdateCaseUnits ActivateHelp=ActivateHelpModules ActivateTrayDetails";
         private const string TRAY_RESULTS_EVENTS = "OptChange=TrayOptChange ActivateTrays=ShowTrayDesign ActivateReport=ActivateReportModules ActivateLoadings ActivatePackings "
-            + "ActivateMeshpad DisplayComment MenuClick UpdateUnits=UpdateCaseUnits ActivateHelp=ActivateHelpModules SetCursor=SetCursorIndex";
+            + "ActivateMeshpad DisplayComment MenuClick UpdateUnits=UpdateCaseUnits ActivateHelp=ActivateHelpModules SetCursor=SetCursorIndex "
+            + "SelectHPTResult DisplayWarning DisplayPicture CloseApplication LoadFieldAction=ResultsFieldAction EraseResults";
         private const string PACKING_EVENTS = "ActivateReport=ActivateReportModules ChooseSize=ChoosePackingSize";
 
         /// <summary>
@@ -103,7 +104,11 @@ namespace DalroTia
             if (isResults)
             {
                 frm = isHPTChosen ? frmTrayHPT : frmTrayRes;
-                if (!isHPTChosen) ResetTrayResFields();
+                if (!isHPTChosen)
+                {
+                    ResetTrayResFields();
+                    ShowResultUnits();
+                }
             }
             frm.Show();
             frm.BringToFront();
@@ -144,16 +149,13 @@ namespace DalroTia
         private void DisplayTrayResults()
         {
             if (!isTrayResultsActivated) return;
+            ShowResultUnits();
             for (short z = 0; z <= 4; z++)
             {
                 TrDZone pLoad = TrayStd.get_LoadByNumber(z);
                 RefreshTrayResultsFields(z, pLoad.isLoadPresent);
                 if (!pLoad.isLoadPresent) continue;
-                string[] strR = { "Capacity", Strings.Format(pLoad.pctJetFldFinal, "0.0"), "DcmFlood", Strings.Format(pLoad.PctTNFFlood, "0.0"),
-                    "DcmBackup", Strings.Format(pLoad.BackupFinal, "0.00"), "PctDcmBackup", Strings.Format(pLoad.DcmSide.pctBackup, "0.0"),
-                    "DryDP", Strings.Format(pLoad.PDropDryFinal, "0.00"), "PressureDrop", Strings.Format(pLoad.PDropFinal, "0.00"),
-                    "PressureDropAbs", Strings.Format(pLoad.PDropAbsFinal, "0.00"), "CFactor", Strings.Format(pLoad.OverallCFactor, "0.000"),
-                    "WeirLoad", Strings.Format(pLoad.WeirLoad, "0.00"), "Crest", Strings.Format(pLoad.HtOverWeir, "0.00"), "HeadLoss", Strings.Format(pLoad.HeadLossFinal, "0.00") };
+                string[] strR = strTrayResults(pLoad);
                 for (int k = 0; k < strR.Length; k += 2)
                     ctlOn(frmTrayRes, "lbl" + strR[k] + z).Text = strR[k + 1];
                 if (isHPTChosen) DisplayHPTResults(z, TrayHP.get_LoadByNumber(z));
@@ -560,6 +562,7 @@ namespace DalroTia
                 default: return;
             }
             bool isTrays = intModuleID != 1 && intModuleID != 15;
+            FillUnitCaptions();
             strNewDate = DateTime.Today.ToShortDateString();
             for (short i = 1; i <= 8; i++) strComments[i] = mstrComments[i - 1];
             for (short n = 1; n <= 5; n++)
@@ -576,12 +579,9 @@ namespace DalroTia
                 {
                     TrDZone pLoad = (isHPT ? TrayHP : TrayStd).get_LoadByNumber(z);
                     strSpacing[n] = Strings.Format(TraySpacing(z), "0.00");
-                    strJetFld[n] = Strings.Format(pLoad.pctJetFldFinal, "0.0");
-                    strDcmFld[n] = Strings.Format(pLoad.PctTNFFlood, "0.0");
-                    strDcmBackup[n] = Strings.Format(pLoad.BackupFinal, "0.00");
-                    strDryDP[n] = Strings.Format(pLoad.PDropDryFinal, "0.00");
-                    strArrTotalDP[n] = Strings.Format(pLoad.PDropFinal, "0.00");
-                    strWeirLoad[n] = Strings.Format(pLoad.WeirLoad, "0.00");
+                    string[] strR = strTrayResults(pLoad);
+                    string[][] strLines = strReportLines();
+                    for (int k = 0; k < strLines.Length; k++) strLines[k][n] = strR[2 * k + 1];
                 }
                 if (intModuleID == 1)
                 {
