@@ -599,6 +599,8 @@ namespace DalroTia
             {
                 strTwrDiaValue = Strings.Format(TrayStd.TowerDiameterM / mUConv.TwrDiaConversionFactor, "0.000");
                 strPassesCountValue = TrayStd.intPasses.ToString();
+                strTwrAreaValue = Strings.Format(TrayStd.TwrAreaM2 / mUConv.AreaConversionFactor, "0.000");
+                if (isHPT) strHPTMinText = strHPTMinRatesTxt();
             }
             short intF = 0;
             MakePrint2(isTrays, intModuleID == 1, intModuleID == 11, isHPT, false, false, false, isPreview, new short[16], 0, ref intF);

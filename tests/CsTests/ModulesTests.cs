@@ -111,12 +111,41 @@ namespace CsTests
             Assert.Equal(Microsoft.VisualBasic.Strings.Format(zone.pctJetFldFinal, "0.0"), frmResults.lblCapacity0.Text);
             Assert.Equal(Microsoft.VisualBasic.Strings.Format(zone.PDropFinal, "0.00"), frmResults.lblPressureDrop0.Text);
             Assert.Equal(Microsoft.VisualBasic.Strings.Format(zone.BackupFinal, "0.00"), frmResults.lblDcmBackup0.Text);
+            Assert.Equal(Microsoft.VisualBasic.Strings.Format(zone.DcmEscVelocFinalMax, "0.00"), frmResults.lblDcmExitVelocity0.Text);
+            Assert.Equal(Microsoft.VisualBasic.Strings.Format(zone.pctTurnDown, "#,##0.0"), frmResults.lblTurndown0.Text);
+            Assert.Equal(lm.strDPUnit, frmResults.lblUnits5.Text);
             frmResults.btnMin.PerformClick();
             double dblMin = zone.PctTNFFlood;
             frmResults.btnMax.PerformClick();
             Assert.Equal(2, tray.intRatesType);
             Assert.True(zone.PctTNFFlood > dblMin);
             Assert.Equal(Microsoft.VisualBasic.Strings.Format(zone.PctTNFFlood, "0.0"), frmResults.lblDcmFlood0.Text);
+        }
+
+        [Fact]
+        public void TrayResultsKeepZoneNamesShowWarningsPicturesAndHPTraysAndLeaveTheCase()
+        {
+            LoadingsMain lm = Open();
+            Call(lm, "ActivateTrays", true);
+            EvviVio.frmTrayResults frm = Last<EvviVio.frmTrayResults>();
+            Raise(frm.txtZoneName1, "KeyPress", new KeyPressEventArgs('s'));
+            frm.txtZoneName1.Text = "Bottoms";
+            Raise(frm.txtZoneName1, "Leave", EventArgs.Empty);
+            frm.mnuSave.PerformClick();
+            Assert.Contains("\"ZOID=Bottoms\"", File.ReadAllLines(Path.Combine(strFolder, "case.kgt")));
+            frm.btnWarning1.PerformClick();
+            Assert.True(frm.fraWarn.Visible);
+            Assert.StartsWith("1. ", frm.lblWarning0.Text);
+            frm.cmdRegimes.PerformClick();
+            Assert.True(Last<EvviVio.frmSketch>().fraPicTray3.Visible && !Last<EvviVio.frmSketch>().fraPicTray2.Visible);
+            frm.btnSF.PerformClick();
+            Assert.True(Last<EvviVio.frmTrayHPTResults>().Visible);
+            Assert.Equal("Bottoms", Last<EvviVio.frmTrayHPTResults>().txtZoneName1.Text);
+            short intReturn = -1;
+            lm.ModuleReturn += (intModule, intActivate, strFile) => intReturn = intActivate;
+            frm.mnuOpenCase.PerformClick();
+            Assert.Equal(0, intReturn);
+            Assert.True(frm.IsDisposed);
         }
 
         [Fact]
