@@ -111,6 +111,7 @@ namespace DalroTia
         }
 
         #endregion
+
         #region Tray results screen events
 
         /// <summary>
