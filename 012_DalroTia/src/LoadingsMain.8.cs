@@ -22,7 +22,8 @@ namespace DalroTia
             + "InputFromDcm CloseApplication DisplayPicture UpdateProperty ActivateNetRiseField ActivateOCPosition EraseTrays SetCursor=SetCursorIndex "
             + "ActivateLoadings ActivatePackings ActivateMeshpad DisplayComment MenuClick UpdateUnits=UpdateCaseUnits ActivateHelp=ActivateHelpModules ActivateTrayDetails";
         private const string TRAY_RESULTS_EVENTS = "OptChange=TrayOptChange ActivateTrays=ShowTrayDesign ActivateReport=ActivateReportModules ActivateLoadings ActivatePackings "
-            + "ActivateMeshpad DisplayComment MenuClick UpdateUnits=UpdateCaseUnits ActivateHelp=ActivateHelpModules SetCursor=SetCursorIndex";
+            + "ActivateMeshpad DisplayComment MenuClick UpdateUnits=UpdateCaseUnits ActivateHelp=ActivateHelpModules SetCursor=SetCursorIndex "
+            + "SelectHPTResult DisplayWarning DisplayPicture CloseApplication LoadFieldAction=ResultsFieldAction EraseResults";
         private const string PACKING_EVENTS = "ActivateReport=ActivateReportModules ChooseSize=ChoosePackingSize";
 
         /// <summary>
@@ -104,7 +105,11 @@ namespace DalroTia
             if (isResults)
             {
                 frm = isHPTChosen ? frmTrayHPT : frmTrayRes;
-                if (!isHPTChosen) ResetTrayResFields();
+                if (!isHPTChosen)
+                {
+                    ResetTrayResFields();
+                    ShowResultUnits();
+                }
             }
             frm.Show();
             frm.BringToFront();
@@ -150,16 +155,13 @@ namespace DalroTia
         private void DisplayTrayResults()
         {
             if (!isTrayResultsActivated) return;
+            ShowResultUnits();
             for (short z = 0; z <= 4; z++)
             {
                 TrDZone pLoad = TrayStd.get_LoadByNumber(z);
                 RefreshTrayResultsFields(z, pLoad.isLoadPresent);
                 if (!pLoad.isLoadPresent) continue;
-                string[] strR = { "Capacity", Strings.Format(pLoad.pctJetFldFinal, "0.0"), "DcmFlood", Strings.Format(pLoad.PctTNFFlood, "0.0"),
-                    "DcmBackup", Strings.Format(pLoad.BackupFinal, "0.00"), "PctDcmBackup", Strings.Format(pLoad.DcmSide.pctBackup, "0.0"),
-                    "DryDP", Strings.Format(pLoad.PDropDryFinal, "0.00"), "PressureDrop", Strings.Format(pLoad.PDropFinal, "0.00"),
-                    "PressureDropAbs", Strings.Format(pLoad.PDropAbsFinal, "0.00"), "CFactor", Strings.Format(pLoad.OverallCFactor, "0.000"),
-                    "WeirLoad", Strings.Format(pLoad.WeirLoad, "0.00"), "Crest", Strings.Format(pLoad.HtOverWeir, "0.00"), "HeadLoss", Strings.Format(pLoad.HeadLossFinal, "0.00") };
+                string[] strR = strTrayResults(pLoad);
                 for (int k = 0; k < strR.Length; k += 2)
                     ctlOn(frmTrayRes, "lbl" + strR[k] + z).Text = strR[k + 1];
                 if (isHPTChosen) DisplayHPTResults(z, TrayHP.get_LoadByNumber(z));
@@ -567,6 +569,7 @@ namespace DalroTia
                 default: return;
             }
             bool isTrays = intModuleID != 1 && intModuleID != 15;
+            FillUnitCaptions();
             strNewDate = DateTime.Today.ToShortDateString();
             for (short i = 1; i <= 8; i++) strComments[i] = mstrComments[i - 1];
             for (short n = 1; n <= 5; n++)
@@ -583,12 +586,9 @@ namespace DalroTia
                 {
                     TrDZone pLoad = (isHPT ? TrayHP : TrayStd).get_LoadByNumber(z);
                     strSpacing[n] = Strings.Format(TraySpacing(z), "0.00");
-                    strJetFld[n] = Strings.Format(pLoad.pctJetFldFinal, "0.0");
-                    strDcmFld[n] = Strings.Format(pLoad.PctTNFFlood, "0.0");
-                    strDcmBackup[n] = Strings.Format(pLoad.BackupFinal, "0.00");
-                    strDryDP[n] = Strings.Format(pLoad.PDropDryFinal, "0.00");
-                    strArrTotalDP[n] = Strings.Format(pLoad.PDropFinal, "0.00");
-                    strWeirLoad[n] = Strings.Format(pLoad.WeirLoad, "0.00");
+                    string[] strR = strTrayResults(pLoad);
+                    string[][] strLines = strReportLines();
+                    for (int k = 0; k < strLines.Length; k++) strLines[k][n] = strR[2 * k + 1];
                 }
                 if (intModuleID == 1)
                 {
@@ -606,6 +606,8 @@ namespace DalroTia
             {
                 strTwrDiaValue = Strings.Format(TrayStd.TowerDiameterM / mUConv.TwrDiaConversionFactor, "0.000");
                 strPassesCountValue = TrayStd.intPasses.ToString();
+                strTwrAreaValue = Strings.Format(TrayStd.TwrAreaM2 / mUConv.AreaConversionFactor, "0.000");
+                if (isHPT) strHPTMinText = strHPTMinRatesTxt();
             }
             short intF = 0;
             MakePrint2(isTrays, intModuleID == 1, intModuleID == 11, isHPT, false, false, false, isPreview, new short[16], 0, ref intF);
