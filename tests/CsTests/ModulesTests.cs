@@ -260,7 +260,8 @@ namespace CsTests
             Form frmLoads = Last<frmLoadsKGT50>();
             Menu(frmLoads, "mnuWindowTrayDesign").PerformClick();
             Menu(frmLoads, "mnuWindowMeshpad").PerformClick();
-            Form[] frmCase = { Last<EvviVio.frmTrayDesign>(), Last<KGTMeshMain54.frmMesh>() };
+            Last<KGTMeshMain54.frmMesh>().cmdFeed.PerformClick();
+            Form[] frmCase = { Last<EvviVio.frmTrayDesign>(), Last<KGTMeshMain54.frmMesh>(), Last<PelleTor.frmFeed>() };
             Menu(frmLoads, "mnuSave").PerformClick();
             Menu(frmLoads, "mnuWindowMain").PerformClick();
             Assert.All(frmCase, f => Assert.True(f.IsDisposed));

@@ -218,6 +218,13 @@ Public Class MeshSupport
         mfrmMesh.BringToFront()
     End Sub
 
+    ''' <summary>
+    ''' The mesh screen closed with its case: the feed inlet sheet goes too.
+    ''' </summary>
+    Private Sub mfrmMesh_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles mfrmMesh.Disposed
+        If mFeedCalc IsNot Nothing Then mFeedCalc.CloseFeed()
+    End Sub
+
     Private Sub mFeedCalc_DisplayEffGraph(ByVal intZone As Short) Handles mFeedCalc.DisplayEffGraph
         SetZoneEffPar(intZone)
         mEffCalc.DisplayEfficiencyGraph(mLoading, mMeshCalc, intZone, PelleTor.LoadFields.mnGRAPH_TYPE_EFF, mEffCalc.EffPar.strGraphTitle, mGlobalInfo, mQuote)

@@ -80,6 +80,16 @@ Partial Public Class FeedCalc
     End Sub
 
     ''' <summary>
+    ''' The owner's screen is gone: the sheet closes with it, let go first so that nothing is sent
+    ''' back.
+    ''' </summary>
+    Public Sub CloseFeed()
+        Dim frm As PelleTor.frmFeed = frmFeedForm
+        frmFeedForm = Nothing
+        If frm IsNot Nothing Then frm.Close()
+    End Sub
+
+    ''' <summary>
     ''' Asks the owner for the Evenflow inlet vane device of the zone's vessel, inlet nozzle and
     ''' feed momentum.
     ''' </summary>
