@@ -119,6 +119,20 @@ Friend Module modLayout
 
 #Region "The tray screens"
     ''' <summary>
+    ''' The warning frame: its title and close box, then one warning a line, six cells wide, so
+    ''' that a warning can be read whole.
+    ''' </summary>
+    Private Sub LayOutWarnings(ByVal frm As Form)
+        Dim fra As Control = FindControl(frm, "fraWarn")
+        Dim intTop As Integer = Table(frm, fra, 4, 16, "txtTitleBar cmdWClose")
+        For i As Integer = 0 To 7
+            fra.Controls.Add(FindControl(frm, "lblWarning" & i))
+            FindControl(frm, "lblWarning" & i).SetBounds(4, intTop + i * CELL_H, 6 * CELL_W - 4, CELL_H - 2)
+        Next
+        fra.Size = New Size(6 * CELL_W + 4, intTop + 8 * CELL_H + 4)
+    End Sub
+
+    ''' <summary>
     ''' The File, Units, Window and Help menus the tray screens share. strExtra names the six
     ''' extra items each form declares: a separator, the help items 162, 242 and 241, a spare one
     ''' and the Meshpad window; strWindow is the other tray screen's Window item, and strPrint the
@@ -159,7 +173,7 @@ Friend Module modLayout
         Dim intPartner As Short
         Dim intTop As Integer
         Dim mTray As New TraySupport
-        Table(frm, FindControl(frm, "fraWarn"), 4, 16, "txtTitleBar cmdWClose", SetOf("lblWarning", 0, 3), SetOf("lblWarning", 4, 7))
+        LayOutWarnings(frm)
         Table(frm, FindControl(frm, "fraHeader"), 4, 16, "_lblHeader_0 txtHeader0 _lblHeader_1 txtHeader1 _lblHeader_2 txtHeader2", _
             "_lblHeader_3 txtHeader3 _lblHeader_4 txtHeader4 _lblHeader_5 lblDate")
         strSide(0) = "lblSide"
@@ -220,7 +234,7 @@ Friend Module modLayout
         Dim strRow() As String = strROWS.Split(" "c)
         Dim strZone(23), strLine(23) As String
         Dim intTop As Integer
-        Table(frm, FindControl(frm, "fraWarn"), 4, 16, "txtTitleBar cmdWClose", SetOf("lblWarning", 0, 3), SetOf("lblWarning", 4, 7))
+        LayOutWarnings(frm)
         strLine(0) = "-"
         For k As Short = 1 To 23
             strLine(k) = "lblLineName" & (k - 1) & IIf(k > 3, " lblUnits" & (k - 4), "")
