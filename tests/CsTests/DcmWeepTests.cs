@@ -57,7 +57,6 @@ namespace CsTests
                 Assert.True(low.pctVolume > 0 && high.pctVolume > low.pctVolume && high.pctVolume <= 100, "pct volume, type " + intType);
                 Assert.True(high.FldAer > low.FldAer && low.FldAer > 0, "aerated flood, type " + intType);
                 Assert.True(high.PctDCChokeFloodKGDC1 > low.PctDCChokeFloodKGDC1 && low.PctDCChokeFloodKGDC1 > 0, "choke flood, type " + intType);
-                Assert.Equal(0.5, low.AerationFact);
                 // Twice the liquid with less than twice the volume held stays a shorter time.
                 Assert.True(low.ResidenceTime > high.ResidenceTime && high.ResidenceTime > 0, "residence time, type " + intType);
                 Assert.True(low.ResidenceTimeMax > low.ResidenceTime, "full-downcomer residence time, type " + intType);

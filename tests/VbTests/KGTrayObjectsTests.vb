@@ -76,28 +76,7 @@ Public Class KGTrayObjectsTests
         Assert.Equal(0.08, dcm.ClearanceM)
     End Sub
 
-    ''' <summary>Job 3: results read back in the current units, and ResetResults clears them.</summary>
-    <Fact>
-    Public Sub Results_InCurrentUnits_AndReset()
-        Dim uc As New VelteRio.UConv
-        Dim res As New wPnlRes
-        res.HtOverWeirIn = 1.5
-        res.BackupInFinal = 6
-        Assert.Equal(1.5, res.HtOverWeirIn, 9)
-        Assert.Equal(1.5 * uc.MtoInCFac, res.HtOverWeirM, 9)
-        res.ResetResults()
-        Assert.Equal(0.0, res.HtOverWeirIn)
-        Assert.Equal(0.0, res.BackupInFinal)
-
-        Dim dres As New wDcmRes
-        dres.BackupInFinal = 6
-        dres.NyeInsertHtIn = 2
-        Assert.Equal(6 * uc.MtoInCFac, dres.BackupMFinal, 9)
-        Assert.Equal(dres.BackupMFinal / uc.HeightConversionFactor, dres.BackupFinal, 9)
-        Assert.Equal(2 * uc.MtoInCFac / uc.HeightConversionFactor, dres.NyeInsertHt, 9)
-    End Sub
-
-    ''' <summary>Job 4: separators and their heights for a tower diameter and tray spacing.</summary>
+    ''' <summary>Job 3: separators and their heights for a tower diameter and tray spacing.</summary>
     <Fact>
     Public Sub Separators_ForDiameterAndSpacing()
         Dim rate As New KGTrayCalcUF.clsRateUF

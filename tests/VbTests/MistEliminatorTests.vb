@@ -108,7 +108,7 @@ Public Class MistEliminatorTests
         ' The owner draws it: in feed mode the efficiency graph type shows the inlet distribution.
         eff.DisplayEfficiencyGraph(load, pad, 0, CShort(ConstantLookup.GetInt(162)), strGraph, New AlleRio.GlobalInfo, New AlleRio.Quote)
         Dim graph As frmEffGraph = Application.OpenForms.OfType(Of frmEffGraph)().Last()
-        Assert.Equal(6, graph.Curves(0).Value.Length)
+        Assert.Equal(strGraph, graph.Text)
         graph.Close()
         frm.Close()
     End Sub

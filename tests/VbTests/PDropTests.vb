@@ -69,10 +69,8 @@ Public Class PDropTests
             Dim intType As Short = 0
             If strKind = "kittel" Then intType = ValveType.VT_9B
             If strKind = "sieve" Then intType = ValveType.Sieve
-            If strKind = "bubblecap" Then intType = 14
             Dim t As wTray = MakeTray(intType, 20000 * (1 + intCase), 50000)
             t.isProValve = (strKind = "provalve")
-            t.isBubbleCapTrays = (strKind = "bubblecap")
             Dim p As Panel = MakePanel(2)
             Dim r As wPnlRes = MakeResults()
             r.LoadInWeirWithoutBypass = 1

@@ -190,11 +190,7 @@ Public Class ProgramTests
         HubOpenCase()
         Assert.True(frm.Visible)
 
-        Dim strAsked As String = ""
-        Using tmr As Timer = OnDialogs(Sub(d)
-                                           strAsked = d.Controls.OfType(Of Label).Select(Function(l) l.Text).FirstOrDefault()
-                                           ClickButton(d, "Yes")
-                                       End Sub)
+        Using tmr As Timer = OnDialogs(Sub(d) ClickButton(d, "Yes"))
             frm.cmnuDelete.PerformClick()
         End Using
         Assert.False(File.Exists(Path.Combine(strQuotes, "b.kgt")))

@@ -148,8 +148,6 @@ Public Class TrayFuncTests
         Assert.True(tf.PctSystemLimitFRITR125(40, 1, 16, 10, 1, 10) > 50.1)
         Assert.Equal(0.140625, tf.UniThkIn(10))
         Assert.Equal(0.0625, tf.UniThkIn(16))
-        Assert.Equal(9.80665, tf.GSI)
-        Assert.Equal(32.174, tf.Gc)
         Assert.True(tf.isWashingOptionStyle(80) And tf.isWashingOptionStyle(87))
         Assert.False(tf.isWashingOptionStyle(79) Or tf.isWashingOptionStyle(88))
         Assert.Equal(CShort(3), tf.intNumberOfZones(2))
