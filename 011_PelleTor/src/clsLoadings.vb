@@ -126,14 +126,6 @@ Public Class clsLoadings
             L(intLIndex).VapViscCp = Value
         End Set
     End Property
-    Public Property VapTemperature(ByVal intLIndex As Short) As Double
-        Get
-            Return L(intLIndex).VapTemperatureC
-        End Get
-        Set(ByVal Value As Double)
-            L(intLIndex).VapTemperatureC = Value
-        End Set
-    End Property
     Public ReadOnly Property VapTemperatureF(ByVal intLIndex As Short) As Double
         Get
             Return L(intLIndex).VapTemperatureC * 1.8 + 32

@@ -142,7 +142,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class ChartPart
         Private ReadOnly mApp As Application
         Public Property Text As String = ""
-        Public Property IsDeleted As Boolean
 
         Public Sub New(ByVal app As Application)
             mApp = app
@@ -153,7 +152,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Sub Delete()
-            IsDeleted = True
+            Text = ""
         End Sub
     End Class
 

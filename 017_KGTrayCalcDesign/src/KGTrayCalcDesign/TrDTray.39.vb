@@ -445,11 +445,6 @@ Partial Public Class TrDTray
         _isMinDpthOK = SupportLedgeWidthM >= TrayThkM
     End Sub
 
-    Public ReadOnly Property isMinDpthOK() As Boolean
-        Get
-            Return _isMinDpthOK
-        End Get
-    End Property
     Dim _isMinDpthOK As Boolean
 
     ''' <summary> The sieve tray's escape areas can be calculated: each panel has an open area. </summary>
