@@ -32,7 +32,7 @@ Partial Public Class frmTrayDesignXL
     End Sub
 
     Private Sub mnuSavedFile1_Click(sender As Object, e As System.EventArgs) Handles mnuSavedFile1.Click
-        ' The text names the recent-file slot, 1 to 4, that was clicked.
+        ' Sends the item's caption, which modLayout sets to the recent-file slot, 1 to 4.
         RaiseEvent MenuClick(12, Me.mnuSavedFile1.Text)
     End Sub
     Private Sub mnuSavedFile2_Click(sender As Object, e As System.EventArgs) Handles mnuSavedFile2.Click

@@ -223,8 +223,8 @@ Partial Public Class frmTrayDesignXL
 
 
     Private Sub cej_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cej.Click
-        ' All help requests pass module 11. Only the first code picks the topic: 162 contents, 242
-        ' search, 241 about.
+        ' All help requests pass module 11. Only the first code picks the topic: 162 licence
+        ' agreement, 242 school, 241 web site.
         RaiseEvent ActivateHelp(162, 11)
     End Sub
 
