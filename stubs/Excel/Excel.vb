@@ -147,7 +147,6 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class ChartPart
         Private ReadOnly mApp As Application
         Public Property Text As String = ""
-        Public Property IsDeleted As Boolean
 
         Public Sub New(ByVal app As Application)
             mApp = app
@@ -158,7 +157,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
 
         Public Sub Delete()
-            IsDeleted = True
+            Text = ""
         End Sub
     End Class
 
