@@ -607,6 +607,7 @@ namespace DalroTia
                 strTwrDiaValue = Strings.Format(TrayStd.TowerDiameterM / mUConv.TwrDiaConversionFactor, "0.000");
                 strPassesCountValue = TrayStd.intPasses.ToString();
                 strTwrAreaValue = Strings.Format(TrayStd.TwrAreaM2 / mUConv.AreaConversionFactor, "0.000");
+                FillTrayGeometry(isHPT ? TrayHP : TrayStd);
                 if (isHPT) strHPTMinText = strHPTMinRatesTxt();
             }
             short intF = 0;

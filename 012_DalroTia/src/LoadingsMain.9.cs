@@ -134,6 +134,49 @@ namespace DalroTia
             return dblValue == 0 ? "" : Strings.Format(dblValue, "0.000");
         }
 
+        /// <summary>
+        /// The tray's downcomers and panels on the tray design report, in the units shown, as the
+        /// design screen's downcomer boxes show them: each row for the side, center and off-center
+        /// (to the center) downcomers, captioned as the screen's rows, with the units of a column
+        /// only where its downcomer has a top width; the top widths (the design screen's row with
+        /// the off-center's partner) and the areas over the tray's downcomers in the case file's
+        /// order; the active area and flow path of panels A to D.
+        /// </summary>
+        private void FillTrayGeometry(TrDTray pTray)
+        {
+            KGTrayObjects.Downcomer[] Dcm = Downcomers(pTray);
+            string[] strColumns = { "Side", "Center", "O/C" };
+            string[][] strRows = { strTop, strBottom, strWeirHt, strClearance, strSumpWidth, strSumpDepth, strInletWeir, strRadius };
+            short[] intRows = { 0, 1, 2, 16, 17, 20, 3, 6 };
+            for (int k = 1; k <= 6; k++)
+            {
+                if (k <= 5) strDcmWidth[k] = strDcmValue(Dcm[k - 1], "TopWdtM", mUConv.LengthConversionFactor);
+                strDcmArea[k] = strDcmValue(Dcm[k - 1], "TopNetAreaM2", mUConv.AreaConversionFactor);
+                if (k > 3) continue;
+                strDcmName[k] = strColumns[k - 1];
+                for (int r = 0; r < intRows.Length; r++)
+                {
+                    string[] strField = DcmField(intRows[r]);
+                    strRows[r][k] = strDcmValue(Dcm[k - 1], strField[2], DcmFactor(strField[3]));
+                }
+                strL[k] = strTop[k] == "" ? "" : strLengthUnit;
+            }
+            KGTrayObjects.Panel[] Pnl = { pTray.PanelA, pTray.PanelB, pTray.PanelC, pTray.PanelD };
+            for (int k = 1; k <= 4; k++)
+            {
+                strPnlName[k] = "Panel " + "ABCD"[k - 1];
+                strAAPnl[k] = Strings.Format(Pnl[k - 1].GrossActiveAreaM2 / mUConv.AreaConversionFactor, "0.000");
+                strFPLPnl[k] = Strings.Format(Pnl[k - 1].FlowPathLgtM / mUConv.LengthConversionFactor, "0.000");
+            }
+            strWeirHtUnit = strClearanceUnit = strSumpDepthUnit = strInletWeirUnit = strUnit(UConv.UnitCodesEnum.HEIGHTID);
+            strSumpWidthUnit = strLengthUnit;
+            strRadiusUnit = strUnit(UConv.UnitCodesEnum.SMALLDIMID);
+            strSumpWidthName = DcmField(17)[4];
+            strSumpDepthName = DcmField(20)[4];
+            strInletWeirName = DcmField(3)[4];
+            strRadiusName = DcmField(6)[4];
+        }
+
         #endregion
 
         #region Tools, pictures and close
