@@ -253,6 +253,7 @@ Partial Public Class TrDTray
             End If
 
             _calculationValid = True
+            _errorMessage = ""
 
             'Do the data input checks
             Call TwrRingWdtInputStructure(RingWdtM)
