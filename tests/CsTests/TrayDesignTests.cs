@@ -91,6 +91,8 @@ namespace CsTests
             // stops the wet pressure drop (README).
             Exception e = Assert.Throws<IndexOutOfRangeException>(() => frmDesign.cboValveType.SelectedIndex = 0);
             Assert.Contains("TrayHydrCalc", e.StackTrace);
+            // The geometry passed, so the valves' message of the other type is gone.
+            Assert.Equal("", tray.strDesignMsg);
 
             frmDesign.Activate();
             frmDesign.cmdClose.PerformClick();
@@ -116,6 +118,11 @@ namespace CsTests
             Assert.Equal("0.60", frmDesign.txtTray5.Text);
             Assert.Equal(0, frmDesign.cboPasses.SelectedIndex);
             Assert.True(tray.isGeometryOK);
+
+            // The tray design report shows the downcomer as the screen does; no center one.
+            frmDesign.mnuPreviewTrayDesign.PerformClick();
+            Assert.Equal(new[] { "0.300", "0.300", "0.050", "0.040", lmAgain.strLengthUnit, "" },
+                new[] { lmAgain.strTop[1], lmAgain.strBottom[1], lmAgain.strWeirHt[1], lmAgain.strClearance[1], lmAgain.strL[1], lmAgain.strL[2] });
         }
     }
 }
