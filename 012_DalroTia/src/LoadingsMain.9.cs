@@ -128,7 +128,7 @@ namespace DalroTia
             isUsersInput = isUser;
         }
 
-        private static string strDcmValue(KGTrayObjects.Downcomer Dcm, string strProperty, double dblFactor)
+        private static string strDcmValue(object Dcm, string strProperty, double dblFactor)
         {
             double dblValue = Convert.ToDouble(Interaction.CallByName(Dcm, strProperty, CallType.Get)) / dblFactor;
             return dblValue == 0 ? "" : Strings.Format(dblValue, "0.000");
@@ -140,7 +140,8 @@ namespace DalroTia
         /// (to the center) downcomers, captioned as the screen's rows, with the units of a column
         /// only where its downcomer has a top width; the top widths (the design screen's row with
         /// the off-center's partner) and the areas over the tray's downcomers in the case file's
-        /// order; the active area and flow path of panels A to D.
+        /// order; the active area and flow path of panels A to D. A value the tray does not have
+        /// is left empty, as on the screen.
         /// </summary>
         private void FillTrayGeometry(TrDTray pTray)
         {
@@ -165,8 +166,8 @@ namespace DalroTia
             for (int k = 1; k <= 4; k++)
             {
                 strPnlName[k] = "Panel " + "ABCD"[k - 1];
-                strAAPnl[k] = Strings.Format(Pnl[k - 1].GrossActiveAreaM2 / mUConv.AreaConversionFactor, "0.000");
-                strFPLPnl[k] = Strings.Format(Pnl[k - 1].FlowPathLgtM / mUConv.LengthConversionFactor, "0.000");
+                strAAPnl[k] = strDcmValue(Pnl[k - 1], "GrossActiveAreaM2", mUConv.AreaConversionFactor);
+                strFPLPnl[k] = strDcmValue(Pnl[k - 1], "FlowPathLgtM", mUConv.LengthConversionFactor);
             }
             strWeirHtUnit = strClearanceUnit = strSumpDepthUnit = strInletWeirUnit = strUnit(UConv.UnitCodesEnum.HEIGHTID);
             strSumpWidthUnit = strLengthUnit;
