@@ -550,7 +550,8 @@ namespace DalroTia
         /// <summary>
         /// Fills the report strings for report intModuleID (1 packing, 11 tray design, 26 tray
         /// results, 27 HP tray results, 15 mesh pad), names its layout in strReportFile and asks
-        /// the program to show it.
+        /// the program to show it. A tray report's result lines are captioned as the results
+        /// screen's lines.
         /// </summary>
         private void PrintMILATRAReport2(short intModuleID, bool isPreview)
         {
@@ -589,6 +590,7 @@ namespace DalroTia
                     string[] strR = strTrayResults(pLoad);
                     string[][] strLines = strReportLines();
                     for (int k = 0; k < strLines.Length; k++) strLines[k][n] = strR[2 * k + 1];
+                    strJetFloodName = strR[0]; strDcmBackupName = strR[4]; strTotalDPName = strR[10]; strCFactorName = strR[14];
                 }
                 if (intModuleID == 1)
                 {
@@ -608,6 +610,7 @@ namespace DalroTia
                 strPassesCountValue = TrayStd.intPasses.ToString();
                 strTwrAreaValue = Strings.Format(TrayStd.TwrAreaM2 / mUConv.AreaConversionFactor, "0.000");
                 FillTrayGeometry(isHPT ? TrayHP : TrayStd);
+                FillTrayValues(isHPT ? TrayHP : TrayStd);
                 if (isHPT) strHPTMinText = strHPTMinRatesTxt();
             }
             short intF = 0;

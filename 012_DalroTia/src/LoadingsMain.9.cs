@@ -178,6 +178,24 @@ namespace DalroTia
             strRadiusName = DcmField(6)[4];
         }
 
+        /// <summary>
+        /// The tray's own values on the tray design report, in the units shown: its flow path, its
+        /// weir length (captioned as the design screen's weir length row), its valve type as the
+        /// tray details screen names it, its valve count (captioned as the design screen's
+        /// quantity row, where that screen is open) and its active area. Nothing in the code gives
+        /// a swept-back value or captions the flow path, active area and swept-back lines.
+        /// </summary>
+        private void FillTrayValues(TrDTray pTray)
+        {
+            strFlowPathValue = strDcmValue(pTray, "FlowPathLgtMFull", mUConv.LengthConversionFactor);
+            strWeirLengthValue = strDcmValue(pTray.PanelA, "WeirLgtOutletM", mUConv.LengthConversionFactor);
+            strWeirLengthName = DcmField(7)[4];
+            strValveType = mTrayMain.strValveTypeName(false, pTray.intValveTypeNum);
+            strValveCountValue = pTray.Units > 0 ? Strings.Format(pTray.Units, "0") : "";
+            if (isTrayDefined) strValveCountName = ctlOn(frmTray, "lblTray3").Text;
+            strActiveAreaValue = strDcmValue(pTray, "ActiveAreaSqFt", mUConv.AreaConversionFactor / mUConv.M2toFt2CFac);
+        }
+
         #endregion
 
         #region Tools, pictures and close

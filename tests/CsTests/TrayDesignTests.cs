@@ -123,6 +123,10 @@ namespace CsTests
             frmDesign.mnuPreviewTrayDesign.PerformClick();
             Assert.Equal(new[] { "0.300", "0.300", "0.050", "0.040", lmAgain.strLengthUnit, "" },
                 new[] { lmAgain.strTop[1], lmAgain.strBottom[1], lmAgain.strWeirHt[1], lmAgain.strClearance[1], lmAgain.strL[1], lmAgain.strL[2] });
+            // and the tray's own lines in the units shown, captioned as the screens caption them.
+            Assert.Equal(new[] { "1.400", "Weir length", "Valves", "Valve Quantity", Microsoft.VisualBasic.Strings.Format(tray.FlowPathLgtFull, "0.000"),
+                Microsoft.VisualBasic.Strings.Format(tray.ActiveArea, "0.000"), "CFactor" }, new[] { lmAgain.strWeirLengthValue, lmAgain.strWeirLengthName,
+                lmAgain.strValveType, lmAgain.strValveCountName, lmAgain.strFlowPathValue, lmAgain.strActiveAreaValue, lmAgain.strCFactorName });
         }
     }
 }
