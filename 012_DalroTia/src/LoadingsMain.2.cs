@@ -346,8 +346,9 @@ namespace DalroTia
                     for (j = (short)(intIndex + 1); j <= 44; j++)
                     {
                         // Past off-center index 43, focus wraps to the center column on four-pass
-                        // trays and to tray box 0 otherwise.
-                        if (intIndex > 43)
+                        // trays and to tray box 0 otherwise. Indexes 25 to 32 have no box and are
+                        // passed over.
+                        if (j > 43)
                         {
                             if (TrayStd.intPasses == 4)
                             {
@@ -360,7 +361,7 @@ namespace DalroTia
 
                             break;
                         }
-                        else if (txtDcmOffCenter(j).Visible && !txtDcmOffCenter(j).ReadOnly)
+                        else if (txtDcmOffCenter(j)?.Visible == true && !txtDcmOffCenter(j).ReadOnly)
                         {
                             {
                                 tmpBX = txtDcmOffCenter(j);
@@ -504,7 +505,7 @@ namespace DalroTia
                             tmpBX = txtBoxTrayDown(modGeneral.MC_LOADFLDS.DCM_SIDE, 0);
                             break;
                         }
-                        else if (txtDcmOffCenter(j).Visible && !txtDcmOffCenter(j).ReadOnly)
+                        else if (txtDcmOffCenter(j)?.Visible == true && !txtDcmOffCenter(j).ReadOnly)
                         {
                             {
                                 tmpBX = txtDcmOffCenter(j);

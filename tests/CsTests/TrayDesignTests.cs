@@ -101,6 +101,20 @@ namespace CsTests
         }
 
         [Fact]
+        public void UpAndEnterOnAFourPassTrayPassTheOffCenterNumbersThatNoBoxHas()
+        {
+            Open();
+            frmDesign.cboPasses.SelectedIndex = 3;
+            foreach (var (strBox, intKey, strNext) in new[] { ("txtDcmOffcenter33", Keys.Up, "txtDcmOffcenter24"), ("txtDcmOffcenter43", Keys.Enter, "txtDcmCenter0") })
+            {
+                Control txt = frmDesign.Controls.Find(strBox, true)[0];
+                txt.Focus();
+                typeof(Control).GetMethod("OnKeyDown", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(txt, new object[] { new KeyEventArgs(intKey) });
+                Assert.Equal(strNext, frmDesign.ActiveControl.Name);
+            }
+        }
+
+        [Fact]
         public void Job3_ATrayDesignIsKeptWithItsCase()
         {
             LoadingsMain lm = Open();
