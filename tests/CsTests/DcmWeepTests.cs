@@ -68,7 +68,7 @@ namespace CsTests
         /// at once for an outlet weir longer than 1 in, so the panel's weir is shorter and its
         /// weir load is given directly.
         /// </summary>
-        private static wPnlRes LeakAt(short intValveType, bool isProValve, double dblVapCFS)
+        private static wPnlRes LeakAt(short intValveType, bool isProValve, double dblVapCFS, double dblParK2 = 0)
         {
             wTray tray = NewTray(intValveType);
             tray.isProValve = isProValve;
@@ -85,6 +85,8 @@ namespace CsTests
             res.VapLoadCFS = dblVapCFS * 0.08;
             res.LiqRateGPM = 300;
             res.LoadInWeirWithoutBypass = 5;
+            res.ParK2 = dblParK2;
+            res.ParS6 = 0.5;
             new GarvoNor.WpDMain().Leaking(pnl, ref res, tray);
             return res;
         }
@@ -112,6 +114,9 @@ namespace CsTests
             // The fixed valve's weep point converges, so its leak-25 and dump loads follow.
             wPnlRes fixedValve = LeakAt((short)ValveType.FixedValve, false, 150);
             Assert.True(fixedValve.pctLoadsAtWeepPointSellavik > 0 && fixedValve.pctLeak25Sellavik > 0 && fixedValve.pctDumpSellavik > 0);
+            // So does an improved valve's, given the dry-drop factor K2 that the pressure drop sets.
+            wPnlRes improved = LeakAt((short)ValveType.ImprovedType2, false, 150, 1.5);
+            Assert.True(improved.pctLoadsAtWeepPointSellavik > 0 && improved.pctDumpSellavik > 0);
 
             // Kittel: at the same C-factor and liquid load the RT section, with more open area,
             // weeps above 10 % and the CT section not at all.

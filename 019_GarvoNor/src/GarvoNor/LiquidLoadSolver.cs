@@ -125,7 +125,7 @@ namespace GarvoNor
                     {
                         // ParK2 of zero would divide by zero below, so the result stays 0.
                         if (pnl_res_pf_pointer.ParK2 == (double)0M) return result;
-                        vflod = Math.Exp((double)21M * xh / (xh + (double)10M));
+                        vflod = Math.Exp(-(double)21M * xh / (xh + (double)10M));
 
                         sfact = (double)1M;
                         if (fFlowPrevPnl > (double)0.2530M)
