@@ -12,13 +12,8 @@ namespace GarvoNor
     /// </summary>
     public class WpDFRIC
     {
-        TrayFunc tfunc;
-        UConv udisp;
-        public WpDFRIC()
-        {
-            this.tfunc = new AlleRio.TrayFunc();
-            this.udisp = new UConv();
-        }
+        TrayFunc tfunc = new TrayFunc();
+        UConv udisp = new UConv();
         internal void ComputeWeepFriction(wTray tray_pf_pointer, Panel panel_pf_pointer, ref wPnlRes pnl_res_pf_pointer)
         {
             double fmif = 0;
