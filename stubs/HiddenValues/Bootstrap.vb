@@ -30,7 +30,7 @@ Namespace Bootstrap
         End Function
     End Class
 
-    ''' <summary> Hidden texts of 017 KGTrayCalcDesign/BelneVia. </summary>
+    ''' <summary> Hidden texts of 017 KGTrayCalcDesign (TrDTray.GeomCalc and others). </summary>
     Public NotInheritable Class ResourceLoader
         Public Shared Function LookupString(ByVal intKey As Integer) As String
             Return CStr(intKey)
