@@ -27,14 +27,14 @@ Public NotInheritable Class modMain
     End Function
 End Class
 
-''' <summary> Hidden message texts of 017 KGTrayCalcDesign (TrDTray.12). </summary>
+''' <summary> Hidden message texts of 017 KGTrayCalcDesign (TrDTray.DowncomerPlacement). </summary>
 Public NotInheritable Class KGMessages
     Public Shared Function Message(ByVal intKey As Integer) As String
         Return CStr(intKey)
     End Function
 End Class
 
-''' <summary> Hidden message text of 017 KGTrayCalcDesign (TrDTray.11); the key is in the member's name. </summary>
+''' <summary> Hidden message text of 017 KGTrayCalcDesign (TrDTray.DowncomerDesign); the key is in the member's name. </summary>
 Public NotInheritable Class frmErrMsgs
     Public Shared ReadOnly Property strErrMsg1119() As String
         Get

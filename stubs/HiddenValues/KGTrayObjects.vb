@@ -4,7 +4,7 @@ Option Strict Off
 Option Explicit On
 
 Namespace KGTrayObjects
-    ''' <summary> Hidden number of 017 KGTrayCalcDesign (TrDTray.26: KGTrayObjects.Tray.a). </summary>
+    ''' <summary> Hidden number of 017 KGTrayCalcDesign (TrDTray.BubbleCapDimensions: KGTrayObjects.Tray.a). </summary>
     Public NotInheritable Class Tray
         Public Shared Function a(ByVal intKey As Integer) As Integer
             Return 1

@@ -4,7 +4,7 @@ Option Strict Off
 Option Explicit On
 
 Namespace [Shared]
-    ''' <summary> Hidden numbers of 017 KGTrayCalcDesign (TrDTray.20: [Shared].ConstantTable). </summary>
+    ''' <summary> Hidden numbers of 017 KGTrayCalcDesign (TrDTray.DesignTray: [Shared].ConstantTable). </summary>
     Public NotInheritable Class ConstantTable
         Public Shared Function ts(ByVal intKey As Integer) As Double
             Return 1

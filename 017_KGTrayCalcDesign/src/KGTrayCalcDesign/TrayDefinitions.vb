@@ -6,7 +6,7 @@ Option Explicit On
 ' plain distinct numbers, kept apart from KGTrayObjects.TrayHelper.ValveType (1 to 22).
 
 Namespace KGTrayCalcUF
-    ''' <summary> Plain numbers and flags of the rating routines (TrDTray.28). </summary>
+    ''' <summary> Plain numbers and flags of the rating routines (TrDTray.TrayHydrCalc). </summary>
     Public NotInheritable Class clsConstants
         Public Const CSINGLE0 As Single = 0
         Public Const CSHORT0 As Short = 0
@@ -31,7 +31,7 @@ Namespace KGTrayCalcUF
 End Namespace
 
 Namespace KGTrayObjects
-    ''' <summary> Pass codes, flow shares and SF/valve codes of the per-panel chain (TrDTray.31). </summary>
+    ''' <summary> Pass codes, flow shares and SF/valve codes of the per-panel chain (TrDTray.PanelResults). </summary>
     Public Module KGTrayData
         ' Pass codes as held in wTray.intPasses (tray type 1, 2, 3, 4 or 6), in rising order.
         Public Const rt1Pass As Short = 1
@@ -59,7 +59,7 @@ Namespace KGTrayObjects
 End Namespace
 
 Namespace KGDefinitions
-    ''' <summary> Valve numbers and sizes of the panel layout (TrDTray.15). </summary>
+    ''' <summary> Valve numbers and sizes of the panel layout (TrDTray.ApplyDesignToPanel). </summary>
     Public Module KGConst
         Public Const VavTypA1 As Short = 1
         Public Const VavTypX1 As Short = 23
@@ -106,7 +106,7 @@ Namespace KGDefinitions
         End Function
     End Module
 
-    ''' <summary> Downcomer and panel segment codes (TrDTray.15). </summary>
+    ''' <summary> Downcomer and panel segment codes (TrDTray.ApplyDesignToPanel). </summary>
     Public Module Enums
         Public Const DcmSegLarcFull As Short = 7
         Public Const DcmSegBaffleD As Short = 8
@@ -123,7 +123,7 @@ Namespace KGDefinitions
         End Enum
     End Module
 
-    ''' <summary> Downcomer kinds (Downcomer.intType) and plate arrangements (TrDTray.18). </summary>
+    ''' <summary> Downcomer kinds (Downcomer.intType) and plate arrangements (TrDTray.DowncomerArea). </summary>
     Public Module Enumerations
         Public Enum TypeDowncomer As Short
             Seg1 = 1
@@ -196,7 +196,7 @@ Namespace KGTrayCalcDesign
         Public Const sFST As Double = 0.00635
     End Module
 
-    ''' <summary> Valve numbers of the weep models (TrDTray.29). </summary>
+    ''' <summary> Valve numbers of the weep models (TrDTray.WeepResults). </summary>
     Public NotInheritable Class CP
         Public Const VNum_SSSU As Short = 53
         Public Const VNum_GI1 As Short = 54
