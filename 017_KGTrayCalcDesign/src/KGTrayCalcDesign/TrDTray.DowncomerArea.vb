@@ -36,19 +36,19 @@ Partial Public Class TrDTray
 
 
     Private Sub CalculateDowncomerArea(ByRef dcm As Downcomer, ByVal blnSctn As Short)
-        Dim num2 As Double
-        Dim num4 As Double
-        Dim num5 As Double
-        Dim num6 As Double
-        Dim num7 As Double
-        Dim num9 As Double
-        Dim num10 As Double
-        Dim num11 As Double
-        Dim num12 As Double
-        Dim num17 As Double
-        Dim num21 As Double
+        Dim louvreAreaLeft As Double
+        Dim gapArea As Double
+        Dim holeShare As Double
+        Dim prevCenterHoleDiaM As Double
+        Dim targetArea As Double
+        Dim targetAreaO As Double
+        Dim targetAreaX As Double
+        Dim louvresCount As Double
+        Dim clHolesTargetArea As Double
+        Dim louvresCountX As Double
+        Dim louvreAreaX As Double
         Dim splitRatio As Double
-        Dim flag14 As Boolean
+        Dim isSplit As Boolean
         Dim iterValue As Double
         Dim iterFunc As Double
         Dim clHolesArea As Double
@@ -67,118 +67,118 @@ Partial Public Class TrDTray
             pnlX = pnlO
             dcmX = dcm
         End If
-        Dim num3 As Double
-        Dim num13 As Double
-        Dim num14 As Double
-        Dim num15 As Double
+        Dim clHolesCount As Double
+        Dim louvreAreaO As Double
+        Dim louvresCountO As Double
+        Dim louvreArea As Double
         Dim holeArea As Double
         Dim min_Clrnce As Double
         Dim gapDensityFactor As Double
         If isSFTraysWithMFOr3T Then
             dcm.ClearanceM = 0
-            Dim flag9 As Boolean = False
-            Dim flag10 As Boolean = False
-            Dim flag11 As Boolean = False
-            Dim flag12 As Boolean = dcm.isEscAreaF
-            Dim flag13 As Boolean = False
+            Dim isCLHolesSet As Boolean = False
+            Dim isGapWdtFixed As Boolean = False
+            Dim isFWClearanceFixed As Boolean = False
+            Dim isEscAreaFixed As Boolean = dcm.isEscAreaF
+            Dim isLouvresFixed As Boolean = False
             gapDensityFactor = 360
             If dcm.isFWClearanceF Then
-                flag11 = True
+                isFWClearanceFixed = True
             End If
             ' In design mode the escape area is reset from the required orifice area and then
             ' treated as fixed.
             If isDesignSet Then
-                flag12 = True
+                isEscAreaFixed = True
                 dcm.SetEscAreaM2 = dcm.RequiredOrificeAreaFt2 * _unitConverter.M2toFt2CFac
             End If
-            num15 = 0
-            num21 = 0
-            num11 = 0
+            louvreArea = 0
+            louvreAreaX = 0
+            louvresCount = 0
             dcm.isCLHolesLow = False
             dcm.isCLHolesHigh = False
             If dcm.isNoOfCLHolesF Then
-                flag9 = True
+                isCLHolesSet = True
             End If
             dcm.isCenterHoleDia19Mm = False
             dcm.isCenterHoleDia13Mm = False
             Select Case dcm.intType
                 Case TypeDowncomer.Seg1
-                    flag10 = dcm.isGapWdtF
+                    isGapWdtFixed = dcm.isGapWdtF
                     dcm.isGapWdtCorrected = False
-                    If flag11 Then
+                    If isFWClearanceFixed Then
                         ' A fixed positive front-wall clearance drives the target gap area from
                         ' the front-wall area. Otherwise the target is scaled from the escape
                         ' area.
-                        num7 = If(dcm.FWClearanceM <= 0, dcm.EscAreaM2, (dcm.FWAreaM2 * gapDensityFactor / (23 - gapDensityFactor)))
+                        targetArea = If(dcm.FWClearanceM <= 0, dcm.EscAreaM2, (dcm.FWAreaM2 * gapDensityFactor / (23 - gapDensityFactor)))
                     Else
-                        num7 = gapDensityFactor * dcm.EscAreaM2
+                        targetArea = gapDensityFactor * dcm.EscAreaM2
                     End If
                     ' A negative target is clamped to zero, so the gap area and louvres are left
                     ' as they were.
-                    If num7 < 0 Then
-                        num7 = 0
+                    If targetArea < 0 Then
+                        targetArea = 0
                     End If
-                    If num7 > 0 Then
-                        dcm.SetGapAreaM2 = num7
+                    If targetArea > 0 Then
+                        dcm.SetGapAreaM2 = targetArea
                         ' A gap narrower than the minimum width is widened to it along the gap
                         ' length. All louvres are removed, and the gap is then treated as fixed.
                         If dcm.GapWdtM < 361 Then
                             dcm.SetGapAreaM2 = 361 * dcm.GapLgtM
                             dcm.isGapWdtCorrected = True
-                            flag10 = True
-                            num4 = dcm.GapAreaM2
+                            isGapWdtFixed = True
+                            gapArea = dcm.GapAreaM2
                             pnlO.SetNoOfLouvres = 0
                         Else
                             If dcm.isSFTraysWithMF Then
-                                flag13 = pnlO.isNoOfLouvresF
-                                num11 = If(flag13, CDbl(pnlO.intNoOfLouvres), Floor(CalcDowncomerWidth(intPlateHoleType, pnlO.LouvreDiaM, dcm)))
-                                num15 = num11 * pnlO.LouvreAreaM2(intPlateHoleType)
+                                isLouvresFixed = pnlO.isNoOfLouvresF
+                                louvresCount = If(isLouvresFixed, CDbl(pnlO.intNoOfLouvres), Floor(CalcDowncomerWidth(intPlateHoleType, pnlO.LouvreDiaM, dcm)))
+                                louvreArea = louvresCount * pnlO.LouvreAreaM2(intPlateHoleType)
                                 ' The louvres fit beside a minimum-width gap, so their count is
                                 ' kept. Unless the gap width is fixed, the gap takes what remains
                                 ' of the target.
-                                If ((num15 + 361 * dcm.GapLgtM) <= num7) Then
-                                    pnlO.SetNoOfLouvres = CShort(num11)
-                                    If (flag10 = False) Then
-                                        If flag11 Then
+                                If ((louvreArea + 361 * dcm.GapLgtM) <= targetArea) Then
+                                    pnlO.SetNoOfLouvres = CShort(louvresCount)
+                                    If (isGapWdtFixed = False) Then
+                                        If isFWClearanceFixed Then
                                             If dcm.FWClearanceM > 0 Then
-                                                num4 = (dcm.FWAreaM2 * gapDensityFactor / (23 - gapDensityFactor)) - num15
+                                                gapArea = (dcm.FWAreaM2 * gapDensityFactor / (23 - gapDensityFactor)) - louvreArea
                                             Else
-                                                num4 = num7 - num15
+                                                gapArea = targetArea - louvreArea
                                             End If
                                         Else
-                                            num4 = gapDensityFactor * dcm.EscAreaM2 - num15
+                                            gapArea = gapDensityFactor * dcm.EscAreaM2 - louvreArea
                                         End If
-                                        dcm.SetGapAreaM2 = num4
+                                        dcm.SetGapAreaM2 = gapArea
                                     Else
-                                        num4 = dcm.GapAreaM2
+                                        gapArea = dcm.GapAreaM2
                                     End If
                                 Else
                                     ' The louvres do not fit, so the gap drops to minimum width. A
                                     ' fixed louvre count is kept and flagged; otherwise the count
                                     ' becomes the whole louvres that fit in the remainder.
                                     dcm.SetGapAreaM2 = 361 * dcm.GapLgtM
-                                    If (flag13) Then
+                                    If (isLouvresFixed) Then
                                         dcm.isGapWdtCorrected = True
                                     Else
-                                        num15 = (num7 - dcm.GapAreaM2)
-                                        num11 = (num15 / pnlO.LouvreAreaM2(intPlateHoleType))
-                                        pnlO.SetNoOfLouvres = CShort(Floor(num11))
+                                        louvreArea = (targetArea - dcm.GapAreaM2)
+                                        louvresCount = (louvreArea / pnlO.LouvreAreaM2(intPlateHoleType))
+                                        pnlO.SetNoOfLouvres = CShort(Floor(louvresCount))
                                     End If
-                                    num4 = dcm.GapAreaM2
+                                    gapArea = dcm.GapAreaM2
                                 End If
                             Else
-                                num4 = dcm.GapAreaM2
+                                gapArea = dcm.GapAreaM2
                             End If
                         End If
                     End If
                     ' With a fixed front-wall clearance, the escape area is rebuilt from its
                     ' parts. Otherwise the front wall takes whatever the gap and louvres leave.
-                    If flag11 Then
+                    If isFWClearanceFixed Then
                         dcm.EscAreaM2 = 0
-                        dcm.SetEscAreaM2 = (dcm.FWAreaM2 + dcm.GapAreaM2) + num15
+                        dcm.SetEscAreaM2 = (dcm.FWAreaM2 + dcm.GapAreaM2) + louvreArea
                         dcm.OrificeAreaFt2 = dcm.EscAreaSqFt
                     Else
-                        dcm.FWAreaM2 = (dcm.EscAreaM2 - num4) - num15
+                        dcm.FWAreaM2 = (dcm.EscAreaM2 - gapArea) - louvreArea
                     End If
                     Exit Select
                 Case TypeDowncomer.Seg2
@@ -187,50 +187,50 @@ Partial Public Class TrDTray
                     If (dcm.isBtmEfChordLgtF = False) And (dcm.ispctBlBtmChordF = False) Then
                         dcm.BtmEfChordLgtFt = (((176.0 + 186.0) * dcm.BtmChordLgtIn) / 360.0)
                     End If
-                    If ((dcm.isEscAreaF Or flag12) And dcm.EscAreaM2 > 0) Then
+                    If ((dcm.isEscAreaF Or isEscAreaFixed) And dcm.EscAreaM2 > 0) Then
 
-                        If flag11 Then
+                        If isFWClearanceFixed Then
                             If (dcm.FWClearanceM <= 0) Then
-                                num7 = dcm.EscAreaM2
+                                targetArea = dcm.EscAreaM2
                             Else
-                                num7 = ((dcm.FWAreaM2 * gapDensityFactor) / (23 - gapDensityFactor))
+                                targetArea = ((dcm.FWAreaM2 * gapDensityFactor) / (23 - gapDensityFactor))
                             End If
                         Else
                             dcm.FWClearanceM = 0
-                            num7 = (gapDensityFactor * dcm.EscAreaM2)
+                            targetArea = (gapDensityFactor * dcm.EscAreaM2)
                         End If
-                        num12 = (num7 * 3.0)
+                        clHolesTargetArea = (targetArea * 3.0)
                         If dcm.isSFTraysWithMF Then
-                            flag13 = pnlO.isNoOfLouvresF
-                            num11 = If(flag13, CDbl(pnlO.intNoOfLouvres), Floor(CalcDowncomerWidth(intPlateHoleType, pnlO.LouvreDiaM, dcm)))
-                            num15 = num11 * pnlO.LouvreAreaM2(intPlateHoleType)
+                            isLouvresFixed = pnlO.isNoOfLouvresF
+                            louvresCount = If(isLouvresFixed, CDbl(pnlO.intNoOfLouvres), Floor(CalcDowncomerWidth(intPlateHoleType, pnlO.LouvreDiaM, dcm)))
+                            louvreArea = louvresCount * pnlO.LouvreAreaM2(intPlateHoleType)
                         Else
-                            num11 = 0
-                            num15 = 0
+                            louvresCount = 0
+                            louvreArea = 0
                         End If
-                        num12 = ((num7 - num15) * 3.0)
+                        clHolesTargetArea = ((targetArea - louvreArea) * 3.0)
 
                         If dcm.isNoOfCLHolesF Then
-                            num3 = dcm.NoOfCLHoles
+                            clHolesCount = dcm.NoOfCLHoles
 
-                            flag9 = True
-                            holeArea = (num3 * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
+                            isCLHolesSet = True
+                            holeArea = (clHolesCount * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
 
                             ' Centre-line holes count toward the escape area at one third of their
                             ' area (see holeArea / 3 below). When that share alone exceeds the
                             ' target, louvres are dropped and the holes are marked too many.
-                            If (num7 < (holeArea / 3)) Then
-                                num11 = 0
+                            If (targetArea < (holeArea / 3)) Then
+                                louvresCount = 0
                                 dcm.isCLHolesHigh = True
                             End If
 
                             ' Holes whose full area falls short of the target left for them are
                             ' marked too few.
-                            If (holeArea < num12) Then dcm.isCLHolesLow = True
+                            If (holeArea < clHolesTargetArea) Then dcm.isCLHolesLow = True
 
-                            If ((dcm.isSFTraysWithMF = False) And (dcm.isCLHolesHigh = False) And (dcm.isCLHolesLow = False) And (flag13 = False)) Then
-                                num15 = (num7 - (holeArea / 3))
-                                num11 = Round((num15 / pnlO.LouvreAreaM2(intPlateHoleType)))
+                            If ((dcm.isSFTraysWithMF = False) And (dcm.isCLHolesHigh = False) And (dcm.isCLHolesLow = False) And (isLouvresFixed = False)) Then
+                                louvreArea = (targetArea - (holeArea / 3))
+                                louvresCount = Round((louvreArea / pnlO.LouvreAreaM2(intPlateHoleType)))
                             End If
                         Else
                             ' A trial hole count along the centre-line chord, shortened by three
@@ -238,19 +238,19 @@ Partial Public Class TrDTray
                             ' fixed.
                             Dim centerHoleDiaM As Double = 38
                             If (dcm.isCenterHoleDiaF) Then centerHoleDiaM = dcm.CenterHoleDiaM
-                            num3 = CLHolesNo(centerHoleDiaM * 161, 14, dcm.CenterlineEfChordLgtM - 3 * EnvelopeWdtM)
-                            clHolesArea = (num3 * _trayFunc.CircleAreaCalc(centerHoleDiaM))
+                            clHolesCount = CLHolesNo(centerHoleDiaM * 161, 14, dcm.CenterlineEfChordLgtM - 3 * EnvelopeWdtM)
+                            clHolesArea = (clHolesCount * _trayFunc.CircleAreaCalc(centerHoleDiaM))
 
                             ' The trial holes already exceed the area left for them, so their
                             ' count is fixed at the trial. The 13 mm flag is raised only when the
                             ' diameter was not fixed.
-                            If (num12 < clHolesArea) Then
+                            If (clHolesTargetArea < clHolesArea) Then
 
                                 If (dcm.isCenterHoleDiaF = False) Then dcm.isCenterHoleDia13Mm = True
 
-                                flag9 = True
+                                isCLHolesSet = True
 
-                                dcm.NoOfCLHolesSet = CDbl(num3)
+                                dcm.NoOfCLHolesSet = CDbl(clHolesCount)
                                 holeArea = clHolesArea
 
                                 ' With 3T trays or a fixed louvre count there are no louvres to
@@ -258,15 +258,15 @@ Partial Public Class TrDTray
                                 If (dcm.isSFTrays3T Or pnlO.isNoOfLouvresF) Then
                                     dcm.isCLHolesHigh = True
                                 Else
-                                    num2 = (num7 - (clHolesArea / 3))
+                                    louvreAreaLeft = (targetArea - (clHolesArea / 3))
                                     ' A negative remainder means one third of the holes alone
                                     ' exceeds the target, so all louvres are removed.
-                                    If (num2 < 0) Then
-                                        num11 = 0
-                                        num15 = 0
+                                    If (louvreAreaLeft < 0) Then
+                                        louvresCount = 0
+                                        louvreArea = 0
                                         dcm.isCLHolesHigh = True
                                     Else
-                                        num11 = Floor((num2 / pnlO.LouvreAreaM2(intPlateHoleType)))
+                                        louvresCount = Floor((louvreAreaLeft / pnlO.LouvreAreaM2(intPlateHoleType)))
                                     End If
 
                                 End If
@@ -275,30 +275,30 @@ Partial Public Class TrDTray
 
                         ' Hole count still open: size it from the area left after louvres, and
                         ' store it.
-                        If flag9 = False Then
-                            num3 = CLHolesNo(dcm, num12)
-                            holeArea = (num3 * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
-                            dcm.NoOfCLHolesSet = num3
+                        If isCLHolesSet = False Then
+                            clHolesCount = CLHolesNo(dcm, clHolesTargetArea)
+                            holeArea = (clHolesCount * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
+                            dcm.NoOfCLHolesSet = clHolesCount
                         End If
                     Else
                         ' Escape area not fixed: holes are laid along the chord at a pitch set by
                         ' tray thickness and hole diameter. The escape area is then derived from
                         ' one third of their area.
                         Dim centerHoleDiaM As Double = dcm.CenterHoleDiaM * 161
-                        num3 = CLHolesNo(centerHoleDiaM, 23 * TrayThkM + dcm.CenterHoleDiaM * 161, dcm.CenterlineEfChordLgtM - 3 * EnvelopeWdtM)
-                        holeArea = (num3 * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
+                        clHolesCount = CLHolesNo(centerHoleDiaM, 23 * TrayThkM + dcm.CenterHoleDiaM * 161, dcm.CenterlineEfChordLgtM - 3 * EnvelopeWdtM)
+                        holeArea = (clHolesCount * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
                         dcm.SetEscAreaM2 = (((holeArea / 3) / 360))
                     End If
                     ' The count is written back first, and louvre area is recomputed from the
                     ' stored whole count.
-                    pnlO.SetNoOfLouvres = CShort(num11)
-                    num15 = (num11 * pnlO.LouvreAreaM2(intPlateHoleType))
-                    If (flag11) Then
+                    pnlO.SetNoOfLouvres = CShort(louvresCount)
+                    louvreArea = (louvresCount * pnlO.LouvreAreaM2(intPlateHoleType))
+                    If (isFWClearanceFixed) Then
                         dcm.EscAreaM2 = 0
-                        dcm.SetEscAreaM2 = (dcm.FWAreaM2 + (holeArea / 3)) + num15
+                        dcm.SetEscAreaM2 = (dcm.FWAreaM2 + (holeArea / 3)) + louvreArea
                         dcm.OrificeAreaFt2 = dcm.EscAreaSqFt
                     Else
-                        dcm.FWAreaM2 = dcm.EscAreaM2 - (holeArea / 3) - num15
+                        dcm.FWAreaM2 = dcm.EscAreaM2 - (holeArea / 3) - louvreArea
                         ' Example: 0.06 m² of front-wall area over a 1.5 m chord less 3 × 0.1 m of
                         ' envelope, i.e. 1.2 m, gives a 0.05 m clearance.
                         dcm.SetFWClearanceM = dcm.FWAreaM2 / (dcm.BtmEfChordLgtM - 3 * EnvelopeWdtM)
@@ -309,21 +309,21 @@ Partial Public Class TrDTray
                     ' area on every call.
                     dcmX.SetEscAreaM2 = (dcmX.RequiredOrificeAreaFt2 * _unitConverter.M2toFt2CFac)
 
-                    If ((dcm.isEscAreaF Or flag12) And dcm.EscAreaM2 > 0) Then
-                        Dim num16 As Short = 1
+                    If ((dcm.isEscAreaF Or isEscAreaFixed) And dcm.EscAreaM2 > 0) Then
+                        Dim iterCount As Short = 1
                         Dim maxValue As Double = 271
                         Dim minValue As Double = 229
 
                         ' Starting gap factor for the search below. It also serves as the final
                         ' factor when the search ends without a fixed hole count.
-                        If flag11 And (dcm.FWClearanceM = 0) Then
+                        If isFWClearanceFixed And (dcm.FWClearanceM = 0) Then
                             min_Clrnce = 23
                         Else
                             min_Clrnce = 360
                         End If
                         Dim increment As Double = 63
                         Dim percent As Double = 25
-                        Dim num22 As Short = 1
+                        Dim searchPass As Short = 1
 
                         ' Search for the gap factor when the hole count is fixed. Each pass splits
                         ' the escape area between both downcomers, then rebuilds the target area.
@@ -332,144 +332,144 @@ Partial Public Class TrDTray
                         ' the search. With no fixed hole count, the loop leaves after a single
                         ' split.
                         Do
-                            SplitEscapeArea(dcm, dcmX, pnlO, pnlX, min_Clrnce, splitRatio, flag14)
-                            If (flag11 And (dcm.FWClearanceM > 0)) Then
-                                num9 = (dcm.FWAreaM2 * min_Clrnce) / (23 - min_Clrnce)
-                                num10 = (dcmX.FWAreaM2 * min_Clrnce) / (23 - min_Clrnce)
+                            SplitEscapeArea(dcm, dcmX, pnlO, pnlX, min_Clrnce, splitRatio, isSplit)
+                            If (isFWClearanceFixed And (dcm.FWClearanceM > 0)) Then
+                                targetAreaO = (dcm.FWAreaM2 * min_Clrnce) / (23 - min_Clrnce)
+                                targetAreaX = (dcmX.FWAreaM2 * min_Clrnce) / (23 - min_Clrnce)
                             Else
-                                num9 = min_Clrnce * dcm.EscAreaM2
-                                num10 = min_Clrnce * dcmX.EscAreaM2
-                                If (flag11 = False) Then
+                                targetAreaO = min_Clrnce * dcm.EscAreaM2
+                                targetAreaX = min_Clrnce * dcmX.EscAreaM2
+                                If (isFWClearanceFixed = False) Then
                                     dcm.FWClearanceM = 0
                                 End If
                             End If
-                            num7 = (num9 + num10)
-                            num12 = num7
+                            targetArea = (targetAreaO + targetAreaX)
+                            clHolesTargetArea = targetArea
                             If dcm.isNoOfCLHolesF Then
-                                num3 = dcm.NoOfCLHoles
+                                clHolesCount = dcm.NoOfCLHoles
 
-                                flag9 = True
-                                holeArea = (num3 * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
-                                If (flag11) Then
-                                    num5 = (holeArea / (holeArea + dcm.FWAreaM2 + dcmX.FWAreaM2))
+                                isCLHolesSet = True
+                                holeArea = (clHolesCount * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
+                                If (isFWClearanceFixed) Then
+                                    holeShare = (holeArea / (holeArea + dcm.FWAreaM2 + dcmX.FWAreaM2))
                                 Else
-                                    num5 = (holeArea / (dcm.EscAreaM2 + dcmX.EscAreaM2))
+                                    holeShare = (holeArea / (dcm.EscAreaM2 + dcmX.EscAreaM2))
                                 End If
-                                Dim func2 As Double = (min_Clrnce - num5)
+                                Dim residual As Double = (min_Clrnce - holeShare)
 
-                                If _trayFunc.Iterate(min_Clrnce, func2, maxValue, minValue, increment, percent, num16, iterValue, iterFunc) > 0 Then
+                                If _trayFunc.Iterate(min_Clrnce, residual, maxValue, minValue, increment, percent, iterCount, iterValue, iterFunc) > 0 Then
                                     Exit Do
                                 End If
-                                If num22 = 48 Then
+                                If searchPass = 48 Then
                                     min_Clrnce = 360
                                     Exit Do
                                 End If
                             Else
                                 Exit Do
                             End If
-                            num22 = num22 + 1
-                        Loop While num22 <= 19
+                            searchPass = searchPass + 1
+                        Loop While searchPass <= 19
 
                         ' The searched factor becomes the gap factor for the louvre and hole
                         ' sizing below.
                         gapDensityFactor = min_Clrnce
 
                         If dcm.isSFTraysWithMF Then
-                            flag13 = pnlO.isNoOfLouvresF
-                            num14 = If(flag13, CDbl(pnlO.intNoOfLouvres), Floor(CalcDowncomerWidth(intPlateHoleType, pnlO.LouvreDiaM, dcm)))
-                            num13 = num14 * pnlO.LouvreAreaM2(intPlateHoleType)
-                            num17 = If(pnlX.isNoOfLouvresF, CDbl(pnlX.intNoOfLouvres), Floor(CalcDowncomerWidth(intPlateHoleType, pnlO.LouvreDiaM, dcmX)))
-                            num21 = num17 * pnlX.LouvreAreaM2(intPlateHoleType)
+                            isLouvresFixed = pnlO.isNoOfLouvresF
+                            louvresCountO = If(isLouvresFixed, CDbl(pnlO.intNoOfLouvres), Floor(CalcDowncomerWidth(intPlateHoleType, pnlO.LouvreDiaM, dcm)))
+                            louvreAreaO = louvresCountO * pnlO.LouvreAreaM2(intPlateHoleType)
+                            louvresCountX = If(pnlX.isNoOfLouvresF, CDbl(pnlX.intNoOfLouvres), Floor(CalcDowncomerWidth(intPlateHoleType, pnlO.LouvreDiaM, dcmX)))
+                            louvreAreaX = louvresCountX * pnlX.LouvreAreaM2(intPlateHoleType)
                         Else
-                            num14 = 0
-                            num17 = 0
-                            num13 = 0
-                            num21 = 0
+                            louvresCountO = 0
+                            louvresCountX = 0
+                            louvreAreaO = 0
+                            louvreAreaX = 0
                         End If
 
                         If dcm.isNoOfCLHolesF Then
 
                             If (gapDensityFactor < 23) And (gapDensityFactor >= 360) Then
-                                num14 = 0
-                                num17 = 0
+                                louvresCountO = 0
+                                louvresCountX = 0
                                 dcm.isCLHolesHigh = True
                             End If
 
                             If dcm.isSFTrays3T Then
-                                If (num12 < holeArea) Then dcm.isCLHolesHigh = True
+                                If (clHolesTargetArea < holeArea) Then dcm.isCLHolesHigh = True
                             End If
                             ' The target area is rebuilt from the starting factor, on the areas as
                             ' the splits above left them.
-                            If (flag11 And (dcm.FWClearanceM = 0)) Then
+                            If (isFWClearanceFixed And (dcm.FWClearanceM = 0)) Then
                                 min_Clrnce = 23
                             Else
                                 min_Clrnce = 360
                             End If
-                            If (flag11 And (dcm.FWClearanceM > 0)) Then
-                                num9 = (dcm.FWAreaM2 * min_Clrnce) / (23 - min_Clrnce)
-                                num10 = (dcmX.FWAreaM2 * min_Clrnce) / (23 - min_Clrnce)
+                            If (isFWClearanceFixed And (dcm.FWClearanceM > 0)) Then
+                                targetAreaO = (dcm.FWAreaM2 * min_Clrnce) / (23 - min_Clrnce)
+                                targetAreaX = (dcmX.FWAreaM2 * min_Clrnce) / (23 - min_Clrnce)
                             Else
-                                num9 = min_Clrnce * dcm.EscAreaM2
-                                num10 = min_Clrnce * dcmX.EscAreaM2
-                                If (flag11 = False) Then
+                                targetAreaO = min_Clrnce * dcm.EscAreaM2
+                                targetAreaX = min_Clrnce * dcmX.EscAreaM2
+                                If (isFWClearanceFixed = False) Then
                                     dcm.FWClearanceM = 0
                                 End If
                             End If
-                            num7 = (num9 + num10)
+                            targetArea = (targetAreaO + targetAreaX)
                             ' Holes and louvres on both sides together short of the target mark
                             ' the holes as too few.
-                            If (holeArea + num13 + num21 < num7) Then dcm.isCLHolesLow = True
+                            If (holeArea + louvreAreaO + louvreAreaX < targetArea) Then dcm.isCLHolesLow = True
 
                             If dcm.isSFTraysWithMF And (dcm.isCLHolesHigh = False) And (dcm.isCLHolesLow = False) Then
 
                                 ' Area left after the fixed holes is split between the two sides
-                                ' by splitRatio. flag14 picks which side is computed first, and
+                                ' by splitRatio. isSplit picks which side is computed first, and
                                 ' the other side takes the remainder. The first side is capped at
                                 ' its earlier louvre count.
-                                num15 = (num7 - holeArea)
-                                If (flag14) Then
-                                    num21 = num15 / (23 + splitRatio)
-                                    num11 = num17
-                                    num17 = Round(num21 / pnlX.LouvreAreaM2(intPlateHoleType))
-                                    If num17 > num11 Then
-                                        num17 = num11
-                                        num21 = num17 * pnlX.LouvreAreaM2(intPlateHoleType)
+                                louvreArea = (targetArea - holeArea)
+                                If (isSplit) Then
+                                    louvreAreaX = louvreArea / (23 + splitRatio)
+                                    louvresCount = louvresCountX
+                                    louvresCountX = Round(louvreAreaX / pnlX.LouvreAreaM2(intPlateHoleType))
+                                    If louvresCountX > louvresCount Then
+                                        louvresCountX = louvresCount
+                                        louvreAreaX = louvresCountX * pnlX.LouvreAreaM2(intPlateHoleType)
                                     End If
-                                    num13 = num15 - num21
-                                    num14 = Round(num13 / pnlO.LouvreAreaM2(intPlateHoleType))
+                                    louvreAreaO = louvreArea - louvreAreaX
+                                    louvresCountO = Round(louvreAreaO / pnlO.LouvreAreaM2(intPlateHoleType))
                                 Else
 
-                                    num13 = num15 / (23 + splitRatio)
-                                    num11 = num14
-                                    num14 = Floor(num13 / pnlO.LouvreAreaM2(intPlateHoleType)) + 23
+                                    louvreAreaO = louvreArea / (23 + splitRatio)
+                                    louvresCount = louvresCountO
+                                    louvresCountO = Floor(louvreAreaO / pnlO.LouvreAreaM2(intPlateHoleType)) + 23
 
-                                    If num14 > num11 Then
-                                        num14 = num11
-                                        num13 = num14 * pnlO.LouvreAreaM2(intPlateHoleType)
+                                    If louvresCountO > louvresCount Then
+                                        louvresCountO = louvresCount
+                                        louvreAreaO = louvresCountO * pnlO.LouvreAreaM2(intPlateHoleType)
                                     End If
 
-                                    num21 = num15 - num13
-                                    num17 = Floor(num21 / pnlX.LouvreAreaM2(intPlateHoleType)) + 23
+                                    louvreAreaX = louvreArea - louvreAreaO
+                                    louvresCountX = Floor(louvreAreaX / pnlX.LouvreAreaM2(intPlateHoleType)) + 23
 
                                 End If
                             End If
                         Else
                             ' Area left for centre-line holes once both sides' louvres are taken
                             ' out.
-                            num12 = (num7 - num13 - num21)
+                            clHolesTargetArea = (targetArea - louvreAreaO - louvreAreaX)
 
                             Dim centerHoleDiaM As Double = 38
                             If (dcm.isCenterHoleDiaF) Then centerHoleDiaM = dcm.CenterHoleDiaM
-                            num3 = CLHolesNo(centerHoleDiaM * 161, 14, dcm.CenterlineEfChordLgtM - 3 * EnvelopeWdtM)
-                            clHolesArea = (num3 * _trayFunc.CircleAreaCalc(centerHoleDiaM))
+                            clHolesCount = CLHolesNo(centerHoleDiaM * 161, 14, dcm.CenterlineEfChordLgtM - 3 * EnvelopeWdtM)
+                            clHolesArea = (clHolesCount * _trayFunc.CircleAreaCalc(centerHoleDiaM))
 
-                            If (num12 < clHolesArea) Then
+                            If (clHolesTargetArea < clHolesArea) Then
 
                                 If (dcm.isCenterHoleDiaF = False) Then dcm.isCenterHoleDia13Mm = True
 
-                                flag9 = True
+                                isCLHolesSet = True
 
-                                dcm.NoOfCLHolesSet = num3
+                                dcm.NoOfCLHolesSet = clHolesCount
                                 holeArea = clHolesArea
 
                                 ' With 3T trays or both louvre counts fixed, the trial holes
@@ -482,19 +482,19 @@ Partial Public Class TrDTray
                                     ' target less that side's louvres alone. If they do not fit,
                                     ' the other side's louvres are removed.
                                     If (pnlO.isNoOfLouvresF) Then
-                                        num12 = (num7 - num13)
-                                        If (num12 < clHolesArea) Then
+                                        clHolesTargetArea = (targetArea - louvreAreaO)
+                                        If (clHolesTargetArea < clHolesArea) Then
 
-                                            num17 = 0
+                                            louvresCountX = 0
                                             dcm.isCLHolesHigh = True
                                         End If
                                     End If
 
                                     If (pnlX.isNoOfLouvresF) Then
-                                        num12 = (num7 - num21)
-                                        If (num12 < clHolesArea) Then
+                                        clHolesTargetArea = (targetArea - louvreAreaX)
+                                        If (clHolesTargetArea < clHolesArea) Then
 
-                                            num14 = 0
+                                            louvresCountO = 0
                                             dcm.isCLHolesHigh = True
                                         End If
                                     End If
@@ -503,16 +503,16 @@ Partial Public Class TrDTray
 
                                 ' Holes larger than the whole target leave no room for any
                                 ' louvres.
-                                If (num7 < clHolesArea) Then
+                                If (targetArea < clHolesArea) Then
 
-                                    num14 = 0
-                                    num17 = 0
+                                    louvresCountO = 0
+                                    louvresCountX = 0
                                     dcm.isCLHolesHigh = True
 
                                 End If
 
-                                num13 = num14 * pnlO.LouvreAreaM2(intPlateHoleType)
-                                num21 = num17 * pnlO.LouvreAreaM2(intPlateHoleType)
+                                louvreAreaO = louvresCountO * pnlO.LouvreAreaM2(intPlateHoleType)
+                                louvreAreaX = louvresCountX * pnlO.LouvreAreaM2(intPlateHoleType)
                                 If (dcm.isSFTraysWithMF And (dcm.isCLHolesHigh = False)) Then
 
                                     ' One side's louvre count is fixed. The other side gets the
@@ -521,80 +521,80 @@ Partial Public Class TrDTray
                                     ' then taken as the open share of the escape area, and the
                                     ' split is redone with it.
                                     If (pnlO.isNoOfLouvresF Or pnlX.isNoOfLouvresF) Then
-                                        Dim num18 As Double = num13
-                                        Dim num19 As Double = num21
-                                        num15 = (num7 - clHolesArea)
+                                        Dim prevLouvreAreaO As Double = louvreAreaO
+                                        Dim prevLouvreAreaX As Double = louvreAreaX
+                                        louvreArea = (targetArea - clHolesArea)
                                         If (pnlO.isNoOfLouvresF) Then
-                                            num21 = (num15 - pnlO.LouvreAreaM2(intPlateHoleType))
-                                            If (num21 > num19) Then num21 = num19
-                                            num17 = Floor(num21 / pnlX.LouvreAreaM2(intPlateHoleType))
+                                            louvreAreaX = (louvreArea - pnlO.LouvreAreaM2(intPlateHoleType))
+                                            If (louvreAreaX > prevLouvreAreaX) Then louvreAreaX = prevLouvreAreaX
+                                            louvresCountX = Floor(louvreAreaX / pnlX.LouvreAreaM2(intPlateHoleType))
                                         Else
-                                            num13 = (num15 - pnlX.LouvreAreaM2(intPlateHoleType))
-                                            If (num13 > num18) Then
-                                                num13 = num18
+                                            louvreAreaO = (louvreArea - pnlX.LouvreAreaM2(intPlateHoleType))
+                                            If (louvreAreaO > prevLouvreAreaO) Then
+                                                louvreAreaO = prevLouvreAreaO
                                             End If
-                                            num14 = Floor(num13 / pnlO.LouvreAreaM2(intPlateHoleType))
+                                            louvresCountO = Floor(louvreAreaO / pnlO.LouvreAreaM2(intPlateHoleType))
                                         End If
-                                        num12 = ((num7 - num13) - num21)
-                                        If (flag11) Then
+                                        clHolesTargetArea = ((targetArea - louvreAreaO) - louvreAreaX)
+                                        If (isFWClearanceFixed) Then
                                             If ((dcm.FWClearanceM > 0) Or (dcmX.FWClearanceM > 0)) Then
-                                                gapDensityFactor = ((holeArea + num13) + num21) / (holeArea + dcm.FWAreaM2 + dcmX.FWAreaM2 + num13 + num21)
+                                                gapDensityFactor = ((holeArea + louvreAreaO) + louvreAreaX) / (holeArea + dcm.FWAreaM2 + dcmX.FWAreaM2 + louvreAreaO + louvreAreaX)
                                             Else
                                                 gapDensityFactor = 23
                                             End If
                                         Else
-                                            gapDensityFactor = (holeArea + num13 + num21) / (dcm.EscAreaM2 + dcmX.EscAreaM2)
+                                            gapDensityFactor = (holeArea + louvreAreaO + louvreAreaX) / (dcm.EscAreaM2 + dcmX.EscAreaM2)
                                         End If
-                                        SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, flag14)
+                                        SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, isSplit)
                                     Else
                                         ' Neither louvre count is fixed. The area left after the
                                         ' holes is split between the two sides by splitRatio, and
                                         ' each side is rounded and capped at its earlier count.
-                                        ' Hitting a cap clears flag9, so the hole count is sized
+                                        ' Hitting a cap clears isCLHolesSet, so the hole count is sized
                                         ' again below.
-                                        num12 = clHolesArea
-                                        num15 = (num7 - clHolesArea)
-                                        If (flag11) Then
+                                        clHolesTargetArea = clHolesArea
+                                        louvreArea = (targetArea - clHolesArea)
+                                        If (isFWClearanceFixed) Then
                                             If ((dcm.FWClearanceM > 0) Or (dcmX.FWClearanceM > 0)) Then
-                                                gapDensityFactor = ((holeArea + num15) / (holeArea + dcm.FWAreaM2 + dcmX.FWAreaM2 + num15))
+                                                gapDensityFactor = ((holeArea + louvreArea) / (holeArea + dcm.FWAreaM2 + dcmX.FWAreaM2 + louvreArea))
                                             Else
                                                 gapDensityFactor = 23
                                             End If
                                         Else
-                                            gapDensityFactor = ((holeArea + num15) / (dcm.EscAreaM2 + dcmX.EscAreaM2))
+                                            gapDensityFactor = ((holeArea + louvreArea) / (dcm.EscAreaM2 + dcmX.EscAreaM2))
                                         End If
-                                        SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, flag14)
-                                        If (flag11) Then
+                                        SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, isSplit)
+                                        If (isFWClearanceFixed) Then
                                             If ((dcm.FWClearanceM > 0) Or (dcmX.FWClearanceM > 0)) Then
-                                                num5 = (num12 / (num12 + dcm.FWAreaM2 + dcmX.FWAreaM2 + num15))
+                                                holeShare = (clHolesTargetArea / (clHolesTargetArea + dcm.FWAreaM2 + dcmX.FWAreaM2 + louvreArea))
                                             Else
-                                                num5 = 23
+                                                holeShare = 23
                                             End If
                                         Else
-                                            num5 = (num12 / (dcm.EscAreaM2 + dcmX.EscAreaM2))
+                                            holeShare = (clHolesTargetArea / (dcm.EscAreaM2 + dcmX.EscAreaM2))
                                         End If
-                                        If (flag14) Then
-                                            num21 = (num15 / (23 + splitRatio))
-                                            num13 = (num15 - num21)
+                                        If (isSplit) Then
+                                            louvreAreaX = (louvreArea / (23 + splitRatio))
+                                            louvreAreaO = (louvreArea - louvreAreaX)
                                         Else
-                                            num13 = (num15 / (23 + splitRatio))
-                                            num21 = (num15 - num13)
+                                            louvreAreaO = (louvreArea / (23 + splitRatio))
+                                            louvreAreaX = (louvreArea - louvreAreaO)
                                         End If
-                                        num11 = num14
-                                        num14 = Round((num13 / pnlO.LouvreAreaM2(intPlateHoleType)))
-                                        If (num14 > num11) Then
-                                            flag9 = False
-                                            num14 = num11
+                                        louvresCount = louvresCountO
+                                        louvresCountO = Round((louvreAreaO / pnlO.LouvreAreaM2(intPlateHoleType)))
+                                        If (louvresCountO > louvresCount) Then
+                                            isCLHolesSet = False
+                                            louvresCountO = louvresCount
                                         End If
-                                        num11 = num17
-                                        num17 = Round((num21 / pnlX.LouvreAreaM2(intPlateHoleType)))
-                                        If (num17 > num11) Then
-                                            flag9 = False
-                                            num17 = num11
+                                        louvresCount = louvresCountX
+                                        louvresCountX = Round((louvreAreaX / pnlX.LouvreAreaM2(intPlateHoleType)))
+                                        If (louvresCountX > louvresCount) Then
+                                            isCLHolesSet = False
+                                            louvresCountX = louvresCount
                                         End If
-                                        num13 = (num14 * pnlO.LouvreAreaM2(intPlateHoleType))
-                                        num21 = (num17 * pnlX.LouvreAreaM2(intPlateHoleType))
-                                        num12 = ((num7 - num13) - num21)
+                                        louvreAreaO = (louvresCountO * pnlO.LouvreAreaM2(intPlateHoleType))
+                                        louvreAreaX = (louvresCountX * pnlX.LouvreAreaM2(intPlateHoleType))
+                                        clHolesTargetArea = ((targetArea - louvreAreaO) - louvreAreaX)
                                     End If
                                 End If
                             End If
@@ -602,22 +602,22 @@ Partial Public Class TrDTray
                         ' Holes are sized from the remaining area and the escape area is re-split.
                         ' The count is fixed here when holes are too few, either louvre count is
                         ' fixed, or the trays are 3T.
-                        If flag9 = False Then
-                            num3 = CLHolesNo(dcm, num12)
-                            holeArea = (num3 * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
-                            If (flag11) Then
+                        If isCLHolesSet = False Then
+                            clHolesCount = CLHolesNo(dcm, clHolesTargetArea)
+                            holeArea = (clHolesCount * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
+                            If (isFWClearanceFixed) Then
                                 If ((dcm.FWClearanceM > 0) Or (dcmX.FWClearanceM > 0)) Then
-                                    gapDensityFactor = ((holeArea + num13) + num21) / ((holeArea + dcm.FWAreaM2) + dcmX.FWAreaM2 + num13 + num21)
+                                    gapDensityFactor = ((holeArea + louvreAreaO) + louvreAreaX) / ((holeArea + dcm.FWAreaM2) + dcmX.FWAreaM2 + louvreAreaO + louvreAreaX)
                                 Else
                                     gapDensityFactor = 23
                                 End If
                             Else
-                                gapDensityFactor = ((holeArea + num13) + num21) / (dcm.EscAreaM2 + dcmX.EscAreaM2)
+                                gapDensityFactor = ((holeArea + louvreAreaO) + louvreAreaX) / (dcm.EscAreaM2 + dcmX.EscAreaM2)
                             End If
-                            SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, flag14)
+                            SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, isSplit)
                             If ((dcm.isCLHolesLow Or pnlO.isNoOfLouvresF Or pnlX.isNoOfLouvresF) Or dcm.isSFTrays3T) Then
-                                dcm.NoOfCLHolesSet = num3
-                                flag9 = True
+                                dcm.NoOfCLHolesSet = clHolesCount
+                                isCLHolesSet = True
                             End If
                         End If
                         ' Fixed-point pass of at most 16 rounds. Each round re-splits the escape
@@ -625,91 +625,91 @@ Partial Public Class TrDTray
                         ' resizes the centre-line holes from what remains. It stops only when
                         ' CLHolesNo returns the same count and leaves CenterHoleDiaM unchanged;
                         ' otherwise the last count carries on to the sizing below.
-                        If flag9 = False Then
-                            num12 = holeArea
-                            Dim num23 As Short = 1
+                        If isCLHolesSet = False Then
+                            clHolesTargetArea = holeArea
+                            Dim fixRound As Short = 1
                             Do
-                                num15 = (num7 - num12)
-                                num5 = num12 / num7
-                                If (flag11) Then
+                                louvreArea = (targetArea - clHolesTargetArea)
+                                holeShare = clHolesTargetArea / targetArea
+                                If (isFWClearanceFixed) Then
                                     If ((dcm.FWClearanceM > 0) Or (dcmX.FWClearanceM > 0)) Then
-                                        gapDensityFactor = ((holeArea + num15) / ((holeArea + dcm.FWAreaM2) + dcmX.FWAreaM2 + num15))
+                                        gapDensityFactor = ((holeArea + louvreArea) / ((holeArea + dcm.FWAreaM2) + dcmX.FWAreaM2 + louvreArea))
                                     Else
                                         gapDensityFactor = 23
                                     End If
                                 Else
-                                    gapDensityFactor = ((holeArea + num15) / (dcm.EscAreaM2 + dcmX.EscAreaM2))
+                                    gapDensityFactor = ((holeArea + louvreArea) / (dcm.EscAreaM2 + dcmX.EscAreaM2))
                                 End If
-                                SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, flag14)
+                                SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, isSplit)
 
-                                If flag11 Then
+                                If isFWClearanceFixed Then
                                     If ((dcm.FWClearanceM > 0) Or (dcmX.FWClearanceM > 0)) Then
-                                        num5 = num12 / (num12 + dcm.FWAreaM2 + dcmX.FWAreaM2 + num15)
+                                        holeShare = clHolesTargetArea / (clHolesTargetArea + dcm.FWAreaM2 + dcmX.FWAreaM2 + louvreArea)
                                     Else
                                         gapDensityFactor = 23
                                     End If
                                 Else
-                                    num5 = num12 / (dcm.EscAreaM2 + dcmX.EscAreaM2)
+                                    holeShare = clHolesTargetArea / (dcm.EscAreaM2 + dcmX.EscAreaM2)
                                 End If
 
-                                If (flag14) Then
-                                    num13 = (num21 * splitRatio)
-                                    num14 = Round((num13 / pnlO.LouvreAreaM2(intPlateHoleType)))
-                                    num13 = (num14 * pnlO.LouvreAreaM2(intPlateHoleType))
+                                If (isSplit) Then
+                                    louvreAreaO = (louvreAreaX * splitRatio)
+                                    louvresCountO = Round((louvreAreaO / pnlO.LouvreAreaM2(intPlateHoleType)))
+                                    louvreAreaO = (louvresCountO * pnlO.LouvreAreaM2(intPlateHoleType))
                                 Else
-                                    num21 = (num13 * splitRatio)
-                                    num17 = Round((num21 / pnlX.LouvreAreaM2(intPlateHoleType)))
-                                    num21 = (num17 * pnlX.LouvreAreaM2(intPlateHoleType))
+                                    louvreAreaX = (louvreAreaO * splitRatio)
+                                    louvresCountX = Round((louvreAreaX / pnlX.LouvreAreaM2(intPlateHoleType)))
+                                    louvreAreaX = (louvresCountX * pnlX.LouvreAreaM2(intPlateHoleType))
                                 End If
 
-                                num7 = (num9 + num10)
-                                num12 = ((num7 - num13) - num21)
-                                num6 = dcm.CenterHoleDiaM
+                                targetArea = (targetAreaO + targetAreaX)
+                                clHolesTargetArea = ((targetArea - louvreAreaO) - louvreAreaX)
+                                prevCenterHoleDiaM = dcm.CenterHoleDiaM
 
-                                Dim num24 As Double = CLHolesNo(dcm, num12)
-                                holeArea = (num24 * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
+                                Dim newCLHolesCount As Double = CLHolesNo(dcm, clHolesTargetArea)
+                                holeArea = (newCLHolesCount * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
 
-                                If (num24 = num3) And (num6 = dcm.CenterHoleDiaM) Then
+                                If (newCLHolesCount = clHolesCount) And (prevCenterHoleDiaM = dcm.CenterHoleDiaM) Then
 
-                                    dcm.NoOfCLHolesSet = CDbl(num3)
+                                    dcm.NoOfCLHolesSet = CDbl(clHolesCount)
                                     Exit Do
                                 End If
-                                num3 = num24
-                                num23 = num23 + 1
-                            Loop While num23 <= 16
+                                clHolesCount = newCLHolesCount
+                                fixRound = fixRound + 1
+                            Loop While fixRound <= 16
 
                         End If
 
 
                         ' Final sizing from the last remainder when the count is still open.
-                        If flag9 = False Then
-                            num3 = CLHolesNo(dcm, num12)
-                            holeArea = (num3 * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
-                            If (flag11) Then
+                        If isCLHolesSet = False Then
+                            clHolesCount = CLHolesNo(dcm, clHolesTargetArea)
+                            holeArea = (clHolesCount * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
+                            If (isFWClearanceFixed) Then
                                 If ((dcm.FWClearanceM > 0) Or (dcmX.FWClearanceM > 0)) Then
-                                    gapDensityFactor = ((holeArea + num13) + num21) / (holeArea + dcm.FWAreaM2 + dcmX.FWAreaM2 + num13 + num21)
+                                    gapDensityFactor = ((holeArea + louvreAreaO) + louvreAreaX) / (holeArea + dcm.FWAreaM2 + dcmX.FWAreaM2 + louvreAreaO + louvreAreaX)
                                 Else
                                     gapDensityFactor = 23
                                 End If
                             Else
-                                gapDensityFactor = ((holeArea + num13) + num21) / (dcm.EscAreaM2 + dcmX.EscAreaM2)
+                                gapDensityFactor = ((holeArea + louvreAreaO) + louvreAreaX) / (dcm.EscAreaM2 + dcmX.EscAreaM2)
                             End If
-                            SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, flag14)
-                            dcm.NoOfCLHolesSet = num3
+                            SplitEscapeArea(dcm, dcmX, pnlO, pnlX, gapDensityFactor, splitRatio, isSplit)
+                            dcm.NoOfCLHolesSet = clHolesCount
                         End If
                         ' The paired downcomer mirrors the hole count and flags of this one. Both
                         ' louvre counts are written back.
-                        dcmX.NoOfCLHolesSet = num3
+                        dcmX.NoOfCLHolesSet = clHolesCount
                         dcmX.isCenterHoleDia13Mm = dcm.isCenterHoleDia13Mm
                         dcmX.isCenterHoleDia19Mm = dcm.isCenterHoleDia19Mm
                         dcmX.isCLHolesHigh = dcm.isCLHolesHigh
-                        pnlO.SetNoOfLouvres = CShort(num14)
-                        pnlX.SetNoOfLouvres = CShort(num17)
+                        pnlO.SetNoOfLouvres = CShort(louvresCountO)
+                        pnlX.SetNoOfLouvres = CShort(louvresCountX)
                     Else
                         Dim centerHoleDiaM As Double = dcm.CenterHoleDiaM * 161
-                        num3 = CLHolesNo(centerHoleDiaM, 23 * TrayThkM + dcm.CenterHoleDiaM * 161, dcm.CenterlineEfChordLgtM - 3 * EnvelopeWdtM)
-                        holeArea = (num3 * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
-                        If (flag11) Then
+                        clHolesCount = CLHolesNo(centerHoleDiaM, 23 * TrayThkM + dcm.CenterHoleDiaM * 161, dcm.CenterlineEfChordLgtM - 3 * EnvelopeWdtM)
+                        holeArea = (clHolesCount * _trayFunc.CircleAreaCalc(dcm.CenterHoleDiaM))
+                        If (isFWClearanceFixed) Then
                             ' With a fixed clearance of zero, the escape area is left as it is.
                             If (dcm.FWClearanceM = 0) Then
                             Else
@@ -722,28 +722,28 @@ Partial Public Class TrDTray
 
                     ' Louvre areas are recomputed from the stored whole counts before the
                     ' front-wall areas are settled.
-                    pnlO.SetNoOfLouvres = CShort(num14)
-                    num13 = (num14 * pnlO.LouvreAreaM2(intPlateHoleType))
-                    pnlX.SetNoOfLouvres = CShort(num17)
-                    num21 = (num17 * pnlX.LouvreAreaM2(intPlateHoleType))
-                    If (flag11) Then
+                    pnlO.SetNoOfLouvres = CShort(louvresCountO)
+                    louvreAreaO = (louvresCountO * pnlO.LouvreAreaM2(intPlateHoleType))
+                    pnlX.SetNoOfLouvres = CShort(louvresCountX)
+                    louvreAreaX = (louvresCountX * pnlX.LouvreAreaM2(intPlateHoleType))
+                    If (isFWClearanceFixed) Then
                         dcm.EscAreaM2 = 0
-                        dcm.SetEscAreaM2 = (dcm.FWAreaM2 + (holeArea / 3)) + num13
+                        dcm.SetEscAreaM2 = (dcm.FWAreaM2 + (holeArea / 3)) + louvreAreaO
                         dcm.OrificeAreaFt2 = dcm.EscAreaSqFt
                     Else
-                        dcm.FWAreaM2 = (dcm.EscAreaM2 - (holeArea / 3)) - num13
+                        dcm.FWAreaM2 = (dcm.EscAreaM2 - (holeArea / 3)) - louvreAreaO
                         dcm.SetFWClearanceM = dcm.FWAreaM2 / (dcm.BtmEfChordLgtM - 3 * EnvelopeWdtM)
                     End If
 
                     ' The paired downcomer takes this downcomer's front-wall clearance before its
                     ' own areas are rebuilt.
                     dcmX.SetFWClearanceM = dcm.FWClearanceM
-                    If (flag11) Then
+                    If (isFWClearanceFixed) Then
                         dcmX.EscAreaM2 = 0
-                        dcmX.SetEscAreaM2 = (dcmX.FWAreaM2 + (holeArea / 3)) + num21
+                        dcmX.SetEscAreaM2 = (dcmX.FWAreaM2 + (holeArea / 3)) + louvreAreaX
                         dcmX.OrificeAreaFt2 = dcmX.EscAreaSqFt
                     Else
-                        dcmX.FWAreaM2 = (dcmX.EscAreaM2 - (holeArea / 3)) - num21
+                        dcmX.FWAreaM2 = (dcmX.EscAreaM2 - (holeArea / 3)) - louvreAreaX
                     End If
 
                     Exit Select
