@@ -680,8 +680,9 @@ namespace DalroTia
         #region Events
 
         /// <summary>
-        /// The delegate types are the ones in piece 5, which the callers use. The events carry the
-        /// plain names, so a Visual Basic Handles clause such as mLoadings.ActivateReportNew binds.
+        /// The delegate types are the ones in LoadingsMain.DelegatesAndMeshChecks.cs, which the
+        /// callers use. The events carry the plain names, so a Visual Basic Handles clause such as
+        /// mLoadings.ActivateReportNew binds.
         /// </summary>
         public event ActivateHelpEventHandler ActivateHelp;
         public event ActivateReportNewEventHandler ActivateReportNew;
