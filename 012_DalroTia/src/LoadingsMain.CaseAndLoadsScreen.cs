@@ -498,7 +498,7 @@ namespace DalroTia
             TextBox txtBox = txtLoadField(intLoadFieldCode, intIndex);
             switch (intActionCode)
             {
-                case modGeneral.MC_ACTIONS.GOTFOCUS:
+                case modGeneral.MC_ACTIONS.KEYPRESS:
                     if (intLoadFieldCode == 1 || intLoadFieldCode == 2 || intLoadFieldCode == 92)
                     {
                         if (KeyCode != (short)KeyValue.ENTER) isChange = true;

@@ -29,7 +29,7 @@ namespace DalroTia
         {
             switch (intActionCode)
             {
-                case modGeneral.MC_ACTIONS.GOTFOCUS:
+                case modGeneral.MC_ACTIONS.KEYPRESS:
                     if (intLoadFieldCode != modGeneral.MC_LOADFLDS.PROJ_HEADER)
                     {
                         // isChange is a property and cannot be passed by ref, so it is copied to a

@@ -361,7 +361,7 @@ namespace DalroTia
         private void TrayDetailsFieldAction(short intActionCode, short intLoadFieldCode, short intIndex, short KeyCode)
         {
             if (intActionCode == modGeneral.MC_ACTIONS.LOSTFOCUS) isChange = false;
-            if (intActionCode != modGeneral.MC_ACTIONS.GOTFOCUS) return;
+            if (intActionCode != modGeneral.MC_ACTIONS.KEYPRESS) return;
             foreach (TextBox txt in new[] { mfrmTrayDetails.txtDetails0, mfrmTrayDetails.txtDetails1, mfrmTrayDetails.txtDetails2, mfrmTrayDetails.txtDetails3, mfrmTrayDetails.txtDetails4 })
             {
                 if (Convert.ToString(txt.Tag) != intIndex.ToString()) continue;
@@ -568,7 +568,7 @@ namespace DalroTia
         /// </summary>
         private void ResultsFieldAction(short intActionCode, short intLoadFieldCode, short intIndex, short KeyCode)
         {
-            if (intActionCode == modGeneral.MC_ACTIONS.GOTFOCUS || (intActionCode == modGeneral.MC_ACTIONS.KEYDOWN && KeyCode == (short)KeyValue.DELETE))
+            if (intActionCode == modGeneral.MC_ACTIONS.KEYPRESS || (intActionCode == modGeneral.MC_ACTIONS.KEYDOWN && KeyCode == (short)KeyValue.DELETE))
                 isChange = true;
             if (intActionCode != modGeneral.MC_ACTIONS.LOSTFOCUS || !isChange) return;
             TextBox txtLoads = txtLoadField(intLoadFieldCode, intIndex);

@@ -1,16 +1,15 @@
 namespace DalroTia
 {
     /// <summary>
-    /// The codes the screens send with LoadFieldAction. The screens send 72 for a key press, 73 for
-    /// a key down and 71 for leaving a field; the key-press code is the one the field handlers
-    /// screen with vbKeyPrs.
+    /// The codes the screens send with LoadFieldAction: 72 for a key press, 73 for a key down and
+    /// 71 for leaving a field; the key press is the one the field handlers screen with vbKeyPrs.
     /// </summary>
     internal static class modGeneral
     {
         internal static class MC_ACTIONS
         {
             public const short LOSTFOCUS = 71;
-            public const short GOTFOCUS = 72;
+            public const short KEYPRESS = 72;
             public const short KEYDOWN = 73;
         }
 
