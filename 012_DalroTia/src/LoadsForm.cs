@@ -30,7 +30,7 @@ namespace DalroTia
 			// The first argument tells the host which kind of action fired: 73 for KeyDown, 72 for
 			// KeyPress and 71 for Leave, used the same way for every field. The second argument
 			// names the column (2 here) and the third names the row taken from the Tag.
-			LoadFieldActionEvent?.Invoke(73, 2, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 2, Index, KeyCode);
 		}
 
 		private void Description_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
@@ -39,7 +39,7 @@ namespace DalroTia
 			// Strings.Asc gives the character code in the current ANSI code page rather than the
 			// Unicode value, and the host receives it as a short.
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 2, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 2, Index, KeyAscii);
 		}
 
 		private void Description_Leave(object eventSender, System.EventArgs eventArgs)
@@ -47,7 +47,7 @@ namespace DalroTia
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			// Leave carries no key, so the last argument is always 0. The host must not read it as
 			// a key code for action 71.
-			LoadFieldActionEvent?.Invoke(71, 2, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 2, Index, 0);
 		}
 
 		private void TrayNumber_Enter(object eventSender, System.EventArgs eventArgs)
@@ -65,20 +65,20 @@ namespace DalroTia
 			short KeyCode = (short)eventArgs.KeyCode;
 			// The column code for the tray number is 92, which is outside the 20s and 30s used by
 			// the vapour and liquid columns.
-			LoadFieldActionEvent?.Invoke(73, 92, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 92, Index, KeyCode);
 		}
 
 		private void TrayNumber_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 92, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 92, Index, KeyAscii);
 		}
 
 		private void TrayNumber_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 92, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 92, Index, 0);
 		}
 
 		private void VaporMassRate_Enter(object eventSender, System.EventArgs eventArgs)
@@ -93,20 +93,20 @@ namespace DalroTia
 			short KeyCode = (short)eventArgs.KeyCode;
 			// The vapour columns use codes 20 to 26: mass rate 20, density 21, volume rate 22,
 			// viscosity 23, maximum 25 and minimum 26. No field on this form raises 24.
-			LoadFieldActionEvent?.Invoke(73, 20, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 20, Index, KeyCode);
 		}
 
 		private void VaporMassRate_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 20, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 20, Index, KeyAscii);
 		}
 
 		private void VaporMassRate_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 20, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 20, Index, 0);
 		}
 
 		private void VaporDensity_Enter(object eventSender, System.EventArgs eventArgs)
@@ -119,20 +119,20 @@ namespace DalroTia
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyCode = (short)eventArgs.KeyCode;
-			LoadFieldActionEvent?.Invoke(73, 21, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 21, Index, KeyCode);
 		}
 
 		private void VaporDensity_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 21, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 21, Index, KeyAscii);
 		}
 
 		private void VaporDensity_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 21, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 21, Index, 0);
 		}
 
 		private void VaporVolumeRate_Enter(object eventSender, System.EventArgs eventArgs)
@@ -145,20 +145,20 @@ namespace DalroTia
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyCode = (short)eventArgs.KeyCode;
-			LoadFieldActionEvent?.Invoke(73, 22, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 22, Index, KeyCode);
 		}
 
 		private void VaporVolumeRate_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 22, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 22, Index, KeyAscii);
 		}
 
 		private void VaporVolumeRate_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 22, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 22, Index, 0);
 		}
 
 		private void VaporViscosity_Enter(object eventSender, System.EventArgs eventArgs)
@@ -171,20 +171,20 @@ namespace DalroTia
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyCode = (short)eventArgs.KeyCode;
-			LoadFieldActionEvent?.Invoke(73, 23, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 23, Index, KeyCode);
 		}
 
 		private void VaporViscosity_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 23, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 23, Index, KeyAscii);
 		}
 
 		private void VaporViscosity_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 23, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 23, Index, 0);
 		}
 
 		private void VapMin_Enter(object eventSender, System.EventArgs eventArgs)
@@ -199,20 +199,20 @@ namespace DalroTia
 			short KeyCode = (short)eventArgs.KeyCode;
 			// Minimum is 26 and maximum is 25, so the codes run in the reverse of the Min/Max
 			// order used in the names. The liquid pair (36/35) follows the same pattern.
-			LoadFieldActionEvent?.Invoke(73, 26, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 26, Index, KeyCode);
 		}
 
 		private void VapMin_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 26, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 26, Index, KeyAscii);
 		}
 
 		private void VapMin_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 26, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 26, Index, 0);
 		}
 
 		private void VapMax_Enter(object eventSender, System.EventArgs eventArgs)
@@ -225,20 +225,20 @@ namespace DalroTia
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyCode = (short)eventArgs.KeyCode;
-			LoadFieldActionEvent?.Invoke(73, 25, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 25, Index, KeyCode);
 		}
 
 		private void VapMax_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 25, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 25, Index, KeyAscii);
 		}
 
 		private void VapMax_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 25, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 25, Index, 0);
 		}
 
 		private void LiquidMassRate_Enter(object eventSender, System.EventArgs eventArgs)
@@ -253,20 +253,20 @@ namespace DalroTia
 			short KeyCode = (short)eventArgs.KeyCode;
 			// The liquid columns use codes 30 to 36: mass rate 30, density 31, volume rate 32,
 			// viscosity 33, surface tension 34, maximum 35 and minimum 36.
-			LoadFieldActionEvent?.Invoke(73, 30, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 30, Index, KeyCode);
 		}
 
 		private void LiquidMassRate_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 30, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 30, Index, KeyAscii);
 		}
 
 		private void LiquidMassRate_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 30, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 30, Index, 0);
 		}
 
 		private void LiquidDensity_Enter(object eventSender, System.EventArgs eventArgs)
@@ -279,20 +279,20 @@ namespace DalroTia
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyCode = (short)eventArgs.KeyCode;
-			LoadFieldActionEvent?.Invoke(73, 31, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 31, Index, KeyCode);
 		}
 
 		private void LiquidDensity_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 31, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 31, Index, KeyAscii);
 		}
 
 		private void LiquidDensity_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 31, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 31, Index, 0);
 		}
 
 		private void LiquidVolumeRate_Enter(object eventSender, System.EventArgs eventArgs)
@@ -305,20 +305,20 @@ namespace DalroTia
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyCode = (short)eventArgs.KeyCode;
-			LoadFieldActionEvent?.Invoke(73, 32, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 32, Index, KeyCode);
 		}
 
 		private void LiquidVolumeRate_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 32, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 32, Index, KeyAscii);
 		}
 
 		private void LiquidVolumeRate_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 32, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 32, Index, 0);
 		}
 
 		private void SurfaceTension_Enter(object eventSender, System.EventArgs eventArgs)
@@ -334,20 +334,20 @@ namespace DalroTia
 			// Surface tension is 34 and liquid viscosity is 33, so the code order differs from the
 			// order of the handlers in this file. Keep the codes as they are if the handlers are
 			// rearranged.
-			LoadFieldActionEvent?.Invoke(73, 34, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 34, Index, KeyCode);
 		}
 
 		private void SurfaceTension_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 34, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 34, Index, KeyAscii);
 		}
 
 		private void SurfaceTension_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 34, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 34, Index, 0);
 		}
 
 		private void LiquidViscosity_Enter(object eventSender, System.EventArgs eventArgs)
@@ -361,20 +361,20 @@ namespace DalroTia
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyCode = (short)eventArgs.KeyCode;
 			// The liquid viscosity code is 33, one below the surface tension code.
-			LoadFieldActionEvent?.Invoke(73, 33, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 33, Index, KeyCode);
 		}
 
 		private void LiquidViscosity_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 33, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 33, Index, KeyAscii);
 		}
 
 		private void LiquidViscosity_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 33, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 33, Index, 0);
 		}
 
 		private void LiqMin_Enter(object eventSender, System.EventArgs eventArgs)
@@ -388,20 +388,20 @@ namespace DalroTia
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyCode = (short)eventArgs.KeyCode;
 			// The liquid minimum code is 36, one above the liquid maximum code of 35.
-			LoadFieldActionEvent?.Invoke(73, 36, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 36, Index, KeyCode);
 		}
 
 		private void LiqMin_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 36, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 36, Index, KeyAscii);
 		}
 
 		private void LiqMin_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 36, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 36, Index, 0);
 		}
 
 		private void LiqMax_Enter(object eventSender, System.EventArgs eventArgs)
@@ -414,20 +414,20 @@ namespace DalroTia
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyCode = (short)eventArgs.KeyCode;
-			LoadFieldActionEvent?.Invoke(73, 35, Index, KeyCode);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 35, Index, KeyCode);
 		}
 
 		private void LiqMax_KeyPress(object eventSender, KeyPressEventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
 			short KeyAscii = (short)Strings.Asc(eventArgs.KeyChar);
-			LoadFieldActionEvent?.Invoke(72, 35, Index, KeyAscii);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 35, Index, KeyAscii);
 		}
 
 		private void LiqMax_Leave(object eventSender, System.EventArgs eventArgs)
 		{
 			short Index = Conversions.ToShort((((System.Windows.Forms.TextBox)eventSender).Tag));
-			LoadFieldActionEvent?.Invoke(71, 35, Index, 0);
+			LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 35, Index, 0);
 		}
 		#endregion
 

@@ -14,7 +14,7 @@ namespace DalroTia
             // throws if a Tag is empty or not a number, so every TextBox wired to these handlers
             // needs a numeric Tag. The host receives only this index on entry, so it alone decides
             // where the cursor goes.
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void TrayNumber_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
@@ -22,11 +22,11 @@ namespace DalroTia
             // KeyCode is a Keys value; the checked cast throws OverflowException for any code
             // above 32767, so only plain key codes without modifier bits fit. Shift, Control or
             // Alt bits live in KeyData, not KeyCode, so they never reach this cast.
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
+            short KeyCode = checked((short)eventArgs.KeyCode);
             // The first argument marks the kind of event: 73 for key down, 72 for key press, 71
             // for leaving the field. The second names the field group (92 here), and the third is
             // the row taken from Tag. Every field handler below keeps this order of arguments.
-            LoadFieldActionEvent?.Invoke(73, 92, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 92, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void TrayNumber_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
@@ -37,308 +37,308 @@ namespace DalroTia
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
             // Key press sends the typed character code, while key down sends the virtual key code,
             // so one keystroke can reach the host twice, with 73 first and then 72.
-            LoadFieldActionEvent?.Invoke(72, 92, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 92, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void TrayNumber_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
             // Leaving a field sends 0 in place of a key code, since no key is involved. The host
             // can treat this event as the point to accept or check what was typed.
-            LoadFieldActionEvent?.Invoke(71, 92, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 92, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void VaporMassRate_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void VaporMassRate_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
+            short KeyCode = checked((short)eventArgs.KeyCode);
             // Field group 20 belongs to vapor mass rate. Groups 20 to 23 and 25 to 26 are vapor
             // fields, and 30 to 36 are liquid fields. Each field's three handlers must use the
             // same group number, or the host would record the edit under a different field.
-            LoadFieldActionEvent?.Invoke(73, 20, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 20, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void VaporMassRate_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 20, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 20, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void VaporMassRate_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 20, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 20, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void VaporDensity_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void VaporDensity_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 21, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 21, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void VaporDensity_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 21, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 21, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void VaporDensity_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 21, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 21, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void VaporVolumeRate_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void VaporVolumeRate_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 22, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 22, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void VaporVolumeRate_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 22, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 22, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void VaporVolumeRate_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 22, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 22, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void VaporViscosity_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void VaporViscosity_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 23, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 23, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void VaporViscosity_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 23, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 23, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void VaporViscosity_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 23, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 23, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void VapMin_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void VapMin_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
+            short KeyCode = checked((short)eventArgs.KeyCode);
             // Minimum vapor uses group 26 and maximum vapor uses group 25, so the minimum takes
             // the higher number. Liquid minimum and maximum follow the same pattern with 36 and
             // 35. Keep these pairs as they are when editing.
-            LoadFieldActionEvent?.Invoke(73, 26, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 26, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void VapMin_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 26, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 26, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void VapMin_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 26, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 26, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void VapMax_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void VapMax_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 25, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 25, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void VapMax_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 25, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 25, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void VapMax_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 25, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 25, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void LiquidMassRate_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void LiquidMassRate_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 30, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 30, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void LiquidMassRate_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 30, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 30, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void LiquidMassRate_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 30, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 30, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void LiquidDensity_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void LiquidDensity_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 31, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 31, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void LiquidDensity_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 31, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 31, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void LiquidDensity_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 31, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 31, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void LiquidVolumeRate_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void LiquidVolumeRate_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 32, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 32, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void LiquidVolumeRate_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 32, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 32, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void LiquidVolumeRate_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 32, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 32, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void SurfaceTension_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void SurfaceTension_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 34, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 34, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void SurfaceTension_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 34, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 34, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void SurfaceTension_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 34, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 34, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void LiquidViscosity_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void LiquidViscosity_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
+            short KeyCode = checked((short)eventArgs.KeyCode);
             // Liquid viscosity is group 33 and surface tension is group 34, so their numbers do
             // not follow the order of the handlers in this file.
-            LoadFieldActionEvent?.Invoke(73, 33, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 33, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void LiquidViscosity_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 33, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 33, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void LiquidViscosity_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 33, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 33, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void LiqMin_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void LiqMin_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 36, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 36, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void LiqMin_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 36, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 36, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void LiqMin_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 36, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 36, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void LiqMax_Enter(System.Object eventSender, System.EventArgs eventArgs)
         {
-            SetCursorEvent?.Invoke(Conversions.ToShort((object)((TextBox)eventSender).Tag));
+            SetCursorEvent?.Invoke(Conversions.ToShort(((TextBox)eventSender).Tag));
         }
 
         private void LiqMax_KeyDown(System.Object eventSender, System.Windows.Forms.KeyEventArgs eventArgs)
         {
-            short KeyAscii = checked((short)(int)eventArgs.KeyCode);
-            LoadFieldActionEvent?.Invoke(73, 35, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            short KeyCode = checked((short)eventArgs.KeyCode);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYDOWN, 35, Conversions.ToShort(((TextBox)eventSender).Tag), KeyCode);
         }
 
         private void LiqMax_KeyPress(System.Object eventSender, System.Windows.Forms.KeyPressEventArgs eventArgs)
         {
             short KeyAscii = checked((short)Strings.Asc(eventArgs.KeyChar));
-            LoadFieldActionEvent?.Invoke(72, 35, Conversions.ToShort((object)((TextBox)eventSender).Tag), KeyAscii);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.KEYPRESS, 35, Conversions.ToShort(((TextBox)eventSender).Tag), KeyAscii);
         }
 
         private void LiqMax_Leave(System.Object eventSender, System.EventArgs eventArgs)
         {
-            LoadFieldActionEvent?.Invoke(71, 35, Conversions.ToShort((object)((TextBox)eventSender).Tag), 0);
+            LoadFieldActionEvent?.Invoke(modGeneral.MC_ACTIONS.LOSTFOCUS, 35, Conversions.ToShort(((TextBox)eventSender).Tag), 0);
         }
 
         private void mnuNewCase_Click(System.Object eventSender, System.EventArgs eventArgs)
