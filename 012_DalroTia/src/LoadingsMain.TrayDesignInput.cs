@@ -247,7 +247,7 @@ namespace DalroTia
         /// </summary>
         private System.Windows.Forms.TextBox txtBoxTrayDown(short intLoadCode, short intIndex)
         {
-            System.Windows.Forms.TextBox tmpBX = default;
+            System.Windows.Forms.TextBox txtNext = default;
             short j;
             switch (intLoadCode)
             {
@@ -256,19 +256,19 @@ namespace DalroTia
                     // → 11 → 1 whenever the inserted box is visible.
                     if (intIndex == 4 && txtTray(10).Visible)
                     {
-                        tmpBX = txtTray(10);
+                        txtNext = txtTray(10);
                     }
                     else if (intIndex == 10 && txtTray(5).Visible)
                     {
-                        tmpBX = txtTray(5);
+                        txtNext = txtTray(5);
                     }
                     else if (intIndex == 0 && txtTray(11).Visible)
                     {
-                        tmpBX = txtTray(11);
+                        txtNext = txtTray(11);
                     }
                     else if (intIndex == 11 && txtTray(1).Visible)
                     {
-                        tmpBX = txtTray(1);
+                        txtNext = txtTray(1);
                     }
                     else
                     {
@@ -282,7 +282,7 @@ namespace DalroTia
                                 // input is possible.
                                 if (txtTray(j).Visible && !txtTray(j).ReadOnly)
                                 {
-                                    tmpBX = txtTray(j);
+                                    txtNext = txtTray(j);
                                     break;
                                 }
                             }
@@ -290,11 +290,11 @@ namespace DalroTia
                             {
                                 if (txtDcmSide(0).Visible)
                                 {
-                                    tmpBX = txtDcmSide(0);
+                                    txtNext = txtDcmSide(0);
                                 }
                                 else
                                 {
-                                    tmpBX = txtTray(0);
+                                    txtNext = txtTray(0);
                                 }
 
                                 break;
@@ -308,7 +308,7 @@ namespace DalroTia
                     {
                         if (txtDcmSide(j).Visible && !txtDcmSide(j).ReadOnly)
                         {
-                            tmpBX = txtDcmSide(j);
+                            txtNext = txtDcmSide(j);
                             break;
                         }
                     }
@@ -316,15 +316,15 @@ namespace DalroTia
                     // After the last side downcomer box, two-pass trays continue in the center
                     // column and trays with more than two passes continue in the off-center
                     // column. With one pass the result stays null and falls back to tray box 0.
-                    if (tmpBX == null)
+                    if (txtNext == null)
                     {
                         if (TrayStd.intPasses == 2)
                         {
-                            tmpBX = txtDcmCenter(0);
+                            txtNext = txtDcmCenter(0);
                         }
                         else if (TrayStd.intPasses > 2)
                         {
-                            tmpBX = txtDcmOffCenter(0);
+                            txtNext = txtDcmOffCenter(0);
                         }
                     }
 
@@ -335,7 +335,7 @@ namespace DalroTia
                         if (txtDcmCenter(j).Visible && !txtDcmCenter(j).ReadOnly)
                         {
                             {
-                                tmpBX = txtDcmCenter(j);
+                                txtNext = txtDcmCenter(j);
                                 break;
                             }
                         }
@@ -352,11 +352,11 @@ namespace DalroTia
                         {
                             if (TrayStd.intPasses == 4)
                             {
-                                tmpBX = txtDcmCenter(0);
+                                txtNext = txtDcmCenter(0);
                             }
                             else
                             {
-                                tmpBX = txtTray(0);
+                                txtNext = txtTray(0);
                             }
 
                             break;
@@ -364,7 +364,7 @@ namespace DalroTia
                         else if (txtDcmOffCenter(j)?.Visible == true && !txtDcmOffCenter(j).ReadOnly)
                         {
                             {
-                                tmpBX = txtDcmOffCenter(j);
+                                txtNext = txtDcmOffCenter(j);
                                 break;
                             }
                         }
@@ -376,28 +376,28 @@ namespace DalroTia
                     // first tray box.
                     if (intIndex < 4)
                     {
-                        tmpBX = txtHeaderTray((short)(intIndex + 1));
+                        txtNext = txtHeaderTray((short)(intIndex + 1));
                     }
                     else
                     {
-                        tmpBX = txtTray(0);
+                        txtNext = txtTray(0);
                     }
 
                     break;
                 default:
                     {
-                        tmpBX = txtTray(0);
+                        txtNext = txtTray(0);
                         break;
                     }
             }
 
             // Any path that found nothing ends on tray box 0.
-            if (tmpBX == null)
+            if (txtNext == null)
             {
-                tmpBX = txtTray(0);
+                txtNext = txtTray(0);
             }
 
-            return tmpBX;
+            return txtNext;
         }
 
         /// <summary>
@@ -405,7 +405,7 @@ namespace DalroTia
         /// </summary>
         private System.Windows.Forms.TextBox txtBoxTrayUp(short intLoadCode, short intIndex)
         {
-            System.Windows.Forms.TextBox tmpBX = default;
+            System.Windows.Forms.TextBox txtNext = default;
             short j;
             switch (intLoadCode)
             {
@@ -414,19 +414,19 @@ namespace DalroTia
                     // down.
                     if (intIndex == 10 && txtTray(4).Visible)
                     {
-                        tmpBX = txtTray(4);
+                        txtNext = txtTray(4);
                     }
                     else if (intIndex == 5 && txtTray(10).Visible)
                     {
-                        tmpBX = txtTray(10);
+                        txtNext = txtTray(10);
                     }
                     else if (intIndex == 11 && txtTray(0).Visible)
                     {
-                        tmpBX = txtTray(0);
+                        txtNext = txtTray(0);
                     }
                     else if (intIndex == 1 && txtTray(11).Visible)
                     {
-                        tmpBX = txtTray(11);
+                        txtNext = txtTray(11);
                     }
                     else
                     {
@@ -438,14 +438,14 @@ namespace DalroTia
                             {
                                 if (txtTray(j).Visible && !txtTray(j).ReadOnly)
                                 {
-                                    tmpBX = txtTray(j);
+                                    txtNext = txtTray(j);
                                     break;
                                 }
                             }
                             else
                             {
                                 {
-                                    tmpBX = txtTray(0);
+                                    txtNext = txtTray(0);
                                     break;
                                 }
                             }
@@ -458,16 +458,16 @@ namespace DalroTia
                     {
                         if (txtDcmSide(j).Visible && !txtDcmSide(j).ReadOnly)
                         {
-                            tmpBX = txtDcmSide(j);
+                            txtNext = txtDcmSide(j);
                             break;
                         }
                     }
 
                     // With no usable side box above, focus goes to the box that follows tray box
                     // 11 when moving down.
-                    if (tmpBX == null)
+                    if (txtNext == null)
                     {
-                        tmpBX = txtBoxTrayDown(modGeneral.MC_LOADFLDS.VAPLOAD, 11);
+                        txtNext = txtBoxTrayDown(modGeneral.MC_LOADFLDS.VAPLOAD, 11);
                     }
 
                     break;
@@ -478,11 +478,11 @@ namespace DalroTia
                         {
                             if (TrayStd.intPasses == 2)
                             {
-                                tmpBX = txtBoxTrayDown(modGeneral.MC_LOADFLDS.DCM_SIDE, 0);
+                                txtNext = txtBoxTrayDown(modGeneral.MC_LOADFLDS.DCM_SIDE, 0);
                             }
                             else
                             {
-                                tmpBX = txtBoxTrayDown(modGeneral.MC_LOADFLDS.DCM_2NDOFF, 0);
+                                txtNext = txtBoxTrayDown(modGeneral.MC_LOADFLDS.DCM_2NDOFF, 0);
                             }
 
                             break;
@@ -490,7 +490,7 @@ namespace DalroTia
                         else if (txtDcmCenter(j).Visible && !txtDcmCenter(j).ReadOnly)
                         {
                             {
-                                tmpBX = txtDcmCenter(j);
+                                txtNext = txtDcmCenter(j);
                                 break;
                             }
                         }
@@ -502,13 +502,13 @@ namespace DalroTia
                     {
                         if (j < 0)
                         {
-                            tmpBX = txtBoxTrayDown(modGeneral.MC_LOADFLDS.DCM_SIDE, 0);
+                            txtNext = txtBoxTrayDown(modGeneral.MC_LOADFLDS.DCM_SIDE, 0);
                             break;
                         }
                         else if (txtDcmOffCenter(j)?.Visible == true && !txtDcmOffCenter(j).ReadOnly)
                         {
                             {
-                                tmpBX = txtDcmOffCenter(j);
+                                txtNext = txtDcmOffCenter(j);
                                 break;
                             }
                         }
@@ -521,23 +521,23 @@ namespace DalroTia
                         {
                             // Moving up from header 0 goes to header 1 rather than staying on
                             // header 0.
-                            tmpBX = txtHeaderTray(1);
+                            txtNext = txtHeaderTray(1);
                         }
                         else
                         {
-                            tmpBX = txtHeaderTray((short)(intIndex - 1));
+                            txtNext = txtHeaderTray((short)(intIndex - 1));
                         }
 
                         break;
                     }
             }
 
-            if (tmpBX == null)
+            if (txtNext == null)
             {
-                tmpBX = txtTray(0);
+                txtNext = txtTray(0);
             }
 
-            return tmpBX;
+            return txtNext;
         }
 
         /// <summary>
@@ -623,8 +623,7 @@ namespace DalroTia
         private bool isOneValidPackResult()
         {
             bool functionReturnValue = false;
-            var loopTo = (short)4;
-            for (short i = 0; i <= loopTo; i++)
+            for (short i = 0; i <= 4; i++)
             {
                 // The non-short-circuit | calls all three getters every time; only the packing ID
                 // check is skipped when the load is not valid.
