@@ -142,50 +142,46 @@ namespace DalroTia
 			{
                 if (mGlobalInfo.isLargeFonts)
                 {
-                    var argcboTrayType = mfrmTrayDesignXL.cboTrayType;
-                    argcboTrayType.Items.Clear();
-                    argcboTrayType.Items.Add("VALVE");
-                    argcboTrayType.Items.Add("SIEVE");
+                    mfrmTrayDesignXL.cboTrayType.Items.Clear();
+                    mfrmTrayDesignXL.cboTrayType.Items.Add("VALVE");
+                    mfrmTrayDesignXL.cboTrayType.Items.Add("SIEVE");
                     // SelectedIndex is set while only VALVE and SIEVE are in the list.
                     // intDesTrayIndex must therefore be 0 or 1 here, even when the extra tray
                     // types are about to be added.
-                    argcboTrayType.SelectedIndex = TrayStd.intDesTrayIndex;
+                    mfrmTrayDesignXL.cboTrayType.SelectedIndex = TrayStd.intDesTrayIndex;
                     if (isTrayDesignOK)
                     {
-                        argcboTrayType.Items.Add("TRITON®");
-                        argcboTrayType.Items.Add("SUPERFRAC®");
-                        argcboTrayType.Items.Add("ULTRA-FRAC®");
+                        mfrmTrayDesignXL.cboTrayType.Items.Add("TRITON®");
+                        mfrmTrayDesignXL.cboTrayType.Items.Add("SUPERFRAC®");
+                        mfrmTrayDesignXL.cboTrayType.Items.Add("ULTRA-FRAC®");
                     }
                     else
                         RemoveTrayResults();
 
-                    var argfrmTrayDesignXL = mfrmTrayDesignXL;
-                    argfrmTrayDesignXL.cmdResults.Enabled = isTrayDesignOK;
-                    argfrmTrayDesignXL.mnuWindowTrayResults.Enabled = isTrayDesignOK;
-                    argfrmTrayDesignXL.mnuSave.Enabled = isTrayDesignOK;
-                    argfrmTrayDesignXL.mnuSaveCaseAs.Enabled = isTrayDesignOK;
+                    mfrmTrayDesignXL.cmdResults.Enabled = isTrayDesignOK;
+                    mfrmTrayDesignXL.mnuWindowTrayResults.Enabled = isTrayDesignOK;
+                    mfrmTrayDesignXL.mnuSave.Enabled = isTrayDesignOK;
+                    mfrmTrayDesignXL.mnuSaveCaseAs.Enabled = isTrayDesignOK;
                 }
                 else
                 {
-                    var argcboTrayType1 = mfrmTrayDesign.cboTrayType;
-                    argcboTrayType1.Items.Clear();
-                    argcboTrayType1.Items.Add("VALVE");
-                    argcboTrayType1.Items.Add("SIEVE");
-                    argcboTrayType1.SelectedIndex = TrayStd.intDesTrayIndex;
+                    mfrmTrayDesign.cboTrayType.Items.Clear();
+                    mfrmTrayDesign.cboTrayType.Items.Add("VALVE");
+                    mfrmTrayDesign.cboTrayType.Items.Add("SIEVE");
+                    mfrmTrayDesign.cboTrayType.SelectedIndex = TrayStd.intDesTrayIndex;
                     if (isTrayDesignOK)
                     {
-                        argcboTrayType1.Items.Add("TRITON®");
-                        argcboTrayType1.Items.Add("SUPERFRAC®");
-                        argcboTrayType1.Items.Add("ULTRA-FRAC®");
+                        mfrmTrayDesign.cboTrayType.Items.Add("TRITON®");
+                        mfrmTrayDesign.cboTrayType.Items.Add("SUPERFRAC®");
+                        mfrmTrayDesign.cboTrayType.Items.Add("ULTRA-FRAC®");
                     }
                     else
                         RemoveTrayResults();
 
-                    var argfrmTrayDesign = mfrmTrayDesign;
-                    argfrmTrayDesign.cmdResults.Enabled = isTrayDesignOK;
-                    argfrmTrayDesign.mnuWindowTrayResults.Enabled = isTrayDesignOK;
-                    argfrmTrayDesign.mnuSave.Enabled = isTrayDesignOK;
-                    argfrmTrayDesign.mnuSaveCaseAs.Enabled = isTrayDesignOK;
+                    mfrmTrayDesign.cmdResults.Enabled = isTrayDesignOK;
+                    mfrmTrayDesign.mnuWindowTrayResults.Enabled = isTrayDesignOK;
+                    mfrmTrayDesign.mnuSave.Enabled = isTrayDesignOK;
+                    mfrmTrayDesign.mnuSaveCaseAs.Enabled = isTrayDesignOK;
                 }
 			}
             
@@ -195,37 +191,33 @@ namespace DalroTia
 			// is in use, so they stay consistent if the mode is switched.
 			if (isPackingActivated)
 			{
-                var argfrmPacking = mfrmPacking;
-                argfrmPacking.cmdPrint.Enabled = isPackReady;
-                argfrmPacking.mnuPrintPreview.Enabled = isPackReady;
-                argfrmPacking.mnuPrint.Enabled = isPackReady;
+                mfrmPacking.cmdPrint.Enabled = isPackReady;
+                mfrmPacking.mnuPrintPreview.Enabled = isPackReady;
+                mfrmPacking.mnuPrint.Enabled = isPackReady;
 
-                var argfrmPackingXL = mfrmPackingXL;
-                argfrmPackingXL.cmdPrint.Enabled = isPackReady;
-                argfrmPackingXL.mnuPrintPreview.Enabled = isPackReady;
-                argfrmPackingXL.mnuPrint.Enabled = isPackReady;
+                mfrmPackingXL.cmdPrint.Enabled = isPackReady;
+                mfrmPackingXL.mnuPrintPreview.Enabled = isPackReady;
+                mfrmPackingXL.mnuPrint.Enabled = isPackReady;
 			}
-			var argfrmLoadings = mfrmLoadings;
             // The general print and preview entries need only one printable module, either tray or
             // packing. The module-specific entries each depend on their own condition.
-            argfrmLoadings.mnuPrintPreview.Enabled = isTrayDesignOK | isPackReady;
-            argfrmLoadings.mnuPrint.Enabled = isTrayDesignOK | isPackReady;
-			argfrmLoadings.mnuPreviewTrayDesign.Enabled = isTrayDesignOK;
-			argfrmLoadings.mnuPreviewTrayResults.Enabled = isTrayDesignOK;
-			argfrmLoadings.mnuPrintTrayDesign.Enabled = isTrayDesignOK;
-			argfrmLoadings.mnuPrintTrayResults.Enabled = isTrayDesignOK;
-			argfrmLoadings.mnuPreviewPacking.Enabled = isPackReady;
-			argfrmLoadings.mnuPrintPacking.Enabled = isPackReady;
+            mfrmLoadings.mnuPrintPreview.Enabled = isTrayDesignOK | isPackReady;
+            mfrmLoadings.mnuPrint.Enabled = isTrayDesignOK | isPackReady;
+			mfrmLoadings.mnuPreviewTrayDesign.Enabled = isTrayDesignOK;
+			mfrmLoadings.mnuPreviewTrayResults.Enabled = isTrayDesignOK;
+			mfrmLoadings.mnuPrintTrayDesign.Enabled = isTrayDesignOK;
+			mfrmLoadings.mnuPrintTrayResults.Enabled = isTrayDesignOK;
+			mfrmLoadings.mnuPreviewPacking.Enabled = isPackReady;
+			mfrmLoadings.mnuPrintPacking.Enabled = isPackReady;
 			
-			var argfrmLoadingsXL = mfrmLoadingsXL;
-            argfrmLoadingsXL.mnuPrintPreview.Enabled = isTrayDesignOK | isPackReady;
-            argfrmLoadingsXL.mnuPrint.Enabled = isTrayDesignOK | isPackReady;
-			argfrmLoadingsXL.mnuPreviewTrayDesign.Enabled = isTrayDesignOK;
-			argfrmLoadingsXL.mnuPreviewTrayResults.Enabled = isTrayDesignOK;
-			argfrmLoadingsXL.mnuPrintTrayDesign.Enabled = isTrayDesignOK;
-			argfrmLoadingsXL.mnuPrintTrayResults.Enabled = isTrayDesignOK;
-			argfrmLoadingsXL.mnuPreviewPacking.Enabled = isPackReady;
-			argfrmLoadingsXL.mnuPrintPacking.Enabled = isPackReady;
+            mfrmLoadingsXL.mnuPrintPreview.Enabled = isTrayDesignOK | isPackReady;
+            mfrmLoadingsXL.mnuPrint.Enabled = isTrayDesignOK | isPackReady;
+			mfrmLoadingsXL.mnuPreviewTrayDesign.Enabled = isTrayDesignOK;
+			mfrmLoadingsXL.mnuPreviewTrayResults.Enabled = isTrayDesignOK;
+			mfrmLoadingsXL.mnuPrintTrayDesign.Enabled = isTrayDesignOK;
+			mfrmLoadingsXL.mnuPrintTrayResults.Enabled = isTrayDesignOK;
+			mfrmLoadingsXL.mnuPreviewPacking.Enabled = isPackReady;
+			mfrmLoadingsXL.mnuPrintPacking.Enabled = isPackReady;
 			
 			isUsersInput = blnHoldUsersInput;
 		}
@@ -371,26 +363,25 @@ namespace DalroTia
         /// </summary>
         private void FillTrayLoad(short intLoadIndex, ref KGTrayCalcDesign.TrDZone DesignLoad)
         {
-            var argDesignLoad = DesignLoad;
-            argDesignLoad.VapRateKgHr = mLoading.get_VapMassRateKgHr(intLoadIndex, "PACK");
-            argDesignLoad.VapDensKgM3 = mLoading.get_VapDensKgM3(intLoadIndex, "PACK");
-            argDesignLoad.VapVisc = mLoading.get_VapVisc(intLoadIndex, "TRAY");
-            argDesignLoad.LiqRateKgHr = mLoading.get_LiqMassRateKgHr(intLoadIndex, "PACK");
-            argDesignLoad.LiqDensKgM3 = mLoading.get_LiqDensKgM3(intLoadIndex, "PACK");
-            argDesignLoad.LiqVisc = mLoading.get_LiqVisc(intLoadIndex, "TRAY");
-            argDesignLoad.SurfTen = mLoading.get_SurfTension(intLoadIndex, "TRAY");
-            argDesignLoad.SystemFactor = mLoading.get_SystemFactor(0);
-            argDesignLoad.SpacingM = TraySpacingM(intLoadIndex);
-            argDesignLoad.PctMinVapRate = mLoading.get_pctMinLoadVap(intLoadIndex);
-            argDesignLoad.PctMaxVapRate = mLoading.get_pctMaxLoadVap(intLoadIndex);
-            argDesignLoad.PctMinLiqRate = mLoading.get_pctMinLoadLiq(intLoadIndex);
-            argDesignLoad.PctMaxLiqRate = mLoading.get_pctMaxLoadLiq(intLoadIndex);
+            DesignLoad.VapRateKgHr = mLoading.get_VapMassRateKgHr(intLoadIndex, "PACK");
+            DesignLoad.VapDensKgM3 = mLoading.get_VapDensKgM3(intLoadIndex, "PACK");
+            DesignLoad.VapVisc = mLoading.get_VapVisc(intLoadIndex, "TRAY");
+            DesignLoad.LiqRateKgHr = mLoading.get_LiqMassRateKgHr(intLoadIndex, "PACK");
+            DesignLoad.LiqDensKgM3 = mLoading.get_LiqDensKgM3(intLoadIndex, "PACK");
+            DesignLoad.LiqVisc = mLoading.get_LiqVisc(intLoadIndex, "TRAY");
+            DesignLoad.SurfTen = mLoading.get_SurfTension(intLoadIndex, "TRAY");
+            DesignLoad.SystemFactor = mLoading.get_SystemFactor(0);
+            DesignLoad.SpacingM = TraySpacingM(intLoadIndex);
+            DesignLoad.PctMinVapRate = mLoading.get_pctMinLoadVap(intLoadIndex);
+            DesignLoad.PctMaxVapRate = mLoading.get_pctMaxLoadVap(intLoadIndex);
+            DesignLoad.PctMinLiqRate = mLoading.get_pctMinLoadLiq(intLoadIndex);
+            DesignLoad.PctMaxLiqRate = mLoading.get_pctMaxLoadLiq(intLoadIndex);
 
             // A load counts as present only when both the vapour and the liquid mass rates are
             // positive. This method never sets the flag to false, because the caller resets it
             // beforehand.
-            if (argDesignLoad.VapRateKgHr > 0 & argDesignLoad.LiqRateKgHr > 0)
-                argDesignLoad.isLoadPresent = true;
+            if (DesignLoad.VapRateKgHr > 0 & DesignLoad.LiqRateKgHr > 0)
+                DesignLoad.isLoadPresent = true;
         }
 		
 		private void PrintReport(short intModuleID, bool isPreview)
