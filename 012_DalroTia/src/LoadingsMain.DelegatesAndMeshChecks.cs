@@ -25,19 +25,17 @@ namespace DalroTia
         /// </summary>
         private void AreaExit(bool isClosed)
         {
-            PelleTor.AreaCalc areaCalc = mAreaCalc;
             KGLoadings.clsLoadings loading = mLoading;
             // The loading is passed by ref, so the field goes through a local and is copied back
             // after each call in case the callee replaced the object.
-            bool isChanged = areaCalc.isAreaChange(ref loading, intLoadIndex);
+            bool isChanged = mAreaCalc.isAreaChange(ref loading, intLoadIndex);
             mLoading = loading;
             if (isChanged)
             {
                 if (Interaction.MsgBox("Save changes?", MsgBoxStyle.YesNo) == MsgBoxResult.Yes)
                 {
-                    PelleTor.AreaCalc applyCalc = mAreaCalc;
                     loading = mLoading;
-                    applyCalc.ApplyChanges(ref loading, intLoadIndex);
+                    mAreaCalc.ApplyChanges(ref loading, intLoadIndex);
                     mLoading = loading;
                     // Records that the loading now differs from its saved state; answering No
                     // leaves this flag as it was.
@@ -54,9 +52,7 @@ namespace DalroTia
 
         private bool isMeshCapacityOK(short intZ)
         {
-            bool isMeshCapacityOKRet = default;
-
-            isMeshCapacityOKRet = true;
+            bool isMeshCapacityOKRet = true;
             if (mLoading.get_PctFlood401ConstLV(intZ) > 80d)
                 isMeshCapacityOKRet = false;
             return isMeshCapacityOKRet;
@@ -64,8 +60,7 @@ namespace DalroTia
 
         private bool isMeshVelocityOK(short intZ)
         {
-            bool isMeshVelocityOKRet = default;
-            isMeshVelocityOKRet = true;
+            bool isMeshVelocityOKRet = true;
             if (mMeshMain.mMeshCalc.get_DesignVelocityFtS(intZ) > 58d)
                 isMeshVelocityOKRet = false;
             return isMeshVelocityOKRet;
@@ -73,8 +68,7 @@ namespace DalroTia
 
         private bool isMeshKValueOK(short intZ)
         {
-            bool isMeshKValueOKRet = default;
-            isMeshKValueOKRet = true;
+            bool isMeshKValueOKRet = true;
             // The small tolerance keeps a C-factor equal to the limit from failing through
             // rounding. The limit is looked up with intZ + 1 while the C-factor uses intZ, and the
             // checked cast throws if intZ is short.MaxValue.
@@ -85,8 +79,7 @@ namespace DalroTia
 
         private bool isLiqLoadOK(short intZ)
         {
-            bool isLiqLoadOKRet = default;
-            isLiqLoadOKRet = true;
+            bool isLiqLoadOKRet = true;
             // The 0.005 margin lets a value that rounds to 100.00 percent pass.
             if (mMeshMain.mMeshCalc.get_PctLiqLoadCapacity(intZ) > 100.005)
                 isLiqLoadOKRet = false;
@@ -95,8 +88,7 @@ namespace DalroTia
 
         private bool isPressureDropOK(short intZ)
         {
-            bool isPressureDropOKRet = default;
-            isPressureDropOKRet = true;
+            bool isPressureDropOKRet = true;
             if (mMeshMain.mMeshCalc.get_PctDPCapacity(intZ) > 100.005)
                 isPressureDropOKRet = false;
             return isPressureDropOKRet;
