@@ -11,34 +11,34 @@ namespace DalroTia
 		{
 			// Str puts a leading space before a non-negative number, so Trim is needed to get keys
 			// such as "DCWT(3)" rather than "DCWT( 3)".
-			string strID = Microsoft.VisualBasic.Strings.Trim(Microsoft.VisualBasic.Conversion.Str((object) intIndex));
+			string strID = Microsoft.VisualBasic.Strings.Trim(Microsoft.VisualBasic.Conversion.Str(intIndex));
 			// Top width is always written. Every other key is written only when its flag is set,
 			// so a reader of this file has to treat a missing key as "not specified".
-			Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCWT(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.TopWdtM, "0.0000000"));
+			Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCWT(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.TopWdtM, "0.0000000"));
 			if (Dcm.isBtmWdtF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCWB(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.BtmWdtM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCWB(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.BtmWdtM, "0.0000000"));
 			if (Dcm.isKickBackF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCKB(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.KickBackM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCKB(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.KickBackM, "0.0000000"));
 			if (Dcm.isTopWeirLgtF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "WLOR(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.TopWeirLgtM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "WLOR(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.TopWeirLgtM, "0.0000000"));
 			if (Dcm.ispctBlTopWeirF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "WTBL(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.PctBlTopWeir, "0.00"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "WTBL(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.PctBlTopWeir, "0.00"));
 			if (Dcm.isRadiusF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCRX(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.RadiusM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCRX(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.RadiusM, "0.0000000"));
 			if (Dcm.isReceiveWdtF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCWS(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.ReceiveWdtM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCWS(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.ReceiveWdtM, "0.0000000"));
 			if (Dcm.isBtmEfChordLgtF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "WLBE(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.BtmEfChordLgtM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "WLBE(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.BtmEfChordLgtM, "0.0000000"));
 			if (Dcm.ispctBlBtmChordF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "WBBL(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.PctBlBtmChord, "0.00"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "WBBL(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.PctBlBtmChord, "0.00"));
 			if (Dcm.isWeirHtF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "HWOT(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.WeirHtM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "HWOT(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.WeirHtM, "0.0000000"));
 			if (Dcm.isClearanceF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCLX(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.ClearanceM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DCLX(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.ClearanceM, "0.0000000"));
 			if (Dcm.isInlWeirHtF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "INLW(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.InlWeirHtM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "INLW(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.InlWeirHtM, "0.0000000"));
 			if (Dcm.isSmpDepthF)
-				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DSUM(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format((object) Dcm.SmpDepthM, "0.0000000"));
+				Microsoft.VisualBasic.FileSystem.WriteLine(intFileNum, "DSUM(" + strID + ")=" + Microsoft.VisualBasic.Strings.Format(Dcm.SmpDepthM, "0.0000000"));
 		}
 		
 		/// <summary>
