@@ -17,9 +17,6 @@ namespace BravaRen.Classes
         public void LoadMeshReport(ReportViewer rw, LoadingsMain loadingsMain)
         {
             BravaRen.Reports.MeshReport objrep = new BravaRen.Reports.MeshReport();
-            // This text box is never added to the report or read, so it has no effect on the
-            // output.
-            Telerik.Reporting.TextBox objtextbox = new Telerik.Reporting.TextBox();
 
             //Header
             (objrep.Items.Find("textBox20601", true)[0] as Telerik.Reporting.TextBox).Value = loadingsMain.strVersion;
