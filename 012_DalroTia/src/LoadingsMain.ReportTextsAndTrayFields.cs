@@ -26,7 +26,6 @@ namespace DalroTia
 			short intLast = 0;
 			short intZ;
 			string strL;
-			string strI;
 		
 			if (isTrays) {
 				// The numbered tray warnings are built for non-final reports and for every HPT
@@ -107,10 +106,7 @@ namespace DalroTia
 									intF = checked((short)(intF + 1));
 									intZ = checked((short)(intZ + 1));
 								
-									strI = Strings.Trim(Conversion.Str(intZ));
-									// strWarning is filled through the trimmed text of intZ, which
-									// gives back the same integer index.
-									strWarning[Conversions.ToInteger(strI)] = strL + ". " + strW;
+									strWarning[intZ] = strL + ". " + strW;
 								
 									// Codes 8 and 9 run onto a second, indented line. That line is
 									// added only while intZ is under 15, so the extra line cannot
@@ -119,16 +115,14 @@ namespace DalroTia
 										intF = checked((short)(intF + 1));
 										intZ = checked((short)(intZ + 1));
 									
-										strI = Strings.Trim(Conversion.Str(intZ));
-										strWarning[Conversions.ToInteger(strI)] = "    increased % open area Or " + "increased quantity Of valves.";
+										strWarning[intZ] = "    increased % open area Or " + "increased quantity Of valves.";
 									}
 								
 									if (i == 9 & intZ < 15) {
 										intF = checked((short)(intF + 1));
 										intZ = checked((short)(intZ + 1));
 									
-										strI = Strings.Trim(Conversion.Str(intZ));
-										strWarning[Conversions.ToInteger(strI)] = "    due to extremely low liquid rates. Please contact Rendabex-Sellavik.";
+										strWarning[intZ] = "    due to extremely low liquid rates. Please contact Rendabex-Sellavik.";
 									}
 								
 									// The last position printed is kept so the geometry checks
@@ -249,24 +243,21 @@ namespace DalroTia
 							if ((!isHPT & intZ < 15) | (isHPT & intZ < 6)) {
 								strL = Strings.Trim(Conversion.Str(intLast));
 							
-								strI = Strings.Trim(Conversion.Str(intZ));
-							
 								intF = checked((short)(intF + 1));
-								strWarning[Conversions.ToInteger(strI)] = strL + ". " + strErr;
+								strWarning[intZ] = strL + ". " + strErr;
 							
 								// Code 4 (flow path) and code 7 (ULTRA-FRAC diameter) each add an
 								// indented follow-up line, under the same cap.
 								if (i == 4 | i == 7) {
 									intZ = checked((short)(intZ + 1));
-									strI = Strings.Trim(Conversion.Str(intZ));
 								
 									if ((!isHPT & intZ < 15) | (isHPT & intZ < 6)) {
 										intF = checked((short)(intF + 1));
 									
 										if (i == 4) {
-											strWarning[Conversions.ToInteger(strI)] = "    Try sloping the downcomers, or use a larger diameter.";
+											strWarning[intZ] = "    Try sloping the downcomers, or use a larger diameter.";
 										} else {
-											strWarning[Conversions.ToInteger(strI)] = "    Please contact Rendabex-Sellavik.";
+											strWarning[intZ] = "    Please contact Rendabex-Sellavik.";
 										}
 									}
 								}
@@ -399,15 +390,13 @@ namespace DalroTia
 								intF = checked((short)(intF + 1));
 								intZ = checked((short)(intZ + 1));
 							
-								strI = Strings.Trim(Conversion.Str(intZ));
-								strWarning[Conversions.ToInteger(strI)] = strL + ". " + strW;
+								strWarning[intZ] = strL + ". " + strW;
 							
 								if (i == 8) {
 									intF = checked((short)(intF + 1));
 									intZ = checked((short)(intZ + 1));
 								
-									strI = Strings.Trim(Conversion.Str(intZ));
-									strWarning[Conversions.ToInteger(strI)] = "   The packing performance may be lower than expected!";
+									strWarning[intZ] = "   The packing performance may be lower than expected!";
 								}
 							
 								intLast = intL;
@@ -424,8 +413,7 @@ namespace DalroTia
 					intF = checked((short)(intF + 1));
 					intZ = checked((short)(intZ + 1));
 				
-					strI = Strings.Trim(Conversion.Str(intZ));
-					strWarning[Conversions.ToInteger(strI)] = "Please contact Rendabex-Sellavik for further details.";
+					strWarning[intZ] = "Please contact Rendabex-Sellavik for further details.";
 				}
 			} else {
 				// The mist-eliminator branch walks the same position and code ranges as packing.
@@ -475,16 +463,14 @@ namespace DalroTia
 								intF = checked((short)(intF + 1));
 								intZ = checked((short)(intZ + 1));
 							
-								strI = Strings.Trim(Conversion.Str(intZ));
-								strWarning[Conversions.ToInteger(strI)] = strL + ". " + strW;
+								strWarning[intZ] = strL + ". " + strW;
 							
 								// Code 4 adds an unindented follow-up line about capacity limits.
 								if (i == 4) {
 									intF = checked((short)(intF + 1));
 									intZ = checked((short)(intZ + 1));
 								
-									strI = Strings.Trim(Conversion.Str(intZ));
-									strWarning[Conversions.ToInteger(strI)] = "The design selected exceeds normal capacity limits " + "for this type of application.";
+									strWarning[intZ] = "The design selected exceeds normal capacity limits " + "for this type of application.";
 								}
 							
 								intLast = intL;
@@ -499,8 +485,7 @@ namespace DalroTia
 					intF = checked((short)(intF + 1));
 					intZ = checked((short)(intZ + 1));
 				
-					strI = Strings.Trim(Conversion.Str(intZ));
-					strWarning[Conversions.ToInteger(strI)] = "Please contact Rendabex-Sellavik for further details.";
+					strWarning[intZ] = "Please contact Rendabex-Sellavik for further details.";
 				}
 			}
 		
@@ -616,9 +601,7 @@ namespace DalroTia
 			lblLineName(intY).Text = "Equation 13";
 		
 			if (intY < 22) {
-				short intC = checked((short)(intY + 1));
-			
-				i = intC;
+				i = checked((short)(intY + 1));
 			
 				do {
 					lblUnitsTrayResults(checked((short)(i - 3))).Visible = false;
