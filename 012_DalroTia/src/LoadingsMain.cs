@@ -99,23 +99,21 @@ namespace DalroTia
             [MethodImpl(MethodImplOptions.Synchronized)]
             set
             {
-                // The local names pair each handler with a name as written. What gets attached is
-                // the method on the right of each assignment.
-                frmGlobalMenus.SetPackingStyleEventHandler SetPackingStyleEvent = SetPackingID;
-                frmGlobalMenus.SetPackingStyleEventHandler SetPackingStyleIdEvent = SetPackingStyle;
+                frmGlobalMenus.SetPackingStyleEventHandler SetPackingIDEvent = SetPackingID;
+                frmGlobalMenus.SetPackingStyleEventHandler SetPackingStyleEvent = SetPackingStyle;
                 // Both handlers are removed from the old menu form, so swapping menu forms never
                 // leaves a packing style change calling into this class twice.
                 if (_mfrmGlobalMenus != null)
                 {
+                    _mfrmGlobalMenus.SetPackingStyle -= SetPackingIDEvent;
                     _mfrmGlobalMenus.SetPackingStyle -= SetPackingStyleEvent;
-                    _mfrmGlobalMenus.SetPackingStyle -= SetPackingStyleIdEvent;
                 }
 
                 _mfrmGlobalMenus = value;
                 if (_mfrmGlobalMenus != null)
                 {
+                    _mfrmGlobalMenus.SetPackingStyle += SetPackingIDEvent;
                     _mfrmGlobalMenus.SetPackingStyle += SetPackingStyleEvent;
-                    _mfrmGlobalMenus.SetPackingStyle += SetPackingStyleIdEvent;
                 }
             }
         }
