@@ -31,9 +31,6 @@ namespace BravaRen.Classes
         {
             // Initialize report
             TrayReport report = new TrayReport();
-            // A detached TextBox is created here. It is not added to the report, so it does not
-            // appear in the output.
-            TextBox txt = new TextBox();
             ((TextBox)report.Items.Find("lblVersion", true)[0]).Value = loadingsMain.strVersion;
 
             ((TextBox)report.Items.Find("lblRegistration", true)[0]).Value = loadingsMain.strRegistration;
@@ -391,9 +388,6 @@ namespace BravaRen.Classes
         {
             // Initialize report
             TrayReportHPT report = new TrayReportHPT();
-            // A detached TextBox is created here. It is not part of the report's item tree, so
-            // Find never returns it and it is not rendered.
-            TextBox txt = new TextBox();
 
             ((TextBox)report.Items.Find("lblVersion", true)[0]).Value = loadingsMain.strVersion;
             ((TextBox)report.Items.Find("lblRegistration", true)[0]).Value = loadingsMain.strRegistration;
