@@ -622,19 +622,19 @@ namespace DalroTia
         /// </summary>
         private bool isOneValidPackResult()
         {
-            bool functionReturnValue = false;
+            bool isOneValid = false;
             for (short i = 0; i <= 4; i++)
             {
                 // The non-short-circuit | calls all three getters every time; only the packing ID
                 // check is skipped when the load is not valid.
                 if (mLoading.isValidLoad(i, "PACK") && (mLoading.get_TwrDiaM(i, "PACK") > 0d | mLoading.get_PctJetFloodDes(i) > 0d | mLoading.get_PctSystemLimitFlood(i) > 0d) && mLoading.get_intPackingID(i) > 0)
                 {
-                    functionReturnValue = true;
+                    isOneValid = true;
                     break;
                 }
             }
 
-            return functionReturnValue;
+            return isOneValid;
         }
     }
 }
