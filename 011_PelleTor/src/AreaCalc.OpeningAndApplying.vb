@@ -141,7 +141,7 @@ Partial Public Class AreaCalc
     ''' Names the chosen shape on the form and drops the marks it cannot use: a rectangle's
     ''' diameter follows from its area, and the shapes after it show their area read-only.
     ''' </summary>
-    Private Sub s(ByVal intShapeType As Short)
+    Private Sub ShowShapeName(ByVal intShapeType As Short)
         frmArea.lblShapeName.Text = Choose(intShapeType, "Circle", "Rectangle", "Slice", "Sector", "Donut")
         If intShapeType = 2 Then blnTwrDiaF = False
         If intShapeType > 2 Then blnTwrAreaF = False

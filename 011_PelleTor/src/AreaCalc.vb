@@ -94,7 +94,7 @@ Partial Public Class AreaCalc
                     .lblSize1.Text = "Front Width"
                     .lblSize2.Text = "Side Width"
             End Select
-            s(intShapeType)
+            ShowShapeName(intShapeType)
         End With
         ' Runs after the layout so units and values match the controls now visible.
         UpdateAllValues()
