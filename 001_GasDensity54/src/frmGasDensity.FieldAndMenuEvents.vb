@@ -216,69 +216,69 @@ Partial Public Class frmGasDensity
 		RaiseEvent CloseGasDensModule()
 	End Sub
 
-	Private Sub sr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileItem0.Click
-		' True requests a preview and False requests a print; sp sends False.
+	Private Sub mnuFileItem0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileItem0.Click
+		' True requests a preview and False requests a print; mnuFileItem1 sends False.
 		RaiseEvent PrintGasDensReport(True)
 	End Sub
 
-	Private Sub sp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileItem1.Click
+	Private Sub mnuFileItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileItem1.Click
 		RaiseEvent PrintGasDensReport(False)
 	End Sub
 
-	Private Sub ss_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnitsItem0.Click
-		' Unit menus send these codes: ss 8, st 7, su 9, sv 10.
+	Private Sub mnuUnitsItem0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnitsItem0.Click
+		' Unit menu items 0 to 3 send these codes: 8, 7, 9, 10.
 		RaiseEvent UpdateUnits(8)
 	End Sub
 
-	Private Sub st_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnitsItem1.Click
+	Private Sub mnuUnitsItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnitsItem1.Click
 		RaiseEvent UpdateUnits(7)
 	End Sub
 
-	Private Sub su_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnitsItem2.Click
+	Private Sub mnuUnitsItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnitsItem2.Click
 		RaiseEvent UpdateUnits(9)
 	End Sub
 
-	Private Sub sv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnitsItem3.Click
+	Private Sub mnuUnitsItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUnitsItem3.Click
 		RaiseEvent UpdateUnits(10)
 	End Sub
 
-	Private Sub sz_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optSelection1.CheckedChanged
-		' Both sz and sy send option 104. sz sends 1 and sy sends 0. Because these are change
+	Private Sub optSelection1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optSelection1.CheckedChanged
+		' Both optSelection1 and optSelection0 send option 104, with 1 and 0. Because these are change
 		' events, each fires on clearing as well as setting.
 		RaiseEvent OptChange(104, 1)
 	End Sub
 
-	Private Sub sy_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optSelection0.CheckedChanged
+	Private Sub optSelection0_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optSelection0.CheckedChanged
 		RaiseEvent OptChange(104, 0)
 	End Sub
 
-	Private Sub sw_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem0.Click
-		' Each help item sends its own topic code: sw 115, tb 116, tj 117, td 118, tg 162, th 241,
-		' ti 242.
+	Private Sub mnuHelpItem0_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem0.Click
+		' Each help item sends its own topic code: item 0 115, item 7 116, item 3 117, item 4 118,
+		' item 9 162, item 2 241, item 5 242.
 		RaiseEvent ActivateHelp(115)
 	End Sub
 
-	Private Sub tj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem3.Click
+	Private Sub mnuHelpItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem3.Click
 		RaiseEvent ActivateHelp(117)
 	End Sub
 
-	Private Sub td_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem4.Click
+	Private Sub mnuHelpItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem4.Click
 		RaiseEvent ActivateHelp(118)
 	End Sub
 
-	Private Sub tb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem7.Click
+	Private Sub mnuHelpItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem7.Click
 		RaiseEvent ActivateHelp(116)
 	End Sub
 
-	Private Sub ti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem5.Click
+	Private Sub mnuHelpItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem5.Click
 		RaiseEvent ActivateHelp(242)
 	End Sub
 
-	Private Sub th_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem2.Click
+	Private Sub mnuHelpItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem2.Click
 		RaiseEvent ActivateHelp(241)
 	End Sub
 
-	Private Sub tg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem9.Click
+	Private Sub mnuHelpItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpItem9.Click
 		RaiseEvent ActivateHelp(162)
 	End Sub
 
