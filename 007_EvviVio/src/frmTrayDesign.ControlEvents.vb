@@ -199,7 +199,7 @@ Partial Public Class frmTrayDesign
 		RaiseEvent TestDLL()
 	End Sub
 	
-	Private Sub ced_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPopupItem2.Click
+	Private Sub mnuPopupItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPopupItem2.Click
 		' The help code and module number are sent as fixed values.
 		RaiseEvent ActivateHelp(162, 11)
 	End Sub

@@ -52,7 +52,7 @@ Partial Public Class frmTrayDesign
 	Private Sub mnuWindowPacking_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowPacking.Click
 		RaiseEvent ActivatePackings()
 	End Sub
-	Private Sub ceg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPopupItem6.Click
+	Private Sub mnuPopupItem6_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPopupItem6.Click
 		RaiseEvent ActivateMeshpad()
 	End Sub
 	Private Sub mnuWindowTrayResults_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowTrayResults.Click
@@ -115,10 +115,10 @@ Partial Public Class frmTrayDesign
 	Private Sub mnuHelpAssistance_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpAssistance.Click
 		RaiseEvent ActivateHelp(&H76, 11)
 	End Sub
-	Private Sub cee_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPopupItem3.Click
+	Private Sub mnuPopupItem3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPopupItem3.Click
 		RaiseEvent ActivateHelp(&HF2, 11)
 	End Sub
-	Private Sub cef_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPopupItem4.Click
+	Private Sub mnuPopupItem4_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuPopupItem4.Click
 		RaiseEvent ActivateHelp(&HF1, 11)
 	End Sub
 	Private Sub mnuHelpAbout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpAbout.Click

@@ -230,17 +230,17 @@ Partial Public Class frmTrayHPTResults
 		RaiseEvent DisplayPicture(CShort(CType(eventSender, System.Windows.Forms.Button).Tag))
 	End Sub
 	
-	Private Sub cep_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem9.Click
+	Private Sub mnuHelpItem9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem9.Click
 		RaiseEvent ActivateHelp(162, 27)
 	End Sub
 
 
-	Private Sub ceq_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem5.Click
+	Private Sub mnuHelpItem5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem5.Click
 		RaiseEvent ActivateHelp(242, 27)
 	End Sub
 
 
-	Private Sub cer_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem2.Click
+	Private Sub mnuHelpItem2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpItem2.Click
 		RaiseEvent ActivateHelp(241, 27)
 	End Sub
 

@@ -117,7 +117,7 @@ partial public class frmTrayResults
 
     End Sub
 
-    Private Sub cfd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra5.Click
+    Private Sub mnuExtra5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra5.Click
         RaiseEvent ActivateMeshpad()
 
     End Sub
@@ -365,17 +365,17 @@ partial public class frmTrayResults
 
     End Sub
 
-    Private Sub cex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra1.Click
+    Private Sub mnuExtra1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra1.Click
         RaiseEvent ActivateHelp(162, 26)
 
     End Sub
 
-    Private Sub cey_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra2.Click
+    Private Sub mnuExtra2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra2.Click
         RaiseEvent ActivateHelp(242, 26)
 
     End Sub
 
-    Private Sub cez_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra3.Click
+    Private Sub mnuExtra3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExtra3.Click
         RaiseEvent ActivateHelp(241, 26)
 
     End Sub
