@@ -7,19 +7,19 @@ Partial Public Class UConv
     ''' <summary>
     ''' These fields hold the fixed factors the constructor sets: metric units per English unit.
     ''' </summary>
-    Private _conversionFactor1 As Double
-    Private _conversionFactor2 As Double
-    Private _conversionFactor3 As Double
-    Private _conversionFactor4 As Double
-    Private _conversionFactor5 As Double
-    Private _conversionFactor6 As Double
-    Private _conversionFactor7 As Double
-    Private _conversionFactor8 As Double
-    Private _conversionFactor9 As Double
-    Private _areaFactor As Double
-    Private _conversionFactor11 As Double
-    Private _conversionFactor12 As Double
-    Private _angleConversionFactor As Double
+    Private _mPerFt As Double
+    Private _mPerIn As Double
+    Private _kgHrPerLbHr As Double
+    Private _m3HrPerGpm As Double
+    Private _m3HrPerCfm As Double
+    Private _kgM3PerLbFt3 As Double
+    Private _m3HrPerFt3S As Double
+    Private _mmHgPerInWater As Double
+    Private _mmHgPerKPa As Double
+    Private _mmHgPerPsi As Double
+    Private _kcalPerKJ As Double
+    Private _referenceDensity As Double
+    Private _pi As Double
     Private _trayFunction As TrayFunc
     ''' <summary>
     ''' WithEvents lets the Handles clause on ApplyFormUnits attach to this form. Assigning a new
@@ -64,20 +64,20 @@ Partial Public Class UConv
     ''' Sets the fixed factors; each holds the metric units per English unit that its name gives.
     ''' </summary>
     Sub New()
-        _conversionFactor1 = 0.3048 ' m per ft
-        _conversionFactor2 = 0.0254 ' m per in
-        _conversionFactor3 = 0.45359237 ' kg/hr per lb/hr
-        _conversionFactor4 = 0.22712470704 ' m3/hr per US gpm
-        _conversionFactor6 = 16.0184633740 ' kg/m3 per lb/ft3
-        _conversionFactor7 = 101.9406477312 ' m3/hr per ft3/s
-        _conversionFactor5 = 1.69901079552 ' m3/hr per ft3/min
-        _conversionFactor8 = 1.86832 ' mmHg per inch of water
-        _conversionFactor9 = 7.50061683 ' mmHg per kPa
-        _areaFactor = 51.7149326 ' mmHg per psi
-        _conversionFactor11 = 1 / 4.1868 ' kcal per kJ
+        _mPerFt = 0.3048 ' m per ft
+        _mPerIn = 0.0254 ' m per in
+        _kgHrPerLbHr = 0.45359237 ' kg/hr per lb/hr
+        _m3HrPerGpm = 0.22712470704 ' m3/hr per US gpm
+        _kgM3PerLbFt3 = 16.0184633740 ' kg/m3 per lb/ft3
+        _m3HrPerFt3S = 101.9406477312 ' m3/hr per ft3/s
+        _m3HrPerCfm = 1.69901079552 ' m3/hr per ft3/min
+        _mmHgPerInWater = 1.86832 ' mmHg per inch of water
+        _mmHgPerKPa = 7.50061683 ' mmHg per kPa
+        _mmHgPerPsi = 51.7149326 ' mmHg per psi
+        _kcalPerKJ = 1 / 4.1868 ' kcal per kJ
         ' Fixed at 1, so it does not follow any unit selection.
-        _conversionFactor12 = 1
-        _angleConversionFactor = Math.PI
+        _referenceDensity = 1
+        _pi = Math.PI
         _trayFunction = New TrayFunc()
     End Sub
     ''' <summary>

@@ -29,11 +29,11 @@ Partial Public Class UConv
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case 1
-                        cFactor = _conversionFactor1
+                        cFactor = _mPerFt
                     Case 2
                         cFactor = ConstantLookup.cy(1)
                     Case 3
-                        cFactor = _conversionFactor2
+                        cFactor = _mPerIn
                     Case 4
                         cFactor = ConstantLookup.cy(2)
                     Case 5
@@ -56,7 +56,7 @@ Partial Public Class UConv
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case 1
-                        cFactor = _conversionFactor3
+                        cFactor = _kgHrPerLbHr
                     Case 2
                         cFactor = ConstantLookup.cy(10)
                     Case 3
@@ -103,7 +103,7 @@ Partial Public Class UConv
                     Case 0, 3
                         cFactor = ConstantLookup.cy(0)
                     Case 1
-                        cFactor = _conversionFactor6
+                        cFactor = _kgM3PerLbFt3
                     Case 2
                         cFactor = ConstantLookup.cy(7)
                     Case 4
@@ -134,7 +134,7 @@ Partial Public Class UConv
                         cFactor = ConstantLookup.cy(13)
                     ' Subtypes 1 and 6 return the same factor.
                     Case 1, 6
-                        cFactor = _conversionFactor7
+                        cFactor = _m3HrPerFt3S
                     Case 2
                         cFactor = ConstantLookup.cy(0)
                     Case 3
@@ -150,7 +150,7 @@ Partial Public Class UConv
                     Case 0
                         cFactor = ConstantLookup.cy(13)
                     Case 1, 6
-                        cFactor = _conversionFactor7
+                        cFactor = _m3HrPerFt3S
                     Case 2
                         cFactor = ConstantLookup.cy(0)
                     Case 3
@@ -161,7 +161,7 @@ Partial Public Class UConv
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case 1
-                        cFactor = _conversionFactor4
+                        cFactor = _m3HrPerGpm
                     Case 2
                         cFactor = ConstantLookup.cy(36)
                     Case 3
@@ -242,7 +242,7 @@ Partial Public Class UConv
                         cFactor = ConstantLookup.cy(0)
                     Case 1
                         ' This is the reciprocal of the squared length factor. With
-                        ' _conversionFactor1 = 2, M2toFt2CFac is 4 and this branch gives cy(0) /
+                        ' _mPerFt = 2, M2toFt2CFac is 4 and this branch gives cy(0) /
                         ' 4.
                         cFactor = ConstantLookup.cy(0) / M2toFt2CFac
                     Case 2
@@ -272,13 +272,13 @@ Partial Public Class UConv
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case 1
-                        cFactor = _conversionFactor1
+                        cFactor = _mPerFt
                     Case 2
                         cFactor = ConstantLookup.cy(68)
                     Case 3
-                        ' The length factor is divided by cy(14). With _conversionFactor1 = 6 and
+                        ' The length factor is divided by cy(14). With _mPerFt = 6 and
                         ' cy(14) = 3, the factor is 2.
-                        cFactor = _conversionFactor1 / ConstantLookup.cy(14)
+                        cFactor = _mPerFt / ConstantLookup.cy(14)
                 End Select
             Case 61
                 Select Case subType
@@ -296,9 +296,9 @@ Partial Public Class UConv
                     Case 0
                         cFactor = ConstantLookup.cy(7)
                     ' Every subtype other than 0, including negative or out-of-range values,
-                    ' returns _conversionFactor6 here. No subtype reaches the cy(0) default.
+                    ' returns _kgM3PerLbFt3 here. No subtype reaches the cy(0) default.
                     Case Else
-                        cFactor = _conversionFactor6
+                        cFactor = _kgM3PerLbFt3
                 End Select
             Case 18
                 Select Case subType
@@ -313,9 +313,9 @@ Partial Public Class UConv
                         cFactor = ConstantLookup.cy(0)
                     Case ConstantLookup.cu(66)
                         ' This divides the flow factor by the square of the length factor. With
-                        ' _conversionFactor4 = 6 and _conversionFactor1 = 2, the result is 6 / 4 =
+                        ' _m3HrPerGpm = 6 and _mPerFt = 2, the result is 6 / 4 =
                         ' 1.5.
-                        cFactor = _conversionFactor4 / M2toFt2CFac
+                        cFactor = _m3HrPerGpm / M2toFt2CFac
                 End Select
             Case 64
                 Select Case subType
@@ -323,7 +323,7 @@ Partial Public Class UConv
                         cFactor = ConstantLookup.cy(0)
                     Case ConstantLookup.cu(66)
                         ' This is the reciprocal of the cubed length factor. With
-                        ' _conversionFactor1 = 2 the divisor is 8.
+                        ' _mPerFt = 2 the divisor is 8.
                         cFactor = ConstantLookup.cy(0) / M3toFt3CFac
                 End Select
             Case 8
@@ -348,8 +348,8 @@ Partial Public Class UConv
                         cFactor = ConstantLookup.cy(72)
                     Case 2
                         ' This is the reciprocal of the length factor. It becomes Infinity when
-                        ' _conversionFactor1 is 0.
-                        cFactor = ConstantLookup.cy(0) / _conversionFactor1
+                        ' _mPerFt is 0.
+                        cFactor = ConstantLookup.cy(0) / _mPerFt
                     Case 3
                         cFactor = ConstantLookup.cy(73)
                     Case 4
@@ -427,45 +427,45 @@ Partial Public Class UConv
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case 1
-                        cFactor = _conversionFactor8
+                        cFactor = _mmHgPerInWater
                     Case 2
                         cFactor = ConstantLookup.cy(92)
                     Case 3
-                        cFactor = _conversionFactor8 / ConstantLookup.cy(93)
+                        cFactor = _mmHgPerInWater / ConstantLookup.cy(93)
                     Case 4
-                        cFactor = _areaFactor
+                        cFactor = _mmHgPerPsi
                     Case 5
-                        cFactor = _conversionFactor9
+                        cFactor = _mmHgPerKPa
                 End Select
             Case 28
                 Select Case subType
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case 1
-                        cFactor = _conversionFactor8
+                        cFactor = _mmHgPerInWater
                     Case 2
                         cFactor = ConstantLookup.cy(92)
                     Case 3
-                        cFactor = _areaFactor
+                        cFactor = _mmHgPerPsi
                     Case 4
-                        cFactor = _conversionFactor8 / ConstantLookup.cy(93)
+                        cFactor = _mmHgPerInWater / ConstantLookup.cy(93)
                     Case 5
-                        cFactor = _conversionFactor9
+                        cFactor = _mmHgPerKPa
                 End Select
             ' Subtypes 1 and 3 express the area and volume-based factors per unit of length by
-            ' dividing by MtoFtCFac, which returns _conversionFactor1.
+            ' dividing by MtoFtCFac, which returns _mPerFt.
             Case 30
                 Select Case subType
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case 1
-                        cFactor = _areaFactor / MtoFtCFac
+                        cFactor = _mmHgPerPsi / MtoFtCFac
                     Case 2
-                        cFactor = _conversionFactor9
+                        cFactor = _mmHgPerKPa
                     Case 3
-                        cFactor = _conversionFactor8 / MtoFtCFac
+                        cFactor = _mmHgPerInWater / MtoFtCFac
                     Case 4
-                        cFactor = _conversionFactor8 / ConstantLookup.cy(93)
+                        cFactor = _mmHgPerInWater / ConstantLookup.cy(93)
                 End Select
             ' This factor scales linearly with density, so doubling density doubles the result. If
             ' the caller omits density, the default of 62.4 is used.
@@ -478,22 +478,22 @@ Partial Public Class UConv
                         cFactor = density / ConstantLookup.cy(95)
                 End Select
             ' Subtypes 3 and 4 repeat subtypes 1 and 2 multiplied by density /
-            ' _conversionFactor12. If density equals _conversionFactor12, they return the same
+            ' _referenceDensity. If density equals _referenceDensity, they return the same
             ' values as subtypes 1 and 2.
             Case 29
                 Select Case subType
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case 1
-                        cFactor = _conversionFactor8 / ConstantLookup.cy(93)
+                        cFactor = _mmHgPerInWater / ConstantLookup.cy(93)
                     Case 2
-                        cFactor = _conversionFactor8
+                        cFactor = _mmHgPerInWater
                     Case 3
-                        ' The expression evaluates left to right: (_conversionFactor8 / cy(93))
+                        ' The expression evaluates left to right: (_mmHgPerInWater / cy(93))
                         ' times the density ratio. For example, 10 / 2 * (4 / 2) = 10.
-                        cFactor = _conversionFactor8 / ConstantLookup.cy(93) * (density / _conversionFactor12)
+                        cFactor = _mmHgPerInWater / ConstantLookup.cy(93) * (density / _referenceDensity)
                     Case 4
-                        cFactor = _conversionFactor8 * (density / _conversionFactor12)
+                        cFactor = _mmHgPerInWater * (density / _referenceDensity)
                 End Select
             Case 23
                 Select Case subType
@@ -736,14 +736,14 @@ Partial Public Class UConv
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case ConstantLookup.cu(66)
-                        cFactor = _conversionFactor3
+                        cFactor = _kgHrPerLbHr
                 End Select
             Case 62
                 Select Case subType
                     Case 0
                         cFactor = ConstantLookup.cy(0)
                     Case ConstantLookup.cu(66)
-                        cFactor = _conversionFactor3 / _conversionFactor1
+                        cFactor = _kgHrPerLbHr / _mPerFt
                 End Select
             Case 27
                 Select Case subType
@@ -769,7 +769,7 @@ Partial Public Class UConv
                         cFactor = MtoInCFac ^ ConstantLookup.cy(165)
                 End Select
             ' Subtypes 3 to 5 repeat the currency factors of subtypes 0 to 2, each divided by
-            ' KgHrtoLbHrCFac, giving a cost per mass unit. A zero _conversionFactor3 turns all
+            ' KgHrtoLbHrCFac, giving a cost per mass unit. A zero _kgHrPerLbHr turns all
             ' three into Infinity.
             Case 66
                 Select Case subType
@@ -787,7 +787,7 @@ Partial Public Class UConv
                         cFactor = USDToEuro / KgHrtoLbHrCFac
                 End Select
             ' This follows the same pattern as case 66, but divides by M3toFt3CFac for a cost per
-            ' volume unit. With _conversionFactor1 = 2, each currency factor is divided by 8.
+            ' volume unit. With _mPerFt = 2, each currency factor is divided by 8.
             Case 67
                 Select Case subType
                     Case 0
@@ -818,7 +818,7 @@ Partial Public Class UConv
         Get
             ' This field also feeds M2toFt2CFac and M3toFt3CFac, so changing it rescales every
             ' area and volume factor that depends on those properties.
-            Return _conversionFactor1
+            Return _mPerFt
         End Get
     End Property
 
@@ -827,7 +827,7 @@ Partial Public Class UConv
     ''' </summary>
     Public ReadOnly Property MtoInCFac() As Double
         Get
-            Return _conversionFactor2
+            Return _mPerIn
         End Get
     End Property
 
@@ -837,7 +837,7 @@ Partial Public Class UConv
     Public ReadOnly Property M2toFt2CFac() As Double
         Get
             ' Squaring the length factor gives the area factor, so a length factor of 2 gives 4.
-            Return _conversionFactor1 * _conversionFactor1
+            Return _mPerFt * _mPerFt
         End Get
     End Property
 
@@ -847,7 +847,7 @@ Partial Public Class UConv
     Public ReadOnly Property M3toFt3CFac() As Double
         Get
             ' Cubing the length factor gives the volume factor, so a length factor of 2 gives 8.
-            Return _conversionFactor1 * _conversionFactor1 * _conversionFactor1
+            Return _mPerFt * _mPerFt * _mPerFt
         End Get
     End Property
 
@@ -857,8 +857,8 @@ Partial Public Class UConv
     Public ReadOnly Property KgHrtoLbHrCFac() As Double
         Get
             ' ConvertValue reads the same field directly in cases 1 and 26, and divides it by
-            ' _conversionFactor1 in case 62.
-            Return _conversionFactor3
+            ' _mPerFt in case 62.
+            Return _kgHrPerLbHr
         End Get
     End Property
 
@@ -867,7 +867,7 @@ Partial Public Class UConv
     ''' </summary>
     Public ReadOnly Property M3HrtoGPMCFac() As Double
         Get
-            Return _conversionFactor4
+            Return _m3HrPerGpm
         End Get
     End Property
 
@@ -876,7 +876,7 @@ Partial Public Class UConv
     ''' </summary>
     Public ReadOnly Property KgM3toLbFt3CFac() As Double
         Get
-            Return _conversionFactor6
+            Return _kgM3PerLbFt3
         End Get
     End Property
 
@@ -885,7 +885,7 @@ Partial Public Class UConv
     ''' </summary>
     Public ReadOnly Property M3HtoFt3SCFac() As Double
         Get
-            Return _conversionFactor7
+            Return _m3HrPerFt3S
         End Get
     End Property
 
@@ -894,7 +894,7 @@ Partial Public Class UConv
     ''' </summary>
     Public ReadOnly Property M3HrtoCFMCFac() As Double
         Get
-            Return _conversionFactor5
+            Return _m3HrPerCfm
         End Get
     End Property
 
@@ -903,7 +903,7 @@ Partial Public Class UConv
     ''' </summary>
     Public ReadOnly Property Pi() As Double
         Get
-            Return _angleConversionFactor
+            Return _pi
         End Get
     End Property
 

@@ -16,19 +16,19 @@ Partial Public Class UConv
 
     Public ReadOnly Property mmHgtoInWCFac() As Double
         Get
-            Return _conversionFactor8
+            Return _mmHgPerInWater
         End Get
     End Property
 
     Public ReadOnly Property mmHgtokPaCFac() As Double
         Get
-            Return _conversionFactor9
+            Return _mmHgPerKPa
         End Get
     End Property
 
     Public ReadOnly Property mmHgtoPsiaCFac() As Double
         Get
-            Return _areaFactor
+            Return _mmHgPerPsi
         End Get
     End Property
 
@@ -43,7 +43,7 @@ Partial Public Class UConv
 
     Public ReadOnly Property KcaltoKJCFac() As Double
         Get
-            Return _conversionFactor11
+            Return _kcalPerKJ
         End Get
     End Property
 
