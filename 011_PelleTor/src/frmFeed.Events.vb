@@ -96,15 +96,15 @@ Partial Public Class frmFeed
     ''' The graph, Evenflow, design and export buttons each come in sets of five, one per zone, told
     ''' apart only by Tag.
     ''' </summary>
-    Private Sub DisplayGraph_Renamed(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGraph3.Click, btnGraph2.Click, btnGraph1.Click, btnGraph0.Click, btnGraph4.Click
+    Private Sub btnGraph_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGraph3.Click, btnGraph2.Click, btnGraph1.Click, btnGraph0.Click, btnGraph4.Click
         RaiseEvent DisplayGraph(CShort(CType(sender, Button).Tag))
     End Sub
 
-    Private Sub ActivateEvenflow_Renamed(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnYEV3.Click, btnYEV2.Click, btnYEV1.Click, btnYEV4.Click, btnYEV0.Click
+    Private Sub btnYEV_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnYEV3.Click, btnYEV2.Click, btnYEV1.Click, btnYEV4.Click, btnYEV0.Click
         RaiseEvent ActivateEvenflow(CShort(CType(sender, Button).Tag))
     End Sub
 
-    Private Sub ActivateDPVDesign_Renamed(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVSL3.Click, btnVSL2.Click, btnVSL1.Click, btnVSL4.Click, btnVSL0.Click
+    Private Sub btnVSL_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVSL3.Click, btnVSL2.Click, btnVSL1.Click, btnVSL4.Click, btnVSL0.Click
         RaiseEvent ActivateDPVDesign(CShort(CType(sender, Button).Tag))
     End Sub
 
@@ -156,7 +156,7 @@ Partial Public Class frmFeed
         RaiseEvent LoadFieldAction(5, 85, CShort(CType(sender, TextBox).Tag), 1)
     End Sub
 	
-    Private Sub ExportKGDS_Renamed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKGDS3.Click, btnKGDS2.Click, btnKGDS1.Click, btnKGDS0.Click, btnKGDS4.Click
+    Private Sub btnKGDS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKGDS3.Click, btnKGDS2.Click, btnKGDS1.Click, btnKGDS0.Click, btnKGDS4.Click
         RaiseEvent ExportKGDS(CShort(CType(sender, Button).Tag))
     End Sub
 End Class
