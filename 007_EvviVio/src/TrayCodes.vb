@@ -19,7 +19,7 @@ End Enum
 ''' Character codes frmTrayDesign sends with UpdateUnits: "1" for the English system and "0" for
 ''' metric, default and custom units, as frmTrayResults sends them.
 ''' </summary>
-Public Enum Base_Renamed
+Public Enum UnitSystemCode
     DSN_System = 49
     DSN_Metric = 48
     DSN_DEFAULT = 48

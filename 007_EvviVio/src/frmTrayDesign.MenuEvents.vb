@@ -91,18 +91,18 @@ Partial Public Class frmTrayDesign
 		RaiseEvent CloseApplication(False)
 	End Sub
 	Private Sub mnuUnitsEnglish_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUnitsEnglish.Click
-		' Each units item sends its own code plus Chr of a Base_Renamed constant. Chr maps values
+		' Each units item sends its own code plus Chr of a UnitSystemCode constant. Chr maps values
 		' above 127 through the current code page.
-		RaiseEvent UpdateUnits(7, Chr(Base_Renamed.DSN_System))
+		RaiseEvent UpdateUnits(7, Chr(UnitSystemCode.DSN_System))
 	End Sub
 	Private Sub mnuUnitsMetric_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUnitsMetric.Click
-		RaiseEvent UpdateUnits(8, Chr(Base_Renamed.DSN_Metric))
+		RaiseEvent UpdateUnits(8, Chr(UnitSystemCode.DSN_Metric))
 	End Sub
 	Private Sub mnuUnitsDefault_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUnitsDefault.Click
-		RaiseEvent UpdateUnits(10, Chr(Base_Renamed.DSN_DEFAULT))
+		RaiseEvent UpdateUnits(10, Chr(UnitSystemCode.DSN_DEFAULT))
 	End Sub
 	Private Sub mnuUnitsCustom_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUnitsCustom.Click
-		RaiseEvent UpdateUnits(9, Chr(Base_Renamed.DSN_Custom))
+		RaiseEvent UpdateUnits(9, Chr(UnitSystemCode.DSN_Custom))
 	End Sub
 	Private Sub mnuHelpContents_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpContents.Click
 		' Every help item passes 11 as the second argument, and only the first argument differs
