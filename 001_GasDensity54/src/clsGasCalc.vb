@@ -159,7 +159,7 @@ Line600:
     Public Function WaterPressure(ByVal TemperatureK As Double) As Double
         Dim W(9) As Double
         Dim TR As Double
-        Dim SUM_Renamed As Double
+        Dim SUM As Double
         Dim ETR As Double
 
         W(0) = 1.0#
@@ -181,13 +181,13 @@ Line100:
             Return 0.0#
         End If
 Line200:
-        SUM_Renamed = 0.0#
+        SUM = 0.0#
 Line400:
         For index As Short = 1 To 5
-            SUM_Renamed = SUM_Renamed + W(index) * (1.0# - TR) ^ index
+            SUM = SUM + W(index) * (1.0# - TR) ^ index
         Next
 Line500:
-        ETR = SUM_Renamed / (1.0# + W(6) * (1.0# - TR) + W(7) * (1.0# - TR) ^ 2) / TR - (1.0# - TR) / (W(8) * (1.0# - TR) ^ 2 + W(9))
+        ETR = SUM / (1.0# + W(6) * (1.0# - TR) + W(7) * (1.0# - TR) ^ 2) / TR - (1.0# - TR) / (W(8) * (1.0# - TR) ^ 2 + W(9))
 Line600:
         ' Result in psia: 218.307 atm scaled by exp(ETR) at 14.696 psi/atm. At TR = 1 every (1-TR)
         ' term is zero, ETR = 0 and the result is about 3208.2 psia.
