@@ -13,7 +13,7 @@ Public NotInheritable Class ConstTable
     End Function
 End Class
 
-''' <summary> Hidden texts of 007 EvviVio (frmTrayHPTResults.4). </summary>
+''' <summary> Hidden texts of 007 EvviVio (frmTrayHPTResults.EventHandlers). </summary>
 Public NotInheritable Class modStrings
     Public Shared Function GetText(ByVal intKey As Integer) As String
         Return CStr(intKey)
