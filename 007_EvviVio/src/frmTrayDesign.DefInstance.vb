@@ -9,10 +9,9 @@ Partial Public Class frmTrayDesign
     ''' </summary>
     Public Shared Property DefInstance() As frmTrayDesign
         Get
-            Dim ret As frmTrayDesign = m_vb6FormDefInstance
             ' A form closed after Show is disposed, so a closed form is replaced here as well as a
             ' missing one, and the getter never returns Nothing.
-            If ret Is Nothing OrElse ret.IsDisposed Then
+            If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
                 ' True only while the replacement form is being constructed.
                 m_InitializingDefInstance = True
                 m_vb6FormDefInstance = New frmTrayDesign()
