@@ -58,15 +58,15 @@ namespace GarvoNor
             blnFWeepRateFlag = false;
 
             // Converts gpm to the units the later ratios use; 3780 gpm gives liqflow = 1.
-            liqflow = pnl_res_pf_pointer.LiqRateGPM / (double)3780M;
+            liqflow = pnl_res_pf_pointer.LiqRateGPM / 3780.0;
             seven = 0;
-            h = (double).25M;
-            temlast = (double)10.0M;
+            h = .25;
+            temlast = 10.0;
             // Starting guess for the iterated fraction; Iterate updates plx, h, seven, iterx and
             // itery between passes.
-            plx = (double)0.1875M;
-            a101 = (double)0.411M;
-            a102 = (double)0.93M;
+            plx = 0.1875;
+            a101 = 0.411;
+            a102 = 0.93;
 
             if (trayl.intValveTypeNum == (short)ValveTypes.ImprovedType2
                 | trayl.intValveTypeNum == (short)ValveTypes.IFSeries
@@ -81,72 +81,72 @@ namespace GarvoNor
                     // With constant liquid the weir-load factor is 1 instead of the current guess.
                     if (trayl.isConstLiq)
                     {
-                        as7 = (double)1M;
+                        as7 = 1.0;
                     }
                     else
                     {
                         as7 = plx;
                     }
 
-                    xh = pnl_res_pf_pointer.ParS6 * panel_pf_pointer.WeirHtIn + (double)1.24M * Math.Pow(((double)1M - fFlowPrevPnl) * as7 * pnl_res_pf_pointer.LoadInWeirWithoutBypass, (double)0.5M);
+                    xh = pnl_res_pf_pointer.ParS6 * panel_pf_pointer.WeirHtIn + 1.24 * Math.Pow((1.0 - fFlowPrevPnl) * as7 * pnl_res_pf_pointer.LoadInWeirWithoutBypass, 0.5);
 
                     // A positive vapour viscosity selects the viscosity-based correlation;
                     // otherwise the ParK2 form is used.
-                    if (trayl.VapVisc > (double)0M)
+                    if (trayl.VapVisc > 0.0)
                     {
-                        vcsev = ((double)12M * panel_pf_pointer.WeirHtIn + (double)2M) / (panel_pf_pointer.WeirHtIn + (double)2M);
-                        w = pnl_res_pf_pointer.ParS6 * panel_pf_pointer.WeirHtIn + (double)1.24M * Math.Pow(as7 * pnl_res_pf_pointer.LoadInWeirWithoutBypass, (double)0.5M);
-                        wsv = (double)10.6M * Math.Pow(trayl.LiqVisc, (double)0.4M) * Math.Pow(trayl.VapVisc, (double)0.42M) * Math.Pow(trayl.DensDiffLbFt3, (double)0.61M) * Math.Pow(trayl.VapDensLbFt3, (double)0.35M) * Math.Pow(trayl.SurfTen, (double)0.62M);
-                        wsv = wsv * Math.Pow(panel_pf_pointer.pctOpenArea / (double)15M, (double)0.18M) * Math.Pow(w, (double)0.33M) * Math.Pow(trayl.HoleDiaIn, (double)0.24M) * Math.Pow(vcsev, (double)0.7M) * Math.Pow(trayl.TrayThkIn, (double)0.1875M);
+                        vcsev = (12.0 * panel_pf_pointer.WeirHtIn + 2.0) / (panel_pf_pointer.WeirHtIn + 2.0);
+                        w = pnl_res_pf_pointer.ParS6 * panel_pf_pointer.WeirHtIn + 1.24 * Math.Pow(as7 * pnl_res_pf_pointer.LoadInWeirWithoutBypass, 0.5);
+                        wsv = 10.6 * Math.Pow(trayl.LiqVisc, 0.4) * Math.Pow(trayl.VapVisc, 0.42) * Math.Pow(trayl.DensDiffLbFt3, 0.61) * Math.Pow(trayl.VapDensLbFt3, 0.35) * Math.Pow(trayl.SurfTen, 0.62);
+                        wsv = wsv * Math.Pow(panel_pf_pointer.pctOpenArea / 15.0, 0.18) * Math.Pow(w, 0.33) * Math.Pow(trayl.HoleDiaIn, 0.24) * Math.Pow(vcsev, 0.7) * Math.Pow(trayl.TrayThkIn, 0.1875);
                         hroot1 = wsv * panel_pf_pointer.OpenAreaSqFt;
-                        sfact = (double)1M;
+                        sfact = 1.0;
                         // Above a previous-panel flow fraction of 0.253 the vapour-to-liquid ratio
                         // scales the weep rate; below it xh is replaced by w so the final height
                         // ratio is 1.
-                        if (fFlowPrevPnl > (double)0.2530M)
+                        if (fFlowPrevPnl > 0.2530)
                         {
-                            z = (double)10.1M - (double)5.6M * panel_pf_pointer.pctOpenArea / (double)15M;
+                            z = 10.1 - 5.6 * panel_pf_pointer.pctOpenArea / 15.0;
                             // z is floored at 0.8 and tcsev capped at 0.92, which keeps the power
                             // term of sfact bounded across open areas.
-                            if (z < (double)0.8M) z = (double)0.8M;
-                            tcsev = (double)0.15M + (double)0.52M * panel_pf_pointer.pctOpenArea / (double)15M;
-                            if (tcsev > (double)0.92M) tcsev = (double)0.92M;
+                            if (z < 0.8) z = 0.8;
+                            tcsev = 0.15 + 0.52 * panel_pf_pointer.pctOpenArea / 15.0;
+                            if (tcsev > 0.92) tcsev = 0.92;
                             howex = plx * pnl_res_pf_pointer.VapRateCFS / (fFlowPrevPnl * liqflow * as7) * Math.Sqrt(trayl.VapDensLbFt3 / trayl.LiqDensLbFt3);
                             dhw = Math.Pow(howex, z);
-                            sfact = Math.Pow(dhw / (tcsev + dhw), (double)0.33M);
+                            sfact = Math.Pow(dhw / (tcsev + dhw), 0.33);
                         }
                         else
                         {
                             xh = w;
                         }
-                        weep = hroot1 * Math.Sqrt(trayl.VapDensFact) * sfact * Math.Pow(xh / w, (double)0.4M);
+                        weep = hroot1 * Math.Sqrt(trayl.VapDensFact) * sfact * Math.Pow(xh / w, 0.4);
                     }
                     else
                     {
                         // ParK2 of zero would divide by zero below, so the result stays 0.
-                        if (pnl_res_pf_pointer.ParK2 == (double)0M) return result;
-                        vflod = Math.Exp(-(double)21M * xh / (xh + (double)10M));
+                        if (pnl_res_pf_pointer.ParK2 == 0.0) return result;
+                        vflod = Math.Exp(-21.0 * xh / (xh + 10.0));
 
-                        sfact = (double)1M;
-                        if (fFlowPrevPnl > (double)0.2530M)
+                        sfact = 1.0;
+                        if (fFlowPrevPnl > 0.2530)
                         {
                             sfact = plx * pnl_res_pf_pointer.VapRateCFS / (fFlowPrevPnl * liqflow * as7) * Math.Sqrt(trayl.VapDensLbFt3 / trayl.LiqDensLbFt3);
-                            sfact = Math.Pow(sfact, (double)0.5M);
-                            sfact /= (double)1M + sfact;
+                            sfact = Math.Pow(sfact, 0.5);
+                            sfact /= 1.0 + sfact;
                         }
-                        weep = panel_pf_pointer.HoleAreaSqFt * Math.Pow(sfact, (double)0.5M) * Math.Sqrt(xh * trayl.LiqDensLbFt3 / (pnl_res_pf_pointer.ParK2 * trayl.DensDiffLbFt3 * ((double)2M - vflod * sfact)));
+                        weep = panel_pf_pointer.HoleAreaSqFt * Math.Pow(sfact, 0.5) * Math.Sqrt(xh * trayl.LiqDensLbFt3 / (pnl_res_pf_pointer.ParK2 * trayl.DensDiffLbFt3 * (2.0 - vflod * sfact)));
                     }
 
                     // With constant liquid this condition holds for any fFlowPrevPnl, so the loop
                     // ends after the first pass without calling Iterate.
-                    if (trayl.isConstLiq & fFlowPrevPnl < (double)0.2530M | trayl.isConstLiq & fFlowPrevPnl > (double).05M)
+                    if (trayl.isConstLiq & fFlowPrevPnl < 0.2530 | trayl.isConstLiq & fFlowPrevPnl > .05)
                     {
                         break;
                     }
                     // The residual compares the computed weep with the vapour load at the current
                     // plx; Iterate returning more than 1 means converged.
-                    assumedweep = (double)1M - weep / (plx * pnl_res_pf_pointer.VapLoadCFS);
-                    if (tfunc.Iterate(ref plx, assumedweep, ref h, temlast, a101, a102, ref seven, ref iterx, ref itery) > (double)1M)
+                    assumedweep = 1.0 - weep / (plx * pnl_res_pf_pointer.VapLoadCFS);
+                    if (tfunc.Iterate(ref plx, assumedweep, ref h, temlast, a101, a102, ref seven, ref iterx, ref itery) > 1.0)
                     {
                         break;
                     }
@@ -154,21 +154,21 @@ namespace GarvoNor
                     // flag is raised.
                     if (iter == 12)
                     {
-                        weep = (double)0M;
+                        weep = 0.0;
                         blnFWeepRateFlag = true;
                         break;
                     }
                     iter = (short)(iter + 1);
                 } while (iter <= 12);
                 // Example: weep 0.4 against a vapour load of 6 gives 15 × 0.4 / 6 = 1.
-                result = (double)15M * weep / pnl_res_pf_pointer.VapLoadCFS;
+                result = 15.0 * weep / pnl_res_pf_pointer.VapLoadCFS;
             }
 
             // These two valve types are always reported with no weeping.
             if (trayl.intValveTypeNum == (short)ValveTypes.NMGV
                 | trayl.intValveTypeNum == (short)ValveTypes.NVGV)
             {
-                result = (double)0M;
+                result = 0.0;
             }
 
             if (trayl.intValveTypeNum == (short)ValveTypes.FixedValve
@@ -185,30 +185,30 @@ namespace GarvoNor
                 {
 
                     // Example: pctHeavys of 0.4 leaves 0.9 of the hole area effective.
-                    twomissidechord = (double)1M - (double).25M * panel_pf_pointer.pctHeavys;
-                    w = panel_pf_pointer.WeirHtIn + (double)1.24M * Math.Pow(((double)1M - fFlowPrevPnl) * plx * pnl_res_pf_pointer.LoadInWeirWithoutBypass, (double)0.5M);
+                    twomissidechord = 1.0 - .25 * panel_pf_pointer.pctHeavys;
+                    w = panel_pf_pointer.WeirHtIn + 1.24 * Math.Pow((1.0 - fFlowPrevPnl) * plx * pnl_res_pf_pointer.LoadInWeirWithoutBypass, 0.5);
                     hroot1 = pnl_res_pf_pointer.VapLoadCFS * plx / (twomissidechord * panel_pf_pointer.HoleAreaSqFt);
                     // NVG14, NVG58 and trays thinner than 0.1875 in use the lighter constant set.
                     if (trayl.intValveTypeNum == (short)ValveTypes.NVG14
                         | trayl.intValveTypeNum == (short)ValveTypes.NVG58
-                        | trayl.TrayThkIn < (double)0.1875M)
+                        | trayl.TrayThkIn < 0.1875)
                     {
-                        xh = (double)1.245M;
-                        wsv = (double)85M;
-                        z = (double)3M;
+                        xh = 1.245;
+                        wsv = 85.0;
+                        z = 3.0;
                     }
                     else
                     {
-                        xh = (double)10.9M;
-                        wsv = (double)101.4M;
-                        z = (double)3.7M;
+                        xh = 10.9;
+                        wsv = 101.4;
+                        z = 3.7;
                     }
 
-                    if (w == (double)0M) vflod = (double)0M; else
+                    if (w == 0.0) vflod = 0.0; else
                     {
                         // hroot1 above 10 bypasses the exponential, which would otherwise
                         // overflow, and uses a fixed 0.93.
-                        if (hroot1 > (double)10M) { vflod = (double)0.93M; }
+                        if (hroot1 > 10.0) { vflod = 0.93; }
                         else
                         {
                             vflod = xh * w * Math.Pow(Math.Exp(hroot1), wsv * Math.Pow(w, z));
@@ -219,12 +219,12 @@ namespace GarvoNor
                         {
                             // Dimpled fixed or SMALL valves weep 3.3 times more.
                             if (trayl.isDimpledValve)
-                                vflod = vflod * (double)3.3M;
+                                vflod = vflod * 3.3;
                         };
                     };
 
                     vcsev = fFlowPrevPnl - vflod / (pnl_res_pf_pointer.LiqRateGPM * plx);
-                    if ((tfunc.Iterate(ref plx, vcsev, ref h, temlast, a101, a102, ref seven, ref iterx, ref itery) > (double)1M))
+                    if ((tfunc.Iterate(ref plx, vcsev, ref h, temlast, a101, a102, ref seven, ref iterx, ref itery) > 1.0))
                     {
                         break;
                     };
@@ -232,7 +232,7 @@ namespace GarvoNor
                     // Non-convergence here zeroes plx, so the returned load percentage is 0.
                     if (iter == 12)
                     {
-                        plx = (double)0M;
+                        plx = 0.0;
                         blnFWeepRateFlag = true;
                         break;
                     };
@@ -241,7 +241,7 @@ namespace GarvoNor
                 } while (iter <= 12);
 
                 // Example: a converged plx of 0.2 gives 3.
-                loadpct = plx * (double)15M;
+                loadpct = plx * 15.0;
                 result = loadpct;
 
             }
@@ -255,7 +255,7 @@ namespace GarvoNor
         internal double GetSellavikWeepNDProValve(Panel panel_pf_pointer, wPnlRes pnl_res_pf_pointer, wTray tray_pf_pointer)
         {
             double holeVelFtS = pnl_res_pf_pointer.VapRateCFS / panel_pf_pointer.OpenAreaSqFt;
-            return (double)100M * Math.Max((double)0M, (double)1M - holeVelFtS / TurnDownCalculator.WeepPointHoleVelFtS(tray_pf_pointer, panel_pf_pointer, pnl_res_pf_pointer));
+            return 100.0 * Math.Max(0.0, 1.0 - holeVelFtS / TurnDownCalculator.WeepPointHoleVelFtS(tray_pf_pointer, panel_pf_pointer, pnl_res_pf_pointer));
         }
     }
 }

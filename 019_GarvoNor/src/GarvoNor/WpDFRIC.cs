@@ -26,7 +26,7 @@ namespace GarvoNor
             double fritemp;
             double velgas;
             double pctload;
-            wTray trayl = (wTray)tray_pf_pointer;
+            wTray trayl = tray_pf_pointer;
             double vflod;
             double fflod;
             double fliq;
@@ -52,60 +52,60 @@ namespace GarvoNor
                 | trayl.intValveTypeNum == (short)ValveTypes.IFSeries
                 | trayl.intValveTypeNum == (short)ValveTypes.NVFG5)
             {
-                hltot = (trayl.LUnitNetRiseIn + trayl.HUnitNetRiseIn) / (double)2M;
-                Kli = (double)2.2M;
-                a91 = (double).93M;
-                a92 = (double)12M;
-                pctload = (double)1M;
+                hltot = (trayl.LUnitNetRiseIn + trayl.HUnitNetRiseIn) / 2.0;
+                Kli = 2.2;
+                a91 = .93;
+                a92 = 12.0;
+                pctload = 1.0;
             }
             else
             {
                 hltot = trayl.LUnitNetRiseIn;
-                Kli = (double)2M;
-                a91 = (double).89M;
-                a92 = (double)13M;
-                pctload = (double).8M;
+                Kli = 2.0;
+                a91 = .89;
+                a92 = 13.0;
+                pctload = .8;
             }
 
             // ImprovedType2 skips the lift calculation and takes open area and hole diameter
             // straight from the panel and tray, with its own curve constants.
             if (trayl.intValveTypeNum == (short)ValveTypes.ImprovedType2)
             {
-                weepercent = panel_pf_pointer.pctOpenArea / (double)15M;
+                weepercent = panel_pf_pointer.pctOpenArea / 15.0;
                 areaholesin = trayl.HoleDiaIn;
-                a91 = (double).9M;
-                a92 = (double)10M;
+                a91 = .9;
+                a92 = 10.0;
             }
             else
             {
-                fritemp = pnl_res_pf_pointer.VapRateCFS * (double)8M / panel_pf_pointer.UnitsRev;
+                fritemp = pnl_res_pf_pointer.VapRateCFS * 8.0 / panel_pf_pointer.UnitsRev;
                 velgas = panel_pf_pointer.UnitsRev / panel_pf_pointer.GrossActiveAreaSqFt;
 
-                fmi = fritemp * Math.Sqrt(trayl.VapDensLbFt3 / (double)0.075M);
+                fmi = fritemp * Math.Sqrt(trayl.VapDensLbFt3 / 0.075);
 
                 // The ratio to Kli is raised to the 10.1 power, so a small change in fmi moves the
                 // lift ratio sharply; it is then held between 1 and 8.
-                hnow = Math.Pow(fmi / Kli, (double)10.1M);
+                hnow = Math.Pow(fmi / Kli, 10.1);
 
-                if (hnow > (double)8M)
+                if (hnow > 8.0)
                 {
-                    hnow = (double)8M;
+                    hnow = 8.0;
                 }
 
-                if (hnow < (double)1M)
+                if (hnow < 1.0)
                 {
-                    hnow = (double)1M;
+                    hnow = 1.0;
                 }
 
                 // Example: a clamped ratio of 8 with a 0.5 in rise gives dnow = 4.
                 dnow = hnow * hltot;
                 areaholesin = tfunc.EqValveDiaCalc(dnow, trayl.intValveTypeNum, trayl.HoleDiaIn, trayl.ValveDiaIn);
-                weepercent = udisp.Pi * trayl.ValveDiaIn * dnow * pctload * velgas / (double)144M;
+                weepercent = udisp.Pi * trayl.ValveDiaIn * dnow * pctload * velgas / 144.0;
             }
             // HLKER fills fmif, cirbootop and fhtr through its ref arguments; fmif must be set
             // before cdry is formed below.
-            tfunc.HLKER(trayl.intValveTypeNum, trayl.LiqDensLbFt3, trayl.VapDensLbFt3, pnl_res_pf_pointer.VapRateCFS, pnl_res_pf_pointer.LoadFtWeirWithoutBypass, panel_pf_pointer.GrossActiveAreaSqFt, weepercent, panel_pf_pointer.WeirHtIn, ref fmif, ref cirbootop, ref fhtr, (short)0M);
-            cdry = Math.Pow(fmif / (double)50M, (double)0.5M) / Math.Pow(areaholesin / (double)50M, (double)3.3M);
+            tfunc.HLKER(trayl.intValveTypeNum, trayl.LiqDensLbFt3, trayl.VapDensLbFt3, pnl_res_pf_pointer.VapRateCFS, pnl_res_pf_pointer.LoadFtWeirWithoutBypass, panel_pf_pointer.GrossActiveAreaSqFt, weepercent, panel_pf_pointer.WeirHtIn, ref fmif, ref cirbootop, ref fhtr, 0);
+            cdry = Math.Pow(fmif / 50.0, 0.5) / Math.Pow(areaholesin / 50.0, 3.3);
             // A zero weepercent or active area makes vflod infinite, so inputs are expected to be
             // positive.
             vflod = pnl_res_pf_pointer.VapRateCFS / (weepercent * panel_pf_pointer.GrossActiveAreaSqFt);
@@ -114,14 +114,14 @@ namespace GarvoNor
 
             areaholesfri = a92 * a92;
             fflod = vflod / (areaholesfri / a83);
-            fliq = Math.Sqrt((pnl_res_pf_pointer.LiqRateGPM / (weepercent * panel_pf_pointer.GrossActiveAreaSqFt * (double)8M * (double)15M)) * d);
+            fliq = Math.Sqrt((pnl_res_pf_pointer.LiqRateGPM / (weepercent * panel_pf_pointer.GrossActiveAreaSqFt * 8.0 * 15.0)) * d);
             // When cir goes negative it is pinned to zero and fcir is fixed at 0.93, which is
             // below 1 and so always leads to the interpolation branch.
             cir = a92 - fliq * a91;
-            if (cir < (double)0M)
+            if (cir < 0.0)
             {
-                cir = (double)0M;
-                fcir = (double)0.93M;
+                cir = 0.0;
+                fcir = 0.93;
             }
             else
             {
@@ -130,15 +130,15 @@ namespace GarvoNor
 
             // An fflod above 1 reports no weeping; otherwise an fcir above 1 reports the ceiling
             // of 15.
-            if (fflod > (double)1M)
+            if (fflod > 1.0)
             {
-                pnl_res_pf_pointer.pctWeepFRIKER = (double)0M;
+                pnl_res_pf_pointer.pctWeepFRIKER = 0.0;
             }
             else
             {
-                if (fcir > (double)1M)
+                if (fcir > 1.0)
                 {
-                    pnl_res_pf_pointer.pctWeepFRIKER = (double)15M;
+                    pnl_res_pf_pointer.pctWeepFRIKER = 15.0;
                 }
                 else
                 {
@@ -147,21 +147,21 @@ namespace GarvoNor
                     // exceeds a92.
                     cirx = a92 / a91 - vroot / a91;
 
-                    if (cirx < (double)0M)
+                    if (cirx < 0.0)
                     {
-                        cirx = (double)0M;
+                        cirx = 0.0;
                     };
 
                     cirsq = cirx * cirx;
 
-                    vtot = cirsq / d * weepercent * panel_pf_pointer.GrossActiveAreaSqFt * (double)8M * (double)15M;
+                    vtot = cirsq / d * weepercent * panel_pf_pointer.GrossActiveAreaSqFt * 8.0 * 15.0;
 
-                    pnl_res_pf_pointer.pctWeepFRIKER = vtot * (double)15M / pnl_res_pf_pointer.LiqRateGPM;
+                    pnl_res_pf_pointer.pctWeepFRIKER = vtot * 15.0 / pnl_res_pf_pointer.LiqRateGPM;
 
                 }
             };
             // fflod of zero would make this infinite, which happens only when vflod is zero.
-            pnl_res_pf_pointer.pctLoadsAtWeepPointFRIKER = (double)15M / fflod;
+            pnl_res_pf_pointer.pctLoadsAtWeepPointFRIKER = 15.0 / fflod;
         }
     }
 }
