@@ -14,7 +14,7 @@ namespace GarvoNor
     {
         TrayFunc tfunc = new TrayFunc();
         UConv udisp = new UConv();
-        internal void ComputeWeepFriction(wTray tray_pf_pointer, Panel panel_pf_pointer, ref wPnlRes pnl_res_pf_pointer)
+        internal void ComputeWeepFriction(wTray Tray, Panel Pnl, ref wPnlRes PnlRes)
         {
             double fmif = 0;
             double Kli;
@@ -26,7 +26,6 @@ namespace GarvoNor
             double fritemp;
             double velgas;
             double pctload;
-            wTray trayl = tray_pf_pointer;
             double vflod;
             double fflod;
             double fliq;
@@ -48,11 +47,11 @@ namespace GarvoNor
 
             // The NVG5, IFSeries and NVFG5 valves take the mean of the low and high unit net rise
             // and use the full valve perimeter load factor; all others use the low rise and 0.8.
-            if (trayl.intValveTypeNum == (short)ValveTypes.NVG5
-                | trayl.intValveTypeNum == (short)ValveTypes.IFSeries
-                | trayl.intValveTypeNum == (short)ValveTypes.NVFG5)
+            if (Tray.intValveTypeNum == (short)ValveTypes.NVG5
+                | Tray.intValveTypeNum == (short)ValveTypes.IFSeries
+                | Tray.intValveTypeNum == (short)ValveTypes.NVFG5)
             {
-                hltot = (trayl.LUnitNetRiseIn + trayl.HUnitNetRiseIn) / 2.0;
+                hltot = (Tray.LUnitNetRiseIn + Tray.HUnitNetRiseIn) / 2.0;
                 Kli = 2.2;
                 a91 = .93;
                 a92 = 12.0;
@@ -60,7 +59,7 @@ namespace GarvoNor
             }
             else
             {
-                hltot = trayl.LUnitNetRiseIn;
+                hltot = Tray.LUnitNetRiseIn;
                 Kli = 2.0;
                 a91 = .89;
                 a92 = 13.0;
@@ -69,19 +68,19 @@ namespace GarvoNor
 
             // ImprovedType2 skips the lift calculation and takes open area and hole diameter
             // straight from the panel and tray, with its own curve constants.
-            if (trayl.intValveTypeNum == (short)ValveTypes.ImprovedType2)
+            if (Tray.intValveTypeNum == (short)ValveTypes.ImprovedType2)
             {
-                weepercent = panel_pf_pointer.pctOpenArea / 15.0;
-                areaholesin = trayl.HoleDiaIn;
+                weepercent = Pnl.pctOpenArea / 15.0;
+                areaholesin = Tray.HoleDiaIn;
                 a91 = .9;
                 a92 = 10.0;
             }
             else
             {
-                fritemp = pnl_res_pf_pointer.VapRateCFS * 8.0 / panel_pf_pointer.UnitsRev;
-                velgas = panel_pf_pointer.UnitsRev / panel_pf_pointer.GrossActiveAreaSqFt;
+                fritemp = PnlRes.VapRateCFS * 8.0 / Pnl.UnitsRev;
+                velgas = Pnl.UnitsRev / Pnl.GrossActiveAreaSqFt;
 
-                fmi = fritemp * Math.Sqrt(trayl.VapDensLbFt3 / 0.075);
+                fmi = fritemp * Math.Sqrt(Tray.VapDensLbFt3 / 0.075);
 
                 // The ratio to Kli is raised to the 10.1 power, so a small change in fmi moves the
                 // lift ratio sharply; it is then held between 1 and 8.
@@ -99,22 +98,22 @@ namespace GarvoNor
 
                 // Example: a clamped ratio of 8 with a 0.5 in rise gives dnow = 4.
                 dnow = hnow * hltot;
-                areaholesin = tfunc.EqValveDiaCalc(dnow, trayl.intValveTypeNum, trayl.HoleDiaIn, trayl.ValveDiaIn);
-                weepercent = udisp.Pi * trayl.ValveDiaIn * dnow * pctload * velgas / 144.0;
+                areaholesin = tfunc.EqValveDiaCalc(dnow, Tray.intValveTypeNum, Tray.HoleDiaIn, Tray.ValveDiaIn);
+                weepercent = udisp.Pi * Tray.ValveDiaIn * dnow * pctload * velgas / 144.0;
             }
             // HLKER fills fmif, cirbootop and fhtr through its ref arguments; fmif must be set
             // before cdry is formed below.
-            tfunc.HLKER(trayl.intValveTypeNum, trayl.LiqDensLbFt3, trayl.VapDensLbFt3, pnl_res_pf_pointer.VapRateCFS, pnl_res_pf_pointer.LoadFtWeirWithoutBypass, panel_pf_pointer.GrossActiveAreaSqFt, weepercent, panel_pf_pointer.WeirHtIn, ref fmif, ref cirbootop, ref fhtr, 0);
+            tfunc.HLKER(Tray.intValveTypeNum, Tray.LiqDensLbFt3, Tray.VapDensLbFt3, PnlRes.VapRateCFS, PnlRes.LoadFtWeirWithoutBypass, Pnl.GrossActiveAreaSqFt, weepercent, Pnl.WeirHtIn, ref fmif, ref cirbootop, ref fhtr, 0);
             cdry = Math.Pow(fmif / 50.0, 0.5) / Math.Pow(areaholesin / 50.0, 3.3);
             // A zero weepercent or active area makes vflod infinite, so inputs are expected to be
             // positive.
-            vflod = pnl_res_pf_pointer.VapRateCFS / (weepercent * panel_pf_pointer.GrossActiveAreaSqFt);
-            a83 = Math.Sqrt(trayl.VapDensLbFt3 / (tfunc.Gc * cdry * trayl.DensDiffLbFt3));
-            d = Math.Sqrt(trayl.LiqDensLbFt3 / (tfunc.Gc * cdry * trayl.DensDiffLbFt3));
+            vflod = PnlRes.VapRateCFS / (weepercent * Pnl.GrossActiveAreaSqFt);
+            a83 = Math.Sqrt(Tray.VapDensLbFt3 / (tfunc.Gc * cdry * Tray.DensDiffLbFt3));
+            d = Math.Sqrt(Tray.LiqDensLbFt3 / (tfunc.Gc * cdry * Tray.DensDiffLbFt3));
 
             areaholesfri = a92 * a92;
             fflod = vflod / (areaholesfri / a83);
-            fliq = Math.Sqrt((pnl_res_pf_pointer.LiqRateGPM / (weepercent * panel_pf_pointer.GrossActiveAreaSqFt * 8.0 * 15.0)) * d);
+            fliq = Math.Sqrt((PnlRes.LiqRateGPM / (weepercent * Pnl.GrossActiveAreaSqFt * 8.0 * 15.0)) * d);
             // When cir goes negative it is pinned to zero and fcir is fixed at 0.93, which is
             // below 1 and so always leads to the interpolation branch.
             cir = a92 - fliq * a91;
@@ -132,13 +131,13 @@ namespace GarvoNor
             // of 15.
             if (fflod > 1.0)
             {
-                pnl_res_pf_pointer.pctWeepFRIKER = 0.0;
+                PnlRes.pctWeepFRIKER = 0.0;
             }
             else
             {
                 if (fcir > 1.0)
                 {
-                    pnl_res_pf_pointer.pctWeepFRIKER = 15.0;
+                    PnlRes.pctWeepFRIKER = 15.0;
                 }
                 else
                 {
@@ -154,14 +153,14 @@ namespace GarvoNor
 
                     cirsq = cirx * cirx;
 
-                    vtot = cirsq / d * weepercent * panel_pf_pointer.GrossActiveAreaSqFt * 8.0 * 15.0;
+                    vtot = cirsq / d * weepercent * Pnl.GrossActiveAreaSqFt * 8.0 * 15.0;
 
-                    pnl_res_pf_pointer.pctWeepFRIKER = vtot * 15.0 / pnl_res_pf_pointer.LiqRateGPM;
+                    PnlRes.pctWeepFRIKER = vtot * 15.0 / PnlRes.LiqRateGPM;
 
                 }
             };
             // fflod of zero would make this infinite, which happens only when vflod is zero.
-            pnl_res_pf_pointer.pctLoadsAtWeepPointFRIKER = 15.0 / fflod;
+            PnlRes.pctLoadsAtWeepPointFRIKER = 15.0 / fflod;
         }
     }
 }
