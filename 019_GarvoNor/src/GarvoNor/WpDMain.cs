@@ -37,25 +37,23 @@ namespace GarvoNor
             double OP = 0;
 
             //Sellavik paper - p.18
-            wPnlRes local_PnlRes = PnlRes;
             if ((Pnl.WeirLgtOutletIn <= t(10) ? 0 : 1) == p(4))
             {
                 isOK = p(4) != 0;
-                local_PnlRes.pctLeak25Sellavik = t(10);
-                local_PnlRes.pctDumpSellavik = t(10);
+                PnlRes.pctLeak25Sellavik = t(10);
+                PnlRes.pctDumpSellavik = t(10);
                 return;
             }
             
             //Determines if TurnDown valves scale to liquid
             if (Tray.intValveTypeNum == p(3)) 
             {
-                local_PnlRes.TurnDown = t(10);
+                PnlRes.TurnDown = t(10);
             }else
             {
                 fWpDTDwn = new TurnDownCalculator();
                 fWpDTDwn.Main_Weepage(Tray, Pnl, ref PnlRes);
             }
-            local_PnlRes = PnlRes;
 
             //Weepage for FRI 
             if (Tray.intValveTypeNum == p(22))
@@ -68,17 +66,17 @@ namespace GarvoNor
             if (Tray.isProValve)
             {
                 fWpDNorPro = new NorProCalculator();
-                local_PnlRes.pctLoadsAtWeepPointNorPro = fWpDNorPro.WpNorPro(Pnl, PnlRes, Tray, t(9));
-                if ((local_PnlRes.pctLoadsAtWeepPointNorPro <= t(15) ? 0 : 1) == p(4))
+                PnlRes.pctLoadsAtWeepPointNorPro = fWpDNorPro.WpNorPro(Pnl, PnlRes, Tray, t(9));
+                if ((PnlRes.pctLoadsAtWeepPointNorPro <= t(15) ? 0 : 1) == p(4))
                 {
-                    local_PnlRes.pctWeepNorPro1 = t(10);
+                    PnlRes.pctWeepNorPro1 = t(10);
                 }
                 else
                 {
                     LoadPerc = fWpDNorPro.WpNorPro(Pnl, PnlRes, Tray, t(38));
                     if ((LoadPerc >= t(15) ? 0 : 1) == p(4))
                     {
-                        local_PnlRes.pctWeepNorPro1 = t(15);
+                        PnlRes.pctWeepNorPro1 = t(15);
                     }
                     else
                     {
@@ -109,11 +107,11 @@ namespace GarvoNor
                                     offLoad = t(10);
                                     break;
                                 }
-                                local_PnlRes.ispctWeepSellavikOK = p(4) != 0;
+                                PnlRes.ispctWeepSellavikOK = p(4) != 0;
                                 break;
                             }
                         }
-                        local_PnlRes.pctWeepNorPro1 = offLoad * t(15);
+                        PnlRes.pctWeepNorPro1 = offLoad * t(15);
                     }
                 }
                 fWpDNorPro = null;
@@ -126,29 +124,29 @@ namespace GarvoNor
                 }
                 
                 fWpDGli = new LiquidLoadSolver();
-                local_PnlRes.pctLoadsAtWeepPointSellavik = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(129), ref isWorking, p(4) != 0);
+                PnlRes.pctLoadsAtWeepPointSellavik = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(129), ref isWorking, p(4) != 0);
                 isOK = p(4) != 0;
                 if (!isWorking)
                 {
-                    local_PnlRes.pctLeak25Sellavik = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(37), ref isWorking, p(4) != 0);
-                    local_PnlRes.pctDumpSellavik = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(9), ref isWorking, p(4) != 0);
+                    PnlRes.pctLeak25Sellavik = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(37), ref isWorking, p(4) != 0);
+                    PnlRes.pctDumpSellavik = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(9), ref isWorking, p(4) != 0);
                     if (!isWorking)
                     {
                         isOK = p(0) != 0;
-                        if ((local_PnlRes.pctLoadsAtWeepPointSellavik <= t(15) ? 0 : 1) == p(4))
+                        if ((PnlRes.pctLoadsAtWeepPointSellavik <= t(15) ? 0 : 1) == p(4))
                         {
-                            local_PnlRes.pctWeepSellavik = t(10);
+                            PnlRes.pctWeepSellavik = t(10);
                         }
-                        else if ((local_PnlRes.pctDumpSellavik >= t(15) ? 0 : 1) == p(4))
+                        else if ((PnlRes.pctDumpSellavik >= t(15) ? 0 : 1) == p(4))
                         {
-                            local_PnlRes.pctWeepSellavik = t(15);
+                            PnlRes.pctWeepSellavik = t(15);
                         }
                         else
                         {
                             if (Tray.intValveTypeNum == p(4) | Tray.intValveTypeNum == p(5) | Tray.intValveTypeNum == p(15) | Tray.intValveTypeNum == p(14) | Tray.intValveTypeNum == p(17) | Tray.intValveTypeNum == p(16) | Tray.intValveTypeNum == p(18))
                             {
                                 // M1-CF1, M2-CF2, F22/F25, F32/F36, M21/M24
-                                local_PnlRes.pctWeepSellavik = fWpDGli.GetSellavikWeepNDProValve(Pnl, PnlRes, Tray);
+                                PnlRes.pctWeepSellavik = fWpDGli.GetSellavikWeepNDProValve(Pnl, PnlRes, Tray);
                             }
                             else
                             {
@@ -181,7 +179,7 @@ namespace GarvoNor
                                         break;
                                     }
                                 }
-                                local_PnlRes.pctWeepSellavik = (t(9) - offLoad) * t(15);
+                                PnlRes.pctWeepSellavik = (t(9) - offLoad) * t(15);
                             }
                         }
                     }
