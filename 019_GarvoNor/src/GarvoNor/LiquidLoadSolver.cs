@@ -41,7 +41,6 @@ namespace GarvoNor
             double sfact;
             double vflod;
             double liqflow;
-            double loadpct;
             double iterx = 0;
             double itery = 0;
 
@@ -50,18 +49,18 @@ namespace GarvoNor
 
             double as7;
 
-            double twomissidechord;
-            short seven;
+            double holeAreaFrac;
+            short iterSwitch;
             short iter;
 
             blnFWeepRateFlag = false;
 
             // Converts gpm to the units the later ratios use; 3780 gpm gives liqflow = 1.
             liqflow = PnlRes.LiqRateGPM / 3780.0;
-            seven = 0;
+            iterSwitch = 0;
             h = .25;
             temlast = 10.0;
-            // Starting guess for the iterated fraction; Iterate updates plx, h, seven, iterx and
+            // Starting guess for the iterated fraction; Iterate updates plx, h, iterSwitch, iterx and
             // itery between passes.
             plx = 0.1875;
             a101 = 0.411;
@@ -145,7 +144,7 @@ namespace GarvoNor
                     // The residual compares the computed weep with the vapour load at the current
                     // plx; Iterate returning more than 1 means converged.
                     assumedweep = 1.0 - weep / (plx * PnlRes.VapLoadCFS);
-                    if (tfunc.Iterate(ref plx, assumedweep, ref h, temlast, a101, a102, ref seven, ref iterx, ref itery) > 1.0)
+                    if (tfunc.Iterate(ref plx, assumedweep, ref h, temlast, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0)
                     {
                         break;
                     }
@@ -184,9 +183,9 @@ namespace GarvoNor
                 {
 
                     // Example: pctHeavys of 0.4 leaves 0.9 of the hole area effective.
-                    twomissidechord = 1.0 - .25 * Pnl.pctHeavys;
+                    holeAreaFrac = 1.0 - .25 * Pnl.pctHeavys;
                     w = Pnl.WeirHtIn + 1.24 * Math.Pow((1.0 - fFlowPrevPnl) * plx * PnlRes.LoadInWeirWithoutBypass, 0.5);
-                    hroot1 = PnlRes.VapLoadCFS * plx / (twomissidechord * Pnl.HoleAreaSqFt);
+                    hroot1 = PnlRes.VapLoadCFS * plx / (holeAreaFrac * Pnl.HoleAreaSqFt);
                     // NVG14, NVG58 and trays thinner than 0.1875 in use the lighter constant set.
                     if (Tray.intValveTypeNum == (short)ValveTypes.NVG14
                         | Tray.intValveTypeNum == (short)ValveTypes.NVG58
@@ -212,7 +211,7 @@ namespace GarvoNor
                         {
                             vflod = xh * w * Math.Pow(Math.Exp(hroot1), wsv * Math.Pow(w, z));
                         };
-                        vflod = vflod * Pnl.Units * twomissidechord;
+                        vflod = vflod * Pnl.Units * holeAreaFrac;
                         if (Tray.intValveTypeNum == (short)ValveTypes.FixedValve
                             | Tray.intValveTypeNum == (short)ValveTypes.SMALL)
                         {
@@ -223,7 +222,7 @@ namespace GarvoNor
                     };
 
                     vcsev = fFlowPrevPnl - vflod / (PnlRes.LiqRateGPM * plx);
-                    if ((tfunc.Iterate(ref plx, vcsev, ref h, temlast, a101, a102, ref seven, ref iterx, ref itery) > 1.0))
+                    if ((tfunc.Iterate(ref plx, vcsev, ref h, temlast, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0))
                     {
                         break;
                     };
@@ -240,8 +239,7 @@ namespace GarvoNor
                 } while (iter <= 12);
 
                 // Example: a converged plx of 0.2 gives 3.
-                loadpct = plx * 15.0;
-                result = loadpct;
+                result = plx * 15.0;
 
             }
             return result;

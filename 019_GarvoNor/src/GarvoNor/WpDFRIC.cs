@@ -20,11 +20,11 @@ namespace GarvoNor
             double Kli;
             double cdry;
             double areaholesfri;
-            double weepercent;
+            double fracOpen;
             double fmi;
-            double areaholesin;
+            double holeDiaIn;
             double fritemp;
-            double velgas;
+            double unitsPerSqFt;
             double pctload;
             double vflod;
             double fflod;
@@ -70,15 +70,15 @@ namespace GarvoNor
             // straight from the panel and tray, with its own curve constants.
             if (Tray.intValveTypeNum == (short)ValveTypes.ImprovedType2)
             {
-                weepercent = Pnl.pctOpenArea / 15.0;
-                areaholesin = Tray.HoleDiaIn;
+                fracOpen = Pnl.pctOpenArea / 15.0;
+                holeDiaIn = Tray.HoleDiaIn;
                 a91 = .9;
                 a92 = 10.0;
             }
             else
             {
                 fritemp = PnlRes.VapRateCFS * 8.0 / Pnl.UnitsRev;
-                velgas = Pnl.UnitsRev / Pnl.GrossActiveAreaSqFt;
+                unitsPerSqFt = Pnl.UnitsRev / Pnl.GrossActiveAreaSqFt;
 
                 fmi = fritemp * Math.Sqrt(Tray.VapDensLbFt3 / 0.075);
 
@@ -98,22 +98,22 @@ namespace GarvoNor
 
                 // Example: a clamped ratio of 8 with a 0.5 in rise gives dnow = 4.
                 dnow = hnow * hltot;
-                areaholesin = tfunc.EqValveDiaCalc(dnow, Tray.intValveTypeNum, Tray.HoleDiaIn, Tray.ValveDiaIn);
-                weepercent = udisp.Pi * Tray.ValveDiaIn * dnow * pctload * velgas / 144.0;
+                holeDiaIn = tfunc.EqValveDiaCalc(dnow, Tray.intValveTypeNum, Tray.HoleDiaIn, Tray.ValveDiaIn);
+                fracOpen = udisp.Pi * Tray.ValveDiaIn * dnow * pctload * unitsPerSqFt / 144.0;
             }
             // HLKER fills fmif, cirbootop and fhtr through its ref arguments; fmif must be set
             // before cdry is formed below.
-            tfunc.HLKER(Tray.intValveTypeNum, Tray.LiqDensLbFt3, Tray.VapDensLbFt3, PnlRes.VapRateCFS, PnlRes.LoadFtWeirWithoutBypass, Pnl.GrossActiveAreaSqFt, weepercent, Pnl.WeirHtIn, ref fmif, ref cirbootop, ref fhtr, 0);
-            cdry = Math.Pow(fmif / 50.0, 0.5) / Math.Pow(areaholesin / 50.0, 3.3);
-            // A zero weepercent or active area makes vflod infinite, so inputs are expected to be
+            tfunc.HLKER(Tray.intValveTypeNum, Tray.LiqDensLbFt3, Tray.VapDensLbFt3, PnlRes.VapRateCFS, PnlRes.LoadFtWeirWithoutBypass, Pnl.GrossActiveAreaSqFt, fracOpen, Pnl.WeirHtIn, ref fmif, ref cirbootop, ref fhtr, 0);
+            cdry = Math.Pow(fmif / 50.0, 0.5) / Math.Pow(holeDiaIn / 50.0, 3.3);
+            // A zero fracOpen or active area makes vflod infinite, so inputs are expected to be
             // positive.
-            vflod = PnlRes.VapRateCFS / (weepercent * Pnl.GrossActiveAreaSqFt);
+            vflod = PnlRes.VapRateCFS / (fracOpen * Pnl.GrossActiveAreaSqFt);
             a83 = Math.Sqrt(Tray.VapDensLbFt3 / (tfunc.Gc * cdry * Tray.DensDiffLbFt3));
             d = Math.Sqrt(Tray.LiqDensLbFt3 / (tfunc.Gc * cdry * Tray.DensDiffLbFt3));
 
             areaholesfri = a92 * a92;
             fflod = vflod / (areaholesfri / a83);
-            fliq = Math.Sqrt((PnlRes.LiqRateGPM / (weepercent * Pnl.GrossActiveAreaSqFt * 8.0 * 15.0)) * d);
+            fliq = Math.Sqrt((PnlRes.LiqRateGPM / (fracOpen * Pnl.GrossActiveAreaSqFt * 8.0 * 15.0)) * d);
             // When cir goes negative it is pinned to zero and fcir is fixed at 0.93, which is
             // below 1 and so always leads to the interpolation branch.
             cir = a92 - fliq * a91;
@@ -153,7 +153,7 @@ namespace GarvoNor
 
                     cirsq = cirx * cirx;
 
-                    vtot = cirsq / d * weepercent * Pnl.GrossActiveAreaSqFt * 8.0 * 15.0;
+                    vtot = cirsq / d * fracOpen * Pnl.GrossActiveAreaSqFt * 8.0 * 15.0;
 
                     PnlRes.pctWeepFRIKER = vtot * 15.0 / PnlRes.LiqRateGPM;
 
