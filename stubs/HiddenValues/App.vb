@@ -4,7 +4,7 @@ Option Strict Off
 Option Explicit On
 
 Namespace App
-    ''' <summary> Hidden numbers of 014 QualaNex/CoalStageCalc (Imports App or App.ConstantLookup). </summary>
+    ''' <summary> Hidden numbers of 014 QualaNex (Imports App or App.ConstantLookup). </summary>
     Public NotInheritable Class ConstantLookup
         Public Shared Function agy(ByVal intKey As Integer) As Double
             Return 1
@@ -26,7 +26,7 @@ Namespace App
         End Function
     End Class
 
-    ''' <summary> Hidden texts of 014 QualaNex/CoalStageCalc. </summary>
+    ''' <summary> Hidden texts of 014 QualaNex. </summary>
     Public NotInheritable Class StringTable
         Public Shared Function agu(ByVal intKey As Integer) As String
             Return CStr(intKey)

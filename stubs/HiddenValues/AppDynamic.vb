@@ -4,7 +4,7 @@ Option Strict Off
 Option Explicit On
 
 Namespace App.Dynamic
-    ''' <summary> Hidden numbers of 010 KGTrayCalcPDrop/LorriLio (Imports App.Dynamic). </summary>
+    ''' <summary> Hidden numbers of 010 KGTrayCalcPDrop (Imports App.Dynamic). </summary>
     Public NotInheritable Class ConstantTable
         Public Shared Function ci(ByVal intKey As Integer) As Double
             Return 1

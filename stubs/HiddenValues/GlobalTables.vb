@@ -3,7 +3,7 @@
 Option Strict Off
 Option Explicit On
 
-''' <summary> Hidden constants of 004 KGTrayObjects (Downcomer.7). </summary>
+''' <summary> Hidden constants of 004 KGTrayObjects (Downcomer.SealPanWeirAndOpenings). </summary>
 Public NotInheritable Class ConstTable
     Public Shared Function GetDouble(ByVal intKey As Integer) As Double
         Return 1

@@ -11,21 +11,21 @@ Namespace KGTrayObjects
         End Function
     End Class
 
-    ''' <summary> Hidden message text of 004 KGTrayObjects (Downcomer.5: ms). </summary>
+    ''' <summary> Hidden message text of 004 KGTrayObjects (Downcomer.ChordalLossAndPlate: ms). </summary>
     Public Module MessageText
         Public Function ms(ByVal intKey As Integer) As String
             Return CStr(intKey)
         End Function
     End Module
 
-    ''' <summary> Hidden numbers of 004 KGTrayObjects (Panel.3: c.h7, c.cj, c.ck). </summary>
+    ''' <summary> Hidden numbers of 004 KGTrayObjects (Panel.NyeBottomHolesAndPush: c.h7, c.cj, c.ck). </summary>
     Public NotInheritable Class c
         Public Shared ReadOnly Property h7 As Double = 1
         Public Shared ReadOnly Property cj As Double = 1
         Public Shared ReadOnly Property ck As Double = 1
     End Class
 
-    ''' <summary> Hidden numbers of 004 KGTrayObjects (Downcomer.6: sampledef.inb, sampledef.inch). </summary>
+    ''' <summary> Hidden numbers of 004 KGTrayObjects (Downcomer.GapsAndCenterHoles: sampledef.inb, sampledef.inch). </summary>
     Public NotInheritable Class sampledef
         Public Shared ReadOnly Property inb As Double = 1
         Public Shared ReadOnly Property inch As Double = 1
