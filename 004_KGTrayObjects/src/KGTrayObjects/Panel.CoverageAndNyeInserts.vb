@@ -5,30 +5,30 @@ Imports System.Math
 Namespace KGTrayObjects
 Partial Public Class Panel
 
-	Private b As a			 'PctCoverageV (degree of coverage)
-	Private hk As Boolean
-	Private hl As Double
-	Private hm As Double
-	Private hn As Double
-	Private ho As Double
-	Private hp As Double
-	Private hq As Boolean
-	Private hr As Double
-	Private hs As Double
+	Private mvarpctCoverage As a			 'PctCoverageV (degree of coverage)
+	Private mvarisCoverageGiven As Boolean
+	Private mvarDcmOutTopWdtFt As Double
+	Private mvarDcmOutBtmWdtFt As Double
+	Private mvarDcmOutKickbackFt As Double
+	Private mvarDcmOutBtmChordLgtM As Double
+	Private mvarDcmOutStraightLgtIn As Double
+	Private mvarisDcmOutStraightLgtF As Boolean
+	Private mvarInlWeirHtIn As Double
+	Private mvarRadiusIn As Double
 
-	Private fe As Double 'NyeInsertFaceHt (panel height)
-	Private ht As Double 'NyeInsertHtIn (panel height)
+	Private mvarNyeInsertFaceHt As Double 'NyeInsertFaceHt (panel height)
+	Private mvarNyeInsertHtIn As Double 'NyeInsertHtIn (panel height)
 
-	Private hv As a					 ' eff total insert area value
-	Private hw As Double 'NyeInsertAreaM2
-	Private hy As Double 'NyeInsertFaceLgtM
-	Private hz As Double 'NyeInsertFaceLgtFt
-	Private ia As Double
-	Private ib As Boolean
-	Private n As a					 ' percent nye balance flow value
-	Private o As a
-    Private p As a
-	Private ic As a
+	Private mvarEffNyeInsertArea As a					 ' eff total insert area value
+	Private mvarNyeInsertAreaM2 As Double 'NyeInsertAreaM2
+	Private mvarNyeInsertFaceLgtM As Double 'NyeInsertFaceLgtM
+	Private mvarNyeInsertFaceLgtFt As Double 'NyeInsertFaceLgtFt
+	Private mvarFaceUnitHoles As Double
+	Private mvarisUnitsDensOK As Boolean
+	Private mvarpctNyeBalFlow As a					 ' percent nye balance flow value
+	Private mvarNyeFaceHoles As a
+    Private mvarNyeBtmHoles As a
+	Private mvarNyeFaceHoleDia As a
 
 
 	' pct coverage is defined as the pct the panel covers the tower base, whereas active
@@ -41,14 +41,14 @@ Partial Public Class Panel
             Dim temp2 As Double
 			' When the flag is set, the stored value is returned unchanged and neither recomputed
 			' nor capped.
-			If b.hc = False Then
-                ' When hk is True, the last stored value is kept, but it is still capped at 40
+			If mvarpctCoverage.hc = False Then
+                ' When mvarisCoverageGiven is True, the last stored value is kept, but it is still capped at 40
                 ' below.
-                If hk = False Then
+                If mvarisCoverageGiven = False Then
                     ' This is the area one unit occupies, in sq ft. For example, pitches of 12 in
                     ' and 12 in give 144/144 = 1 sq ft.
                     temp = BasePitchIn * RowPitchIn / 144
-                    ' If either test fails, b.hb keeps whatever it held before, so the getter can
+                    ' If either test fails, mvarpctCoverage.hb keeps whatever it held before, so the getter can
                     ' return a stale value.
                     isOK = UnitsDens > 0 And temp > 0
                     If isOK Then
@@ -56,15 +56,15 @@ Partial Public Class Panel
                         ' reduces to 100 * temp * UnitsDenspSqFt. For example, 1 sq ft at 0.3
                         ' units per sq ft gives 30 percent.
                         temp2 = 1 / temp / UnitsDenspSqFt
-                        b.hb = 100 / temp2
+                        mvarpctCoverage.hb = 100 / temp2
                     End If
                 End If
                 ' The derived coverage never exceeds 40. For example, 1.5 sq ft at 0.4 units per
                 ' sq ft gives 60, which is stored as 40.
-                If b.hb > 40 Then b.hb = 40
+                If mvarpctCoverage.hb > 40 Then mvarpctCoverage.hb = 40
             End If
-            ' The getter writes to b.hb, so reading this property can change the stored value.
-            pctCoverage = b.hb
+            ' The getter writes to mvarpctCoverage.hb, so reading this property can change the stored value.
+            pctCoverage = mvarpctCoverage.hb
         End Get
 	End Property
 
@@ -73,21 +73,21 @@ Partial Public Class Panel
 			' A positive value pins the coverage, so the getter returns it as given, even above
 			' 40.
 			If Value > 0 Then
-				b.hc = True
-                b.hb = Value
+				mvarpctCoverage.hc = True
+                mvarpctCoverage.hb = Value
             Else
-                b.hc = False
-                hk = False
+                mvarpctCoverage.hc = False
+                mvarisCoverageGiven = False
 			End If
 		End Set
 	End Property
 
 	Public Property ispctCoverageF() As Boolean
 		Get
-            ispctCoverageF = b.hc
+            ispctCoverageF = mvarpctCoverage.hc
 		End Get
 		Set(ByVal Value As Boolean)
-            b.hc = Value
+            mvarpctCoverage.hc = Value
 		End Set
 	End Property
 
@@ -101,141 +101,141 @@ Partial Public Class Panel
     End Property
     Public WriteOnly Property TwrDia() As Double
         Set(ByVal Value As Double)
-            hd = Value
+            mvarTwrDia = Value
         End Set
     End Property
 
     Public ReadOnly Property DcmOutTopNetAreaM2() As Double ' scm
         Get
-            DcmOutTopNetAreaM2 = DcmOutTopNetAreaSqFt * cz.M2toFt2CFac
+            DcmOutTopNetAreaM2 = DcmOutTopNetAreaSqFt * m_Convert.M2toFt2CFac
         End Get
     End Property
 
-    Private js As Double ' scm
+    Private mvarDcmOutTopNetAreaSqFt As Double ' scm
     Public Property DcmOutTopNetAreaSqFt() As Double ' scm
         Get
-            DcmOutTopNetAreaSqFt = js
+            DcmOutTopNetAreaSqFt = mvarDcmOutTopNetAreaSqFt
         End Get
         Set(ByVal Value As Double)
-            js = Value
+            mvarDcmOutTopNetAreaSqFt = Value
         End Set
     End Property
-    Private jt As Double ' scm
+    Private mvarDcmOutBtmNetAreaSqFt As Double ' scm
     Public Property DcmOutBtmNetAreaSqFt() As Double ' scm
         Get
-            DcmOutBtmNetAreaSqFt = jt
+            DcmOutBtmNetAreaSqFt = mvarDcmOutBtmNetAreaSqFt
         End Get
         Set(ByVal Value As Double)
-            jt = Value
+            mvarDcmOutBtmNetAreaSqFt = Value
         End Set
     End Property
 
-    Private ju As Double ' scm
+    Private mvarDcmInTopNetAreaSqFt As Double ' scm
     Public Property DcmInTopNetAreaSqFt() As Double ' scm
         Get
-            DcmInTopNetAreaSqFt = ju
+            DcmInTopNetAreaSqFt = mvarDcmInTopNetAreaSqFt
         End Get
         Set(ByVal Value As Double)
-            ju = Value
+            mvarDcmInTopNetAreaSqFt = Value
         End Set
     End Property
-    Private jv As Double ' scm
+    Private mvarDcmInEscapeAreaSqFt As Double ' scm
     Public Property DcmInEscapeAreaSqFt() As Double ' scm
         Get
-            DcmInEscapeAreaSqFt = jv
+            DcmInEscapeAreaSqFt = mvarDcmInEscapeAreaSqFt
         End Get
         Set(ByVal Value As Double)
-            jv = Value
+            mvarDcmInEscapeAreaSqFt = Value
         End Set
     End Property
 
     Public Property DcmOutTopWdtFt() As Double ' scm
         Get
-            DcmOutTopWdtFt = hl
+            DcmOutTopWdtFt = mvarDcmOutTopWdtFt
         End Get
         Set(ByVal Value As Double)
-            hl = Value
+            mvarDcmOutTopWdtFt = Value
         End Set
     End Property
     Public Property DcmOutBtmWdtFt() As Double ' scm
         Get
-            DcmOutBtmWdtFt = hm
+            DcmOutBtmWdtFt = mvarDcmOutBtmWdtFt
         End Get
         Set(ByVal Value As Double)
-            hm = Value
+            mvarDcmOutBtmWdtFt = Value
         End Set
     End Property
 
 
     Public Property DcmOutKickbackFt() As Double ' scm
         Get
-            DcmOutKickbackFt = hn
+            DcmOutKickbackFt = mvarDcmOutKickbackFt
         End Get
         Set(ByVal Value As Double)
-            hn = Value
+            mvarDcmOutKickbackFt = Value
         End Set
     End Property
 
     Public Property DcmOutBtmChordLgtM() As Double ' scm
         Get
-            DcmOutBtmChordLgtM = ho
+            DcmOutBtmChordLgtM = mvarDcmOutBtmChordLgtM
         End Get
         Set(ByVal Value As Double)
-            ho = Value
+            mvarDcmOutBtmChordLgtM = Value
         End Set
     End Property
 
     Public Property DcmOutStraightLgtIn() As Double ' scm
         Get
-            DcmOutStraightLgtIn = hp
+            DcmOutStraightLgtIn = mvarDcmOutStraightLgtIn
         End Get
         Set(ByVal Value As Double)
-            hp = Value
+            mvarDcmOutStraightLgtIn = Value
         End Set
     End Property
     Public Property isDcmOutStraightLgtF() As Boolean ' scm
         Get
-            isDcmOutStraightLgtF = hq
+            isDcmOutStraightLgtF = mvarisDcmOutStraightLgtF
         End Get
         Set(ByVal Value As Boolean)
-            hq = Value
+            mvarisDcmOutStraightLgtF = Value
         End Set
     End Property
 
     Public Property InlWeirHtIn() As Double
 		Get
-            InlWeirHtIn = hr
+            InlWeirHtIn = mvarInlWeirHtIn
 		End Get
 		Set(ByVal Value As Double)
-            hr = Value
+            mvarInlWeirHtIn = Value
 		End Set
 	End Property
 
     Public ReadOnly Property RadiusM As Double
         Get
-            RadiusM = hs * cz.MtoInCFac
+            RadiusM = mvarRadiusIn * m_Convert.MtoInCFac
         End Get
     End Property
     Public Property RadiusIn() As Double
         Get
-            RadiusIn = hs
+            RadiusIn = mvarRadiusIn
         End Get
         Set(ByVal Value As Double)
-            hs = Value
+            mvarRadiusIn = Value
         End Set
     End Property
     Public ReadOnly Property NyeInsertHt1() As Double
         Get
-            NyeInsertHt1 = fe / cz.HeightConversionFactor
+            NyeInsertHt1 = mvarNyeInsertFaceHt / m_Convert.HeightConversionFactor
         End Get
     End Property
     Public Property NyeInsertHtIn() As Double ' _Ht
         Get
-            NyeInsertHtIn = ht
+            NyeInsertHtIn = mvarNyeInsertHtIn
         End Get
         Set(ByVal Value As Double)
-            ht = Value
-            fe = Value * cz.MtoInCFac
+            mvarNyeInsertHtIn = Value
+            mvarNyeInsertFaceHt = Value * m_Convert.MtoInCFac
         End Set
     End Property
 
@@ -244,13 +244,13 @@ Partial Public Class Panel
         Get
             ' Heights are in inches and each row covers up to 12 in. For example, 30 gives 3 and
             ' exactly 24 gives 2. Anything up to 12, including zero or a negative value, gives 1.
-            If ht > 36 Then
+            If mvarNyeInsertHtIn > 36 Then
                 NyeFaceRows = 4
             Else
-                If ht > 24 Then
+                If mvarNyeInsertHtIn > 24 Then
                     NyeFaceRows = 3
                 Else
-                    If ht > 12 Then
+                    If mvarNyeInsertHtIn > 12 Then
                         NyeFaceRows = 2
                     Else
                         NyeFaceRows = 1
@@ -266,53 +266,53 @@ Partial Public Class Panel
     Public ReadOnly Property EffNyeInsertArea() As Double ' _EffArea
         Get
             ' local Insert Effective Area
-            EffNyeInsertArea = hv.hb / cz.AreaConversionFactor
+            EffNyeInsertArea = mvarEffNyeInsertArea.hb / m_Convert.AreaConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property NyeInsertArea() As Double ' _Area
         Get
-            NyeInsertArea = hw / cz.AreaConversionFactor
+            NyeInsertArea = mvarNyeInsertAreaM2 / m_Convert.AreaConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property NyeInsertAreaSqFt() As Double ' _Area
         Get
-            NyeInsertAreaSqFt = hw / cz.M2toFt2CFac
+            NyeInsertAreaSqFt = mvarNyeInsertAreaM2 / m_Convert.M2toFt2CFac
         End Get
     End Property
 
     Public Property EffNyeInsertAreaSqFt() As Double ' _EffArea
         Get
             ' local Insert Effective Area, ft^2
-            EffNyeInsertAreaSqFt = hv.hb / cz.M2toFt2CFac
+            EffNyeInsertAreaSqFt = mvarEffNyeInsertArea.hb / m_Convert.M2toFt2CFac
         End Get
         Set(ByVal Value As Double)
-            ' The value is ignored while hv.hc is True, so a fixed effective area cannot be
+            ' The value is ignored while mvarEffNyeInsertArea.hc is True, so a fixed effective area cannot be
             ' overwritten here.
-            If hv.hc = False Then hv.hb = Value * cz.M2toFt2CFac
+            If mvarEffNyeInsertArea.hc = False Then mvarEffNyeInsertArea.hb = Value * m_Convert.M2toFt2CFac
         End Set
     End Property
 
     Public Property EffNyeInsertAreaM2() As Double ' _EffArea
         Get
             ' local Insert Effective Area, m^2
-            EffNyeInsertAreaM2 = hv.hb
+            EffNyeInsertAreaM2 = mvarEffNyeInsertArea.hb
         End Get
         Set(ByVal Value As Double)
-            hv.SetUserValue(Value)
+            mvarEffNyeInsertArea.SetUserValue(Value)
         End Set
     End Property
 
     Public WriteOnly Property NyeInsertAreaM2() As Double ' _Area
         Set(ByVal Value As Double)
-            hw = Value
+            mvarNyeInsertAreaM2 = Value
         End Set
     End Property
 
     Public ReadOnly Property isEffNyeInsertAreaF() As Boolean
         Get
-            isEffNyeInsertAreaF = hv.hc
+            isEffNyeInsertAreaF = mvarEffNyeInsertArea.hc
         End Get
     End Property
 
@@ -327,28 +327,28 @@ Partial Public Class Panel
 
     Public ReadOnly Property NyeInsertFaceLgt() As Double ' _FaceLgtM
         Get
-            NyeInsertFaceLgt = hy / cz.LengthConversionFactor
+            NyeInsertFaceLgt = mvarNyeInsertFaceLgtM / m_Convert.LengthConversionFactor
         End Get
     End Property
     Public ReadOnly Property NyeInsertFaceLgtM() As Double ' _FaceLgtM
         Get
-            NyeInsertFaceLgtM = hy
+            NyeInsertFaceLgtM = mvarNyeInsertFaceLgtM
         End Get
     End Property
     Public Property NyeInsertFaceLgtFt() As Double ' _FaceLgtFt
         Get
-            NyeInsertFaceLgtFt = hz
+            NyeInsertFaceLgtFt = mvarNyeInsertFaceLgtFt
         End Get
         Set(ByVal Value As Double)
-            hz = Value
-            hy = Value * cz.MtoFtCFac
+            mvarNyeInsertFaceLgtFt = Value
+            mvarNyeInsertFaceLgtM = Value * m_Convert.MtoFtCFac
         End Set
     End Property
 
     Public ReadOnly Property FaceUnitHoles() As Double  'A_unit_holes_in
 
         Get
-            FaceUnitHoles = ia / cz.MtoFtCFac / Sqrt(cz.UnitDensityConversionFactor)
+            FaceUnitHoles = mvarFaceUnitHoles / m_Convert.MtoFtCFac / Sqrt(m_Convert.UnitDensityConversionFactor)
         End Get
 
     End Property
@@ -356,7 +356,7 @@ Partial Public Class Panel
     Public WriteOnly Property FaceUnitHolesFt() As Double ' A_unit_holes_in
 
         Set(ByVal Value As Double)
-            ia = Value
+            mvarFaceUnitHoles = Value
         End Set
     End Property
 
@@ -364,7 +364,7 @@ Partial Public Class Panel
 
         Get
             ' Nye Insert Face Area
-            NyeInsertFaceArea = hy * fe / cz.AreaConversionFactor
+            NyeInsertFaceArea = mvarNyeInsertFaceLgtM * mvarNyeInsertFaceHt / m_Convert.AreaConversionFactor
         End Get
 
     End Property
@@ -376,7 +376,7 @@ Partial Public Class Panel
     Public ReadOnly Property NyeInsertFaceHoleArea() As Double
         Get
             ' nye insert face hole area
-            NyeInsertFaceHoleArea = o.hb * cz.Pi * 0.25 * NyeFaceHoleDiaM ^ 2 / cz.AreaConversionFactor
+            NyeInsertFaceHoleArea = mvarNyeFaceHoles.hb * m_Convert.Pi * 0.25 * NyeFaceHoleDiaM ^ 2 / m_Convert.AreaConversionFactor
 
         End Get
 
@@ -384,13 +384,13 @@ Partial Public Class Panel
 #Region "bottom  hole area"
     Public ReadOnly Property NyeInsertBtmHoleArea() As Double
         Get
-            NyeInsertBtmHoleArea = NyeInsertBtmHoleAreaM2 / cz.AreaConversionFactor
+            NyeInsertBtmHoleArea = NyeInsertBtmHoleAreaM2 / m_Convert.AreaConversionFactor
         End Get
     End Property
     Public ReadOnly Property NyeInsertBtmHoleAreaM2() As Double
         Get
-            ' Returned in m2 so that it can be divided by hw, which is also in m2.
-            NyeInsertBtmHoleAreaM2 = p.hb * cz.Pi * 0.25 * NyeBtmHoleDiaM ^ 2
+            ' Returned in m2 so that it can be divided by mvarNyeInsertAreaM2, which is also in m2.
+            NyeInsertBtmHoleAreaM2 = mvarNyeBtmHoles.hb * m_Convert.Pi * 0.25 * NyeBtmHoleDiaM ^ 2
         End Get
     End Property
 #End Region
@@ -414,9 +414,9 @@ Partial Public Class Panel
         Get
             ' % nye insert btm hole area
 
-            If hw > 0 Then
-                ' Returns 0 when hw is zero or negative.
-                pctNyeInsertBtmHoleArea = NyeInsertBtmHoleAreaM2 / hw * 100
+            If mvarNyeInsertAreaM2 > 0 Then
+                ' Returns 0 when mvarNyeInsertAreaM2 is zero or negative.
+                pctNyeInsertBtmHoleArea = NyeInsertBtmHoleAreaM2 / mvarNyeInsertAreaM2 * 100
             End If
 
         End Get
@@ -424,16 +424,16 @@ Partial Public Class Panel
     End Property
     Public Property isUnitsDensOK() As Boolean
         Get
-            isUnitsDensOK = ib
+            isUnitsDensOK = mvarisUnitsDensOK
         End Get
         Set(ByVal Value As Boolean)
-            ib = Value
+            mvarisUnitsDensOK = Value
         End Set
     End Property
 
     Public ReadOnly Property pctNyeBalFlow() As Double
         Get
-            pctNyeBalFlow = n.hb
+            pctNyeBalFlow = mvarpctNyeBalFlow.hb
         End Get
     End Property
 
@@ -441,14 +441,14 @@ Partial Public Class Panel
         Set(ByVal Value As Double)
             ' The value is ignored while the flag is set, so a fixed balance flow survives
             ' recalculation.
-            If n.hc = False Then
-                n.hb = Value
+            If mvarpctNyeBalFlow.hc = False Then
+                mvarpctNyeBalFlow.hb = Value
             End If
         End Set
     End Property
     Public ReadOnly Property isPctNyeBalFlowF() As Boolean
         Get
-            isPctNyeBalFlowF = n.hc
+            isPctNyeBalFlowF = mvarpctNyeBalFlow.hc
         End Get
     End Property
 
@@ -456,7 +456,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property NyeFaceHoles() As Double ' _Holes
         Get
-            NyeFaceHoles = o.hb
+            NyeFaceHoles = mvarNyeFaceHoles.hb
         End Get
     End Property
 
@@ -465,12 +465,12 @@ Partial Public Class Panel
             ' A positive value fixes the face hole count, and SetNyeFaceHoles will then leave it
             ' alone.
             If Value > 0 Then
-                o.hc = True
-                o.hb = Value
+                mvarNyeFaceHoles.hc = True
+                mvarNyeFaceHoles.hb = Value
             Else
                 ' A non-positive value keeps the old count and only unfixes it, so the next
                 ' SetNyeFaceHoles replaces it.
-                o.hc = False
+                mvarNyeFaceHoles.hc = False
             End If
         End Set
     End Property
@@ -478,32 +478,32 @@ Partial Public Class Panel
         Set(ByVal Value As Double)
             ' This setter is the one for computed counts. It only writes when the count is not
             ' fixed.
-            If o.hc = False Then
-                o.hb = Value
+            If mvarNyeFaceHoles.hc = False Then
+                mvarNyeFaceHoles.hb = Value
             End If
         End Set
     End Property
     Public ReadOnly Property isNyeFaceHolesF() As Boolean
         Get
-            isNyeFaceHolesF = o.hc
+            isNyeFaceHolesF = mvarNyeFaceHoles.hc
         End Get
     End Property
 
     Public ReadOnly Property NyeBtmHoles() As Double ' _BtmHoles
         Get
-            NyeBtmHoles = p.hb
+            NyeBtmHoles = mvarNyeBtmHoles.hb
         End Get
     End Property
     Public WriteOnly Property SetNyeBtmHoles() As Double ' _BtmHoles
         Set(ByVal Value As Double)
-            If p.hc = False Then
-                p.hb = Value
+            If mvarNyeBtmHoles.hc = False Then
+                mvarNyeBtmHoles.hb = Value
             End If
         End Set
     End Property
     Public ReadOnly Property isNyeBtmHolesF() As Boolean
         Get
-            isNyeBtmHolesF = p.hc
+            isNyeBtmHolesF = mvarNyeBtmHoles.hc
         End Get
     End Property
 #End Region
@@ -512,7 +512,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property NyeFaceHoleDia() As Double
         Get
-            NyeFaceHoleDia = NyeFaceHoleDiaM / cz.SmallDimConversionFactor
+            NyeFaceHoleDia = NyeFaceHoleDiaM / m_Convert.SmallDimConversionFactor
         End Get
 
     End Property
@@ -520,30 +520,30 @@ Partial Public Class Panel
     Public Property NyeFaceHoleDiaM() As Double ' _HoleDiaM
         Get
             ' face hole dia, m
-            NyeFaceHoleDiaM = ic.hb
+            NyeFaceHoleDiaM = mvarNyeFaceHoleDia.hb
         End Get
         Set(ByVal Value As Double)
             ' A positive diameter is stored and marked as fixed.
             If Value > 0 Then
-                ic.hb = Value
-                ic.hc = True
+                mvarNyeFaceHoleDia.hb = Value
+                mvarNyeFaceHoleDia.hc = True
             Else
-                ' A non-positive value leaves the previous diameter in ic.hb and only clears the
+                ' A non-positive value leaves the previous diameter in mvarNyeFaceHoleDia.hb and only clears the
                 ' flag.
-                ic.hc = False
+                mvarNyeFaceHoleDia.hc = False
             End If
         End Set
     End Property
     Public ReadOnly Property NyeFaceHoleDiaIn() As Double
         Get
             ' face hole dia, inch
-            NyeFaceHoleDiaIn = NyeFaceHoleDiaM / cz.MtoInCFac
+            NyeFaceHoleDiaIn = NyeFaceHoleDiaM / m_Convert.MtoInCFac
         End Get
 
     End Property
     Public ReadOnly Property isNyeFaceHoleDiaF() As Boolean
         Get
-            isNyeFaceHoleDiaF = ic.hc
+            isNyeFaceHoleDiaF = mvarNyeFaceHoleDia.hc
         End Get
     End Property
 #End Region

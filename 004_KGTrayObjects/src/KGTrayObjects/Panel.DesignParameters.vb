@@ -13,40 +13,40 @@ Partial Public Class Panel
     '------Bubble Promoters-------
 
     '------Caps in Row GUI------
-    Private u As a
+    Private mvarNyeRatio As a
     'fractional pitch to inner ID
-    Private ag As Double    'Cap Diameter
+    Private mvarLouvreDiaM As Double    'Cap Diameter
     ' Distributor Piping % deltaP in a Velocity sense
-    Private iz As Double    'angle of selected trapezoidal sloped ceiling (This has been misspelt as BtmSlopeAngle for ages- now adopted)   
+    Private mvarBtmSlopeAngle As Double    'angle of selected trapezoidal sloped ceiling (This has been misspelt as BtmSlopeAngle for ages- now adopted)   
     'Product Outflow Length for HTFS Froth Height
-    Private jb As a
+    Private mvarNoOfRowsPerPath As a
     Private jc As a
     Private jd As Double
 
     '----Distributor Design descriptors
     Private jf As a         'Backslope Orientation factor (0.46 for rising backslopes against a downcomer, 1 for levelled backslopes
 
-    Private jl As Double    'a Calculated vs pctOpenNyeSlot
-    Private jm As Double    'calculated vs PctValvesF
-    Private jn As Double    'calculated vs pctOpenValves
-    Private jo As Double    'Number of valve notches (not used except for glich resolv)
+    Private mvarBPromOpenAreaFt2 As Double    'a Calculated vs pctOpenNyeSlot
+    Private mvarPushValvesOpenAreaFt2 As Double    'calculated vs PctValvesF
+    Private mvarValvesOpenAreaFt2 As Double    'calculated vs pctOpenValves
+    Private mvarNumberOfNotches As Double    'Number of valve notches (not used except for glich resolv)
 
     '---------Bubbler Design Variables
-    Private ai As a
-    Private aj As a
+    Private mvarrtLiqFlow As a
+    Private mvarrtVapFlow As a
 
     '-------Downcomer Design variables
 
     '--------Panel Variables shared by Downcomer calc and Bubbler design
     '--------Misc
-    Private fn As Boolean   'Flags to locate additional Flow Gates in pans where DC is too long
-    Private gi As Double    'Open Area in Orifice SubPanel for DualFlow Trays (Simple soln = (Area Top Diff Area below holes)/2
-    Private gj As Double
+    Private mvarisPlateinDC As Boolean   'Flags to locate additional Flow Gates in pans where DC is too long
+    Private mvarOrificeAreaFt2 As Double    'Open Area in Orifice SubPanel for DualFlow Trays (Simple soln = (Area Top Diff Area below holes)/2
+    Private mvarRequiredOrificeAreaFt2 As Double
 
-    Private kw As Short,
+    Private mvarintStartUpSpoutsFinal As Short,
     kx As Short
 
-    Private ky As Boolean
+    Private mvarisNoOfLouvresF As Boolean
     Private kz() As Double
 
     Private la, lb, lh As Double
@@ -59,56 +59,56 @@ Partial Public Class Panel
 
     Public ReadOnly Property NyeRatio() As Double
         Get
-            ' When the u.hc flag is set the stored u.hb value is returned as it is; otherwise the
+            ' When the mvarNyeRatio.hc flag is set the stored mvarNyeRatio.hb value is returned as it is; otherwise the
             ' ratio is worked out from the two members on each read.
-            Return If(u.hc, u.hb, EffNyeInsertAreaM2 + rtNyeInserttoAA)
+            Return If(mvarNyeRatio.hc, mvarNyeRatio.hb, EffNyeInsertAreaM2 + rtNyeInserttoAA)
         End Get
     End Property
 
     Public ReadOnly Property isNyeRatioF() As Boolean
         Get
-            Return u.hc
+            Return mvarNyeRatio.hc
         End Get
     End Property
 
     Public Property BtmSlopeAngle() As Double
         Get
-            Return iz
+            Return mvarBtmSlopeAngle
         End Get
         Set(ByVal Value As Double)
-            iz = Value
+            mvarBtmSlopeAngle = Value
         End Set
     End Property
 
     Public Property intStartUpSpoutsFinal() As Short
         Get
-            Return kw
+            Return mvarintStartUpSpoutsFinal
         End Get
         Set(ByVal Value As Short)
-            kw = Value
+            mvarintStartUpSpoutsFinal = Value
         End Set
     End Property
 
     Public ReadOnly Property OrificeAreaM2() As Double
         Get
-            ' gi is the same field that OrificeAreaFt2 reads and writes. This only scales it on
+            ' mvarOrificeAreaFt2 is the same field that OrificeAreaFt2 reads and writes. This only scales it on
             ' read and stores nothing.
-            Return gi * cz.M2toFt2CFac
+            Return mvarOrificeAreaFt2 * m_Convert.M2toFt2CFac
         End Get
     End Property
 
     Public ReadOnly Property RequiredOrificeAreaFt2() As Double
         Get
-            Return gj
+            Return mvarRequiredOrificeAreaFt2
         End Get
     End Property
 
     Public Property OrificeAreaFt2() As Double
         Get
-            Return gi
+            Return mvarOrificeAreaFt2
         End Get
         Set(ByVal Value As Double)
-            gi = Value
+            mvarOrificeAreaFt2 = Value
         End Set
     End Property
 
@@ -119,7 +119,7 @@ Partial Public Class Panel
     ''' </summary>
     Public Sub DeleteDesignParameters()
         With Me
-            ip = 0
+            mvarisDesignZone = 0
             NyeRatioSet = 0
             Me.EffNyeInsertAreaM2 = 0
             BubblePromSet = 0
@@ -128,7 +128,7 @@ Partial Public Class Panel
             OpenAreaM2 = 0
             MSDHtM = 0
             MSDpctBtmOpenSet = 0
-            ' k and t are reset to True and ad to 1, not zero, so these are the defaults rather
+            ' k and t are reset to True and mvarintBubblePromType to 1, not zero, so these are the defaults rather
             ' than blanks.
             k = 1
             NoOfRowsPerPathSet = 0
@@ -144,18 +144,18 @@ Partial Public Class Panel
             UnitsSet = 0
             f.hb = 0
             UnitsDenspM2 = 0
-            hx = 0
+            mvarisNyeBtmPunchDownF = 0
             t = 1
-            id.hb = 0
+            mvarNyeBtmHoleDia.hb = 0
             pctCoverageSet = 0
-            b.hb = 0
+            mvarpctCoverage.hb = 0
             GrossActiveAreaM2 = 0
             MSDpctBypassSet = 0
-            ad = 1
+            mvarintBubblePromType = 1
             kk.hb = 0
             PitchM = 0
-            kd.hb = 0
-            kc.hb = 0
+            mvarBasePitchFP.hb = 0
+            mvarRowPitchFP.hb = 0
             RowPitchFPM = 0
             LouvreDiaM = 0
             FlowPathLgtM = 0
@@ -172,11 +172,11 @@ Partial Public Class Panel
             s = 0
             pctNyeBalFlowSet = 0
             NyeFaceHolesSet = 0
-            ka.hb = 0
+            mvarPitchFP.hb = 0
             BasePitchFPM = 0
             jc.hb = 0
-            ai.hb = 0
-            ' Going through the rtVapFlow setter with 0 only clears aj.hc. The old aj.hb value
+            mvarrtLiqFlow.hb = 0
+            ' Going through the rtVapFlow setter with 0 only clears mvarrtVapFlow.hc. The old mvarrtVapFlow.hb value
             ' stays and is still returned by rtVapFlow.
             rtVapFlow = 0
             PctOpenAreaUnderPlateSet = 0
@@ -191,19 +191,19 @@ Partial Public Class Panel
 
     Public WriteOnly Property SetNoOfRowsPerPath() As Double
         Set(ByVal vData As Double)
-            ' A value is taken only while jb.hc is clear, so a row count the user has fixed is not
+            ' A value is taken only while mvarNoOfRowsPerPath.hc is clear, so a row count the user has fixed is not
             ' overwritten by a calculated one.
-            If jb.hc = 0 Then
-                jb.hb = vData
+            If mvarNoOfRowsPerPath.hc = 0 Then
+                mvarNoOfRowsPerPath.hb = vData
             End If
         End Set
     End Property
     Public Property isNoOfRowsPerPathF() As Boolean
         Get
-            Return jb.hc
+            Return mvarNoOfRowsPerPath.hc
         End Get
         Set(ByVal Value As Boolean)
-            jb.hc = Value
+            mvarNoOfRowsPerPath.hc = Value
         End Set
     End Property
 
@@ -220,52 +220,52 @@ Partial Public Class Panel
 
     Public Property rtLiqFlow() As Double
         Get
-            Return ai.hb
+            Return mvarrtLiqFlow.hb
         End Get
         Set(ByVal Value As Double)
             If Value = 0 Then
-                ai.hc = 0
+                mvarrtLiqFlow.hc = 0
             Else
-                ai.hb = Value
-                ai.hc = 1
+                mvarrtLiqFlow.hb = Value
+                mvarrtLiqFlow.hc = 1
             End If
         End Set
     End Property
 
     Public ReadOnly Property isrtLiqFlowF() As Boolean
         Get
-            Return ai.hc
+            Return mvarrtLiqFlow.hc
         End Get
     End Property
 
     Public Property rtVapFlow() As Double
         Get
-            Return aj.hb
+            Return mvarrtVapFlow.hb
         End Get
         Set(ByVal Value As Double)
-            ' Zero means "not specified". It clears the flag and leaves aj.hb as it was, so
+            ' Zero means "not specified". It clears the flag and leaves mvarrtVapFlow.hb as it was, so
             ' isrtVapFlowF must be checked before trusting the value.
             If Value = 0 Then
-                aj.hc = 0
+                mvarrtVapFlow.hc = 0
             Else
-                aj.hb = Value
-                aj.hc = 1
+                mvarrtVapFlow.hb = Value
+                mvarrtVapFlow.hc = 1
             End If
         End Set
     End Property
 
     Public ReadOnly Property isrtVapFlowF() As Boolean
         Get
-            Return aj.hc
+            Return mvarrtVapFlow.hc
         End Get
     End Property
 
     Public Property isPlateinDC() As Boolean
         Get
-            Return fn
+            Return mvarisPlateinDC
         End Get
         Set(ByVal Value As Boolean)
-            fn = Value
+            mvarisPlateinDC = Value
         End Set
     End Property
 
@@ -282,10 +282,10 @@ Partial Public Class Panel
         Get
             ' jd is held in metres. The setter multiplies by MtoInCFac and the getter divides by
             ' it, so a value written here reads back the same.
-            SlotSealKGIn = SlotSealKGM / cz.MtoInCFac
+            SlotSealKGIn = SlotSealKGM / m_Convert.MtoInCFac
         End Get
         Set(ByVal Value As Double)
-            jd = Value * cz.MtoInCFac
+            jd = Value * m_Convert.MtoInCFac
         End Set
     End Property
 
@@ -293,7 +293,7 @@ Partial Public Class Panel
         Get
             ' This is the height in the current display units, which comes from
             ' HeightConversionFactor rather than the inch factor.
-            SlotSealKG = SlotSealKGM / cz.HeightConversionFactor
+            SlotSealKG = SlotSealKGM / m_Convert.HeightConversionFactor
         End Get
     End Property
 
@@ -314,9 +314,9 @@ Partial Public Class Panel
 
     Public WriteOnly Property SetNoOfLouvres() As Short
         Set(ByVal Value As Short)
-            ' This works like SetNoOfRowsPerPath. The louvre count is only written while ky is
+            ' This works like SetNoOfRowsPerPath. The louvre count is only written while mvarisNoOfLouvresF is
             ' clear, so a value the user has fixed survives recalculation.
-            If ky = 0 Then
+            If mvarisNoOfLouvresF = 0 Then
                 kx = Value
             End If
         End Set
@@ -324,21 +324,21 @@ Partial Public Class Panel
 
     Public Property isNoOfLouvresF() As Boolean
         Get
-            Return ky
+            Return mvarisNoOfLouvresF
         End Get
         Set(ByVal Value As Boolean)
-            ky = Value
+            mvarisNoOfLouvresF = Value
         End Set
     End Property
 
     Public Property LouvreDia() As Double
         Get
-            LouvreDia = LouvreDiaM / cz.SmallDimConversionFactor
+            LouvreDia = LouvreDiaM / m_Convert.SmallDimConversionFactor
         End Get
         Set(ByVal Value As Double)
             ' Zero or negative diameters are ignored and the stored metric value is kept.
             If Value > 0 Then
-                LouvreDiaM = Value * cz.SmallDimConversionFactor
+                LouvreDiaM = Value * m_Convert.SmallDimConversionFactor
             End If
             ' UnitsChanged is raised even when the new value was rejected, so listeners may
             ' refresh with an unchanged diameter.
@@ -348,52 +348,52 @@ Partial Public Class Panel
 
     Public ReadOnly Property LouvreDiaIn() As Double
         Get
-            LouvreDiaIn = LouvreDiaM / cz.MtoInCFac
+            LouvreDiaIn = LouvreDiaM / m_Convert.MtoInCFac
         End Get
     End Property
 
     Public Property LouvreDiaM() As Double
         Get
-            Return ag
+            Return mvarLouvreDiaM
         End Get
         Set(ByVal Value As Double)
-            ag = Value
+            mvarLouvreDiaM = Value
         End Set
     End Property
 
     Public Property BPromOpenAreaFt2() As Double
         Get
-            BPromOpenAreaFt2 = jl
+            BPromOpenAreaFt2 = mvarBPromOpenAreaFt2
         End Get
         Set(ByVal Value As Double)
-            jl = Value
+            mvarBPromOpenAreaFt2 = Value
         End Set
     End Property
 
     Public Property PushValvesOpenAreaFt2() As Double
         Get
-            Return jm
+            Return mvarPushValvesOpenAreaFt2
         End Get
         Set(ByVal Value As Double)
-            jm = Value
+            mvarPushValvesOpenAreaFt2 = Value
         End Set
     End Property
 
     Public Property ValvesOpenAreaFt2() As Double
         Get
-            Return jn
+            Return mvarValvesOpenAreaFt2
         End Get
         Set(ByVal Value As Double)
-            jn = Value
+            mvarValvesOpenAreaFt2 = Value
         End Set
     End Property
 
     Public Property NumberOfNotches() As Double
         Get
-            NumberOfNotches = jo
+            NumberOfNotches = mvarNumberOfNotches
         End Get
         Set(ByVal dData As Double)
-            jo = dData
+            mvarNumberOfNotches = dData
         End Set
     End Property
 

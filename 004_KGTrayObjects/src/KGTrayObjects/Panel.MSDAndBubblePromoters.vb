@@ -12,14 +12,14 @@ Partial Public Class Panel
 
     Public ReadOnly Property isMSDTopWdtF() As Boolean
         Get
-            Return ik.HasVal
+            Return mvarMSDTopWdt.HasVal
         End Get
     End Property
 
-    Private il As FlagDoublePanel 'Panel Bottom Width MSU ONLY
+    Private mvarMSDBtmWdt As FlagDoublePanel 'Panel Bottom Width MSU ONLY
     Public ReadOnly Property MSDBtmWdt() As Double
         Get
-            Return MSDBtmWdtM / cz.LengthConversionFactor
+            Return MSDBtmWdtM / m_Convert.LengthConversionFactor
         End Get
     End Property
 
@@ -27,55 +27,55 @@ Partial Public Class Panel
         Get
             ' When no bottom width is set, it follows the top width less 0.1 m, so a 1.2 m top
             ' gives 1.1 m; changing the top width moves this default too.
-            If Not il.HasVal Then Return MSDTopWdtM - 0.1
-            Return il.Val
+            If Not mvarMSDBtmWdt.HasVal Then Return MSDTopWdtM - 0.1
+            Return mvarMSDBtmWdt.Val
         End Get
         Set(ByVal Value As Double) 'MSU ONLY
             ' Zero or negative clears the flag without touching Val, so the getter falls back to
             ' the top-width default.
             If Value > 0.0# Then
-                il.HasVal = True
-                il.Val = Value
+                mvarMSDBtmWdt.HasVal = True
+                mvarMSDBtmWdt.Val = Value
             Else
-                il.HasVal = False
+                mvarMSDBtmWdt.HasVal = False
             End If
         End Set
     End Property
 
     Public ReadOnly Property isMSDBtmWdtF() As Boolean
         Get
-            Return il.HasVal
+            Return mvarMSDBtmWdt.HasVal
         End Get
     End Property
 
-    Private im As FlagDoublePanel 'Panel Height MSU ONLY
+    Private mvarMSDHt As FlagDoublePanel 'Panel Height MSU ONLY
     Public ReadOnly Property MSDHt() As Double
         Get
             ' Height uses its own conversion factor, separate from the length factor used for
             ' widths.
-            Return MSDHtM / cz.HeightConversionFactor
+            Return MSDHtM / m_Convert.HeightConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property MSDHtIn() As Double
         Get
-            Return MSDHtM / cz.MtoInCFac
+            Return MSDHtM / m_Convert.MtoInCFac
         End Get
     End Property
 
     Public WriteOnly Property MSDHtInSet() As Double
         Set(ByVal Value As Double)
-            If Not im.HasVal Then
+            If Not mvarMSDHt.HasVal Then
                 ' Only an unflagged height is overwritten, and HasVal stays False, so later calls
                 ' can keep replacing it. The inch value is multiplied back to metres, the inverse
                 ' of MSDHtIn.
-                im.Val = Value * cz.MtoInCFac
+                mvarMSDHt.Val = Value * m_Convert.MtoInCFac
             End If
         End Set
     End Property
 
 
-    Private cw As Double 'MSU ONLY
+    Private mvarPlateHtM As Double 'MSU ONLY
     Private [in] As Double
     ReadOnly Property MSDHtInAtDesignZone() As Double
         Get
@@ -83,75 +83,75 @@ Partial Public Class Panel
         End Get
     End Property
 
-    Private io As Double 'MSU ONLY
+    Private mvarMSDPctBtmOpenAtDesignZone As Double 'MSU ONLY
     Property MSDPctBtmOpenAtDesignZone() As Double
         Get
-            Return io
+            Return mvarMSDPctBtmOpenAtDesignZone
         End Get
         Set(ByVal Value As Double)
-            io = Value
+            mvarMSDPctBtmOpenAtDesignZone = Value
         End Set
     End Property
 
 
-    Private ip As Boolean
+    Private mvarisDesignZone As Boolean
     WriteOnly Property isDesignZoneSet() As Boolean
         Set(ByVal Value As Boolean)
-            ip = value
+            mvarisDesignZone = value
         End Set
     End Property
 
     ReadOnly Property isMSDHtF() As Boolean
         Get
-            Return im.HasVal
+            Return mvarMSDHt.HasVal
         End Get
     End Property
 
     Public Property PlateHtM() As Double
         Get
-            Return cw
+            Return mvarPlateHtM
         End Get
         Set(ByVal Value As Double)
-            cw = Value
+            mvarPlateHtM = Value
         End Set
     End Property
 
     ReadOnly Property PlateHtIn() As Double
         Get
-            Return PlateHtM / cz.MtoInCFac
+            Return PlateHtM / m_Convert.MtoInCFac
         End Get
     End Property
 
-    Private ab As FlagDoublePanel 'Panel bottom percent open MSU ONLY
+    Private mvarMSDpctBtmOpen As FlagDoublePanel 'Panel bottom percent open MSU ONLY
     WriteOnly Property SetMSDpctBtmOpen() As Double
         Set(ByVal Value As Double)
             ' This fills the percent open only while unflagged, and never sets HasVal.
-            If Not ab.HasVal Then
-                ab.Val = Value
+            If Not mvarMSDpctBtmOpen.HasVal Then
+                mvarMSDpctBtmOpen.Val = Value
             End If
         End Set
     End Property
 
     ReadOnly Property isMSDpctBtmOpenF() As Boolean
         Get
-            Return ab.HasVal
+            Return mvarMSDpctBtmOpen.HasVal
         End Get
     End Property
 
 
-    Private iq As FlagDoublePanel 'MSU ONLY
+    Private mvarMSDExitArea As FlagDoublePanel 'MSU ONLY
     Public Property MSDExitArea() As Double
         Get
-            Return MSDExitAreaM2 / cz.AreaConversionFactor
+            Return MSDExitAreaM2 / m_Convert.AreaConversionFactor
         End Get
         Set(ByVal Value As Double)
             ' Input is in user units and is stored in metric; a value of zero or less clears the
             ' flag.
             If Value > 0.0# Then
-                iq.HasVal = True
-                iq.Val = Value * cz.AreaConversionFactor
+                mvarMSDExitArea.HasVal = True
+                mvarMSDExitArea.Val = Value * m_Convert.AreaConversionFactor
             Else
-                iq.HasVal = False
+                mvarMSDExitArea.HasVal = False
             End If
             ' The event is raised on every set, including a clear.
             RaiseEvent UnitsUpdate()
@@ -160,33 +160,33 @@ Partial Public Class Panel
 
     ReadOnly Property MSDExitAreaSqFt() As Double
         Get
-            Return MSDExitAreaM2 / cz.M2toFt2CFac
+            Return MSDExitAreaM2 / m_Convert.M2toFt2CFac
         End Get
     End Property
 
     ReadOnly Property isMSDExitAreaF() As Boolean
         Get
-            Return iq.HasVal
+            Return mvarMSDExitArea.HasVal
         End Get
     End Property
 
 
-    Private ir As FlagDoublePanel 'Panel Area MSU ONLY
+    Private mvarMSDTopArea As FlagDoublePanel 'Panel Area MSU ONLY
     ReadOnly Property MSDTopArea() As Double
         Get
-            Return MSDTopAreaM2 / cz.AreaConversionFactor
+            Return MSDTopAreaM2 / m_Convert.AreaConversionFactor
         End Get
     End Property
 
     ReadOnly Property MSDTopAreaSqFt() As Double
         Get
-            Return MSDTopAreaM2 / cz.M2toFt2CFac
+            Return MSDTopAreaM2 / m_Convert.M2toFt2CFac
         End Get
     End Property
 
     ReadOnly Property isMSDTopAreaF() As Boolean
         Get
-            Return ir.HasVal
+            Return mvarMSDTopArea.HasVal
         End Get
     End Property
 
@@ -194,14 +194,14 @@ Partial Public Class Panel
     Private [is] As FlagDoublePanel 'MSU ONLY
     Public Property MSDBtmArea() As Double
         Get
-            Return MSDBtmAreaM2 / cz.AreaConversionFactor
+            Return MSDBtmAreaM2 / m_Convert.AreaConversionFactor
         End Get
         Set(ByVal Value As Double)
             ' Same rule as the exit area: store in metric when positive, otherwise unflag, then
             ' notify.
             If Value > 0.0# Then
                 [is].HasVal = True
-                [is].Val = Value * cz.AreaConversionFactor
+                [is].Val = Value * m_Convert.AreaConversionFactor
             Else
                 [is].HasVal = False
             End If
@@ -211,7 +211,7 @@ Partial Public Class Panel
 
     ReadOnly Property MSDBtmAreaSqFt() As Double
         Get
-            Return MSDBtmAreaM2 / cz.M2toFt2CFac
+            Return MSDBtmAreaM2 / m_Convert.M2toFt2CFac
         End Get
     End Property
 
@@ -236,13 +236,13 @@ Partial Public Class Panel
     End Property
 
 
-    Private ad As Int16 'MSU ONLY
+    Private mvarintBubblePromType As Int16 'MSU ONLY
     ReadOnly Property intBubblePromType() As Int16
         Get
             ' Stored types 1 and 2 pass through. Any other stored value reads as 6 when the
             ' promoters type is 4, and as 1 otherwise.
-            If ad > 0 And ad < 3 Then
-                Return ad
+            If mvarintBubblePromType > 0 And mvarintBubblePromType < 3 Then
+                Return mvarintBubblePromType
             Else
                 If intBubblePromotersType = 4 Then
                     Return 6
@@ -255,57 +255,57 @@ Partial Public Class Panel
     
     WriteOnly Property intBubblePromTypeSet() As Int16
         Set(ByVal Value As Int16)
-            ad = value
+            mvarintBubblePromType = value
         End Set
     End Property
 
 
-    Private it As FlagDoublePanel 'Bubble Prom pct MSU ONLY
+    Private mvarBubbleProm As FlagDoublePanel 'Bubble Prom pct MSU ONLY
     WriteOnly Property SetBubbleProm() As Double
         Set(ByVal Value As Double)
             ' The flagged value is kept if already set, but iu below always takes the new value.
-            If Not it.HasVal Then
-                it.Val = Value
+            If Not mvarBubbleProm.HasVal Then
+                mvarBubbleProm.Val = Value
             End If
             iu = value
         End Set
     End Property
 
     Private iu As Double 'MSU ONLY
-    Private iw As Int16 'MSU ONLY
+    Private mvarintBubblePromotersType As Int16 'MSU ONLY
 
     Property intBubblePromotersType() As Int16
         Get
-            Return iw
+            Return mvarintBubblePromotersType
         End Get
         Set(ByVal Value As Int16)
-            iw = Value
+            mvarintBubblePromotersType = Value
         End Set
     End Property
 
     ReadOnly Property isBubblePromF() As Boolean
         Get
-            Return it.HasVal
+            Return mvarBubbleProm.HasVal
         End Get
     End Property
 
-    Private fv As Double
+    Private mvarHoleOffsetM As Double
     Public Property HoleOffsetM() As Double
         Get
-            Return fv
+            Return mvarHoleOffsetM
         End Get
         Set(ByVal Value As Double)
-            fv = Value
+            mvarHoleOffsetM = Value
         End Set
     End Property
 
-    Private jw As Double 'MSU ONLY
+    Private mvarActiveAreaBPromSqFt As Double 'MSU ONLY
     Public Property ActiveAreaBPromSqFt() As Double
         Get
-            ActiveAreaBPromSqFt = jw
+            ActiveAreaBPromSqFt = mvarActiveAreaBPromSqFt
         End Get
         Set(ByVal Value As Double)
-            jw = Value
+            mvarActiveAreaBPromSqFt = Value
         End Set
     End Property
 
@@ -313,7 +313,7 @@ Partial Public Class Panel
         Get
             ' The square-foot difference is multiplied by M2toFt2CFac to get square metres, then
             ' divided by AreaConversionFactor to get user units.
-            ActiveAreaBAC = (GrossActiveAreaSqFt - jw) * cz.M2toFt2CFac()/cz.AreaConversionFactor
+            ActiveAreaBAC = (GrossActiveAreaSqFt - mvarActiveAreaBPromSqFt) * m_Convert.M2toFt2CFac()/m_Convert.AreaConversionFactor
         End Get
     End Property
 
@@ -325,21 +325,21 @@ Partial Public Class Panel
 
     WriteOnly Property isSieveTray() As Boolean
         Set(ByVal Value As Boolean)
-            kt = value
+            mvarisSieveTray = value
         End Set
     End Property
 
-    Private ku As Boolean 'MSU ONLY
+    Private mvarisPitchInRow As Boolean 'MSU ONLY
     WriteOnly Property isPitchInRow() As Boolean
         Set(ByVal Value As Boolean)
-            ku = value
+            mvarisPitchInRow = value
         End Set
     End Property
 
-    Private kv As Boolean 'MSU ONLY
+    Private mvarisBiFrac As Boolean 'MSU ONLY
     WriteOnly Property isBiFrac() As Boolean
         Set(ByVal Value As Boolean)
-            kv = value
+            mvarisBiFrac = value
         End Set
     End Property
 #End Region

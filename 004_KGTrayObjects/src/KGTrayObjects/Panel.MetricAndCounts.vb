@@ -29,28 +29,28 @@ Partial Public Class Panel
 
     Public Property BasePitchFPM() As Double
         Get
-            Return kd.hb
+            Return mvarBasePitchFP.hb
         End Get
         Set(ByVal Value As Double)
-            kd.SetUserValue(Value)
+            mvarBasePitchFP.SetUserValue(Value)
         End Set
     End Property
 
     Public Property ClampingBarWdtM() As Double
         Get
-            Return ix.hb
+            Return mvarClampingBarWdt.hb
         End Get
         Set(ByVal Value As Double)
-            ix.SetUserValue(Value)
+            mvarClampingBarWdt.SetUserValue(Value)
         End Set
     End Property
 
     Public Property MSDHtM() As Double
         Get
-            Return im.Val
+            Return mvarMSDHt.Val
         End Get
         Set(ByVal Value As Double)
-            im.SetUserValue(Value)
+            mvarMSDHt.SetUserValue(Value)
         End Set
     End Property
 
@@ -74,7 +74,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property MSDTopAreaM2() As Double
         Get
-            Return ir.Val
+            Return mvarMSDTopArea.Val
         End Get
     End Property
 
@@ -86,7 +86,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property MSDExitAreaM2() As Double
         Get
-            Return iq.Val
+            Return mvarMSDExitArea.Val
         End Get
     End Property
 #End Region
@@ -100,19 +100,19 @@ Partial Public Class Panel
 
     Public ReadOnly Property BubbleProm() As Double
         Get
-            Return it.Val
+            Return mvarBubbleProm.Val
         End Get
     End Property
 
     Public ReadOnly Property NoOfRowsPerPath() As Double
         Get
-            Return jb.hb
+            Return mvarNoOfRowsPerPath.hb
         End Get
     End Property
 
     Public ReadOnly Property NoOfRowsPerPathFP() As Double
         Get
-            Return jx.hb
+            Return mvarNoOfRowsPerPathFP.hb
         End Get
     End Property
 
@@ -124,16 +124,16 @@ Partial Public Class Panel
 
     Public ReadOnly Property pctPushOverall() As Double
         Get
-            Return w.hb
+            Return mvarpctPush.hb
         End Get
     End Property
 
     ''' <summary>Calculated coverage: kept (but still capped at 40) until pctCoverageSet frees it.</summary>
     Public WriteOnly Property SetpctCoverage() As Double
         Set(ByVal Value As Double)
-            If b.hc = False Then
-                b.hb = Value
-                hk = True
+            If mvarpctCoverage.hc = False Then
+                mvarpctCoverage.hb = Value
+                mvarisCoverageGiven = True
             End If
         End Set
     End Property
@@ -159,19 +159,19 @@ Partial Public Class Panel
 
     Public WriteOnly Property NyeRatioSet() As Double
         Set(ByVal Value As Double)
-            u.SetUserValue(Value)
+            mvarNyeRatio.SetUserValue(Value)
         End Set
     End Property
 
     Public WriteOnly Property BubblePromSet() As Double
         Set(ByVal Value As Double)
-            it.SetUserValue(Value)
+            mvarBubbleProm.SetUserValue(Value)
         End Set
     End Property
 
     Public WriteOnly Property MSDpctBtmOpenSet() As Double
         Set(ByVal Value As Double)
-            ab.SetUserValue(Value)
+            mvarMSDpctBtmOpen.SetUserValue(Value)
         End Set
     End Property
 
@@ -183,19 +183,19 @@ Partial Public Class Panel
 
     Public WriteOnly Property NoOfRowsPerPathSet() As Double
         Set(ByVal Value As Double)
-            jb.SetUserValue(Value)
+            mvarNoOfRowsPerPath.SetUserValue(Value)
         End Set
     End Property
 
     Public WriteOnly Property NyeBtmHolesSet() As Double
         Set(ByVal Value As Double)
-            p.SetUserValue(Value)
+            mvarNyeBtmHoles.SetUserValue(Value)
         End Set
     End Property
 
     Public WriteOnly Property pctNyeBalFlowSet() As Double
         Set(ByVal Value As Double)
-            n.SetUserValue(Value)
+            mvarpctNyeBalFlow.SetUserValue(Value)
         End Set
     End Property
 #End Region
@@ -204,8 +204,8 @@ Partial Public Class Panel
     ''' <summary>Chord at the panel's far edge (EtoWDistM + WidthM), the twin of Chord1Lgt.</summary>
     Public ReadOnly Property Chord2Lgt() As Double
         Get
-            If WidthM > 0 And hd > 0 Then
-                Return da.SgmLgtCalc(hd, EtoWDistM + WidthM, Me.WallDistanceM)
+            If WidthM > 0 And mvarTwrDia > 0 Then
+                Return clsTray.SgmLgtCalc(mvarTwrDia, EtoWDistM + WidthM, Me.WallDistanceM)
             Else
                 Return 0
             End If
@@ -229,7 +229,7 @@ Partial Public Class Panel
     ''' <summary>Open area of one louvre: a round opening of LouvreDiaM, whatever the plate hole type.</summary>
     Public ReadOnly Property LouvreAreaM2(ByVal intPlateHoleType As Short) As Double
         Get
-            Return da.CircleAreaCalc(LouvreDiaM)
+            Return clsTray.CircleAreaCalc(LouvreDiaM)
         End Get
     End Property
 

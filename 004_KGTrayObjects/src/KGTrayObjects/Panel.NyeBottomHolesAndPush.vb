@@ -9,10 +9,10 @@ Partial Public Class Panel
 
     Private hu As Boolean ' 09/04/07  isNyeInsertHtF
     Private s As Boolean ' 01/02/08
-    Private hx As Boolean ' 09/04/07  isNyeBtmPunchDownF
+    Private mvarisNyeBtmPunchDownF As Boolean ' 09/04/07  isNyeBtmPunchDownF
     Private t As Boolean ' 09/07/07  isNyeFacePunchOut
 
-    Private id As a ' 09/10/07  NyeBtmHoleDiaM/In/F
+    Private mvarNyeBtmHoleDia As a ' 09/10/07  NyeBtmHoleDiaM/In/F
     Private ie As Double ' 09/10/07  DcmEscVelocFtS
     Private ig As Boolean ' 09/10/07  isDcmEscVelocF
     Private ih As Double ' 09/10/07  DcmInBtmEfChordLgtFt
@@ -20,15 +20,15 @@ Partial Public Class Panel
     Private cm As Short ' 09/10/07  intSFType
 
     Private ij As a ' 09/10/07  MSDLgtM/F
-    Private ik As a ' 09/10/07  MSDTopWdtM/F
+    Private mvarMSDTopWdt As a ' 09/10/07  MSDTopWdtM/F
     Private iv As Boolean ' 09/10/07  isLowSFInletLoad
-    Private ix As a ' 10/16/07  isClampingBarWdtF
+    Private mvarClampingBarWdt As a ' 10/16/07  isClampingBarWdtF
     Private iy As Double ' 10/16/07  DefaultBarWdtIn
     Private je As Boolean ' 03/21/14
 
     Private kh As a ' 03/17/17
 
-    Private kt As Boolean ' 06/01/08
+    Private mvarisSieveTray As Boolean ' 06/01/08
 #End Region
 
 #Region "Properties"
@@ -36,50 +36,50 @@ Partial Public Class Panel
     Public Property NyeBtmHoleDiaM() As Double ' 09/10/07
         Get
 
-            If id.hb > 0 Then Return id.hb Else Return c.h7
+            If mvarNyeBtmHoleDia.hb > 0 Then Return mvarNyeBtmHoleDia.hb Else Return c.h7
 
         End Get
         Set(ByVal Value As Double)
 
             If Value > 0 Then
-                id.hb = Value : id.hc = True
+                mvarNyeBtmHoleDia.hb = Value : mvarNyeBtmHoleDia.hc = True
             Else
-                id.hc = False
+                mvarNyeBtmHoleDia.hc = False
             End If
 
         End Set
     End Property
     Public ReadOnly Property NyeBtmHoleDia() As Double ' 09/11/07
         Get
-            Return Me.NyeBtmHoleDiaM / Me.cz.SmallDimConversionFactor
+            Return Me.NyeBtmHoleDiaM / Me.m_Convert.SmallDimConversionFactor
         End Get
     End Property
     Public Property NyeBtmHoleDiaIn() As Double
         Get
-            Return Me.NyeBtmHoleDiaM / Me.cz.MtoInCFac
+            Return Me.NyeBtmHoleDiaM / Me.m_Convert.MtoInCFac
         End Get
         Set(ByVal Value As Double)
 
-            If Me.id.hc = False Then id.hb = Value * Me.cz.MtoInCFac
+            If Me.mvarNyeBtmHoleDia.hc = False Then mvarNyeBtmHoleDia.hb = Value * Me.m_Convert.MtoInCFac
 
         End Set
     End Property
     Public ReadOnly Property isNyeBtmHoleDiaF() As Boolean ' 06/07/17
         Get
-            Return Me.id.hc
+            Return Me.mvarNyeBtmHoleDia.hc
         End Get
     End Property
 
     Public ReadOnly Property isNyeBtmPunchDown() As Boolean ' 09/11/07
         Get
 
-            If Me.kt = False Or Me.hx = True Then Return Me.s Else Return Me.k
+            If Me.mvarisSieveTray = False Or Me.mvarisNyeBtmPunchDownF = True Then Return Me.s Else Return Me.k
 
         End Get
     End Property
     Public ReadOnly Property isNyeBtmPunchDownF() As Boolean ' 02/22/08
         Get
-            Return hx
+            Return mvarisNyeBtmPunchDownF
         End Get
     End Property
 
@@ -105,7 +105,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property DcmInBtmEfChordLgtM() As Double ' 09/10/07
         Get
-            Return Me.DcmInBtmEfChordLgtFt * Me.cz.MtoFtCFac
+            Return Me.DcmInBtmEfChordLgtFt * Me.m_Convert.MtoFtCFac
         End Get
     End Property
     Public Property DcmInBtmEfChordLgtFt() As Double ' 09/10/07
@@ -171,11 +171,11 @@ Partial Public Class Panel
         Set(ByVal Value As Double)
 
             If Value > 0 Then
-                Me.w.hc = True
+                Me.mvarpctPush.hc = True
                 Me.kh.hc = False
-                Me.w.hb = Value
+                Me.mvarpctPush.hb = Value
             Else
-                Me.w.hc = False
+                Me.mvarpctPush.hc = False
             End If
 
         End Set
@@ -187,12 +187,12 @@ Partial Public Class Panel
     End Property
     Public ReadOnly Property ispctPushF() As Boolean ' 02/14/17
         Get
-            Return w.hc
+            Return mvarpctPush.hc
         End Get
     End Property
     Public ReadOnly Property ClampingBarWdt() As Double ' 11/16/16
         Get
-            Return Me.ClampingBarWdtM / Me.cz.LengthConversionFactor
+            Return Me.ClampingBarWdtM / Me.m_Convert.LengthConversionFactor
         End Get
     End Property
 
@@ -206,13 +206,13 @@ Partial Public Class Panel
     End Property
     Public ReadOnly Property isClampingBarWdtF() As Boolean ' 10/16/07
         Get
-            Return Me.ix.hc
+            Return Me.mvarClampingBarWdt.hc
         End Get
     End Property
 
     Public ReadOnly Property MSDLgt() As Double ' 03/17/17
         Get
-            Return Me.MSDLgtM / Me.cz.LengthConversionFactor
+            Return Me.MSDLgtM / Me.m_Convert.LengthConversionFactor
         End Get
     End Property
     Public Property MSDLgtM() As Double ' 03/17/17
@@ -237,20 +237,20 @@ Partial Public Class Panel
     End Property
     Public ReadOnly Property MSDTopWdt() As Double ' 03/17/17
         Get
-            Return Me.MSDTopWdtM / Me.cz.LengthConversionFactor
+            Return Me.MSDTopWdtM / Me.m_Convert.LengthConversionFactor
         End Get
     End Property
     Public Property MSDTopWdtM() As Double ' 03/17/17
         Get
-            Return Me.ik.hb
+            Return Me.mvarMSDTopWdt.hb
         End Get
         Set(ByVal Value As Double)
 
             If Value > 0 Then
-                Me.ik.hc = True
-                Me.ik.hb = Value
+                Me.mvarMSDTopWdt.hc = True
+                Me.mvarMSDTopWdt.hb = Value
             Else
-                Me.ik.hc = False
+                Me.mvarMSDTopWdt.hc = False
             End If
 
         End Set

@@ -18,9 +18,9 @@ Partial Public Class Panel
         mdblSupports = New Double(10) {}
         mUnitConv = New UConv
         mTrayFunc = New TrayFunc
-        ' The other pieces of Panel reach the same converter and functions as cz and da.
-        cz = mUnitConv
-        da = mTrayFunc
+        ' The other pieces of Panel reach the same converter and functions as m_Convert and clsTray.
+        m_Convert = mUnitConv
+        clsTray = mTrayFunc
         mblnAux12 = True
         mblnAux7 = True
         mblnAux4 = False

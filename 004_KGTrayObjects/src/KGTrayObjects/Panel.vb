@@ -8,7 +8,7 @@ Partial Public Class Panel
 
 #Region "Private Fields: "
 
-	Private cz As VelteRio.UConv
+	Private m_Convert As VelteRio.UConv
 	Private abh As Short
 	Private he, hf, hg, dv As Double
 	''' <summary>
@@ -19,7 +19,7 @@ Partial Public Class Panel
 	Private hh, bx As Double
   Private hi, hj As Double
 	Private fb, fc As Double
-  Private w As a
+  Private mvarpctPush As a
 	Private ac, ji, f, kk, kl, kn, ko As a
 	Private jq, jr, kj As Double
   Private kp, kq As Double
@@ -38,14 +38,14 @@ Partial Public Class Panel
 
   Public ReadOnly Property OpenAreaUnderPlateFt2() As Double
     Get
-      OpenAreaUnderPlateFt2 = Me.kj / Me.cz.M2toFt2CFac
+      OpenAreaUnderPlateFt2 = Me.kj / Me.m_Convert.M2toFt2CFac
     End Get
   End Property
 
   Public ReadOnly Property UnitsDens() As Double
     Get
       ' The density is stored per square metre; this divides by the display-unit factor.
-      UnitsDens = Me.kk.hb / Me.cz.UnitDensityConversionFactor
+      UnitsDens = Me.kk.hb / Me.m_Convert.UnitDensityConversionFactor
     End Get
   End Property
 
@@ -53,7 +53,7 @@ Partial Public Class Panel
     Get
       ' Multiplying back by the display factor recovers the per-square-metre value before it goes
       ' to square feet.
-      UnitsDenspSqFt = Me.UnitsDens * Me.cz.UnitDensityConversionFactor * Me.cz.M2toFt2CFac
+      UnitsDenspSqFt = Me.UnitsDens * Me.m_Convert.UnitDensityConversionFactor * Me.m_Convert.M2toFt2CFac
     End Get
   End Property
 
@@ -87,14 +87,14 @@ Partial Public Class Panel
 
   Public ReadOnly Property Pitch() As Double
     Get
-      Pitch = Me.PitchM / Me.cz.SmallDimConversionFactor
+      Pitch = Me.PitchM / Me.m_Convert.SmallDimConversionFactor
     End Get
   End Property
 
 
   Public ReadOnly Property PitchIn() As Double
     Get
-      PitchIn = Me.PitchM / Me.cz.MtoInCFac
+      PitchIn = Me.PitchM / Me.m_Convert.MtoInCFac
     End Get
   End Property
 
@@ -154,7 +154,7 @@ Partial Public Class Panel
   End Property
   Public ReadOnly Property RowPitch() As Double
     Get
-      RowPitch = Me.RowPitchM / Me.cz.SmallDimConversionFactor
+      RowPitch = Me.RowPitchM / Me.m_Convert.SmallDimConversionFactor
     End Get
   End Property
 
@@ -168,10 +168,10 @@ Partial Public Class Panel
   End Property
   Public Property RowPitchIn() As Double
     Get
-      RowPitchIn = Me.RowPitchM / Me.cz.MtoInCFac
+      RowPitchIn = Me.RowPitchM / Me.m_Convert.MtoInCFac
     End Get
       Set(ByVal Value As Double)
-          If Me.kn.hc = False Then Me.kn.hb = Value * Me.cz.MtoInCFac
+          If Me.kn.hc = False Then Me.kn.hb = Value * Me.m_Convert.MtoInCFac
       End Set
   End Property
   Public Property isRowPitchF() As Boolean
@@ -184,18 +184,18 @@ Partial Public Class Panel
   End Property
   Public ReadOnly Property BasePitch() As Double
     Get
-      BasePitch = Me.BasePitchM / Me.cz.SmallDimConversionFactor
+      BasePitch = Me.BasePitchM / Me.m_Convert.SmallDimConversionFactor
     End Get
   End Property
   Public Property BasePitchIn() As Double
     Get
-      BasePitchIn = Me.BasePitchM / Me.cz.MtoInCFac
+      BasePitchIn = Me.BasePitchM / Me.m_Convert.MtoInCFac
     End Get
     Set(Value As Double)
       ' The value is stored in metres: the setter multiplies inches by the factor that the getter
       ' divides by.
       If (Me.ko.hc = False) Then
-        Me.ko.hb = Value * Me.cz.MtoInCFac
+        Me.ko.hb = Value * Me.m_Convert.MtoInCFac
       End If
     End Set
   End Property
@@ -226,13 +226,13 @@ Partial Public Class Panel
 
   Public ReadOnly Property WeirLgtInletM() As Double
     Get
-      WeirLgtInletM = he * cz.MtoFtCFac
+      WeirLgtInletM = he * m_Convert.MtoFtCFac
     End Get
   End Property
 
   Public ReadOnly Property WeirLgtOutlet() As Double
     Get
-      WeirLgtOutlet = Me.WeirLgtOutletM / Me.cz.LengthConversionFactor
+      WeirLgtOutlet = Me.WeirLgtOutletM / Me.m_Convert.LengthConversionFactor
     End Get
   End Property
 
@@ -247,7 +247,7 @@ Partial Public Class Panel
 
   Public ReadOnly Property WeirLgtOutletM() As Double
     Get
-      WeirLgtOutletM = hf * cz.MtoFtCFac
+      WeirLgtOutletM = hf * m_Convert.MtoFtCFac
     End Get
   End Property
 
@@ -306,7 +306,7 @@ Partial Public Class Panel
 
   Public ReadOnly Property FWClearanceIn() As Double
     Get
-      FWClearanceIn = Me.bx / Me.cz.MtoInCFac
+      FWClearanceIn = Me.bx / Me.m_Convert.MtoInCFac
     End Get
   End Property
   Public Property ClearanceIn() As Double
@@ -319,7 +319,7 @@ Partial Public Class Panel
   End Property
   Public ReadOnly Property Clearance() As Double
     Get
-      Clearance = Me.ej.hb / Me.cz.HeightConversionFactor
+      Clearance = Me.ej.hb / Me.m_Convert.HeightConversionFactor
     End Get
   End Property
   Public Property isClearanceF() As Boolean
@@ -332,12 +332,12 @@ Partial Public Class Panel
   End Property
   Public ReadOnly Property WeirHt() As Double
     Get
-      WeirHt = Me.dv / Me.cz.HeightConversionFactor
+      WeirHt = Me.dv / Me.m_Convert.HeightConversionFactor
     End Get
   End Property
   Public ReadOnly Property WeirHtIn() As Double
     Get
-      WeirHtIn = Me.dv / Me.cz.MtoInCFac
+      WeirHtIn = Me.dv / Me.m_Convert.MtoInCFac
     End Get
   End Property
   Public ReadOnly Property WeirHtMM() As Double
@@ -368,13 +368,13 @@ Partial Public Class Panel
 
   Public ReadOnly Property FreeAreaSqFt() As Double
     Get
-      FreeAreaSqFt = Me.FreeAreaM2 / Me.cz.M2toFt2CFac
+      FreeAreaSqFt = Me.FreeAreaM2 / Me.m_Convert.M2toFt2CFac
     End Get
   End Property
 
   Public ReadOnly Property FreeArea() As Double
     Get
-      FreeArea = Me.FreeAreaM2 / Me.cz.AreaConversionFactor
+      FreeArea = Me.FreeAreaM2 / Me.m_Convert.AreaConversionFactor
     End Get
   End Property
 
@@ -412,7 +412,7 @@ Partial Public Class Panel
   End Property
   Public ReadOnly Property ChordLgtOutletFt() As Double
     Get
-      ChordLgtOutletFt = Me.ChordLgtOutletM / Me.cz.MtoFtCFac
+      ChordLgtOutletFt = Me.ChordLgtOutletM / Me.m_Convert.MtoFtCFac
     End Get
   End Property
 

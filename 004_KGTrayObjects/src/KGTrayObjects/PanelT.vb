@@ -4,26 +4,26 @@ Imports VelteRio
 Namespace KGTrayObjects
 Partial Public Class Panel
 
-    Dim da As TrayFunc
+    Dim clsTray As TrayFunc
 
-    Private hd As Double
-    Private jx As a
-    Private jy As a
-    Private jz As a
-    Private ka As a
+    Private mvarTwrDia As Double
+    Private mvarNoOfRowsPerPathFP As a
+    Private mvarUnitsFP As a
+    Private mvarUnitsDensFP As a
+    Private mvarPitchFP As a
     Private kb As Boolean
-    Private kc As a
-    Private kd As a
+    Private mvarRowPitchFP As a
+    Private mvarBasePitchFP As a
     Private go, an As Double
     Private lc, ld, le, lf As Double
-    Private lg As Boolean
+    Private mvarisProvalve As Boolean
 
     Public ReadOnly Property Chord1Lgt() As Double
         Get
-            ' The length is 0 unless both WidthM and hd are positive. Both tests are always
+            ' The length is 0 unless both WidthM and mvarTwrDia are positive. Both tests are always
             ' evaluated, because And does not short-circuit.
-            If WidthM > 0 And hd > 0 Then
-                Return da.SgmLgtCalc(hd, EtoWDistM, Me.WallDistanceM)
+            If WidthM > 0 And mvarTwrDia > 0 Then
+                Return clsTray.SgmLgtCalc(mvarTwrDia, EtoWDistM, Me.WallDistanceM)
             Else
                 Return 0
             End If
@@ -93,16 +93,16 @@ Partial Public Class Panel
 
     Public Property isProvalve As Boolean
         Get
-            Return lg
+            Return mvarisProvalve
         End Get
         Set(value As Boolean)
-            lg = value
+            mvarisProvalve = value
         End Set
     End Property
 
     Public ReadOnly Property UnitsFP As Double
         Get
-            Return (jy.hb)
+            Return (mvarUnitsFP.hb)
         End Get
     End Property
 
@@ -113,29 +113,29 @@ Partial Public Class Panel
                 Select Case True
                     ' True when ks is off, or when ks and kr are both on. In that case the count
                     ' itself is marked fixed. Otherwise the count is stored without its fixed
-                    ' flag, and the pitch (ka) is fixed in its place.
+                    ' flag, and the pitch (mvarPitchFP) is fixed in its place.
                     Case (ks = False) Or (ks And kr = True)
                         lcl = True
                     Case Else
                         lcl = False
                 End Select
                 If lcl = True Then
-                    jy.hc = True
+                    mvarUnitsFP.hc = True
                 Else
                     If ji.hc = True Then ji.hc = False
                     If e.hc = True Then e.hc = False
                     ' kl is marked fixed only while fo is off.
                     If fo = False Then kl.hc = True
-                    ka.hc = True
+                    mvarPitchFP.hc = True
                 End If
                 ' Any positive count always releases the fixed flag on the unit density.
-                jz.hc = False
+                mvarUnitsDensFP.hc = False
             Else
                 ' A zero or negative count clears the fixed flag and keeps the old count.
-                jy.hc = False
+                mvarUnitsFP.hc = False
                 Exit Property
             End If
-            jy.hb = value
+            mvarUnitsFP.hb = value
         End Set
     End Property
 
@@ -143,75 +143,75 @@ Partial Public Class Panel
         Set(value As Double)
             ' The Set* properties are soft writes. They change nothing while the matching fixed
             ' flag is set, and they apply no range check.
-            Dim lcl As Boolean = (jy.hc = True)
+            Dim lcl As Boolean = (mvarUnitsFP.hc = True)
             If lcl = True Then Exit Property
-            jy.hb = value
+            mvarUnitsFP.hb = value
         End Set
     End Property
 
     Public Property isUnitsFPF As Boolean
         Get
-            Return (jy.hc)
+            Return (mvarUnitsFP.hc)
         End Get
         Set(value As Boolean)
-            jy.hc = value
+            mvarUnitsFP.hc = value
         End Set
     End Property
 
     Public ReadOnly Property UnitsDensFP As Double
         Get
-            Return (jz.hb / cz.UnitDensityConversionFactor)
+            Return (mvarUnitsDensFP.hb / m_Convert.UnitDensityConversionFactor)
         End Get
     End Property
 
     Public ReadOnly Property UnitsDensFPpSqFt As Double
         Get
-            ' The density factor cancels out, so this is jz.hb times M2toFt2CFac. jz.hb holds the
+            ' The density factor cancels out, so this is mvarUnitsDensFP.hb times M2toFt2CFac. mvarUnitsDensFP.hb holds the
             ' density per square metre.
-            Return UnitsDensFP * cz.UnitDensityConversionFactor * cz.M2toFt2CFac
+            Return UnitsDensFP * m_Convert.UnitDensityConversionFactor * m_Convert.M2toFt2CFac
 
         End Get
     End Property
 
     Public ReadOnly Property UnitsDensFPpM2 As Double
         Get
-            Return (jz.hb)
+            Return (mvarUnitsDensFP.hb)
         End Get
     End Property
 
     Public WriteOnly Property SetUnitsDensFP As Double
         Set(value As Double)
             Dim lcl As Boolean
-            lcl = (jz.hc = True)
+            lcl = (mvarUnitsDensFP.hc = True)
             If lcl = True Then Exit Property
-            jz.hb = value
+            mvarUnitsDensFP.hb = value
         End Set
     End Property
 
     Public Property isUnitsDensFPF As Boolean
         Get
-            Return jz.hc
+            Return mvarUnitsDensFP.hc
         End Get
         Set(value As Boolean)
-            jz.hc = value
+            mvarUnitsDensFP.hc = value
         End Set
     End Property
 
     Public ReadOnly Property PitchFP As Double
         Get
-            Return (PitchFPM / cz.SmallDimConversionFactor)
+            Return (PitchFPM / m_Convert.SmallDimConversionFactor)
         End Get
     End Property
 
     Public ReadOnly Property PitchFPIn As Double
         Get
-            Return (PitchFPM / cz.MtoInCFac)
+            Return (PitchFPM / m_Convert.MtoInCFac)
         End Get
     End Property
 
     Public Property PitchFPM As Double
         Get
-            Return ka.hb
+            Return mvarPitchFP.hb
         End Get
         Set(value As Double)
             Dim lcl, lcl2, lcl3 As Boolean
@@ -225,7 +225,7 @@ Partial Public Class Panel
                         lcl = False
                 End Select
                 If lcl = True Then
-                    ka.hc = True
+                    mvarPitchFP.hc = True
                 Else
                     lcl2 = (fo = True)
                     If lcl2 = True Then
@@ -242,71 +242,71 @@ Partial Public Class Panel
                 kl.hc = True
                 Exit Property
             End If
-            ka.hb = value
+            mvarPitchFP.hb = value
         End Set
     End Property
 
     Public WriteOnly Property SetGlobalPitchFP As Double
         Set(value As Double)
-            Dim lcl As Boolean = (ka.hc = False)
+            Dim lcl As Boolean = (mvarPitchFP.hc = False)
             Dim lcl2 As Boolean
             If lcl = False Then Exit Property
             lcl2 = (value > 0)
             If lcl2 = True Then
                 ' kb records whether the last global pitch applied was positive. A zero or
-                ' negative value is still stored in ka.hb.
+                ' negative value is still stored in mvarPitchFP.hb.
                 kb = True
             Else
                 kb = False
             End If
-            ka.hb = value
+            mvarPitchFP.hb = value
         End Set
     End Property
 
     Public Property isPitchFPF As Boolean
         Get
-            Return ka.hc
+            Return mvarPitchFP.hc
         End Get
         Set(value As Boolean)
-            ka.hc = value
+            mvarPitchFP.hc = value
         End Set
     End Property
 
     Public ReadOnly Property RowPitchFP As Double
         Get
-            Return (RowPitchFPM / cz.SmallDimConversionFactor)
+            Return (RowPitchFPM / m_Convert.SmallDimConversionFactor)
         End Get
     End Property
 
     Public WriteOnly Property SetRowPitchFP As Double
         Set(value As Double)
-            Dim lcl As Boolean = (kc.hc = True)
+            Dim lcl As Boolean = (mvarRowPitchFP.hc = True)
             If lcl = True Then Exit Property
-            kc.hb = value
+            mvarRowPitchFP.hb = value
         End Set
     End Property
     Public Property RowPitchFPIn As Double
         Get
-            Return (RowPitchFPM / cz.MtoInCFac)
+            Return (RowPitchFPM / m_Convert.MtoInCFac)
         End Get
         Set(ByVal Value As Double)
-            If kc.hc = False Then kc.hb = Value * cz.MtoInCFac
+            If mvarRowPitchFP.hc = False Then mvarRowPitchFP.hb = Value * m_Convert.MtoInCFac
         End Set
     End Property
 
     Public Property RowPitchFPM As Double
         Get
-            Return kc.hb
+            Return mvarRowPitchFP.hb
         End Get
         Set(value As Double)
-            ' Both branches reset ji.ho and e.ho. A zero or negative value marks kc fixed and
+            ' Both branches reset ji.ho and e.ho. A zero or negative value marks mvarRowPitchFP fixed and
             ' leaves the old row pitch in place.
             If value > 0 = True Then
-                kc.hb = value
+                mvarRowPitchFP.hb = value
                 ji.ho = Nothing
                 e.ho = Nothing
             Else
-                kc.hc = True
+                mvarRowPitchFP.hc = True
                 ji.ho = Nothing
                 e.ho = Nothing
             End If
@@ -315,55 +315,55 @@ Partial Public Class Panel
 
     Public Property isRowPitchFPF As Boolean
         Get
-            Return kc.hc
+            Return mvarRowPitchFP.hc
         End Get
         Set(value As Boolean)
-            kc.hc = value
+            mvarRowPitchFP.hc = value
         End Set
     End Property
 
     Public ReadOnly Property BasePitchFP As Double
         Get
-            Return (BasePitchFPM / cz.SmallDimConversionFactor)
+            Return (BasePitchFPM / m_Convert.SmallDimConversionFactor)
         End Get
     End Property
 
     Public Property BasePitchFPIn As Double
         Get
-            Return (BasePitchFPM / cz.MtoInCFac)
+            Return (BasePitchFPM / m_Convert.MtoInCFac)
         End Get
         Set(value As Double)
-            Dim lcl As Boolean = (kd.hc = True)
+            Dim lcl As Boolean = (mvarBasePitchFP.hc = True)
             If lcl = True Then Exit Property
-            ' Inches are converted with the same factor the getter divides by, so kd.hb holds
+            ' Inches are converted with the same factor the getter divides by, so mvarBasePitchFP.hb holds
             ' metres.
-            kd.hb = value * cz.MtoInCFac
+            mvarBasePitchFP.hb = value * m_Convert.MtoInCFac
         End Set
     End Property
 
     Public Property isBasePitchFPF As Boolean
         Get
-            Return kd.hc
+            Return mvarBasePitchFP.hc
         End Get
         Set(value As Boolean)
-            kd.hc = value
+            mvarBasePitchFP.hc = value
         End Set
     End Property
 
     Public WriteOnly Property SetNoOfRowsPerPathFP As Double
         Set(value As Double)
-            Dim lcl As Boolean = (jx.hc = True)
+            Dim lcl As Boolean = (mvarNoOfRowsPerPathFP.hc = True)
             If lcl = True Then Exit Property
-            jx.hb = value
+            mvarNoOfRowsPerPathFP.hb = value
         End Set
     End Property
 
     Public Property isNoOfRowsPerPathFPF As Boolean
         Get
-            Return jx.hc
+            Return mvarNoOfRowsPerPathFP.hc
         End Get
         Set(value As Boolean)
-            jx.hc = value
+            mvarNoOfRowsPerPathFP.hc = value
         End Set
     End Property
 
