@@ -107,8 +107,8 @@ Partial Public Class Downcomer
                     If MsgBox(ms(34062), vbQuestion + vbYesNo) = vbYes Then
                         FWClearanceM = cDbl0
                     Else
-                        ek.Value = cDbl0
-                        ek.IsSet = True
+                        mvarFWClearance.Value = cDbl0
+                        mvarFWClearance.IsSet = True
                     End If
                 Case Else
                     FWClearanceM = Value * uconvdc.HeightConversionFactor

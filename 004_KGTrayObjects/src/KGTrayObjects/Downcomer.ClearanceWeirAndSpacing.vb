@@ -7,14 +7,14 @@ Partial Public Class Downcomer
 
     Private da As AlleRio.TrayFunc
 
-    Private ds As a
-    Private dt As Boolean
+    Private mvarBtmEfChordLgt As a
+    Private mvarisBtmEfChordLgtSet As Boolean
     Private bd, dv, ej As a
-    Private ey As Double
+    Private mvarRefClearanceIn As Double
     Private fb, fc As Double
     Private fo, fp As Boolean
-    Private fq As Boolean
-    Private ft As Double
+    Private mvarisDiscAndDonutTray As Boolean
+    Private mvarNominalCapSizeIn As Double
 
 #Region "Bottom Chord Length Field Setups"
 
@@ -23,15 +23,15 @@ Partial Public Class Downcomer
             BtmEfChordLgtFt = BtmEfChordLgtM / cz.MtoFtCFac
         End Get
         Set(ByVal Value As Double)
-            If ds.hc = False And bd.hc = False Then
-                ' A value of zero or less keeps the stored length but clears dt, so the getter
-                ' goes back to computing it. The whole setter is ignored while ds.hc or bd.hc is
+            If mvarBtmEfChordLgt.hc = False And bd.hc = False Then
+                ' A value of zero or less keeps the stored length but clears mvarisBtmEfChordLgtSet, so the getter
+                ' goes back to computing it. The whole setter is ignored while mvarBtmEfChordLgt.hc or bd.hc is
                 ' set.
                 If Value <= 0 Then 'Do not overwrite calculated value with 0 or negative value
-                    dt = False
+                    mvarisBtmEfChordLgtSet = False
                 Else
-                    ds.hb = Value * cz.MtoFtCFac
-                    dt = True
+                    mvarBtmEfChordLgt.hb = Value * cz.MtoFtCFac
+                    mvarisBtmEfChordLgtSet = True
                 End If
             End If
         End Set
@@ -39,11 +39,11 @@ Partial Public Class Downcomer
 
     Property BtmEfChordLgtM() As Double 'Downcomer effective bottom chord length
         Get
-            ' The order matters: a fixed or entered length (ds.hc or dt) comes first, then
-            ' BtmChordLgtM when fp or fq is set, and only then the geometric calculation.
-            If ds.hc Or dt Then
-                BtmEfChordLgtM = ds.hb
-            ElseIf fp Or fq Then
+            ' The order matters: a fixed or entered length (mvarBtmEfChordLgt.hc or mvarisBtmEfChordLgtSet) comes first, then
+            ' BtmChordLgtM when fp or mvarisDiscAndDonutTray is set, and only then the geometric calculation.
+            If mvarBtmEfChordLgt.hc Or mvarisBtmEfChordLgtSet Then
+                BtmEfChordLgtM = mvarBtmEfChordLgt.hb
+            ElseIf fp Or mvarisDiscAndDonutTray Then
                 BtmEfChordLgtM = BtmChordLgtM
             Else
                 Dim Radius As Double
@@ -71,7 +71,7 @@ Partial Public Class Downcomer
                     End If
                     ' The factor (6 - PctBlBtmChord) / 6 reduces the segment length for blocking.
                     ' For example, PctBlBtmChord = 1.5 keeps 0.75 of it, and 6 gives zero.
-                    BtmEfChordLgtM = da.SgmLgtCalc(db, DwcrRefChLenToWallM, WallDistanceM) * (6 - PctBlBtmChord) / 6
+                    BtmEfChordLgtM = da.SgmLgtCalc(mvarTwrDiaM, DwcrRefChLenToWallM, WallDistanceM) * (6 - PctBlBtmChord) / 6
                 Else
                     ' Any intType other than 4, 5, 6 or 7 falls through and returns 0. Types 4, 5
                     ' and 7 add BtmWdtM, and type 6 does not.
@@ -88,27 +88,27 @@ Partial Public Class Downcomer
 
         End Get
         Set(ByVal Value As Double)
-            ds.SetUserValue(Value)
+            mvarBtmEfChordLgt.SetUserValue(Value)
         End Set
     End Property 'BtmEfChordLgtM
 
     ReadOnly Property ReceiveChordLgtM() As Double 'Length of the chord features of the side of the downcomer downstream of the flow line
         Get
             Dim RoundChAng As Double
-            ' When abg is 2 or 3, that case takes precedence over fp and fq, and the segment is
+            ' When abg is 2 or 3, that case takes precedence over fp and mvarisDiscAndDonutTray, and the segment is
             ' measured at BtmEtoWDistM without ReceiveWdtM.
             If abg = 2 Or abg = 3 Then
-                ReceiveChordLgtM = da.SgmLgtCalc(db, BtmEtoWDistM, WallDistanceM)
-            ElseIf fp Or fq Then
+                ReceiveChordLgtM = da.SgmLgtCalc(mvarTwrDiaM, BtmEtoWDistM, WallDistanceM)
+            ElseIf fp Or mvarisDiscAndDonutTray Then
                 If abg = 1 Then
                     ' With no chords the full half circumference Pi * d is used, which also avoids
                     ' dividing by zero. Otherwise n chords each span Pi / n, so 3 chords span Pi /
                     ' 3 each.
                     If intNumberOfChords = 0 Then
-                        ReceiveChordLgtM = cz.Pi * (db - 1 * BtmWdtM)
+                        ReceiveChordLgtM = cz.Pi * (mvarTwrDiaM - 1 * BtmWdtM)
                     Else
                         RoundChAng = 1 * cz.Pi / intNumberOfChords
-                        ReceiveChordLgtM = intNumberOfChords * da.ChordLgt(db - 1 * BtmWdtM, RoundChAng)
+                        ReceiveChordLgtM = intNumberOfChords * da.ChordLgt(mvarTwrDiaM - 1 * BtmWdtM, RoundChAng)
                     End If
                 Else
                     If intNumberOfChords = 0 Then
@@ -119,18 +119,18 @@ Partial Public Class Downcomer
                     End If
                 End If
             Else
-                ReceiveChordLgtM = da.SgmLgtCalc(db, BtmEtoWDistM + ReceiveWdtM, WallDistanceM)
+                ReceiveChordLgtM = da.SgmLgtCalc(mvarTwrDiaM, BtmEtoWDistM + ReceiveWdtM, WallDistanceM)
             End If
 
         End Get
     End Property 'ReceiveChordLgtM
 
     ''' <summary>
-    ''' This reports only ds.hc; a length entered through BtmEfChordLgtFt sets dt instead.
+    ''' This reports only mvarBtmEfChordLgt.hc; a length entered through BtmEfChordLgtFt sets mvarisBtmEfChordLgtSet instead.
     ''' </summary>
     ReadOnly Property isBtmEfChordLgtF() As Boolean
         Get
-            isBtmEfChordLgtF = ds.hc
+            isBtmEfChordLgtF = mvarBtmEfChordLgt.hc
         End Get
     End Property
 
@@ -181,10 +181,10 @@ Partial Public Class Downcomer
     ''' </summary>
     Property RefClearanceIn() As Double
         Get
-            RefClearanceIn = ey
+            RefClearanceIn = mvarRefClearanceIn
         End Get
         Set(ByVal Value As Double)
-            ey = Value
+            mvarRefClearanceIn = Value
         End Set
     End Property
 
@@ -200,15 +200,15 @@ Partial Public Class Downcomer
 
     Property WeirHtM() As Double 'Does not set depression by subtracting depression from weir-height
         Get
-            ' The stepped default applies only when fo is set and the height is not fixed. ft
+            ' The stepped default applies only when fo is set and the height is not fixed. mvarNominalCapSizeIn
             ' below 15 gives 12 in, 15 to 16 gives 16 in, 16 to 17 gives 15 in, and 17 or more
             ' gives 14 in.
             If fo And dv.hc = False Then
-                If ft < 15 Then
+                If mvarNominalCapSizeIn < 15 Then
                     WeirHtM = 12 * cz.MtoInCFac
-                ElseIf ft < 16 Then
+                ElseIf mvarNominalCapSizeIn < 16 Then
                     WeirHtM = 16 * cz.MtoInCFac
-                ElseIf ft < 17 Then
+                ElseIf mvarNominalCapSizeIn < 17 Then
                     WeirHtM = 15 * cz.MtoInCFac
                 Else
                     WeirHtM = 14 * cz.MtoInCFac

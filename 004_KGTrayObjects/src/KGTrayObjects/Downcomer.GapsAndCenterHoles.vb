@@ -9,17 +9,17 @@ Partial Public Class Downcomer
 
 #Region "FW outlet weir"
 
-    Dim ek As sd
+    Dim mvarFWClearance As sd
     Private el As Boolean
 
-    Dim em As Double
+    Dim mvarFWAreaM2 As Double
     ''' <summary>
-    ''' Non-positive values are ignored. This sets el but not ek.hc, so isFWClearanceF is unchanged.
+    ''' Non-positive values are ignored. This sets el but not mvarFWClearance.hc, so isFWClearanceF is unchanged.
     ''' </summary>
     Public WriteOnly Property SetFWClearanceM() As Double
         Set(ByVal Value As Double)
             If Value > 0 Then
-                ek.hb = Value
+                mvarFWClearance.hb = Value
                 el = True
             End If
         End Set
@@ -31,32 +31,32 @@ Partial Public Class Downcomer
     End Property
     Public Property FWAreaM2() As Double
         Get
-            Return em
+            Return mvarFWAreaM2
         End Get
         Set(ByVal Value As Double)
             ' Zero or negative input is stored as zero rather than rejected.
             If Value > 0 Then
-                em = Value
+                mvarFWAreaM2 = Value
             Else
-                em = 0.0#
+                mvarFWAreaM2 = 0.0#
             End If
         End Set
     End Property
 
     Public Property isFWClearanceF() As Boolean
         Get
-            isFWClearanceF = ek.hc
+            isFWClearanceF = mvarFWClearance.hc
         End Get
         Set(ByVal Value As Boolean)
-            ek.hc = Value
+            mvarFWClearance.hc = Value
         End Set
     End Property
 
 #End Region '---------------------------------------------
-    Dim gm As Double
+    Dim mvarNoOfCLHoles As Double
     Public ReadOnly Property NoOfCLHoles() As Double
         Get
-            NoOfCLHoles = gm
+            NoOfCLHoles = mvarNoOfCLHoles
         End Get
     End Property
     Public WriteOnly Property NoOfCLHolesSet() As Double
@@ -66,16 +66,16 @@ Partial Public Class Downcomer
             If Not isNoOfCLHolesF = False Then
                 Exit Property
             End If
-            gm = Value
+            mvarNoOfCLHoles = Value
         End Set
     End Property
-    Dim gn As Boolean
+    Dim mvarisNoOfCLHolesF As Boolean
     Public Property isNoOfCLHolesF() As Boolean
         Set(ByVal value As Boolean)
-            gn = value
+            mvarisNoOfCLHolesF = value
         End Set
         Get
-            isNoOfCLHolesF = gn
+            isNoOfCLHolesF = mvarisNoOfCLHolesF
         End Get
     End Property
 
@@ -99,29 +99,29 @@ Partial Public Class Downcomer
         End Get
     End Property
 
-    Dim en As sd
+    Dim mvarGapWdt As sd
     Public Property GapWdtM() As Double
         Get
-            Return en.hb
+            Return mvarGapWdt.hb
         End Get
         Set(ByVal Value As Double)
-            ' A non-positive value only clears the fixed flag. The previous width stays in en.hb
+            ' A non-positive value only clears the fixed flag. The previous width stays in mvarGapWdt.hb
             ' and is still returned.
             If Value > 0 Then
-                en.hc = True
-                en.hb = Value
+                mvarGapWdt.hc = True
+                mvarGapWdt.hb = Value
             Else
-                en.hc = False
+                mvarGapWdt.hc = False
             End If
         End Set
     End Property
 
     Public Property isGapWdtF() As Boolean
         Get
-            isGapWdtF = en.hc
+            isGapWdtF = mvarGapWdt.hc
         End Get
         Set(ByVal Value As Boolean)
-            en.hc = Value
+            mvarGapWdt.hc = Value
         End Set
     End Property
 #End Region ' GapWdt
@@ -135,14 +135,14 @@ Partial Public Class Downcomer
         End Get
     End Property
 
-    Dim ev As sd
-    Dim ew As Boolean '19 mm
-    Dim ex As Boolean
+    Dim mvarCenterHoleDia As sd
+    Dim mvarisCenterHoleDia19Mm As Boolean '19 mm
+    Dim mvarisCenterHoleDia13Mm As Boolean
 
     Public Property CenterHoleDiaM() As Double
         Get
-            If ev.hc Then
-                CenterHoleDiaM = ev.hb
+            If mvarCenterHoleDia.hc Then
+                CenterHoleDiaM = mvarCenterHoleDia.hb
             Else
                 ' When no diameter is fixed, the default depends only on the 19 mm flag. The 13 mm
                 ' flag is not consulted here.
@@ -155,38 +155,38 @@ Partial Public Class Downcomer
         End Get
         Set(ByVal Value As Double)
             If Value > 0.0# Then
-                ev.hc = True
-                ev.hb = Value
+                mvarCenterHoleDia.hc = True
+                mvarCenterHoleDia.hb = Value
             Else
-                ev.hc = False
+                mvarCenterHoleDia.hc = False
             End If
         End Set
     End Property
 
     Public Property isCenterHoleDiaF() As Boolean
         Get
-            isCenterHoleDiaF = ev.hc
+            isCenterHoleDiaF = mvarCenterHoleDia.hc
 
         End Get
         Set(ByVal Value As Boolean)
-            ev.hc = Value
+            mvarCenterHoleDia.hc = Value
         End Set
     End Property
 
     Public Property isCenterHoleDia19Mm() As Boolean
         Get
-            Return ew
+            Return mvarisCenterHoleDia19Mm
         End Get
         Set(ByVal Value As Boolean)
-            ew = Value
+            mvarisCenterHoleDia19Mm = Value
         End Set
     End Property
     Public Property isCenterHoleDia13Mm() As Boolean
         Get
-            Return ex
+            Return mvarisCenterHoleDia13Mm
         End Get
         Set(ByVal Value As Boolean)
-            ex = Value
+            mvarisCenterHoleDia13Mm = Value
         End Set
     End Property
 
@@ -199,7 +199,7 @@ Partial Public Class Downcomer
 
 #End Region  'CenterHoleDia
 #Region "GapLgt"
-    Dim eo As sd
+    Dim mvarGapLgt As sd
     Public ReadOnly Property GapLgt() As Double
         Get
             GapLgt = GapLgtM / cz.LengthConversionFactor
@@ -208,8 +208,8 @@ Partial Public Class Downcomer
     End Property
     Public Property GapLgtM() As Double
         Get
-            If eo.hc Then
-                GapLgtM = eo.hb
+            If mvarGapLgt.hc Then
+                GapLgtM = mvarGapLgt.hb
             Else
                 ' Length is derived only when both area and width are fixed. For example, 0.05 m²
                 ' / 0.025 m = 2 m.
@@ -219,17 +219,17 @@ Partial Public Class Downcomer
 
                 Else
                     ' Otherwise the last stored length is returned even though it is not fixed.
-                    GapLgtM = eo.hb
+                    GapLgtM = mvarGapLgt.hb
                 End If
             End If
 
         End Get
         Set(ByVal Value As Double)
             If Value > 0 Then
-                eo.hc = True
-                eo.hb = Value
+                mvarGapLgt.hc = True
+                mvarGapLgt.hb = Value
             Else
-                eo.hc = False
+                mvarGapLgt.hc = False
             End If
         End Set
     End Property
@@ -241,16 +241,16 @@ Partial Public Class Downcomer
             If Not isGapLgtF = False Then
                 Exit Property
             End If
-            eo.hb = Value
+            mvarGapLgt.hb = Value
         End Set
     End Property
 
     Public Property isGapLgtF() As Boolean
         Get
-            isGapLgtF = eo.hc
+            isGapLgtF = mvarGapLgt.hc
         End Get
         Set(ByVal Value As Boolean)
-            eo.hc = Value
+            mvarGapLgt.hc = Value
         End Set
     End Property
 #End Region  'GapLgt

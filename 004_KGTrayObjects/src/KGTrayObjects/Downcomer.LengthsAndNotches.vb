@@ -2,11 +2,11 @@ Namespace KGTrayObjects
 Partial Public Class Downcomer
 
     Private ap As Boolean
-    Private dl As Double
+    Private mvarTopOffcCtoCDistM As Double
     Private ez, fa As sngl_dbl_boolean
     Private cj, ci, fi, ck As Short
     Private fh, fj, cl, fn, fr As Boolean
-    Private fw As sngl_dbl_boolean
+    Private mvarSupportPipeDia As sngl_dbl_boolean
     Private gh, gi, gj As Double
 
 
@@ -65,8 +65,8 @@ Partial Public Class Downcomer
         dx.Dbl = 0
         dx.Flg = 0
         ej.Dbl = 0
-        cm = 0
-        gm = 0
+        mvarintSFType = 0
+        mvarNoOfCLHoles = 0
         cn = 0
         fm = 0
         isSealPanDamSet = 0
@@ -211,7 +211,7 @@ Partial Public Class Downcomer
 
     Public WriteOnly Property isDiscAndDonutTray1() As Boolean
         Set(ByVal value As Boolean)
-            fq = value
+            mvarisDiscAndDonutTray = value
         End Set
     End Property
 
@@ -223,7 +223,7 @@ Partial Public Class Downcomer
 
     Public WriteOnly Property NominalCapSizeIn() As Double
         Set(ByVal Value As Double)
-            ft = Value
+            mvarNominalCapSizeIn = Value
         End Set
     End Property
 
@@ -253,15 +253,15 @@ Partial Public Class Downcomer
 
     Public Property SupportPipeDiaM() As Double
         Get
-            Return fw.Dbl
+            Return mvarSupportPipeDia.Dbl
         End Get
         Set(ByVal Value As Double)
             ' A zero or negative diameter only clears the flag.
             If Value > 0 Then
-                fw.Dbl = Value
-                fw.Flg = 1
+                mvarSupportPipeDia.Dbl = Value
+                mvarSupportPipeDia.Flg = 1
             Else
-                fw.Flg = 0
+                mvarSupportPipeDia.Flg = 0
             End If
         End Set
     End Property
@@ -285,7 +285,7 @@ Partial Public Class Downcomer
 
     Public ReadOnly Property isSupportPipeDiaF As Boolean
         Get
-            Return fw.Flg
+            Return mvarSupportPipeDia.Flg
         End Get
     End Property
 
@@ -356,12 +356,12 @@ Partial Public Class Downcomer
 
 
     ''' <summary>
-    ''' Half of db less the centre distance. For example, db = 2.0 and a centre distance of 0.6 give
+    ''' Half of mvarTwrDiaM less the centre distance. For example, mvarTwrDiaM = 2.0 and a centre distance of 0.6 give
     ''' 0.4.
     ''' </summary>
     Public ReadOnly Property TopOffcCtoWDistM As Double
         Get
-            Return db / 2 - TopOffcCtoCDistM
+            Return mvarTwrDiaM / 2 - TopOffcCtoCDistM
         End Get
     End Property
 
@@ -373,13 +373,13 @@ Partial Public Class Downcomer
 
     Public Property TopOffcCtoCDistM() As Double
         Get
-            Return dl
+            Return mvarTopOffcCtoCDistM
         End Get
         Set(ByVal value As Double)
             ' Zero and negative values are ignored, so assigning 0, as DeleteDesignParameters
             ' does, keeps the previous distance.
             If value > 0 Then
-                dl = value
+                mvarTopOffcCtoCDistM = value
             End If
         End Set
     End Property
@@ -393,16 +393,16 @@ Partial Public Class Downcomer
 
     Public Property OffcOffsetToWM() As Double
         Get
-            Return aw
+            Return mvarOffcOffsetToWM
         End Get
         Set(ByVal Value As Double)
-            aw = Value
+            mvarOffcOffsetToWM = Value
         End Set
     End Property
 
     Public ReadOnly Property OffcOffsetToW() As Double
         Get
-            Return aw / cz.LengthConversionFactor
+            Return mvarOffcOffsetToWM / cz.LengthConversionFactor
         End Get
     End Property
 

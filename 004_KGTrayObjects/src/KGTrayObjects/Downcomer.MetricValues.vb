@@ -109,19 +109,19 @@ Partial Public Class Downcomer
 
     Public Property NyeInsertWdtM() As Double
         Get
-            Return ff.hb
+            Return mvarNyeInsertWdt.hb
         End Get
         Set(ByVal Value As Double)
-            ff.SetUserValue(Value)
+            mvarNyeInsertWdt.SetUserValue(Value)
         End Set
     End Property
 
     Public Property InlWeirHtM() As Double
         Get
-            Return eh.hb
+            Return mvarInlWeirHt.hb
         End Get
         Set(ByVal Value As Double)
-            eh.SetUserValue(Value)
+            mvarInlWeirHt.SetUserValue(Value)
         End Set
     End Property
 
@@ -136,10 +136,10 @@ Partial Public Class Downcomer
 
     Public Property FWClearanceM() As Double
         Get
-            Return ek.hb
+            Return mvarFWClearance.hb
         End Get
         Set(ByVal Value As Double)
-            ek.SetUserValue(Value)
+            mvarFWClearance.SetUserValue(Value)
         End Set
     End Property
 
@@ -187,21 +187,21 @@ Partial Public Class Downcomer
     ''' <summary>The shorter of the two top chords, at the downcomer's two edges.</summary>
     Public ReadOnly Property SmallerTopChordLgtM() As Double
         Get
-            Return Math.Min(da.SgmLgtCalc(db, TopEtoWDistM, WallDistanceM), da.SgmLgtCalc(db, TopEtoWDistM + TopWdtM, WallDistanceM))
+            Return Math.Min(da.SgmLgtCalc(mvarTwrDiaM, TopEtoWDistM, WallDistanceM), da.SgmLgtCalc(mvarTwrDiaM, TopEtoWDistM + TopWdtM, WallDistanceM))
         End Get
     End Property
 
     ''' <summary>Chord along the centre line of the downcomer bottom.</summary>
     Public ReadOnly Property CenterlineEfChordLgtM() As Double
         Get
-            Return da.SgmLgtCalc(db, BtmCtoWDistM, WallDistanceM)
+            Return da.SgmLgtCalc(mvarTwrDiaM, BtmCtoWDistM, WallDistanceM)
         End Get
     End Property
 
     ''' <summary>The gap width where a gap is set, else the envelope width.</summary>
     Public ReadOnly Property GapOrEnvelopeWdtM() As Double
         Get
-            If GapWdtM > 0 Then Return GapWdtM Else Return de
+            If GapWdtM > 0 Then Return GapWdtM Else Return mvarEnvelopeWdtM
         End Get
     End Property
 
@@ -217,10 +217,10 @@ Partial Public Class Downcomer
 #Region "Areas (m2)"
     Public Property TopGrossAreaM2() As Double
         Get
-            Return fy.hb
+            Return mvarTopGrossArea.hb
         End Get
         Set(ByVal Value As Double)
-            fy.SetUserValue(Value)
+            mvarTopGrossArea.SetUserValue(Value)
         End Set
     End Property
 
@@ -254,8 +254,8 @@ Partial Public Class Downcomer
     ''' <summary>Calculated bottom area; kept until BtmNetAreaM2 = 0 frees it (a set area stays).</summary>
     Public WriteOnly Property SetBtmAreaM2() As Double
         Set(ByVal Value As Double)
-            If ga.hc = False Then
-                ga.hb = Value
+            If mvarBtmNetArea.hc = False Then
+                mvarBtmNetArea.hb = Value
                 gb = Value > 0
             End If
         End Set
@@ -281,14 +281,14 @@ Partial Public Class Downcomer
     ''' <summary>The strip of the tower between the bottom edge and the receiving width.</summary>
     Public ReadOnly Property ReceiveAreaM2() As Double
         Get
-            Return da.SgmAreaCalc(db, BtmEtoWDistM + ReceiveWdtM, WallDistanceM) - da.SgmAreaCalc(db, BtmEtoWDistM, WallDistanceM)
+            Return da.SgmAreaCalc(mvarTwrDiaM, BtmEtoWDistM + ReceiveWdtM, WallDistanceM) - da.SgmAreaCalc(mvarTwrDiaM, BtmEtoWDistM, WallDistanceM)
         End Get
     End Property
 
     ''' <summary>The strip of the tower between the bottom edge and the bottom width.</summary>
     Public ReadOnly Property BtmGrossAreaM2() As Double
         Get
-            Return da.SgmAreaCalc(db, BtmEtoWDistM + BtmWdtM, WallDistanceM) - da.SgmAreaCalc(db, BtmEtoWDistM, WallDistanceM)
+            Return da.SgmAreaCalc(mvarTwrDiaM, BtmEtoWDistM + BtmWdtM, WallDistanceM) - da.SgmAreaCalc(mvarTwrDiaM, BtmEtoWDistM, WallDistanceM)
         End Get
     End Property
 
@@ -320,13 +320,13 @@ Partial Public Class Downcomer
 
     Public ReadOnly Property isReceiveWdtF() As Boolean
         Get
-            Return dq.hc
+            Return mvarReceiveWdt.hc
         End Get
     End Property
 
     Public ReadOnly Property isSmpDepthF() As Boolean
         Get
-            Return ei.hc
+            Return mvarSmpDepth.hc
         End Get
     End Property
 
@@ -364,14 +364,14 @@ Partial Public Class Downcomer
     ''' <summary>Chooses the seal type that intSFType reports on SUPERFRAC trays.</summary>
     Public WriteOnly Property SetintSFType() As Short
         Set(ByVal Value As Short)
-            cm = Value
+            mvarintSFType = Value
             fm = True
         End Set
     End Property
 
     Public WriteOnly Property isSealPanDamSet() As Boolean
         Set(ByVal Value As Boolean)
-            br = Value
+            mvarisSealPanDam = Value
         End Set
     End Property
 

@@ -14,38 +14,38 @@ Imports KGTrayObjects.KGTrayDefinitions
 Namespace KGTrayObjects
 Partial Public Class Downcomer
 
-	Private dc As Double        							'manholedia
-	Private dd As Double        							'ringwdt
-	Private fe As a
-	Private ff As a
-	Private fg As a
+	Private mvarManholeDia As Double        							'manholedia
+	Private mvarRingWdtM As Double        							'ringwdt
+	Private mvarNyeInsertHt As a
+	Private mvarNyeInsertWdt As a
+	Private mvarDcmEscVeloc As a
 
-	Private fl As Boolean       							'isProValveTrays
-	Private cm As Short       								'SFtype
+	Private mvarisProValveTrays As Boolean       							'isProValveTrays
+	Private mvarintSFType As Short       								'SFtype
 	Private fm As Boolean
-	Private fx As a
-	Private fy As a
-	Private ga As a
+	Private mvarTopNetArea As a
+	Private mvarTopGrossArea As a
+	Private mvarBtmNetArea As a
 	Private gb As Boolean
 
-	Private ak As Double
+	Private mvarClampingBarWdtM As Double
 
 	Public Property TopNetAreaM2() As Double 	'topnetarea m2
 		Get
 
-			If fx.hc = False Then
-				If fp Or fq Then
+			If mvarTopNetArea.hc = False Then
+				If fp Or mvarisDiscAndDonutTray Then
 					Dim startofFirstInnerChordLocationM As Double
 					' Isotriangular: the ring between the tower circle and a circle shrunk by
 					' TopWdtM on each side. For example, a 2.0 m tower with 0.1 m width gives a
 					' 1.8 m inner circle.
 					If abg = TBC_IsotriangularTray Then
-						TopNetAreaM2 = da.CircleAreaCalc(db) - da.CircleAreaCalc(db - 2 * TopWdtM)
+						TopNetAreaM2 = da.CircleAreaCalc(mvarTwrDiaM) - da.CircleAreaCalc(mvarTwrDiaM - 2 * TopWdtM)
 						' The count check also keeps the chord length division below from dividing
 						' by zero.
 						If intNumberOfChords > 0 Then
-							startofFirstInnerChordLocationM = da.SgmWdtCalc(db - 2 * TopWdtM, TopChordLgtM / intNumberOfChords)
-							TopNetAreaM2 += intNumberOfChords * da.SgmAreaCalc(db - 2 * TopWdtM, startofFirstInnerChordLocationM, 0)
+							startofFirstInnerChordLocationM = da.SgmWdtCalc(mvarTwrDiaM - 2 * TopWdtM, TopChordLgtM / intNumberOfChords)
+							TopNetAreaM2 += intNumberOfChords * da.SgmAreaCalc(mvarTwrDiaM - 2 * TopWdtM, startofFirstInnerChordLocationM, 0)
 						End If
 					Else
 						Dim doesSupportPipeExist As Boolean
@@ -61,36 +61,36 @@ Partial Public Class Downcomer
 				Else
 					If isNoBoxx = True Then
 						If abg = TBC_IsosceleTray Then
-							TopNetAreaM2 = da.SgmAreaCalc(ha, TopWdtM - de, WallDistanceM)
+							TopNetAreaM2 = da.SgmAreaCalc(ha, TopWdtM - mvarEnvelopeWdtM, WallDistanceM)
 						Else
 							' The strip between two segment widths. For example, TopEtoWDistM 0.5,
-							' de 0.05 and TopWdtM 0.2 give widths 0.65 and 0.45.
-							TopNetAreaM2 = da.SgmAreaCalc(ha, TopEtoWDistM + TopWdtM - de, WallDistanceM) _
-							- da.SgmAreaCalc(ha, TopEtoWDistM - de, WallDistanceM)
+							' mvarEnvelopeWdtM 0.05 and TopWdtM 0.2 give widths 0.65 and 0.45.
+							TopNetAreaM2 = da.SgmAreaCalc(ha, TopEtoWDistM + TopWdtM - mvarEnvelopeWdtM, WallDistanceM) _
+							- da.SgmAreaCalc(ha, TopEtoWDistM - mvarEnvelopeWdtM, WallDistanceM)
 						End If
 					Else
 						TopNetAreaM2 = BoxLgtM * TopWdtM
 					End If
 				End If
 			Else
-				TopNetAreaM2 = fx.hb
+				TopNetAreaM2 = mvarTopNetArea.hb
 			End If
 		End Get
 		Set(value As Double)
 			Dim isAboveGrossArea As Boolean
 			If value > 0 Then
-				fx.hc = True
-				fx.hb = value
-				' A top net area above TopGrossAreaM2 is also written into fy.hb, so the stored
+				mvarTopNetArea.hc = True
+				mvarTopNetArea.hb = value
+				' A top net area above TopGrossAreaM2 is also written into mvarTopGrossArea.hb, so the stored
 				' gross value is never left below it.
 				isAboveGrossArea = value > TopGrossAreaM2
 				If isAboveGrossArea Then
-					fy.hb = value
+					mvarTopGrossArea.hb = value
 				End If
 			Else
-				' Zero or negative clears fx.hc, so the getter goes back to computing the area
+				' Zero or negative clears mvarTopNetArea.hc, so the getter goes back to computing the area
 				' from geometry.
-				fx.hc = False
+				mvarTopNetArea.hc = False
 			End If
 		End Set
 	End Property
@@ -106,18 +106,18 @@ Partial Public Class Downcomer
 	End Property
 	Public Property BtmNetAreaM2() As Double 	'btmnetarea
 		Get
-			' Unlike the top area, the fp/fq layouts are only reached when isNoBoxx is True.
+			' Unlike the top area, the fp/mvarisDiscAndDonutTray layouts are only reached when isNoBoxx is True.
 			' Otherwise box length times bottom width is used.
-			If ga.hc Or gb Then
-				BtmNetAreaM2 = ga.hb
+			If mvarBtmNetArea.hc Or gb Then
+				BtmNetAreaM2 = mvarBtmNetArea.hb
 			ElseIf isNoBoxx = True Then
 				Dim startofFirstInnerChordLocationM As Double
-				If fp Or fq Then
+				If fp Or mvarisDiscAndDonutTray Then
 					If abg = TBC_IsotriangularTray Then
-						BtmNetAreaM2 = da.CircleAreaCalc(db) - da.CircleAreaCalc(db - 2 * BtmWdtM)
+						BtmNetAreaM2 = da.CircleAreaCalc(mvarTwrDiaM) - da.CircleAreaCalc(mvarTwrDiaM - 2 * BtmWdtM)
 						If intNumberOfChords > 0 Then
-							startofFirstInnerChordLocationM = da.SgmWdtCalc(db - 2 * BtmWdtM, BtmChordLgtM / intNumberOfChords)
-							BtmNetAreaM2 += intNumberOfChords * da.SgmAreaCalc(db - 2 * BtmWdtM, startofFirstInnerChordLocationM, 0)
+							startofFirstInnerChordLocationM = da.SgmWdtCalc(mvarTwrDiaM - 2 * BtmWdtM, BtmChordLgtM / intNumberOfChords)
+							BtmNetAreaM2 += intNumberOfChords * da.SgmAreaCalc(mvarTwrDiaM - 2 * BtmWdtM, startofFirstInnerChordLocationM, 0)
 						End If
 					Else
 						Dim doesSupportPipeExist As Boolean
@@ -130,10 +130,10 @@ Partial Public Class Downcomer
 					End If
 				Else
 					If abg = TBC_IsosceleTray Then
-						BtmNetAreaM2 = da.SgmAreaCalc(ha, BtmWdtM - de, WallDistanceM)
+						BtmNetAreaM2 = da.SgmAreaCalc(ha, BtmWdtM - mvarEnvelopeWdtM, WallDistanceM)
 					Else
-						BtmNetAreaM2 = da.SgmAreaCalc(ha, BtmEtoWDistM - de + BtmWdtM, WallDistanceM) _
-						- da.SgmAreaCalc(ha, BtmEtoWDistM - de, WallDistanceM)
+						BtmNetAreaM2 = da.SgmAreaCalc(ha, BtmEtoWDistM - mvarEnvelopeWdtM + BtmWdtM, WallDistanceM) _
+						- da.SgmAreaCalc(ha, BtmEtoWDistM - mvarEnvelopeWdtM, WallDistanceM)
 					End If
 				End If
 			Else
@@ -143,11 +143,11 @@ Partial Public Class Downcomer
 		End Get
 		Set(value As Double)
 			If value > 0 Then
-				ga.hc = True
-				ga.hb = value
+				mvarBtmNetArea.hc = True
+				mvarBtmNetArea.hb = value
 			Else
-				' Both ga.hc and gb must be cleared, or the stored ga.hb would still be returned.
-				ga.hc = False
+				' Both mvarBtmNetArea.hc and gb must be cleared, or the stored mvarBtmNetArea.hb would still be returned.
+				mvarBtmNetArea.hc = False
 				gb = False
 			End If
 		End Set
@@ -164,7 +164,7 @@ Partial Public Class Downcomer
 	End Property
 	Public WriteOnly Property TwrDiaM() As Double
 		Set(value As Double)
-			db = value
+			mvarTwrDiaM = value
 			' The other pieces read the tower diameter as dColumnDiaM and mTopWdtM, and its
 			' radius (the crest distance of the round chords) as mvartopCrDistM.
 			dColumnDiaM = value
@@ -174,30 +174,30 @@ Partial Public Class Downcomer
 	End Property
 	Public WriteOnly Property RingWdtM() As Double
 		Set(value As Double)
-			dd = value
+			mvarRingWdtM = value
 		End Set
 	End Property
 	Public WriteOnly Property EnvelopeWdtM() As Double
 		Set(value As Double)
-			de = value
+			mvarEnvelopeWdtM = value
 		End Set
 	End Property
 	Public WriteOnly Property ManholeDia() As Double
 		Set(value As Double)
-			dc = value
+			mvarManholeDia = value
 		End Set
 	End Property
 	Public WriteOnly Property isNyeTrays() As Boolean
 		Set(value As Boolean)
-			fd = value
+			mvarisNyeTrays = value
 		End Set
 	End Property
 	Public Property NyeInsertHtM() As Double
 		Get
-			NyeInsertHtM = fe.hb
+			NyeInsertHtM = mvarNyeInsertHt.hb
 		End Get
 		Set(ByVal Value As Double)
-			fe.SetUserValue(Value)
+			mvarNyeInsertHt.SetUserValue(Value)
 		End Set
 	End Property
 	Public Property NyeInsertHtIn() As Double
@@ -205,9 +205,9 @@ Partial Public Class Downcomer
 			NyeInsertHtIn = NyeInsertHtM / cz.MtoInCFac
 		End Get
 		Set(value As Double)
-			' Once fe.hc is set, inch input is ignored.
-			If fe.hc = True Then Exit Property
-			fe.hb = value * cz.MtoInCFac
+			' Once mvarNyeInsertHt.hc is set, inch input is ignored.
+			If mvarNyeInsertHt.hc = True Then Exit Property
+			mvarNyeInsertHt.hb = value * cz.MtoInCFac
 		End Set
 	End Property
 	Public ReadOnly Property NyeInsertHt() As Double
@@ -217,7 +217,7 @@ Partial Public Class Downcomer
 	End Property
 	Public ReadOnly Property isNyeInsertHtF() As Boolean
 		Get
-			isNyeInsertHtF = fe.hc
+			isNyeInsertHtF = mvarNyeInsertHt.hc
 		End Get
 	End Property
 	Public ReadOnly Property NyeInsertWdtIn() As Double
@@ -232,20 +232,20 @@ Partial Public Class Downcomer
 	End Property
 	Public ReadOnly Property isNyeInsertWdtF() As Boolean
 		Get
-			isNyeInsertWdtF = ff.hc
+			isNyeInsertWdtF = mvarNyeInsertWdt.hc
 		End Get
 	End Property
 	Public ReadOnly Property DcmEscVelocFpS() As Double
 		Get
-			DcmEscVelocFpS = fg.hb / cz.MtoFtCFac
+			DcmEscVelocFpS = mvarDcmEscVeloc.hb / cz.MtoFtCFac
 		End Get
 	End Property
 	Public Property DcmEscVelocMS() As Double
 		Get
-			DcmEscVelocMS = fg.hb
+			DcmEscVelocMS = mvarDcmEscVeloc.hb
 		End Get
 		Set(ByVal Value As Double)
-			fg.SetUserValue(Value)
+			mvarDcmEscVeloc.SetUserValue(Value)
 		End Set
 	End Property
 	Public ReadOnly Property DcmEscVeloc() As Double
@@ -255,46 +255,46 @@ Partial Public Class Downcomer
 	End Property
 	Public WriteOnly Property SetDcmEscVeloc() As Double
 		Set(value As Double)
-			' The stored velocity is only overwritten while fg.hc is False.
-			If fg.hc = False Then
-				fg.hb = value
+			' The stored velocity is only overwritten while mvarDcmEscVeloc.hc is False.
+			If mvarDcmEscVeloc.hc = False Then
+				mvarDcmEscVeloc.hb = value
 			End If
-			' With ej.hc True, fg.hc stays False, so later writes keep replacing the value.
+			' With ej.hc True, mvarDcmEscVeloc.hc stays False, so later writes keep replacing the value.
 			If ej.hc = True Then
 				Exit Property
 			End If
-			fg.hc = True
+			mvarDcmEscVeloc.hc = True
 		End Set
 	End Property
 	Public Property isDcmEscVelocF() As Boolean
 		Get
-			isDcmEscVelocF = fg.hc
+			isDcmEscVelocF = mvarDcmEscVeloc.hc
 		End Get
 		Set(value As Boolean)
-			fg.hc = value
+			mvarDcmEscVeloc.hc = value
 
 		End Set
 	End Property
 	Public WriteOnly Property isSFrTrays() As Boolean
 		Set(value As Boolean)
-			fk = value
+			mvarisSFrTrays = value
 		End Set
 	End Property
 	Public WriteOnly Property isProValveTrays() As Boolean
 		Set(value As Boolean)
-			fl = value
+			mvarisProValveTrays = value
 		End Set
 	End Property
 	Public Property intSFType() As Short
 		Get
-			' NoSeal unless fk is set. ChainLinksSealType when fm is False, otherwise cm.
-			If fk = False Then
+			' NoSeal unless mvarisSFrTrays is set. ChainLinksSealType when fm is False, otherwise mvarintSFType.
+			If mvarisSFrTrays = False Then
 				intSFType = NoSeal
 			Else
 				If fm = False Then
 					intSFType = ChainLinksSealType
 				Else
-					intSFType = cm
+					intSFType = mvarintSFType
 				End If
 			End If
 		End Get
@@ -304,10 +304,10 @@ Partial Public Class Downcomer
 	End Property
 	Public Property ClampingBarWdtM() As Double
 		Get
-			ClampingBarWdtM = ak
+			ClampingBarWdtM = mvarClampingBarWdtM
 		End Get
 		Set(value As Double)
-			ak = value
+			mvarClampingBarWdtM = value
 		End Set
 	End Property
 	Public ReadOnly Property StraightLgt() As Double

@@ -8,18 +8,18 @@ Partial Public Class Downcomer
     Dim cz As VelteRio.UConv
 
     Dim abg As Short 'DC/RCVG/ChordLArea Method
-    Dim db As Double 'DC/RCVG/ReceiveWdt
-    Dim de As Double 'DC/RCVG/WallThickness
-    Dim aw As Double
+    Dim mvarTwrDiaM As Double 'DC/RCVG/ReceiveWdt
+    Dim mvarEnvelopeWdtM As Double 'DC/RCVG/WallThickness
+    Dim mvarOffcOffsetToWM As Double
 
-    Dim dp As a 'DC/RCVG/RadiusM
-    Dim dq As a
-    Dim dr As a 'DC/RCVG/SFrReceiveWdt
-    Dim eh As a 'DC/RCVG/InletWeirHt
-    Dim ei As a 'DC/RCVG/SmpDepth
+    Dim mvarRadius As a 'DC/RCVG/RadiusM
+    Dim mvarReceiveWdt As a
+    Dim mvarSFrReceiveWdt As a 'DC/RCVG/SFrReceiveWdt
+    Dim mvarInlWeirHt As a 'DC/RCVG/InletWeirHt
+    Dim mvarSmpDepth As a 'DC/RCVG/SmpDepth
 
-    Dim fd As Boolean
-    Dim fk As Boolean
+    Dim mvarisNyeTrays As Boolean
+    Dim mvarisSFrTrays As Boolean
 
 #End Region
 
@@ -36,33 +36,33 @@ Partial Public Class Downcomer
     End Property
     Public Property RadiusM() As Double
         Get
-            RadiusM = dp.hb
+            RadiusM = mvarRadius.hb
         End Get
         Set(ByVal Value As Double)
             ' A positive radius marks it as entered; zero or below marks it as calculated, so
             ' later SetRadius calls may overwrite it.
             If Value > 0 Then
-                dp.hc = True '(True = Input False = Ouput Value)
+                mvarRadius.hc = True '(True = Input False = Ouput Value)
             Else
-                dp.hc = False
+                mvarRadius.hc = False
             End If
 
-            dp.hb = Value
+            mvarRadius.hb = Value
 
-            RaiseEvent RadiusUpdate(dp.hb)
+            RaiseEvent RadiusUpdate(mvarRadius.hb)
         End Set
     End Property
     Public WriteOnly Property SetRadius() As Double
         Set(ByVal Value As Double)
             ' Only a calculated radius is overwritten, so an entered value survives recalculation.
-            If dp.hc = False Then
-                dp.hb = Value
+            If mvarRadius.hc = False Then
+                mvarRadius.hb = Value
             End If
         End Set
     End Property
     Public ReadOnly Property isRadiusF() As Boolean
         Get
-            isRadiusF = dp.hc
+            isRadiusF = mvarRadius.hc
         End Get
     End Property
 #End Region
@@ -70,29 +70,29 @@ Partial Public Class Downcomer
 #Region " DC/RCVG/SmpDepthM "
     Public Property SmpDepthM() As Double
         Get
-            ' Reports zero sump whenever fd, fk or a plate in the downcomer applies, whatever
+            ' Reports zero sump whenever mvarisNyeTrays, mvarisSFrTrays or a plate in the downcomer applies, whatever
             ' depth is stored, and this zero reaches SmpDepthIn, SmpDepth and the width rules
             ' below.
-            If fd Or fk Or isPlateinDC Then
+            If mvarisNyeTrays Or mvarisSFrTrays Or isPlateinDC Then
                 SmpDepthM = 0
             Else
-                SmpDepthM = ei.hb
+                SmpDepthM = mvarSmpDepth.hb
             End If
         End Get
         Set(ByVal Value As Double)
             If Value > 0 Then
-                ei.hb = Value
-                ei.hc = True
+                mvarSmpDepth.hb = Value
+                mvarSmpDepth.hc = True
             Else
-                ' Clearing a sump that was set also zeroes the stored receiving width when dq.hc
+                ' Clearing a sump that was set also zeroes the stored receiving width when mvarReceiveWdt.hc
                 ' is set.
-                If ei.hb > 0 Then
-                    If dq.hc Then
+                If mvarSmpDepth.hb > 0 Then
+                    If mvarReceiveWdt.hc Then
                         ReceiveWdtM = 0
                     End If
                 End If
-                ei.hb = 0
-                ei.hc = False
+                mvarSmpDepth.hb = 0
+                mvarSmpDepth.hc = False
             End If
         End Set
     End Property
@@ -103,8 +103,8 @@ Partial Public Class Downcomer
     End Property
     Public WriteOnly Property SetSmpDepthM() As Double
         Set(ByVal Value As Double)
-            If ei.hc = False Then
-                ei.hb = Value
+            If mvarSmpDepth.hc = False Then
+                mvarSmpDepth.hb = Value
             End If
         End Set
     End Property
@@ -129,11 +129,11 @@ Partial Public Class Downcomer
     Public WriteOnly Property SetInlWeirHtM() As Double
         Set(ByVal Value As Double)
             ' Entered weir heights are kept; calculated ones below zero are stored as 0.
-            If Not eh.hc = True Then    'True= Input Value, False = Output
+            If Not mvarInlWeirHt.hc = True Then    'True= Input Value, False = Output
                 If Value > 0 Then
-                    eh.hb = Value
+                    mvarInlWeirHt.hb = Value
                 Else
-                    eh.hb = 0
+                    mvarInlWeirHt.hb = 0
                 End If
             End If
         End Set
@@ -141,10 +141,10 @@ Partial Public Class Downcomer
 
     Public Property isInlWeirHtF() As Boolean
         Get
-            isInlWeirHtF = eh.hc
+            isInlWeirHtF = mvarInlWeirHt.hc
         End Get
         Set(ByVal Value As Boolean)
-            eh.hc = Value
+            mvarInlWeirHt.hc = Value
         End Set
     End Property
 #End Region
@@ -153,12 +153,12 @@ Partial Public Class Downcomer
 #Region " DC/RCVG/WdtM "
     Public Property ReceiveWdtM() As Double
         Get
-            ' Checks run in priority order: plate in downcomer, entered width, dr.hc, sump or
-            ' weir, fd, radius, then bottom width alone.
+            ' Checks run in priority order: plate in downcomer, entered width, mvarSFrReceiveWdt.hc, sump or
+            ' weir, mvarisNyeTrays, radius, then bottom width alone.
             If isPlateinDC Then
                 If isSFTrays3T Then
                     If isReceiveWdtF Then
-                        ReceiveWdtM = dq.hb
+                        ReceiveWdtM = mvarReceiveWdt.hb
                     Else
                         ReceiveWdtM = SFrReceiveWdtM
                     End If
@@ -168,12 +168,12 @@ Partial Public Class Downcomer
                     ReceiveWdtM = 0
                 End If
             ElseIf isReceiveWdtF Then
-                ReceiveWdtM = dq.hb
-            ElseIf dr.hc Then
+                ReceiveWdtM = mvarReceiveWdt.hb
+            ElseIf mvarSFrReceiveWdt.hc Then
                 ReceiveWdtM = SFrReceiveWdtM
-            ElseIf (SmpDepth > 0 Or InlWeirHt > 0) And fk = False Then
+            ElseIf (SmpDepth > 0 Or InlWeirHt > 0) And mvarisSFrTrays = False Then
                 ReceiveWdtM = TopWdtM
-            ElseIf fd Then
+            ElseIf mvarisNyeTrays Then
                 ReceiveWdtM = NyeInsertWdtM
             ElseIf RadiusIn > 1 Then
                 If abg = 1 Then
@@ -187,7 +187,7 @@ Partial Public Class Downcomer
         End Get
         Set(ByVal Value As Double)
             ' A positive width is the user's (isReceiveWdtF); zero or less hands it back to the rules.
-            dq.SetUserValue(Value)
+            mvarReceiveWdt.SetUserValue(Value)
         End Set
     End Property
     Public ReadOnly Property ReceiveWdt() As Double
@@ -206,27 +206,27 @@ Partial Public Class Downcomer
 #Region " DC/RCVG/SFrWdtM "
     Public Property SFrReceiveWdtM() As Double
         Get
-            ' Type 2 trays always report zero, whatever dr holds.
+            ' Type 2 trays always report zero, whatever mvarSFrReceiveWdt holds.
             If (Me.isSFType2) Then
                 SFrReceiveWdtM = 0
             Else
-                SFrReceiveWdtM = dr.hb
+                SFrReceiveWdtM = mvarSFrReceiveWdt.hb
             End If
         End Get
         Set(ByVal Value As Double)
-            dr.SetUserValue(Value)
+            mvarSFrReceiveWdt.SetUserValue(Value)
         End Set
     End Property
     Public Sub ResetSFrReceiveWdt()
-        dr.hc = False
+        mvarSFrReceiveWdt.hc = False
     End Sub
 #End Region
 
 #Region " DC/RCVG/WallThickness "
     Private ReadOnly Property ha() As Double
         Get
-            ' Width less both walls, e.g. db 0.50 and de 0.01 give 0.48.
-            ha = db - 2 * de
+            ' Width less both walls, e.g. mvarTwrDiaM 0.50 and mvarEnvelopeWdtM 0.01 give 0.48.
+            ha = mvarTwrDiaM - 2 * mvarEnvelopeWdtM
 
         End Get
     End Property
@@ -253,12 +253,12 @@ Partial Public Class Downcomer
             BtmEfChordLgt = BtmEfChordLgtM / cz.LengthConversionFactor
         End Get
         Set(ByVal Value As Double)
-            If ds.hc = False And bd.hc = False Then
+            If mvarBtmEfChordLgt.hc = False And bd.hc = False Then
                 If Value <= 0 Then
-                    dt = False
+                    mvarisBtmEfChordLgtSet = False
                 Else
-                    ds.hb = Value * cz.LengthConversionFactor
-                    dt = True
+                    mvarBtmEfChordLgt.hb = Value * cz.LengthConversionFactor
+                    mvarisBtmEfChordLgtSet = True
                 End If
             End If
         End Set

@@ -427,19 +427,19 @@ Partial Public Class Downcomer
 
     ReadOnly Property isTopGrossAreaF() As Boolean
         Get
-            Return fy.hc
+            Return mvarTopGrossArea.hc
         End Get
     End Property
 
     ReadOnly Property isTopNetAreaF() As Boolean
         Get
-            Return fx.hc
+            Return mvarTopNetArea.hc
         End Get
     End Property
 
     ReadOnly Property isBtmAreaF() As Boolean
         Get
-            Return ga.hc
+            Return mvarBtmNetArea.hc
         End Get
     End Property
 
@@ -484,7 +484,7 @@ Partial Public Class Downcomer
             ' Types 2 and 3 are checked before the chord options, so those options never apply to
             ' them here.
             If intType = 2 Or intType = 3 Then
-                Return clsTray.SgmLgtCalc(db, TopEtoWDistM, WallDistanceM)
+                Return clsTray.SgmLgtCalc(mvarTwrDiaM, TopEtoWDistM, WallDistanceM)
             ElseIf fisMultiChordDCOptF = True Or fisSingleChordDCOptF = True Then
                 If intType = 1 Then
                     ' The single-chord option takes the arc form even when a chord count is set. A
@@ -513,7 +513,7 @@ Partial Public Class Downcomer
             Else
                 ' Other types measure the segment at the inner edge, which is the edge-to-wall
                 ' distance plus the top width.
-                Return clsTray.SgmLgtCalc(db, TopEtoWDistM + TopWdtM, WallDistanceM)
+                Return clsTray.SgmLgtCalc(mvarTwrDiaM, TopEtoWDistM + TopWdtM, WallDistanceM)
             End If
         End Get
     End Property
@@ -568,9 +568,9 @@ Partial Public Class Downcomer
 			ElseIf intType = 2 Or intType = 3 Then
                 ' Types 2 and 3 use the bottom edge-to-wall distance alone, with no bottom width
                 ' added.
-                BtmChordLgt_M = clsTray.SgmLgtCalc(db, BtmEtoWDistM, WallDistanceM)
+                BtmChordLgt_M = clsTray.SgmLgtCalc(mvarTwrDiaM, BtmEtoWDistM, WallDistanceM)
             Else
-                BtmChordLgt_M = clsTray.SgmLgtCalc(db, BtmEtoWDistM + BtmWdtM, WallDistanceM)
+                BtmChordLgt_M = clsTray.SgmLgtCalc(mvarTwrDiaM, BtmEtoWDistM + BtmWdtM, WallDistanceM)
             End If
             Return BtmChordLgt_M
 		End Get

@@ -5,7 +5,7 @@ Imports VelteRio
 Namespace KGTrayObjects
 Partial Public Class Downcomer
 #Region "Downcomer Variables"
-    Dim bl As Double ' Sealpan Distance Below
+    Dim mvarSealPanDistBelowM As Double ' Sealpan Distance Below
 #End Region
 
 #Region "Sealpan Variables used for the sealpan calculations"
@@ -18,23 +18,23 @@ Partial Public Class Downcomer
 
 #Region "Sealpan"
     Dim ee, ef As Double 'ee -->DivergingPanWdtM
-    Dim bo As SealPanVar
-    Dim br As Boolean
+    Dim mvarDivergingPanOCDistance As SealPanVar
+    Dim mvarisSealPanDam As Boolean
 #End Region
 
 #Region "Weir Variables"
-    Dim bs As Boolean
-    Dim eg As Double
+    Dim mvarisDivergingPan As Boolean
+    Dim mvarHtOverSPLipCurrentM As Double
 #End Region
 
 #Region "Sealpan Design Variables"
-    Dim bt As String
+    Dim mvarstrTrayAbove As String
 #End Region
 
 #Region "Downcomer"
     Dim eu, cn, fs As Boolean
     Dim fu, fv, go As Double
-    Dim cy As Boolean
+    Dim mvarisAntiJumpBaffles As Boolean
 #End Region
 
     Public Property SealPanClearanceHorizM() As Double
@@ -73,10 +73,10 @@ Partial Public Class Downcomer
 
     Public Property HtOverSPLipCurrentM() As Double
         Get
-            Return eg
+            Return mvarHtOverSPLipCurrentM
         End Get
         Set(ByVal value As Double)
-            eg = value
+            mvarHtOverSPLipCurrentM = value
         End Set
     End Property
 
@@ -174,7 +174,7 @@ Partial Public Class Downcomer
         Get
             ' This is true only when the tray has a seal pan. The setter writes a different
             ' member, so reading it back need not return the value just set.
-            Return isSealPan And br
+            Return isSealPan And mvarisSealPanDam
         End Get
         Set(ByVal value As Boolean)
             isSealPanDamSet = value
@@ -183,12 +183,12 @@ Partial Public Class Downcomer
 
     Public Property isDivergingPan() As Boolean
         Get
-            ' This requires a seal pan dam. bs is stored as given, but it reads false while there
+            ' This requires a seal pan dam. mvarisDivergingPan is stored as given, but it reads false while there
             ' is no dam.
-            Return isSealPanDam And bs
+            Return isSealPanDam And mvarisDivergingPan
         End Get
         Set(ByVal value As Boolean)
-            bs = value
+            mvarisDivergingPan = value
         End Set
     End Property
 
@@ -271,10 +271,10 @@ Partial Public Class Downcomer
 
     Public Property SealPanDistBelowM() As Double
         Get
-            Return bl
+            Return mvarSealPanDistBelowM
         End Get
         Set(ByVal value As Double)
-            bl = value
+            mvarSealPanDistBelowM = value
         End Set
     End Property
 
@@ -316,11 +316,11 @@ Partial Public Class Downcomer
 
     Public ReadOnly Property DivergingPanOCDistanceM() As Double
         Get
-            ' The default is db scaled by yx(2) and clamped to the min/max range.
-            If bo.IsFixed Then
-                Return bo.Value
+            ' The default is mvarTwrDiaM scaled by yx(2) and clamped to the min/max range.
+            If mvarDivergingPanOCDistance.IsFixed Then
+                Return mvarDivergingPanOCDistance.Value
             Else
-                Dim c As Double = db * Global.a.ar.yx(2)
+                Dim c As Double = mvarTwrDiaM * Global.a.ar.yx(2)
                 ' The minimum is applied first and then the maximum. If the minimum exceeds the
                 ' maximum, the maximum wins.
                 If c < DivergingPanOCDistanceMinM Then c = DivergingPanOCDistanceMinM
@@ -348,16 +348,16 @@ Partial Public Class Downcomer
 
     Public ReadOnly Property isDivergingPanOCDistanceF() As Boolean
         Get
-            Return bo.IsFixed
+            Return mvarDivergingPanOCDistance.IsFixed
         End Get
     End Property
 
     Public Property strTrayAbove() As String
         Get
-            Return bt
+            Return mvarstrTrayAbove
         End Get
         Set(ByVal value As String)
-            bt = value
+            mvarstrTrayAbove = value
         End Set
     End Property
 
@@ -422,19 +422,19 @@ Partial Public Class Downcomer
 
     Public Property isBtmEfChordLgtSet() As Boolean
         Get
-            Return dt
+            Return mvarisBtmEfChordLgtSet
         End Get
         Set(ByVal value As Boolean)
-            dt = value
+            mvarisBtmEfChordLgtSet = value
         End Set
     End Property
 
     Public Property isAntiJumpBaffles() As Boolean
         Get
-            Return cy
+            Return mvarisAntiJumpBaffles
         End Get
         Set(ByVal value As Boolean)
-            cy = value
+            mvarisAntiJumpBaffles = value
         End Set
     End Property
 
