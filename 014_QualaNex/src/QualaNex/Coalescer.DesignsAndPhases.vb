@@ -9,8 +9,8 @@ Namespace QualaNex
         ''' (slot agu(2), named with the unsaved-design text that SaveDesign tests).
         ''' </summary>
         Public Sub New()
-            y = New VelteRio.UConv
-            h = New AlleRio.TrayFunc
+            mUConv = New VelteRio.UConv
+            mTrayFunc = New AlleRio.TrayFunc
             ReDim mDesigns(App.ConstantLookup.agu(45) + 1)
             ReDim m_DropDiaCalcMicron(App.ConstantLookup.agu(84) - 1)
             ReDim m_RemovalEfficiency(App.ConstantLookup.agu(84) - 1)
@@ -163,19 +163,19 @@ Namespace QualaNex
         ''' <summary> Vessel segment below each interface level. </summary>
         Public ReadOnly Property HighInterfaceSegmentM2(ByVal intDesignID As Short) As Double
             Get
-                Return h.SgmAreaCalcFull(VesselDiaM(intDesignID), HighInterfaceLevelM(intDesignID))
+                Return mTrayFunc.SgmAreaCalcFull(VesselDiaM(intDesignID), HighInterfaceLevelM(intDesignID))
             End Get
         End Property
 
         Public ReadOnly Property NormalInterfaceSegmentM2(ByVal intDesignID As Short) As Double
             Get
-                Return h.SgmAreaCalcFull(VesselDiaM(intDesignID), NormalInterfaceLevelM(intDesignID))
+                Return mTrayFunc.SgmAreaCalcFull(VesselDiaM(intDesignID), NormalInterfaceLevelM(intDesignID))
             End Get
         End Property
 
         Public ReadOnly Property LowInterfaceSegmentM2(ByVal intDesignID As Short) As Double
             Get
-                Return h.SgmAreaCalcFull(VesselDiaM(intDesignID), LowInterfaceLevelM(intDesignID))
+                Return mTrayFunc.SgmAreaCalcFull(VesselDiaM(intDesignID), LowInterfaceLevelM(intDesignID))
             End Get
         End Property
 

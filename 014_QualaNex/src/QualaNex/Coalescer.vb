@@ -59,9 +59,9 @@ Namespace QualaNex
             Public Stage4 As clsCoalStage
         End Structure
 
-        Private y As UConv
+        Private mUConv As UConv
 
-        Private h As TrayFunc
+        Private mTrayFunc As TrayFunc
 
         'Input variables
         Private m_ContinuousPhaseRateM3Hr As Double
@@ -98,14 +98,14 @@ Namespace QualaNex
 
         Public ReadOnly Property ContinuousPhaseRateGPM() As Double
             Get
-                Return m_ContinuousPhaseRateM3Hr / y.M3HrtoGPMCFac
+                Return m_ContinuousPhaseRateM3Hr / mUConv.M3HrtoGPMCFac
             End Get
 
         End Property
 
         Public ReadOnly Property ContinuousPhaseVolRate() As Double
             Get
-                Return m_ContinuousPhaseRateM3Hr / y.LiqVolRateConversionFactor
+                Return m_ContinuousPhaseRateM3Hr / mUConv.LiqVolRateConversionFactor
             End Get
         End Property
 
@@ -126,14 +126,14 @@ Namespace QualaNex
 
         Public ReadOnly Property DispersedPhaseRateGPM() As Double
             Get
-                Return m_DispersedPhaseRateM3Hr / y.M3HrtoGPMCFac
+                Return m_DispersedPhaseRateM3Hr / mUConv.M3HrtoGPMCFac
             End Get
         End Property
 
 
         Public ReadOnly Property DispersedPhaseVolRate() As Double
             Get
-                Return m_DispersedPhaseRateM3Hr / y.LiqVolRateConversionFactor
+                Return m_DispersedPhaseRateM3Hr / mUConv.LiqVolRateConversionFactor
             End Get
         End Property
 
@@ -145,7 +145,7 @@ Namespace QualaNex
 
         Public ReadOnly Property ContinuousPhaseDensLbFt3() As Double
             Get
-                Return m_ContinuousPhaseDensKgM3 / y.KgM3toLbFt3CFac
+                Return m_ContinuousPhaseDensKgM3 / mUConv.KgM3toLbFt3CFac
             End Get
         End Property
 
@@ -160,13 +160,13 @@ Namespace QualaNex
 
         Public ReadOnly Property ContinuousPhaseDens() As Double
             Get
-                Return m_ContinuousPhaseDensKgM3 / y.LiqDensityConversionFactor
+                Return m_ContinuousPhaseDensKgM3 / mUConv.LiqDensityConversionFactor
             End Get
         End Property
 
         Public ReadOnly Property DispersedPhaseDensLbFt3() As Double
             Get
-                Return m_DispersedPhaseDensKgM3 / y.KgM3toLbFt3CFac
+                Return m_DispersedPhaseDensKgM3 / mUConv.KgM3toLbFt3CFac
             End Get
         End Property
 
@@ -181,7 +181,7 @@ Namespace QualaNex
 
         Public ReadOnly Property DispersedPhaseDens() As Double
             Get
-                Return m_DispersedPhaseDensKgM3 / y.LiqDensityConversionFactor
+                Return m_DispersedPhaseDensKgM3 / mUConv.LiqDensityConversionFactor
             End Get
         End Property
 
@@ -240,13 +240,13 @@ Namespace QualaNex
         ''' </summary>
         Public ReadOnly Property TotalFlowRateLbHr() As Double
             Get
-                Return TotalFlowRateGPM * y.M3HrtoGPMCFac * AverageDensKgM3 / y.KgHrtoLbHrCFac
+                Return TotalFlowRateGPM * mUConv.M3HrtoGPMCFac * AverageDensKgM3 / mUConv.KgHrtoLbHrCFac
             End Get
         End Property
 
         Public ReadOnly Property TotalFlowRateM3S() As Double
             Get
-                Return TotalFlowRateGPM * y.M3HrtoGPMCFac / ConstantLookup.agy(647)
+                Return TotalFlowRateGPM * mUConv.M3HrtoGPMCFac / ConstantLookup.agy(647)
             End Get
         End Property
 
@@ -261,7 +261,7 @@ Namespace QualaNex
 
         Public ReadOnly Property TotalFlowRateFt3Min() As Double
             Get
-                Return TotalFlowRateGPM * y.M3HrtoGPMCFac / y.M3HtoFt3SCFac * ConstantLookup.agy(636)
+                Return TotalFlowRateGPM * mUConv.M3HrtoGPMCFac / mUConv.M3HtoFt3SCFac * ConstantLookup.agy(636)
             End Get
         End Property
 
@@ -292,7 +292,7 @@ Namespace QualaNex
 
         Public ReadOnly Property AverageDensKgM3() As Double
             Get
-                Return AverageDensLbFt3 * y.KgM3toLbFt3CFac
+                Return AverageDensLbFt3 * mUConv.KgM3toLbFt3CFac
             End Get
         End Property
 
@@ -312,16 +312,16 @@ Namespace QualaNex
         ''' </summary>
         Default Public Property VesselDia(ByVal intDesignID As Short) As Double
             Get
-                Return VesselDiaM(intDesignID) / y.TwrDiaConversionFactor
+                Return VesselDiaM(intDesignID) / mUConv.TwrDiaConversionFactor
             End Get
             Set(ByVal value As Double)
-                mDesigns(intDesignID).VesselDiaM = value * y.TwrDiaConversionFactor
+                mDesigns(intDesignID).VesselDiaM = value * mUConv.TwrDiaConversionFactor
             End Set
         End Property
 
         Public ReadOnly Property VesselDiaIn(ByVal intDesignID As Short) As Double
             Get
-                Return VesselDiaM(intDesignID) / y.MtoInCFac
+                Return VesselDiaM(intDesignID) / mUConv.MtoInCFac
             End Get
 
         End Property
@@ -337,16 +337,16 @@ Namespace QualaNex
 
         Public Property VesselDia2(ByVal intDesignID As Short) As Double
             Get
-                Return VesselDia2M(intDesignID) / y.TwrDiaConversionFactor
+                Return VesselDia2M(intDesignID) / mUConv.TwrDiaConversionFactor
             End Get
             Set(ByVal value As Double)
-                mDesigns(intDesignID).VesselDia2M = value * y.TwrDiaConversionFactor
+                mDesigns(intDesignID).VesselDia2M = value * mUConv.TwrDiaConversionFactor
             End Set
         End Property
 
         Public ReadOnly Property VesselDia2In(ByVal intDesignID As Short) As Double
             Get
-                Return VesselDia2M(intDesignID) / y.MtoInCFac
+                Return VesselDia2M(intDesignID) / mUConv.MtoInCFac
             End Get
         End Property
 
@@ -370,10 +370,10 @@ Namespace QualaNex
 
         Public Property CoalescerDia(ByVal intDesignID As Short) As Double
             Get
-                Return CoalescerDiaM(intDesignID) / y.TwrDiaConversionFactor
+                Return CoalescerDiaM(intDesignID) / mUConv.TwrDiaConversionFactor
             End Get
             Set(ByVal value As Double)
-                mDesigns(intDesignID).CoalescerDiaM = value * y.TwrDiaConversionFactor
+                mDesigns(intDesignID).CoalescerDiaM = value * mUConv.TwrDiaConversionFactor
             End Set
         End Property
 
@@ -739,15 +739,15 @@ Namespace QualaNex
             Get
                 If isSecond Then
                     If intVesselType2(intDesignID) = ConstantLookup.agu(5) Then
-                        Return h.SgmAreaCalcFull(VesselDia2M(intDesignID), VesselLength2M(intDesignID))
+                        Return mTrayFunc.SgmAreaCalcFull(VesselDia2M(intDesignID), VesselLength2M(intDesignID))
                     Else
-                        Return h.CircleAreaCalc(VesselDia2M(intDesignID))
+                        Return mTrayFunc.CircleAreaCalc(VesselDia2M(intDesignID))
                     End If
                 Else
                     If intVesselType(intDesignID) = ConstantLookup.agu(5) Then
-                        Return h.SgmAreaCalcFull(VesselDiaM(intDesignID), VesselLengthOrHeightM(intDesignID))
+                        Return mTrayFunc.SgmAreaCalcFull(VesselDiaM(intDesignID), VesselLengthOrHeightM(intDesignID))
                     Else
-                        Return h.CircleAreaCalc(VesselDiaM(intDesignID))
+                        Return mTrayFunc.CircleAreaCalc(VesselDiaM(intDesignID))
                     End If
                 End If
             End Get
@@ -758,13 +758,13 @@ Namespace QualaNex
         ''' </summary>
         Public ReadOnly Property VesselAreaFt2(ByVal intDesignID As Short) As Double
             Get
-                Return VesselAreaM2(intDesignID, CBool(ConstantLookup.agu(2))) / y.M2toFt2CFac
+                Return VesselAreaM2(intDesignID, CBool(ConstantLookup.agu(2))) / mUConv.M2toFt2CFac
             End Get
         End Property
 
         Public ReadOnly Property VesselArea(ByVal intDesignID As Short) As Double
             Get
-                Return VesselAreaM2(intDesignID, CBool(ConstantLookup.agu(2))) / y.AreaConversionFactor
+                Return VesselAreaM2(intDesignID, CBool(ConstantLookup.agu(2))) / mUConv.AreaConversionFactor
             End Get
 
         End Property
@@ -793,7 +793,7 @@ Namespace QualaNex
 
         Public ReadOnly Property VesselLengthOrHeight(ByVal intDesignID As Short) As Double
             Get
-                Return VesselLengthOrHeightM(intDesignID) / y.LengthConversionFactor
+                Return VesselLengthOrHeightM(intDesignID) / mUConv.LengthConversionFactor
             End Get
 
         End Property
@@ -820,7 +820,7 @@ Namespace QualaNex
 
         Public ReadOnly Property VesselLength2(ByVal intDesignID As Short) As Double
             Get
-                Return VesselLength2M(intDesignID) / y.LengthConversionFactor
+                Return VesselLength2M(intDesignID) / mUConv.LengthConversionFactor
             End Get
 
         End Property
@@ -836,7 +836,7 @@ Namespace QualaNex
 
         Public ReadOnly Property CoalescerHeight(ByVal intDesignID As Short) As Double
             Get
-                Return CoalescerHeightM(intDesignID) / y.LengthConversionFactor
+                Return CoalescerHeightM(intDesignID) / mUConv.LengthConversionFactor
             End Get
 
         End Property
@@ -852,7 +852,7 @@ Namespace QualaNex
 
         Public ReadOnly Property CoalescerWidth(ByVal intDesignID As Short) As Double
             Get
-                Return CoalescerWidthM(intDesignID) / y.LengthConversionFactor
+                Return CoalescerWidthM(intDesignID) / mUConv.LengthConversionFactor
             End Get
 
         End Property
@@ -875,7 +875,7 @@ Namespace QualaNex
 
         Public ReadOnly Property BootDia(ByVal intDesignID As Short) As Double
             Get
-                Return BootDiaM(intDesignID) / y.TwrDiaConversionFactor
+                Return BootDiaM(intDesignID) / mUConv.TwrDiaConversionFactor
             End Get
 
         End Property
@@ -891,7 +891,7 @@ Namespace QualaNex
 
         Public ReadOnly Property BootLength(ByVal intDesignID As Short) As Double
             Get
-                Return BootLengthM(intDesignID) / y.LengthConversionFactor
+                Return BootLengthM(intDesignID) / mUConv.LengthConversionFactor
             End Get
 
         End Property
@@ -907,7 +907,7 @@ Namespace QualaNex
 
         Public ReadOnly Property HatDia(ByVal intDesignID As Short) As Double
             Get
-                Return HatDiaM(intDesignID) / y.TwrDiaConversionFactor
+                Return HatDiaM(intDesignID) / mUConv.TwrDiaConversionFactor
             End Get
 
         End Property
@@ -923,7 +923,7 @@ Namespace QualaNex
 
         Public ReadOnly Property HatLength(ByVal intDesignID As Short) As Double
             Get
-                Return HatLengthM(intDesignID) / y.LengthConversionFactor
+                Return HatLengthM(intDesignID) / mUConv.LengthConversionFactor
             End Get
 
         End Property
@@ -955,7 +955,7 @@ Namespace QualaNex
 
         Public ReadOnly Property HighLiquidLevel(ByVal intDesignID As Short) As Double
             Get
-                Return HighLiquidLevelM(intDesignID) / y.LengthConversionFactor
+                Return HighLiquidLevelM(intDesignID) / mUConv.LengthConversionFactor
             End Get
 
         End Property
@@ -982,10 +982,10 @@ Namespace QualaNex
         ''' </summary>
         Public Property HighInterfaceLevel(ByVal intDesignID As Short) As Double
             Get
-                Return HighInterfaceLevelM(intDesignID) / y.LengthConversionFactor
+                Return HighInterfaceLevelM(intDesignID) / mUConv.LengthConversionFactor
             End Get
             Set(ByVal Value As Double)
-                HighInterfaceLevelM(intDesignID) = Value * y.LengthConversionFactor
+                HighInterfaceLevelM(intDesignID) = Value * mUConv.LengthConversionFactor
             End Set
         End Property
 
@@ -1000,10 +1000,10 @@ Namespace QualaNex
 
         Public Property NormalInterfaceLevel(ByVal intDesignID As Short) As Double
             Get
-                Return NormalInterfaceLevelM(intDesignID) / y.LengthConversionFactor
+                Return NormalInterfaceLevelM(intDesignID) / mUConv.LengthConversionFactor
             End Get
             Set(ByVal Value As Double)
-                NormalInterfaceLevelM(intDesignID) = Value * y.LengthConversionFactor
+                NormalInterfaceLevelM(intDesignID) = Value * mUConv.LengthConversionFactor
             End Set
         End Property
 
@@ -1018,19 +1018,19 @@ Namespace QualaNex
 
         Public Property LowInterfaceLevel(ByVal intDesignID As Short) As Double
             Get
-                Return LowInterfaceLevelM(intDesignID) / y.LengthConversionFactor
+                Return LowInterfaceLevelM(intDesignID) / mUConv.LengthConversionFactor
             End Get
             Set(ByVal Value As Double)
-                LowInterfaceLevelM(intDesignID) = Value * y.LengthConversionFactor
+                LowInterfaceLevelM(intDesignID) = Value * mUConv.LengthConversionFactor
             End Set
         End Property
 
         Public Property InletNozzleDia(ByVal intDesignID As Short) As Double
             Get
-                Return InletNozzleDiaM(intDesignID) / y.TwrDiaConversionFactor
+                Return InletNozzleDiaM(intDesignID) / mUConv.TwrDiaConversionFactor
             End Get
             Set(ByVal Value As Double)
-                InletNozzleDiaM(intDesignID) = Value * y.TwrDiaConversionFactor
+                InletNozzleDiaM(intDesignID) = Value * mUConv.TwrDiaConversionFactor
             End Set
         End Property
 
@@ -1046,10 +1046,10 @@ Namespace QualaNex
 
         Public Property ContOutletNozzleDia(ByVal intDesignID As Short) As Double
             Get
-                Return ContOutletNozzleDiaM(intDesignID) / y.TwrDiaConversionFactor
+                Return ContOutletNozzleDiaM(intDesignID) / mUConv.TwrDiaConversionFactor
             End Get
             Set(ByVal Value As Double)
-                ContOutletNozzleDiaM(intDesignID) = Value * y.TwrDiaConversionFactor
+                ContOutletNozzleDiaM(intDesignID) = Value * mUConv.TwrDiaConversionFactor
             End Set
         End Property
 
@@ -1064,10 +1064,10 @@ Namespace QualaNex
 
         Public Property DispOutletNozzleDia(ByVal intDesignID As Short) As Double
             Get
-                Return DispOutletNozzleDiaM(intDesignID) / y.TwrDiaConversionFactor
+                Return DispOutletNozzleDiaM(intDesignID) / mUConv.TwrDiaConversionFactor
             End Get
             Set(ByVal Value As Double)
-                mDesigns(intDesignID).DispOutletNozzleDiaM = Value * y.TwrDiaConversionFactor
+                mDesigns(intDesignID).DispOutletNozzleDiaM = Value * mUConv.TwrDiaConversionFactor
             End Set
         End Property
 
@@ -1100,7 +1100,7 @@ Namespace QualaNex
 
         Private ReadOnly Property SettlingVelocityMS(ByVal intDesignID As Short) As Double
             Get
-                Return SettlingVelocityFtS(intDesignID) * y.MtoFtCFac
+                Return SettlingVelocityFtS(intDesignID) * mUConv.MtoFtCFac
             End Get
         End Property
 
@@ -1253,7 +1253,7 @@ Namespace QualaNex
 
         Public ReadOnly Property AverageVelocityFtS(ByVal intDesignID As Short, Optional ByVal isSecond As Boolean = False) As Double
             Get
-                Return AverageVelocityMS(intDesignID, isSecond) / y.MtoFtCFac
+                Return AverageVelocityMS(intDesignID, isSecond) / mUConv.MtoFtCFac
             End Get
 
         End Property
@@ -1263,7 +1263,7 @@ Namespace QualaNex
                 ' A nozzle with no positive diameter returns the constant instead of dividing by a
                 ' zero area.
                 If ContOutletNozzleDiaM(intDesignID) > ConstantLookup.agy(492) Then
-                    Return ContinuousPhaseRateM3Hr / h.CircleAreaCalc(ContOutletNozzleDiaM(intDesignID)) / ConstantLookup.agy(647)
+                    Return ContinuousPhaseRateM3Hr / mTrayFunc.CircleAreaCalc(ContOutletNozzleDiaM(intDesignID)) / ConstantLookup.agy(647)
                 Else
                     Return ConstantLookup.agy(492)
                 End If
@@ -1273,7 +1273,7 @@ Namespace QualaNex
         Public ReadOnly Property DispOutletNozzleVelocityMS(ByVal intDesignID As Short) As Double
             Get
                 If DispOutletNozzleDiaM(intDesignID) > ConstantLookup.agy(492) Then
-                    Return DispersedPhaseRateM3Hr / h.CircleAreaCalc(DispOutletNozzleDiaM(intDesignID)) / ConstantLookup.agy(647)
+                    Return DispersedPhaseRateM3Hr / mTrayFunc.CircleAreaCalc(DispOutletNozzleDiaM(intDesignID)) / ConstantLookup.agy(647)
                 Else
                     Return ConstantLookup.agy(492)
                 End If
@@ -1287,9 +1287,9 @@ Namespace QualaNex
         Public ReadOnly Property EmptyPipeReynoldsNum(ByVal intDesignID As Short, ByVal VelocityMS As Double, Optional ByVal isSecond As Boolean = False) As Double
             Get
                 If isSecond Then
-                    Return VesselDia2In(intDesignID) / ConstantLookup.agy(1027) * (VelocityMS / y.MtoFtCFac) * AverageDensLbFt3 / (AverageVisc * ConstantLookup.agy(1077))
+                    Return VesselDia2In(intDesignID) / ConstantLookup.agy(1027) * (VelocityMS / mUConv.MtoFtCFac) * AverageDensLbFt3 / (AverageVisc * ConstantLookup.agy(1077))
                 Else
-                    Return VesselDiaIn(intDesignID) / ConstantLookup.agy(1027) * (VelocityMS / y.MtoFtCFac) * AverageDensLbFt3 / (AverageVisc * ConstantLookup.agy(1077))
+                    Return VesselDiaIn(intDesignID) / ConstantLookup.agy(1027) * (VelocityMS / mUConv.MtoFtCFac) * AverageDensLbFt3 / (AverageVisc * ConstantLookup.agy(1077))
                 End If
             End Get
 
@@ -1307,14 +1307,14 @@ Namespace QualaNex
                 ' isSecond switches both the length and the diameter to the second section, so the
                 ' L/D ratio always comes from one section.
                 If isSecond Then
-                    ln_l = VesselLength2M(intDesignID) / y.MtoFtCFac
+                    ln_l = VesselLength2M(intDesignID) / mUConv.MtoFtCFac
                     ln_d = VesselDia2In(intDesignID) / ConstantLookup.agy(1027)
                 Else
-                    ln_l = VesselLengthOrHeightM(intDesignID) / y.MtoFtCFac
+                    ln_l = VesselLengthOrHeightM(intDesignID) / mUConv.MtoFtCFac
                     ln_d = VesselDiaIn(intDesignID) / ConstantLookup.agy(1027)
                 End If
                 If ln_d > ConstantLookup.agy(492) And VelocityMS > ConstantLookup.agy(492) Then
-                    Return ConstantLookup.agy(69) * FrictionFactor(intDesignID, VelocityMS, isSecond) * AverageDensLbFt3 * (VelocityMS / y.MtoFtCFac) ^ ConstantLookup.agy(69) * ln_l / ln_d / ConstantLookup.agy(1506) * ConstantLookup.agy(1087) * ConstantLookup.agy(1027)
+                    Return ConstantLookup.agy(69) * FrictionFactor(intDesignID, VelocityMS, isSecond) * AverageDensLbFt3 * (VelocityMS / mUConv.MtoFtCFac) ^ ConstantLookup.agy(69) * ln_l / ln_d / ConstantLookup.agy(1506) * ConstantLookup.agy(1087) * ConstantLookup.agy(1027)
                 End If
                 Return ConstantLookup.agy(492)
             End Get
@@ -1327,7 +1327,7 @@ Namespace QualaNex
         ''' </summary>
         Public ReadOnly Property DeltaP(ByVal intDesignID As Short, ByVal VelocityMS As Double, Optional ByVal isSecond As Boolean = False) As Double
             Get
-                Return DeltaPInH2O(intDesignID, VelocityMS, isSecond) * y.mmHgtoInWCFac / y.AbsPDropConversionFactor
+                Return DeltaPInH2O(intDesignID, VelocityMS, isSecond) * mUConv.mmHgtoInWCFac / mUConv.AbsPDropConversionFactor
             End Get
 
         End Property
@@ -1450,7 +1450,7 @@ Namespace QualaNex
         ''' </summary>
         Private ReadOnly Property WireMeshPenetration(ByVal intDesignID As Short, ByVal intDIndex As Short, ByVal intStage As Short, Optional ByVal isSecond As Boolean = False) As Double
             Get
-                Return Exp(ConstantLookup.agy(1511) / y.Pi * mCoalStage(intDesignID, intStage).SolidFraction / (ConstantLookup.agy(222) - mCoalStage(intDesignID, intStage).SolidFraction) * WireTargetEff(intDesignID, intDIndex, intStage, isSecond) * mCoalStage(intDesignID, intStage).TotalThicknessFt / mCoalStage(intDesignID, intStage).WireDiaFt)
+                Return Exp(ConstantLookup.agy(1511) / mUConv.Pi * mCoalStage(intDesignID, intStage).SolidFraction / (ConstantLookup.agy(222) - mCoalStage(intDesignID, intStage).SolidFraction) * WireTargetEff(intDesignID, intDIndex, intStage, isSecond) * mCoalStage(intDesignID, intStage).TotalThicknessFt / mCoalStage(intDesignID, intStage).WireDiaFt)
 
             End Get
         End Property
@@ -1482,7 +1482,7 @@ Namespace QualaNex
         ''' </summary>
         Private ReadOnly Property DropDiaFt(ByVal intDIndex As Short) As Double
             Get
-                Return m_DropDiaCalcMicron(intDIndex) * ConstantLookup.agy(1512) / y.MtoFtCFac
+                Return m_DropDiaCalcMicron(intDIndex) * ConstantLookup.agy(1512) / mUConv.MtoFtCFac
             End Get
         End Property
 
@@ -1528,7 +1528,7 @@ Namespace QualaNex
         ''' </summary>
         Private ReadOnly Property FiberBedPenetration(ByVal intDesignID As Short, ByVal intDIndex As Short, ByVal intStage As Short, Optional ByVal isSecond As Boolean = False) As Double
             Get
-                Return Exp(ConstantLookup.agy(1511) / y.Pi * mCoalStage(intDesignID, intStage).SolidFraction / (ConstantLookup.agy(222) - mCoalStage(intDesignID, intStage).SolidFraction) * FiberTargetEff(intDesignID, intDIndex, intStage, isSecond) * mCoalStage(intDesignID, intStage).BedThicknessFt / mCoalStage(intDesignID, intStage).FiberDiaFt)
+                Return Exp(ConstantLookup.agy(1511) / mUConv.Pi * mCoalStage(intDesignID, intStage).SolidFraction / (ConstantLookup.agy(222) - mCoalStage(intDesignID, intStage).SolidFraction) * FiberTargetEff(intDesignID, intDIndex, intStage, isSecond) * mCoalStage(intDesignID, intStage).BedThicknessFt / mCoalStage(intDesignID, intStage).FiberDiaFt)
             End Get
         End Property
 
@@ -1540,7 +1540,7 @@ Namespace QualaNex
 
         Public ReadOnly Property SlotAreaM2(ByVal intDesignID As Short) As Double
             Get
-                Return ConstantLookup.agy(69) * h.CircleAreaCalc(InletNozzleDiaM(intDesignID))
+                Return ConstantLookup.agy(69) * mTrayFunc.CircleAreaCalc(InletNozzleDiaM(intDesignID))
             End Get
         End Property
 

@@ -35,7 +35,7 @@ Partial Public Class clsCoalStage
     ''' <summary> A stage of its own with the same settings and efficiencies. </summary>
     Friend Function CopyStage() As clsCoalStage
         Dim objCopy As clsCoalStage = CType(Me.MemberwiseClone(), clsCoalStage)
-        objCopy.dr = CType(dr.Clone(), Double())
+        objCopy.mEfficiency = CType(mEfficiency.Clone(), Double())
         Return objCopy
     End Function
 

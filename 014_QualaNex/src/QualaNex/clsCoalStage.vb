@@ -5,26 +5,26 @@ Imports QualaNex.QuanoTro
 
 Namespace QualaNex
 Partial Public Class clsCoalStage
-    Private y As VelteRio.UConv
+    Private mUConv As VelteRio.UConv
     Private dg As Short    'Stages' type
     Private dh As Short    'MeteringSilo's device ID
     Private di As Double   'Sheet thickness
-    Private dj As Double   'Number of elements
+    Private mNoOfElements As Double   'Number of elements
     Private dk As Boolean  'Sheet orientation xx (xxx is vert, is horiz.)
     Private dl As Boolean  'Plastic (o/w metal) plates are used
     Private dm As Double   'Inclination (LSEP only)
-    Private dn As Double   'Dia (Element-holding canisters)
-    Private dp As Double   'Length (Element-holding canisters)
-    Private dq As Double   'Metal plate spacingㅡIn case of parallel-plate metal plate
-    Private dr() As Double
+    Private mOutsideDiaM As Double   'Dia (Element-holding canisters)
+    Private mLengthM As Double   'Length (Element-holding canisters)
+    Private mPlateSpacingM As Double   'Metal plate spacingㅡIn case of parallel-plate metal plate
+    Private mEfficiency() As Double
 
     Public Sub New()
         ' ReDim gives upper bound Nom_BagFilter, so Efficiency accepts indexes 0 through
         ' Nom_BagFilter.
-        ReDim dr(Nom_BagFilter)
-        ' Every unit-converting property goes through y, so it must exist before any of them is
+        ReDim mEfficiency(Nom_BagFilter)
+        ' Every unit-converting property goes through mUConv, so it must exist before any of them is
         ' used.
-        y = New VelteRio.UConv()
+        mUConv = New VelteRio.UConv()
     End Sub
 
     Public Property intStageType() As Short
@@ -50,8 +50,8 @@ Partial Public Class clsCoalStage
             ' Only the two parallel stage types use the stored count, and only when it exceeds
             ' Filter_MounMthds. Every other case reports 1 element, whatever the setter received.
             If Me.intStageType = GrnCrFilt_Paral Or Me.intStageType = LmnSepBulk_Paral Then
-                If Me.dj > Filter_MounMthds Then
-                    Return dj
+                If Me.mNoOfElements > Filter_MounMthds Then
+                    Return mNoOfElements
                 Else
                     Return 1
                 End If
@@ -62,7 +62,7 @@ Partial Public Class clsCoalStage
         Set(ByVal Value As Double)
             ' The raw value is kept as given, so the getter can return 1 even after a larger count
             ' is set here.
-            Me.dj = Value
+            Me.mNoOfElements = Value
         End Set
     End Property
     'Determines orientation of approach flow
@@ -97,7 +97,7 @@ Partial Public Class clsCoalStage
         Get
             Dim c As Double
             c = Me.NoOfElements * ThicknessM
-            Return c / y.MtoFtCFac
+            Return c / mUConv.MtoFtCFac
         End Get
     End Property
     'total thickness in inch
@@ -107,10 +107,10 @@ Partial Public Class clsCoalStage
             ' The per-sheet value is scaled by NoOfElements, so the result depends on the stage
             ' type and the count rule above.
             c = Me.NoOfElements * ThicknessM
-            Return c / y.SmallDimConversionFactor
+            Return c / mUConv.SmallDimConversionFactor
         End Get
         Set(ByVal Value As Double)
-            Me.ThicknessM = Value * y.SmallDimConversionFactor
+            Me.ThicknessM = Value * mUConv.SmallDimConversionFactor
         End Set
     End Property
     'Specifies inclination of the thin same sheets (LSEP only)
@@ -122,60 +122,60 @@ Partial Public Class clsCoalStage
     'outside dia of the canisters filled with discmists in m; called-up by the main flow-sheet
     Public Property OutsideDiaM() As Double
         Get
-            Return dn
+            Return mOutsideDiaM
         End Get
         Set(ByVal Value As Double)
-            dn = Value
+            mOutsideDiaM = Value
         End Set
     End Property
     Public Property OutsideDia() As Double
         Get
-            ' dn is always held in m. The getter divides and the setter multiplies by the same
+            ' mOutsideDiaM is always held in m. The getter divides and the setter multiplies by the same
             ' factor, so a value written here reads back unchanged.
-            Return dn / y.TwrDiaConversionFactor
+            Return mOutsideDiaM / mUConv.TwrDiaConversionFactor
         End Get
         Set(ByVal Value As Double)
-            dn = Value * y.TwrDiaConversionFactor
+            mOutsideDiaM = Value * mUConv.TwrDiaConversionFactor
         End Set
     End Property
     'length of the canister filled with discmists in m; called-up by the main flow-sheet
     'Orientation is assumed to be always vertical
     Public Property LengthM() As Double
         Get
-            Return dp
+            Return mLengthM
         End Get
         Set(ByVal Value As Double)
-            dp = Value
+            mLengthM = Value
         End Set
     End Property
     Public Property Length() As Double
         Get
-            Return dp / y.LengthConversionFactor
+            Return mLengthM / mUConv.LengthConversionFactor
         End Get
         Set(ByVal Value As Double)
-            dp = Value * y.LengthConversionFactor
+            mLengthM = Value * mUConv.LengthConversionFactor
         End Set
     End Property
     'spacing of the parallel cartridge-filter plates; if pdate material is plastic
     Public Property PlateSpacingM() As Double
         Get
-            Return dq
+            Return mPlateSpacingM
         End Get
         Set(ByVal Value As Double)
-            dq = Value
+            mPlateSpacingM = Value
         End Set
     End Property
     Public Property PlateSpacing() As Double
         Get
-            Return dq / y.LengthConversionFactor
+            Return mPlateSpacingM / mUConv.LengthConversionFactor
         End Get
         Set(ByVal Value As Double)
-            dq = Value * y.LengthConversionFactor
+            mPlateSpacingM = Value * mUConv.LengthConversionFactor
         End Set
     End Property
     Public ReadOnly Property PlateSpacingIn() As Double
         Get
-            Return Me.PlateSpacingM / y.MtoInCFac
+            Return Me.PlateSpacingM / mUConv.MtoInCFac
         End Get
     End Property
     'wire dia of a certain size wire mesh in ft
@@ -183,7 +183,7 @@ Partial Public Class clsCoalStage
         Get
             ' intDeviceID selects the MeshTable row, so it must be set to a valid device before
             ' this is read.
-            Return MeshTable(intDeviceID, TD_WireDia) / y.MtoInCFac / y.MtoFtCFac
+            Return MeshTable(intDeviceID, TD_WireDia) / mUConv.MtoInCFac / mUConv.MtoFtCFac
         End Get
     End Property
     'bulk density of the discmists
@@ -201,7 +201,7 @@ Partial Public Class clsCoalStage
     'fiber dia in ft
     Public ReadOnly Property FiberDiaFt() As Double
         Get
-            Return DefaultFiberDiaMic / y.MtokFtCFac / y.MtoFtCFac  ' micrometer=ft
+            Return DefaultFiberDiaMic / mUConv.MtokFtCFac / mUConv.MtoFtCFac  ' micrometer=ft
         End Get
     End Property
     'bedthickness of a filter element in m
@@ -209,22 +209,22 @@ Partial Public Class clsCoalStage
         Get
             ' MtoFtCFac turns feet back into metres, then the metres go into the display unit the
             ' same way TotalThickness does.
-            Return Me.BedThicknessFt * y.MtoFtCFac / y.SmallDimConversionFactor
+            Return Me.BedThicknessFt * mUConv.MtoFtCFac / mUConv.SmallDimConversionFactor
         End Get
     End Property
     Public ReadOnly Property BedThicknessFt() As Double
         Get
-            Return DefaultBedThickIn / y.MtoInCFac
+            Return DefaultBedThickIn / mUConv.MtoInCFac
         End Get
     End Property
     'Removal efficiency in %
     Public Property Efficiency(ByVal intIndex As Short) As Double
         Get
             ' An index outside 0..Nom_BagFilter throws IndexOutOfRangeException.
-            Return Me.dr(intIndex)
+            Return Me.mEfficiency(intIndex)
         End Get
         Set(ByVal Value As Double)
-            Me.dr(intIndex) = Value
+            Me.mEfficiency(intIndex) = Value
         End Set
     End Property
     'Permeability constaNt
@@ -244,7 +244,7 @@ Partial Public Class clsCoalStage
             ' The drop is computed in inches of water, then converted to the display pressure
             ' unit.
             Return Me.PressureDropInH2O(VelocityFtS, DensityLbFt3, ViscCp) * _
-                   y.mmHgtoInWCFac / y.AbsPDropConversionFactor
+                   mUConv.mmHgtoInWCFac / mUConv.AbsPDropConversionFactor
         End Get
     End Property
 End Class

@@ -6,8 +6,8 @@ Namespace QualaNex
 Partial Public Class clsMeshZone
 
     Public Sub New()
-        y = New VelteRio.UConv
-        h = New AlleRio.TrayFunc
+        mUConv = New VelteRio.UConv
+        mTrayFunc = New AlleRio.TrayFunc
     End Sub
 
     ''' <summary>
@@ -21,14 +21,14 @@ Partial Public Class clsMeshZone
     Public ReadOnly Property PctVolFraction() As Double
         Get
             ' With no fraction entered, the zone fills the pad.
-            If Me.isPctVolFractionF Then Return ik.PctVolFractionValue
+            If Me.isPctVolFractionF Then Return mZone.PctVolFractionValue
             Return 100
         End Get
     End Property
 
     Public ReadOnly Property WtFractionFiber() As Double
         Get
-            If Me.isWtFractionFiberF Then Return ik.WtFractionFiberValue
+            If Me.isWtFractionFiberF Then Return mZone.WtFractionFiberValue
             Return DefaultWtFractionFiber(intDeviceID)
         End Get
     End Property
@@ -38,7 +38,7 @@ Partial Public Class clsMeshZone
     ''' </summary>
     Public ReadOnly Property WtFractionWire() As Double
         Get
-            If Me.isWtFractionWireF Then Return ik.WtFractionWireValue
+            If Me.isWtFractionWireF Then Return mZone.WtFractionWireValue
             Return 1 - WtFractionFiber
         End Get
     End Property
@@ -48,25 +48,25 @@ Partial Public Class clsMeshZone
     ''' </summary>
     Public Property WireDiaM() As Double
         Get
-            If Me.isWireDiaF Then Return ik.WireDiaValue
-            Return DefaultWireDiaIn(intDeviceID) * y.MtoInCFac
+            If Me.isWireDiaF Then Return mZone.WireDiaValue
+            Return DefaultWireDiaIn(intDeviceID) * mUConv.MtoInCFac
         End Get
         Set(ByVal Value As Double)
-            ik.WireDiaValue = Value
+            mZone.WireDiaValue = Value
         End Set
     End Property
 
     Public ReadOnly Property FiberDiaM() As Double
         Get
-            If Me.isFiberDiaF Then Return ik.FiberDiaValue
-            Return DefaultFiberDiaIn(intDeviceID) * y.MtoInCFac
+            If Me.isFiberDiaF Then Return mZone.FiberDiaValue
+            Return DefaultFiberDiaIn(intDeviceID) * mUConv.MtoInCFac
         End Get
     End Property
 
     Public ReadOnly Property WireDensKgM3() As Double
         Get
-            If Me.isWireDensF Then Return ik.WireDensValue
-            Return DefaultWireDensLbFt3(intDeviceID) * y.KgM3toLbFt3CFac
+            If Me.isWireDensF Then Return mZone.WireDensValue
+            Return DefaultWireDensLbFt3(intDeviceID) * mUConv.KgM3toLbFt3CFac
         End Get
     End Property
 #End Region

@@ -37,9 +37,9 @@ Partial Public Class clsMeshZone
         Dim MeshThicknessTotValue As Double
     End Structure
 
-    Private y As VelteRio.UConv
-    Private h As AlleRio.TrayFunc
-    Private ik As ZoneState
+    Private mUConv As VelteRio.UConv
+    Private mTrayFunc As AlleRio.TrayFunc
+    Private mZone As ZoneState
 
 
     ''' <summary>
@@ -48,55 +48,55 @@ Partial Public Class clsMeshZone
     ''' </summary>
     Public ReadOnly Property BulkDensLbFt3() As Double
         Get
-            Return BulkDensKgM3 / y.KgM3toLbFt3CFac
+            Return BulkDensKgM3 / mUConv.KgM3toLbFt3CFac
         End Get
     End Property
 
     Public ReadOnly Property BulkDensKgM3() As Double
         Get
             If Me.isBulkDensF = True Then
-                Return ik.BulkDensValue
+                Return mZone.BulkDensValue
             Else
                 ' The device default is taken in lb/ft3 and scaled to kg/m3 with the same factor
                 ' BulkDensLbFt3 divides by.
-                Return DefaultBulkDensLbFt3(intDeviceID) * y.KgM3toLbFt3CFac
+                Return DefaultBulkDensLbFt3(intDeviceID) * mUConv.KgM3toLbFt3CFac
             End If
         End Get
     End Property
 
     Public Property isBulkDensF() As Boolean
         Get
-            Return ik.BulkDensFlag
+            Return mZone.BulkDensFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.BulkDensFlag = Val
+            mZone.BulkDensFlag = Val
         End Set
     End Property
 
     Public Property isWtFractionWireF() As Boolean
         Get
-            Return ik.WtFractionWireFlag
+            Return mZone.WtFractionWireFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.WtFractionWireFlag = Val
+            mZone.WtFractionWireFlag = Val
         End Set
     End Property
 
     Public Property isPctVolFractionF() As Boolean
         Get
-            Return ik.PctVolFractionFlag
+            Return mZone.PctVolFractionFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.PctVolFractionFlag = Val
+            mZone.PctVolFractionFlag = Val
         End Set
     End Property
 
     Public Property isWtFractionFiberF() As Boolean
         Get
-            Return ik.WtFractionFiberFlag
+            Return mZone.WtFractionFiberFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.WtFractionFiberFlag = Val
+            mZone.WtFractionFiberFlag = Val
         End Set
     End Property
 
@@ -108,22 +108,22 @@ Partial Public Class clsMeshZone
 
     Public ReadOnly Property WireDiaIn() As Double
         Get
-            Return WireDiaM / y.MtoInCFac
+            Return WireDiaM / mUConv.MtoInCFac
         End Get
     End Property
 
     Public ReadOnly Property WireDiaFt() As Double
         Get
-            Return WireDiaM / y.MtoFtCFac
+            Return WireDiaM / mUConv.MtoFtCFac
         End Get
     End Property
 
     Public Property isWireDiaF() As Boolean
         Get
-            Return ik.WireDiaFlag
+            Return mZone.WireDiaFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.WireDiaFlag = Val
+            mZone.WireDiaFlag = Val
         End Set
     End Property
 
@@ -135,29 +135,29 @@ Partial Public Class clsMeshZone
 
     Public ReadOnly Property FiberDiaIn() As Double
         Get
-            Return FiberDiaM / y.MtoInCFac
+            Return FiberDiaM / mUConv.MtoInCFac
         End Get
     End Property
 
     Public ReadOnly Property FiberDiaFt() As Double
         Get
-            Return FiberDiaM / y.MtoFtCFac
+            Return FiberDiaM / mUConv.MtoFtCFac
         End Get
     End Property
 
     Public Property isFiberDiaF() As Boolean
         Get
-            Return ik.FiberDiaFlag
+            Return mZone.FiberDiaFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.FiberDiaFlag = Val
+            mZone.FiberDiaFlag = Val
         End Set
     End Property
 
     Public ReadOnly Property NoOfFibers() As Double
         Get
             If Me.isNoOfFibersF = True Then
-                Return ik.NoOfFibersValue
+                Return mZone.NoOfFibersValue
             Else
                 Return DefaultNoOfFibers(intDeviceID)
             End If
@@ -166,21 +166,21 @@ Partial Public Class clsMeshZone
 
     Public Property isNoOfFibersF() As Boolean
         Get
-            Return ik.NoOfFibersFlag
+            Return mZone.NoOfFibersFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.NoOfFibersFlag = Val
+            mZone.NoOfFibersFlag = Val
         End Set
     End Property
 
     Public ReadOnly Property NoOfLayersOfMeshPMMThickness() As Double
         Get
             If Me.isNoOfLayersOfMeshPMMThicknessF = True Then
-                Return ik.NoOfLayersValue
+                Return mZone.NoOfLayersValue
             Else
                 ' The per-inch default is turned into per-mm: MtoInCFac is metres per inch, so
                 ' /1000/MtoInCFac is /25.4. For example, 10 per inch becomes about 0.394 per mm.
-                Return DefaultNoOfLayersOfMeshPInThickness(intDeviceID) / 1000 / y.MtoInCFac
+                Return DefaultNoOfLayersOfMeshPInThickness(intDeviceID) / 1000 / mUConv.MtoInCFac
             End If
         End Get
     End Property
@@ -189,56 +189,56 @@ Partial Public Class clsMeshZone
         Get
             ' This is rounded to two decimals by a trip through text, so it may differ slightly
             ' from the unrounded per-mm value times 25.4.
-            Return Val(Format$((NoOfLayersOfMeshPMMThickness * 1000 * y.MtoInCFac), "####.00"))
+            Return Val(Format$((NoOfLayersOfMeshPMMThickness * 1000 * mUConv.MtoInCFac), "####.00"))
         End Get
     End Property
 
     Public Property isNoOfLayersOfMeshPMMThicknessF() As Boolean
         Get
-            Return ik.NoOfLayersFlag
+            Return mZone.NoOfLayersFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.NoOfLayersFlag = Val
+            mZone.NoOfLayersFlag = Val
         End Set
     End Property
 
     Public ReadOnly Property WireDensLbFt3() As Double
         Get
-            Return WireDensKgM3 / y.KgM3toLbFt3CFac
+            Return WireDensKgM3 / mUConv.KgM3toLbFt3CFac
         End Get
     End Property
 
     Public Property isWireDensF() As Boolean
         Get
-            Return ik.WireDensFlag
+            Return mZone.WireDensFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.WireDensFlag = Val
+            mZone.WireDensFlag = Val
         End Set
     End Property
 
     Public ReadOnly Property FiberDensLbFt3() As Double
         Get
-            Return FiberDensKgM3 / y.KgM3toLbFt3CFac
+            Return FiberDensKgM3 / mUConv.KgM3toLbFt3CFac
         End Get
     End Property
 
     Public ReadOnly Property FiberDensKgM3() As Double
         Get
             If Me.isFiberDensF = True Then
-                Return ik.FiberDensValue
+                Return mZone.FiberDensValue
             Else
-                Return DefaultFiberDensLbFt3(intDeviceID) * y.KgM3toLbFt3CFac
+                Return DefaultFiberDensLbFt3(intDeviceID) * mUConv.KgM3toLbFt3CFac
             End If
         End Get
     End Property
 
     Public Property isFiberDensF() As Boolean
         Get
-            Return ik.FiberDensFlag
+            Return mZone.FiberDensFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.FiberDensFlag = Val
+            mZone.FiberDensFlag = Val
         End Set
     End Property
 
@@ -250,43 +250,43 @@ Partial Public Class clsMeshZone
 
     Public ReadOnly Property MeshThicknessMx() As Double
         Get
-            If ik.MeshThicknessFlag = True Then
-                Return ik.MeshThicknessValue
+            If mZone.MeshThicknessFlag = True Then
+                Return mZone.MeshThicknessValue
             Else
                 ' When no thickness is entered, the zone takes its percent share of the total pad
                 ' thickness. For example, 0.15 m total at 40 gives 0.06 m.
-                Return ik.MeshThicknessTotValue * Me.PctVolFraction * 0.01
+                Return mZone.MeshThicknessTotValue * Me.PctVolFraction * 0.01
             End If
         End Get
     End Property
 
     Public Property isMeshThicknessF() As Boolean
         Get
-            Return ik.MeshThicknessFlag
+            Return mZone.MeshThicknessFlag
         End Get
         Set(ByVal Val As Boolean)
-            ik.MeshThicknessFlag = Val
+            mZone.MeshThicknessFlag = Val
         End Set
     End Property
 
     Public ReadOnly Property MeshThicknessIn() As Double
         Get
-            Return MeshThicknessMx / y.MtoInCFac
+            Return MeshThicknessMx / mUConv.MtoInCFac
         End Get
     End Property
 
     Public Property MeshThicknessTotM() As Double
         Get
-            Return ik.MeshThicknessTotValue
+            Return mZone.MeshThicknessTotValue
         End Get
         Set(ByVal Val As Double)
-            ik.MeshThicknessTotValue = Val
+            mZone.MeshThicknessTotValue = Val
         End Set
     End Property
 
     Public ReadOnly Property MeshThicknessTotIn() As Double
         Get
-            Return MeshThicknessTotM / y.MtoInCFac
+            Return MeshThicknessTotM / mUConv.MtoInCFac
         End Get
     End Property
 
@@ -299,7 +299,7 @@ Partial Public Class clsMeshZone
 
     Public ReadOnly Property AwM2() As Double
         Get
-            Return AwFt2 * y.M2toFt2CFac
+            Return AwFt2 * mUConv.M2toFt2CFac
         End Get
     End Property
 
@@ -311,7 +311,7 @@ Partial Public Class clsMeshZone
 
     Public ReadOnly Property AfM2() As Double
         Get
-            Return AfFt2 * y.M2toFt2CFac
+            Return AfFt2 * mUConv.M2toFt2CFac
         End Get
     End Property
 
@@ -384,25 +384,25 @@ Partial Public Class clsMeshZone
         Get
             ' Surface per unit volume is the strand circumference pi*d times the strand length per
             ' unit volume.
-            Return y.Pi * WireDiaFt * LwPFt2
+            Return mUConv.Pi * WireDiaFt * LwPFt2
         End Get
     End Property
 
     Public ReadOnly Property SAwPM3() As Double
         Get
-            Return y.Pi * WireDiaM * LwPM2
+            Return mUConv.Pi * WireDiaM * LwPM2
         End Get
     End Property
 
     Public ReadOnly Property SAfPFt3() As Double
         Get
-            Return y.Pi * FiberDiaFt * LfPFt2
+            Return mUConv.Pi * FiberDiaFt * LfPFt2
         End Get
     End Property
 
     Public ReadOnly Property SAfPM3() As Double
         Get
-            Return y.Pi * FiberDiaM * LfPM2
+            Return mUConv.Pi * FiberDiaM * LfPM2
         End Get
     End Property
 
@@ -421,7 +421,7 @@ Partial Public Class clsMeshZone
     Public ReadOnly Property DmMM() As Double
         Get
             ' Inches to metres, then to millimetres.
-            Return DmIn * y.MtoInCFac * 1000
+            Return DmIn * mUConv.MtoInCFac * 1000
         End Get
     End Property
 
@@ -480,13 +480,13 @@ Partial Public Class clsMeshZone
 
     Public ReadOnly Property WireSAM2() As Double
         Get
-            Return y.Pi * WireDiaM * WireLgtM
+            Return mUConv.Pi * WireDiaM * WireLgtM
         End Get
     End Property
 
     Public ReadOnly Property FiberSAM2() As Double
         Get
-            Return y.Pi * FiberDiaM * FiberLgtM
+            Return mUConv.Pi * FiberDiaM * FiberLgtM
         End Get
     End Property
 
@@ -501,13 +501,13 @@ Partial Public Class clsMeshZone
 
     Public ReadOnly Property HydrDiaIn() As Double
         Get
-            Return HydrDiaM / y.MtoInCFac
+            Return HydrDiaM / mUConv.MtoInCFac
         End Get
     End Property
 
     Public ReadOnly Property HydrDiaFt() As Double
         Get
-            Return HydrDiaM / y.MtoFtCFac
+            Return HydrDiaM / mUConv.MtoFtCFac
         End Get
     End Property
 
@@ -516,34 +516,34 @@ Partial Public Class clsMeshZone
     ''' </summary>
     Public Property intDeviceID() As Short
         Get
-            Return ik.DeviceId
+            Return mZone.DeviceId
         End Get
         Set(ByVal value As Short)
-            ik.DeviceId = value
+            mZone.DeviceId = value
         End Set
     End Property
     Public WriteOnly Property intDeviceIDSet() As Short
         Set(ByVal value As Short)
-            ik.DeviceId = value
+            mZone.DeviceId = value
         End Set
     End Property
 
 
     Public Property intGlobalDeviceID() As Short
         Get
-            Return ik.GlobalDeviceId
+            Return mZone.GlobalDeviceId
         End Get
         Set(ByVal Val As Short)
-            ik.GlobalDeviceId = Val
+            mZone.GlobalDeviceId = Val
         End Set
     End Property
 
     Public Property intType() As Short
         Get
-            Return ik.ZoneType
+            Return mZone.ZoneType
         End Get
         Set(ByVal Val As Short)
-            ik.ZoneType = Val
+            mZone.ZoneType = Val
         End Set
     End Property
 
