@@ -19,7 +19,7 @@ Public Class FiberBedPressureCalc
            ByVal ElementOD As Double, ByVal ElementHt As Double, ByVal VapDensLbFt3 As Double, ByVal InnerElementOD As Double, ByVal InnerElementHt As Double, ByVal IsHanging As Boolean, ByVal VapVisc As Double, ByRef EffectiveAreaFt2 As Double,
     ByRef Velocity As Double, ByRef VelocityA As Double, ByRef OutVelocity As Double, ByRef OutVelocityInner As Double, ByRef PressureDropAW As Double, ByRef PDrop90 As Double, ByVal isModel As Boolean, ByVal isForwardFlow As Boolean, ByVal J1 As Double, ByVal J2 As Double, ByVal J3 As Double, ByVal J4 As Double, ByVal J5 As Double, ByVal J6 As Double, ByVal J7 As Double, ByVal J8 As Double, ByVal J9 As Double, ByRef Fs_FbedVel As Double, ByRef OutVelocityGlobal As Double)
         Dim ECoeff, Coefficient, BedDensityFactor, G, FHolddown, F, Alpha, Exponent, p, et, q, Ri, Ro As Double
-        Dim T, b1, ELEMS, OLEMS, rt, b2 As Double
+        Dim T, TInner, ELEMS, OLEMS, rt, rtInner As Double
         Dim EtLargeDiameterElements, PlugDiaLargeEls, OutletAnnulusArea, OutInnerArea, PlugDiaInnerEls, ElementAreaLargeDiameterElements, ElementAreaInner As Double
         Dim PetTubeInner, PetTube, VelLargeEls, VelAnnulus, VelInnerZone, VelOuterZone As Double
         ''
@@ -44,20 +44,20 @@ Public Class FiberBedPressureCalc
         If InnerElementOD > App.ConstantLookup.agy(492) And InnerElementHt > App.ConstantLookup.agy(492) Then
             'SHELL & TUBE
             'Calc the element area of the inner elements
-            b1 = InnerElementOD - App.ConstantLookup.agy(69) * BedThickness
+            TInner = InnerElementOD - App.ConstantLookup.agy(69) * BedThickness
             ' Ri and Ro are reused for the inner elements, so the outer values are gone from here
             ' on. T is kept for the outer outlet area.
-            Ri = InnerElementOD - b1
-            Ro = InnerElementOD / b1
+            Ri = InnerElementOD - TInner
+            Ro = InnerElementOD / TInner
             If Ro > App.ConstantLookup.agy(492) Then
-                b2 = Ri / Math.Log(Ro)
+                rtInner = Ri / Math.Log(Ro)
             Else
-                b2 = App.ConstantLookup.agy(553)
+                rtInner = App.ConstantLookup.agy(553)
             End If
             OLEMS = InnerElementHt - BedThickness
             ' The same NoOfElements scales the inner area, so there is one inner element for each
             ' outer element.
-            ElementAreaInner = NoOfElements * (App.ConstantLookup.agy(1313) * b2 * OLEMS / App.ConstantLookup.agy(1085))
+            ElementAreaInner = NoOfElements * (App.ConstantLookup.agy(1313) * rtInner * OLEMS / App.ConstantLookup.agy(1085))
         End If
         EffectiveAreaFt2 = ElementAreaLargeDiameterElements + ElementAreaInner
         ' These are Double divisions, so a zero effective area gives Infinity or NaN, not an
@@ -160,9 +160,9 @@ Public Class FiberBedPressureCalc
             OutVelocityGlobal = VelAnnulus
             'Determine if there are any inner elements
             If InnerElementOD > App.ConstantLookup.agy(492) And InnerElementHt > App.ConstantLookup.agy(492) Then
-                ' b1 is set only when the same inner-element test passed above. That test must
-                ' stay identical to the earlier one, or b1 is read as 0.
-                PlugDiaInnerEls = NoOfElements * TrayFunc.CircleAreaCalc((b1 - App.ConstantLookup.agy(216)) / App.ConstantLookup.agy(1027))
+                ' TInner is set only when the same inner-element test passed above. That test must
+                ' stay identical to the earlier one, or TInner is read as 0.
+                PlugDiaInnerEls = NoOfElements * TrayFunc.CircleAreaCalc((TInner - App.ConstantLookup.agy(216)) / App.ConstantLookup.agy(1027))
                 EtLargeDiameterElements = NoOfElements * TrayFunc.CircleAreaCalc((InnerElementOD + App.ConstantLookup.agy(216)) / App.ConstantLookup.agy(1027))
                 ' In going forward flow through the shell and tube, the two flowpaths are NOT aligned in series like they are
                 ' for tangential outlets: hence, the velocities are area weighted
