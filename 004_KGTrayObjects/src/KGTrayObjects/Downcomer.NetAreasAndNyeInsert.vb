@@ -61,12 +61,12 @@ Partial Public Class Downcomer
 				Else
 					If isNoBoxx = True Then
 						If abg = TBC_IsosceleTray Then
-							TopNetAreaM2 = da.SgmAreaCalc(ha, TopWdtM - mvarEnvelopeWdtM, WallDistanceM)
+							TopNetAreaM2 = da.SgmAreaCalc(EnvelopeInnerDiaM, TopWdtM - mvarEnvelopeWdtM, WallDistanceM)
 						Else
 							' The strip between two segment widths. For example, TopEtoWDistM 0.5,
 							' mvarEnvelopeWdtM 0.05 and TopWdtM 0.2 give widths 0.65 and 0.45.
-							TopNetAreaM2 = da.SgmAreaCalc(ha, TopEtoWDistM + TopWdtM - mvarEnvelopeWdtM, WallDistanceM) _
-							- da.SgmAreaCalc(ha, TopEtoWDistM - mvarEnvelopeWdtM, WallDistanceM)
+							TopNetAreaM2 = da.SgmAreaCalc(EnvelopeInnerDiaM, TopEtoWDistM + TopWdtM - mvarEnvelopeWdtM, WallDistanceM) _
+							- da.SgmAreaCalc(EnvelopeInnerDiaM, TopEtoWDistM - mvarEnvelopeWdtM, WallDistanceM)
 						End If
 					Else
 						TopNetAreaM2 = BoxLgtM * TopWdtM
@@ -130,10 +130,10 @@ Partial Public Class Downcomer
 					End If
 				Else
 					If abg = TBC_IsosceleTray Then
-						BtmNetAreaM2 = da.SgmAreaCalc(ha, BtmWdtM - mvarEnvelopeWdtM, WallDistanceM)
+						BtmNetAreaM2 = da.SgmAreaCalc(EnvelopeInnerDiaM, BtmWdtM - mvarEnvelopeWdtM, WallDistanceM)
 					Else
-						BtmNetAreaM2 = da.SgmAreaCalc(ha, BtmEtoWDistM - mvarEnvelopeWdtM + BtmWdtM, WallDistanceM) _
-						- da.SgmAreaCalc(ha, BtmEtoWDistM - mvarEnvelopeWdtM, WallDistanceM)
+						BtmNetAreaM2 = da.SgmAreaCalc(EnvelopeInnerDiaM, BtmEtoWDistM - mvarEnvelopeWdtM + BtmWdtM, WallDistanceM) _
+						- da.SgmAreaCalc(EnvelopeInnerDiaM, BtmEtoWDistM - mvarEnvelopeWdtM, WallDistanceM)
 					End If
 				End If
 			Else

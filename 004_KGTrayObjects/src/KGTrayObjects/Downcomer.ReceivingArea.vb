@@ -223,10 +223,10 @@ Partial Public Class Downcomer
 #End Region
 
 #Region " DC/RCVG/WallThickness "
-    Private ReadOnly Property ha() As Double
+    Private ReadOnly Property EnvelopeInnerDiaM() As Double
         Get
             ' Width less both walls, e.g. mvarTwrDiaM 0.50 and mvarEnvelopeWdtM 0.01 give 0.48.
-            ha = mvarTwrDiaM - 2 * mvarEnvelopeWdtM
+            EnvelopeInnerDiaM = mvarTwrDiaM - 2 * mvarEnvelopeWdtM
 
         End Get
     End Property
