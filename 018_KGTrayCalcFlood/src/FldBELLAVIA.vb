@@ -9,48 +9,48 @@ Public Class FldBELLAVIA
     Friend Sub ComputeBellaviaFlood(ByVal wTr As wTray, ByVal wPnl As Panel, ByRef wRtPnl As wPnlRes,
                     Optional ByVal bReCalc As Boolean = False)
         '
-        Dim Dinh, Cinl, PrNew, FldLow, FucC, tmp, AmpleF As Double
+        Dim NetArea, LiqRate, VapFlux, FldLow, FldHigh, VapFluxCorr, DensFactor As Double
         Dim bRev As Boolean
         '
         If bReCalc Then
-            PrNew = wRtPnl.VapLoadPnlOnlyCFS / wPnl.GrossActiveAreaSqFt
+            VapFlux = wRtPnl.VapLoadPnlOnlyCFS / wPnl.GrossActiveAreaSqFt
         Else
-            PrNew = wRtPnl.VapLoadCFS / wPnl.CorrectedActiveAreaSqFt
+            VapFlux = wRtPnl.VapLoadCFS / wPnl.CorrectedActiveAreaSqFt
         End If
         '
         With wTr
-            ' For small towers PrNew is recomputed from VapLoadCFS even when bReCalc asked for the
+            ' For small towers VapFlux is recomputed from VapLoadCFS even when bReCalc asked for the
             ' panel-only load.
             If (.TwrDiaFt < ConstantTable.ap(385)) Then
-                Dinh = wPnl.CorrectedActiveAreaSqFt - ConstantTable.ap(386) * wPnl.FlowPathLgtFullFt
-                PrNew = wRtPnl.VapLoadCFS / Dinh
+                NetArea = wPnl.CorrectedActiveAreaSqFt - ConstantTable.ap(386) * wPnl.FlowPathLgtFullFt
+                VapFlux = wRtPnl.VapLoadCFS / NetArea
             End If
             '
             'Liquid rate in GPM per projected weir length
-            Cinl = wRtPnl.LiqRateWithoutMSDGPM / wPnl.WeirPrjLgtFt
-            ' A zero liquid rate makes PrNew / Cinl infinite and picks the vapor-only branch,
-            ' unless PrNew is also zero, which gives NaN and the other branch.
-            bRev = PrNew / Cinl > ConstantTable.ap(387)
+            LiqRate = wRtPnl.LiqRateWithoutMSDGPM / wPnl.WeirPrjLgtFt
+            ' A zero liquid rate makes VapFlux / LiqRate infinite and picks the vapor-only branch,
+            ' unless VapFlux is also zero, which gives NaN and the other branch.
+            bRev = VapFlux / LiqRate > ConstantTable.ap(387)
             '
             If bRev Then
-                wRtPnl.pctFldKRendabex960 = PrNew * ConstantTable.ap(20) / (ConstantTable.ap(388) * .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3))
+                wRtPnl.pctFldKRendabex960 = VapFlux * ConstantTable.ap(20) / (ConstantTable.ap(388) * .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3))
             Else
-                wRtPnl.pctFldKRendabex960 = ConstantTable.ap(389) * (PrNew + ConstantTable.ap(390) * Cinl) / .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3)
+                wRtPnl.pctFldKRendabex960 = ConstantTable.ap(389) * (VapFlux + ConstantTable.ap(390) * LiqRate) / .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3)
             End If
             '
-            AmpleF = .VapDensFact ^ ConstantTable.ap(6) / ConstantTable.ap(7)
-            ' AmpleF is clamped between ap(224) and ap(2) before it divides PrNew.
-            If (AmpleF > ConstantTable.ap(2)) Then AmpleF = ConstantTable.ap(2)
-            If (AmpleF < ConstantTable.ap(224)) Then AmpleF = ConstantTable.ap(224)
-            tmp = PrNew / AmpleF
-            ' Below ap(391), the result is interpolated linearly in Cinl from FldLow at zero to
-            ' FucC at ap(391), e.g. halfway at ap(391) / 2.
-            If If(Cinl <= ConstantTable.ap(391), 0, 1) = ConstantTable.ak(1) Then
-                FldLow = tmp * ConstantTable.ap(20) / (ConstantTable.ap(388) * .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3))
-                FucC = ConstantTable.ap(392) * (tmp + ConstantTable.ap(393)) / .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3)
-                wRtPnl.pctFldBELLAVIA = FldLow + Cinl * (FucC - FldLow) / ConstantTable.ap(391)
+            DensFactor = .VapDensFact ^ ConstantTable.ap(6) / ConstantTable.ap(7)
+            ' DensFactor is clamped between ap(224) and ap(2) before it divides VapFlux.
+            If (DensFactor > ConstantTable.ap(2)) Then DensFactor = ConstantTable.ap(2)
+            If (DensFactor < ConstantTable.ap(224)) Then DensFactor = ConstantTable.ap(224)
+            VapFluxCorr = VapFlux / DensFactor
+            ' Below ap(391), the result is interpolated linearly in LiqRate from FldLow at zero to
+            ' FldHigh at ap(391), e.g. halfway at ap(391) / 2.
+            If If(LiqRate <= ConstantTable.ap(391), 0, 1) = ConstantTable.ak(1) Then
+                FldLow = VapFluxCorr * ConstantTable.ap(20) / (ConstantTable.ap(388) * .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3))
+                FldHigh = ConstantTable.ap(392) * (VapFluxCorr + ConstantTable.ap(393)) / .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3)
+                wRtPnl.pctFldBELLAVIA = FldLow + LiqRate * (FldHigh - FldLow) / ConstantTable.ap(391)
             Else
-                wRtPnl.pctFldBELLAVIA = ConstantTable.ap(392) * (tmp + ConstantTable.ap(390) * Cinl) / .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3)
+                wRtPnl.pctFldBELLAVIA = ConstantTable.ap(392) * (VapFluxCorr + ConstantTable.ap(390) * LiqRate) / .SpacingFactor(wPnl.SpacingAboveIn, .VapDensLbFt3)
             End If
             '
             'corrections which apply to final results only
