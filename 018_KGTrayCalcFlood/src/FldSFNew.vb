@@ -15,23 +15,24 @@ Public Class FldSFNew
     ''' Jet flood by the RD method. The capacity at 10 percent entrainment, CbAt10, comes from FindQar
     ''' with the weir load as K, scaled by the root of the spacing over 24 in (SpacingMM in mm). The
     ''' entrainment follows Psi = 100 / (1 + 9 * (CbAt10 / Cb) ^ 4), which gives 10 percent at CbAt10,
-    ''' 50 percent at CbAt50 and 95 percent at CbAt95. Returns the percent of CbAt10; QV9 is the percent
-    ''' of CbAt95, QV95 the entrainment percent, QV52 CbAt10 and QV10 CbAt50 (ft/s).
+    ''' 50 percent at CbAt50 and 95 percent at CbAt95. Returns the percent of CbAt10; pctFld95Ent is
+    ''' the percent of CbAt95, pctEnt the entrainment percent, CbAt10FtS CbAt10 and CbAt50FtS CbAt50
+    ''' (ft/s).
     ''' </summary>
     Public Function JetFloodRD(ByVal TrayTypeNum As Short, ByVal blnBubbleProm As Boolean, ByVal CbFtS As Double, _
                                ByVal WeirLoadGpmFt As Double, ByVal Sigma As Double, ByVal RhoL As Double, ByVal RhoG As Double, _
                                ByVal NetRiseMM As Double, ByVal SpacingMM As Double, _
-                               ByRef QV9 As Double, ByRef QV95 As Double, ByRef QV52 As Double, ByRef QV10 As Double) As Double
+                               ByRef pctFld95Ent As Double, ByRef pctEnt As Double, ByRef CbAt10FtS As Double, ByRef CbAt50FtS As Double) As Double
         Const QLRef As Double = 0.5, ARef As Double = 0.01, CRef As Double = 0.5, Steep As Double = 4.0#
         Dim CbAt10 As Double, CbAt95 As Double
 
         CbAt10 = FindQar(1, RhoL, RhoG, NetRiseMM, Sigma, WeirLoadGpmFt, QLRef, ARef, CRef, 0) * Sqrt(SpacingMM / (24 * SC))
         CbAt95 = CbAt10 * (9 * 19) ^ (1 / Steep)
 
-        QV52 = CbAt10
-        QV10 = CbAt10 * 9 ^ (1 / Steep)
-        QV95 = 100 / (1 + 9 * (CbAt10 / CbFtS) ^ Steep)
-        QV9 = 100 * CbFtS / CbAt95
+        CbAt10FtS = CbAt10
+        CbAt50FtS = CbAt10 * 9 ^ (1 / Steep)
+        pctEnt = 100 / (1 + 9 * (CbAt10 / CbFtS) ^ Steep)
+        pctFld95Ent = 100 * CbFtS / CbAt95
         JetFloodRD = 100 * CbFtS / CbAt10
     End Function
 

@@ -31,9 +31,9 @@ Public Class fldMain
 #Region " Completing Panel Results "
     Public Sub FloodsCalc(ByVal Tray As wTray, ByVal Pnl As Panel, ByRef PnlRes As wPnlRes)
 
-        Dim pctFloodTemp As Double, isFloodValid As Boolean, Dh As Double, QV92 As Double
-        Dim QV9 As Double, PctFloodKER As Double, isFloodValidTemp As Boolean, QV95 As Double
-        Dim QV52 As Double, QV10 As Double
+        Dim pctFloodTemp As Double, isFloodValid As Boolean, Dh As Double, LiqRateMin As Double
+        Dim pctFloodAlt As Double, PctFloodKER As Double, isFloodValidTemp As Boolean, pctEntRD As Double
+        Dim CbAt10RD As Double, CbAt50RD As Double
         Dim PctFloodKERNye As Double, FRINye As Double, BELLAVIANye As Double
 
         With PnlRes
@@ -61,16 +61,16 @@ Public Class fldMain
                                                 .SurfTen, .LiqDensKgM3, .VapDensKgM3, _
                                                 .NetRiseIn * FC, _
                                                 Pnl.SpacingAboveIn * SC, _
-                                                QV9, QV95, QV52, QV10)
+                                                pctFloodAlt, pctEntRD, CbAt10RD, CbAt50RD)
 
                     ' Percent results are divided by SystemFactor while the Cb capacities are
                     ' multiplied by it. A factor below 1 therefore raises the flood percent and
                     ' lowers the capacity together.
                     PnlRes.PctFloodSFNew10Ent = pctFloodTemp / .SystemFactor
-                    PnlRes.PctEntSFNew = QV95 / .SystemFactor
-                    PnlRes.PctFloodSFNew95Ent = QV9 / .SystemFactor
-                    PnlRes.CbAt10SFNewFtS = QV52 * .SystemFactor
-                    PnlRes.CbAt50SFNewFtS = QV10 * .SystemFactor
+                    PnlRes.PctEntSFNew = pctEntRD / .SystemFactor
+                    PnlRes.PctFloodSFNew95Ent = pctFloodAlt / .SystemFactor
+                    PnlRes.CbAt10SFNewFtS = CbAt10RD * .SystemFactor
+                    PnlRes.CbAt50SFNewFtS = CbAt50RD * .SystemFactor
 
                     SFNewFld = Nothing
                 End If
@@ -177,12 +177,12 @@ Public Class fldMain
                 ' length and the larger percent is kept. For example, a 5 ft weir is rerun at
                 ' QLMin times 5 gpm.
                 If isFloodValidTemp = True And (PnlRes.LiqRateWithoutMSDGPM / Pnl.WeirLgtOutletFt) < QLMin Then
-                    QV92 = QLMin * Pnl.WeirLgtOutletFt
-                    QV9 = FanFld.CalcField117(Tray, Pnl, _
+                    LiqRateMin = QLMin * Pnl.WeirLgtOutletFt
+                    pctFloodAlt = FanFld.CalcField117(Tray, Pnl, _
                                     PnlRes, _
-                                    QV92, _
+                                    LiqRateMin, _
                                     Dh, isFloodValidTemp)
-                    If isFloodValidTemp = True Then If PnlRes.pctFldGFC < QV9 Then PnlRes.pctFldGFC = QV9
+                    If isFloodValidTemp = True Then If PnlRes.pctFldGFC < pctFloodAlt Then PnlRes.pctFldGFC = pctFloodAlt
 
                 End If
 
