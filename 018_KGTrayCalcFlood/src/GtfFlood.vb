@@ -11,15 +11,15 @@ Public Class GtfFlood
             '
             ' correlation inputs
             Dim inLLe, inLVe, inLRe, HoleFactorC, inOAo, inCapFact, RiseFact As Double
-            Dim WeirHt, LLo, XK1, FlowPathLength, xactArea As Double
+            Dim WeirLgt, ChordLgt, XK1, FlowWidth, xactArea As Double
             Dim ClrCoefX, ClrCoefAj, dADPD, inVSTR, SprayHtAjusted As Double
             Dim x, fx, xBound, xLow, xHigh, xTol, fPrev, xPrev As Double
             Dim iCalc, iNewtonsMax As Short
             Dim bRes As Boolean
             Dim inVBo, inWeirHtHtil, sTnr, inVAo, VAp, VAop, AreaShiftFact, AreaShiftMin As Double
-            Dim ArgZ2, ARGZ, AVP, VP1, SprayHt, VJc, ApOut, VLtd As Double
-            Dim RatioInv, VapTerm, inVJ1, GTFDenom, FmaxValue, inVJ, VapFloodFact As Double
-            Dim inHoleFactorC, EntrainArg, TRAT As Double
+            Dim ArgZ2, ARGZ, AVP, VP1, VapFlowArea, VJc, ApOut, VLtd As Double
+            Dim RatioInv, VapTerm, inVJ1, SprayHeight, FmaxValue, inVJ, VapFloodFact As Double
+            Dim FloodFactCorr, EntrainArg, TRAT As Double
             '
             TRAT = wRtPnl.VapRateCFS * .VapDensLbFt3 * ConstantTable.ap(21)
             bRes = ConstantTable.ak(0) <> 0
@@ -111,12 +111,12 @@ Public Class GtfFlood
                 End If
             End If
             '
-            WeirHt = wPnl.WeirLgtOutletFt * ConstantTable.ap(213)
-            LLo = wPnl.ChordLgtOutletFt * ConstantTable.ap(213)
+            WeirLgt = wPnl.WeirLgtOutletFt * ConstantTable.ap(213)
+            ChordLgt = wPnl.ChordLgtOutletFt * ConstantTable.ap(213)
             ' Weir length is limited to the chord length, which also keeps the ratio used in ARGZ
             ' at or above 1.
-            If (WeirHt > LLo) Then
-                WeirHt = LLo
+            If (WeirLgt > ChordLgt) Then
+                WeirLgt = ChordLgt
             End If
             XK1 = wPnl.DcmOutTopWdtFt * wRtPnl.rtDcmVapFlow     ' DCM outlet width times DCM outlet vapor rate
             inCapFact = ConstantTable.ap(2)
@@ -125,7 +125,7 @@ Public Class GtfFlood
                 inCapFact = ConstantTable.ap(357)
             End If
             '
-            FlowPathLength = ConstantTable.ap(213) * wPnl.CorrectedActiveAreaSqFt / wPnl.FlowPathLgtFt
+            FlowWidth = ConstantTable.ap(213) * wPnl.CorrectedActiveAreaSqFt / wPnl.FlowPathLgtFt
             xactArea = wPnl.pctOpenArea / ConstantTable.ap(20)
             '
             If (xactArea > ConstantTable.ap(358)) Then xactArea = ConstantTable.ap(358)
@@ -160,9 +160,9 @@ Public Class GtfFlood
                 ' value feeds the spacing clearance under the square root in VLtd.
                 If (inWeirHtHtil > wPnl.SpacingAboveIn) Then inWeirHtHtil = ConstantTable.ap(370) * wPnl.SpacingAboveIn
 
-                sTnr = x * wRtPnl.LiqRateWithoutMSDGPM / WeirHt
+                sTnr = x * wRtPnl.LiqRateWithoutMSDGPM / WeirLgt
                 If (sTnr > ConstantTable.ap(20)) Then sTnr = ConstantTable.ap(20)
-                inVAo = x * wRtPnl.LiqRateWithoutMSDGPM / FlowPathLength
+                inVAo = x * wRtPnl.LiqRateWithoutMSDGPM / FlowWidth
 
                 If (.intValveTypeNum = ConstantTable.ak(15)) Then
                     VAp = inVSTR * ClrCoefAj * (ConstantTable.ap(371) + ConstantTable.ap(372) * xactArea * xactArea / (ClrCoefX * Math.Exp(ConstantTable.ap(373) * sTnr)))
@@ -201,13 +201,13 @@ Public Class GtfFlood
                 End If
                 ' After the clamp at the top, the length ratio is 1 unless the chord is shorter,
                 ' e.g. a 4 ft weir with a 3 ft chord gives 1.33.
-                ARGZ = dADPD * sTnr * (wPnl.WeirLgtOutletFt * ConstantTable.ap(213) / WeirHt) * ConstantTable.ap(76)
+                ARGZ = dADPD * sTnr * (wPnl.WeirLgtOutletFt * ConstantTable.ap(213) / WeirLgt) * ConstantTable.ap(76)
 
                 ARGZ = ARGZ * AreaShiftFact
                 AVP = VAp / Math.Pow(wPnl.OpenAreaSqFt, ConstantTable.ap(35))
                 VP1 = VAop / Math.Pow(wPnl.CorrectedActiveAreaSqFt, ConstantTable.ap(35))
-                SprayHt = wPnl.CorrectedActiveAreaSqFt + ArgZ2 * wPnl.DcmOutTopNetAreaSqFt * wRtPnl.rtDcmVapFlow
-                VJc = ARGZ / (SprayHt * SprayHt)
+                VapFlowArea = wPnl.CorrectedActiveAreaSqFt + ArgZ2 * wPnl.DcmOutTopNetAreaSqFt * wRtPnl.rtDcmVapFlow
+                VJc = ARGZ / (VapFlowArea * VapFlowArea)
                 ApOut = SprayHtAjusted / Math.Pow(wPnl.FreeAreaSqFt, ConstantTable.ap(35))
                 VLtd = ConstantTable.ap(381) * Math.Sqrt(.LiqDensLbFt3 * .VapDensLbFt3 * (wPnl.SpacingAboveIn - inWeirHtHtil) / (AVP + VP1 + VJc + ApOut))
                 If iCalc = ConstantTable.ak(1) Then
@@ -223,11 +223,11 @@ Public Class GtfFlood
                     inVJ1 = Math.Pow(ConstantTable.ap(2) - RatioInv, ConstantTable.ap(368))
                     inVJ1 = .LiqDensLbFt3 * .VapDensLbFt3 * (inWeirHtHtil + inVJ1 * ConstantTable.ap(358) * wPnl.WeirHtIn)
 
-                    GTFDenom = VapTerm * (HoleFactorC * AVP + HoleFactorC * VP1 + VJc) + inVJ1
+                    SprayHeight = VapTerm * (HoleFactorC * AVP + HoleFactorC * VP1 + VJc) + inVJ1
 
                     FmaxValue = .LiqDensLbFt3 * .VapDensLbFt3 - VapTerm * (ApOut / wPnl.SpacingAboveIn)
 
-                    GTFDenom = GTFDenom / FmaxValue
+                    SprayHeight = SprayHeight / FmaxValue
 
                     inVJ = VapTerm * (inOAo / RatioInv) * (AVP + VP1 + VJc) + inVJ1
 
@@ -235,12 +235,12 @@ Public Class GtfFlood
 
                     ' Spray height takes the larger of the two scaled terms; both share FmaxValue,
                     ' and a zero FmaxValue gives an infinite or NaN result.
-                    If (inVJ > GTFDenom) Then
-                        GTFDenom = inVJ
+                    If (inVJ > SprayHeight) Then
+                        SprayHeight = inVJ
                     End If
                     ' SprayHtIn and VapFloodFact are set only on the first pass; later iterations
                     ' change x but not these two values.
-                    wRtPnl.SprayHtIn = GTFDenom
+                    wRtPnl.SprayHtIn = SprayHeight
                     VapFloodFact = ConstantTable.ap(20) / x
                     ' With constant liquid the balance is not iterated, and x stays the first-pass
                     ' ratio.
@@ -262,11 +262,11 @@ Public Class GtfFlood
                 ' Flood percent is inversely proportional to x; the iterated x is used here, not
                 ' the first-pass one behind VapFloodFact.
                 wRtPnl.pctFldGTF = ConstantTable.ap(20) / x / .SystemFactor
-                inHoleFactorC = VapFloodFact / .SystemFactor
+                FloodFactCorr = VapFloodFact / .SystemFactor
                 ' Floor on the system-corrected flood factor, which is later a divisor in
                 ' EntrainArg.
-                If If(inHoleFactorC <= ConstantTable.ap(1), 0, 1) = ConstantTable.ak(1) Then inHoleFactorC = ConstantTable.ap(1)
-                EntrainArg = (ConstantTable.ap(382) * wRtPnl.VapLoadCFS * (ConstantTable.ap(2) - ConstantTable.ap(20) / inHoleFactorC) * (ConstantTable.ap(383) + ConstantTable.ap(24) * Math.Sqrt(wRtPnl.LiqRateWithoutMSDGPM / WeirHt)) / (wPnl.CorrectedActiveAreaSqFt * Math.Pow(.DensDiffLbFt3 / .VapDensLbFt3, ConstantTable.ap(12))))
+                If If(FloodFactCorr <= ConstantTable.ap(1), 0, 1) = ConstantTable.ak(1) Then FloodFactCorr = ConstantTable.ap(1)
+                EntrainArg = (ConstantTable.ap(382) * wRtPnl.VapLoadCFS * (ConstantTable.ap(2) - ConstantTable.ap(20) / FloodFactCorr) * (ConstantTable.ap(383) + ConstantTable.ap(24) * Math.Sqrt(wRtPnl.LiqRateWithoutMSDGPM / WeirLgt)) / (wPnl.CorrectedActiveAreaSqFt * Math.Pow(.DensDiffLbFt3 / .VapDensLbFt3, ConstantTable.ap(12))))
                 ' Large exponents take a fixed value in place of Math.Exp, so the entrainment term
                 ' stays finite.
                 If (EntrainArg > ConstantTable.ap(380)) Then
@@ -275,7 +275,7 @@ Public Class GtfFlood
                     EntrainArg = Math.Exp(EntrainArg)
                 End If
                 '
-                EntrainArg = EntrainArg * TRAT / (inHoleFactorC * ConstantTable.ap(0))
+                EntrainArg = EntrainArg * TRAT / (FloodFactCorr * ConstantTable.ap(0))
                 ' Entrainment is a percent of the liquid mass rate; a zero liquid rate or flow
                 ' ratio divides by zero.
                 wRtPnl.pctEntrainmentGTF = ConstantTable.ap(20) * EntrainArg / (.LiqRateLbHr * wRtPnl.rtLiqFlow)
