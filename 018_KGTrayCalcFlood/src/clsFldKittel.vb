@@ -269,7 +269,7 @@ Public Class clsFldKittel
       Dim ConstA As Double, ConstB As Double, ConstC As Double, ConstD As Double
       Dim FcBase As Double, FcOpen As Double, FcSpacingRef As Double, FcSpacingAdj As Double
       Dim FcSpacingAdjCT As Double, FcSpacingAdjRT As Double, SpacingExp As Double
-      Dim PctOpenArea As DockStyle
+      Dim PctOpenArea As Integer
       Dim FcOpenHigh As Double, FcOpenLow As Double, FcInterpLow As Double, FcInterpHigh As Double
       ' This first lookup is replaced in every case below. For type offsets other than 0, 1, 2, 4,
       ' 5 and 6 no case matches, and JetFloodCT and JetFloodRT are left as passed in.
@@ -296,13 +296,13 @@ Public Class clsFldKittel
                ' 13.5 becomes 14). Values above ap(456) are replaced by ak(30). The spacing
                ' exponent is therefore read at a rounded open area, while FcOpen uses the
                ' unrounded one.
-               PctOpenArea = CType(CInt(PctOpenCT), DockStyle)
-               If PctOpenCT > ConstantTable.ap(456) Then PctOpenArea = CType(ConstantTable.ak(30), DockStyle)
-               KitIndex = GenEngr.intKittelIndex(intKittelType, ConstantTable.ak(0) <> 0, ConstantTable.ap(287), CInt(PctOpenArea))
+               PctOpenArea = CInt(PctOpenCT)
+               If PctOpenCT > ConstantTable.ap(456) Then PctOpenArea = ConstantTable.ak(30)
+               KitIndex = GenEngr.intKittelIndex(intKittelType, ConstantTable.ak(0) <> 0, ConstantTable.ap(287), PctOpenArea)
                GenEngr.GetKittelConstants(KitIndex, ConstA, ConstB, ConstC, ConstD, ConstD, ConstD, ConstD, ConstD)
                FcSpacingRef = ConstA / (ConstantTable.ap(2) + ConstB * LiqLoadAACTGpmFt2 + ConstC / LiqLoadAACTGpmFt2)
 
-               KitIndex = GenEngr.intKittelIndex(intKittelType, ConstantTable.ak(0) <> 0, ConstantTable.ap(248), CInt(PctOpenArea))
+               KitIndex = GenEngr.intKittelIndex(intKittelType, ConstantTable.ak(0) <> 0, ConstantTable.ap(248), PctOpenArea)
                GenEngr.GetKittelConstants(KitIndex, ConstA, ConstB, ConstC, ConstD, ConstD, ConstD, ConstD, ConstD)
                FcSpacingAdjCT = ConstA / (ConstantTable.ap(2) + ConstB * LiqLoadAACTGpmFt2 + ConstC / LiqLoadAACTGpmFt2)
                'LOG_OF_POWER_LAW
@@ -346,14 +346,14 @@ Public Class clsFldKittel
             If TSInRT = ConstantTable.ap(287) Then
                FcBase = FcOpen
             Else
-               PctOpenArea = CType(CInt(PctOpenRT), DockStyle)
-               If PctOpenRT > ConstantTable.ap(456) Then PctOpenArea = CType(ConstantTable.ak(30), DockStyle)
+               PctOpenArea = CInt(PctOpenRT)
+               If PctOpenRT > ConstantTable.ap(456) Then PctOpenArea = ConstantTable.ak(30)
 
-               KitIndex = GenEngr.intKittelIndex(intKittelType, ConstantTable.ak(1) <> 0, ConstantTable.ap(287), CInt(PctOpenArea))
+               KitIndex = GenEngr.intKittelIndex(intKittelType, ConstantTable.ak(1) <> 0, ConstantTable.ap(287), PctOpenArea)
                GenEngr.GetKittelConstants(KitIndex, ConstA, ConstB, ConstC, ConstD, ConstD, ConstD, ConstD, ConstD)
                FcSpacingRef = ConstA / (ConstantTable.ap(2) + ConstB * LiqLoadAARTGpmFt2 + ConstC / LiqLoadAARTGpmFt2)
 
-               KitIndex = GenEngr.intKittelIndex(intKittelType, ConstantTable.ak(1) <> 0, ConstantTable.ap(460), CInt(PctOpenArea))
+               KitIndex = GenEngr.intKittelIndex(intKittelType, ConstantTable.ak(1) <> 0, ConstantTable.ap(460), PctOpenArea)
                GenEngr.GetKittelConstants(KitIndex, ConstA, ConstB, ConstC, ConstD, ConstD, ConstD, ConstD, ConstD)
                FcSpacingAdjRT = ConstA / (ConstantTable.ap(2) + ConstB * LiqLoadAARTGpmFt2 + ConstC / LiqLoadAARTGpmFt2)
                'LOG_OF_POWER_LAW
@@ -389,16 +389,16 @@ Public Class clsFldKittel
             If TSInCT = ConstantTable.ap(287) Then
                FcBase = FcOpen
             Else
-               PctOpenArea = CType(CInt(PctOpenCT), DockStyle)
-               If PctOpenCT > ConstantTable.ap(456) Then PctOpenArea = CType(ConstantTable.ak(30), DockStyle)
+               PctOpenArea = CInt(PctOpenCT)
+               If PctOpenCT > ConstantTable.ap(456) Then PctOpenArea = ConstantTable.ak(30)
 
                ' The spacing exponent for offset 1 is read from the ak(30) type's tables, not from
                ' intKittelType's own.
-               KitIndex = GenEngr.intKittelIndex(CShort(ConstantTable.ak(30)), ConstantTable.ak(0) <> 0, ConstantTable.ap(287), CInt(PctOpenArea))
+               KitIndex = GenEngr.intKittelIndex(CShort(ConstantTable.ak(30)), ConstantTable.ak(0) <> 0, ConstantTable.ap(287), PctOpenArea)
                GenEngr.GetKittelConstants(KitIndex, ConstA, ConstB, ConstC, ConstD, ConstD, ConstD, ConstD, ConstD)
                FcSpacingRef = ConstA / (ConstantTable.ap(2) + ConstB * LiqLoadAACTGpmFt2 + ConstC / LiqLoadAACTGpmFt2)
 
-               KitIndex = GenEngr.intKittelIndex(CShort(ConstantTable.ak(30)), ConstantTable.ak(0) <> 0, ConstantTable.ap(248), CInt(PctOpenArea))
+               KitIndex = GenEngr.intKittelIndex(CShort(ConstantTable.ak(30)), ConstantTable.ak(0) <> 0, ConstantTable.ap(248), PctOpenArea)
                GenEngr.GetKittelConstants(KitIndex, ConstA, ConstB, ConstC, ConstD, ConstD, ConstD, ConstD, ConstD)
                FcSpacingAdjCT = ConstA / (ConstantTable.ap(2) + ConstB * LiqLoadAACTGpmFt2 + ConstC / LiqLoadAACTGpmFt2)
 
@@ -431,14 +431,14 @@ Public Class clsFldKittel
             If TSInRT = ConstantTable.ap(287) Then
                FcBase = FcOpen
             Else
-               PctOpenArea = CType(CInt(PctOpenRT), DockStyle)
-               If PctOpenRT > ConstantTable.ap(456) Then PctOpenArea = CType(ConstantTable.ak(30), DockStyle)
+               PctOpenArea = CInt(PctOpenRT)
+               If PctOpenRT > ConstantTable.ap(456) Then PctOpenArea = ConstantTable.ak(30)
 
-               KitIndex = GenEngr.intKittelIndex(CShort(ConstantTable.ak(30)), ConstantTable.ak(1) <> 0, ConstantTable.ap(287), CInt(PctOpenArea))
+               KitIndex = GenEngr.intKittelIndex(CShort(ConstantTable.ak(30)), ConstantTable.ak(1) <> 0, ConstantTable.ap(287), PctOpenArea)
                GenEngr.GetKittelConstants(KitIndex, ConstA, ConstB, ConstC, ConstD, ConstD, ConstD, ConstD, ConstD)
                FcSpacingRef = ConstA / (ConstantTable.ap(2) + ConstB * LiqLoadAARTGpmFt2 + ConstC / LiqLoadAARTGpmFt2)
 
-               KitIndex = GenEngr.intKittelIndex(CShort(ConstantTable.ak(30)), ConstantTable.ak(1) <> 0, ConstantTable.ap(460), CInt(PctOpenArea))
+               KitIndex = GenEngr.intKittelIndex(CShort(ConstantTable.ak(30)), ConstantTable.ak(1) <> 0, ConstantTable.ap(460), PctOpenArea)
                GenEngr.GetKittelConstants(KitIndex, ConstA, ConstB, ConstC, ConstD, ConstD, ConstD, ConstD, ConstD)
                FcSpacingAdjRT = ConstA / (ConstantTable.ap(2) + ConstB * LiqLoadAARTGpmFt2 + ConstC / LiqLoadAARTGpmFt2)
 
