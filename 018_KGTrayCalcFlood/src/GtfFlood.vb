@@ -16,12 +16,12 @@ Public Class GtfFlood
             Dim x, fx, xBound, xLow, xHigh, xTol, fPrev, xPrev As Double
             Dim iCalc, iNewtonsMax As Short
             Dim bRes As Boolean
-            Dim inVBo, inWeirHtHtil, sTnr, inVAo, VAp, VAop, AreaShiftFact, AreaShiftMin As Double
+            Dim inVBo, inWeirHtHtil, WeirLoad, inVAo, VAp, VAop, AreaShiftFact, AreaShiftMin As Double
             Dim ArgZ2, ARGZ, AVP, VP1, VapFlowArea, VJc, ApOut, VLtd As Double
             Dim RatioInv, VapTerm, inVJ1, SprayHeight, FmaxValue, inVJ, VapFloodFact As Double
-            Dim FloodFactCorr, EntrainArg, TRAT As Double
+            Dim FloodFactCorr, EntrainArg, VapMassRate As Double
             '
-            TRAT = wRtPnl.VapRateCFS * .VapDensLbFt3 * ConstantTable.ap(21)
+            VapMassRate = wRtPnl.VapRateCFS * .VapDensLbFt3 * ConstantTable.ap(21)
             bRes = ConstantTable.ak(0) <> 0
             '
             inOAo = ConstantTable.ap(2) + wPnl.HoleAreaSqFt / wPnl.CorrectedActiveAreaSqFt
@@ -148,9 +148,9 @@ Public Class GtfFlood
             xTol = ConstantTable.ap(324)
             iCalc = CShort(ConstantTable.ak(1))
 
-            ' First pass (iCalc = ak(1)) takes x directly as VLtd / TRAT and records spray height;
-            ' later passes hand fx = x - VLtd / TRAT to TrayFunc.Iterate, which moves x toward the
-            ' point where the two agree.
+            ' First pass (iCalc = ak(1)) takes x directly as VLtd / VapMassRate and records spray
+            ' height; later passes hand fx = x - VLtd / VapMassRate to TrayFunc.Iterate, which moves x
+            ' toward the point where the two agree.
             Do
                 ' The liquid load is scaled by the current x, so VLtd depends on x and the balance
                 ' above has to be solved rather than evaluated once.
@@ -160,15 +160,15 @@ Public Class GtfFlood
                 ' value feeds the spacing clearance under the square root in VLtd.
                 If (inWeirHtHtil > wPnl.SpacingAboveIn) Then inWeirHtHtil = ConstantTable.ap(370) * wPnl.SpacingAboveIn
 
-                sTnr = x * wRtPnl.LiqRateWithoutMSDGPM / WeirLgt
-                If (sTnr > ConstantTable.ap(20)) Then sTnr = ConstantTable.ap(20)
+                WeirLoad = x * wRtPnl.LiqRateWithoutMSDGPM / WeirLgt
+                If (WeirLoad > ConstantTable.ap(20)) Then WeirLoad = ConstantTable.ap(20)
                 inVAo = x * wRtPnl.LiqRateWithoutMSDGPM / FlowWidth
 
                 If (.intValveTypeNum = ConstantTable.ak(15)) Then
-                    VAp = inVSTR * ClrCoefAj * (ConstantTable.ap(371) + ConstantTable.ap(372) * xactArea * xactArea / (ClrCoefX * Math.Exp(ConstantTable.ap(373) * sTnr)))
+                    VAp = inVSTR * ClrCoefAj * (ConstantTable.ap(371) + ConstantTable.ap(372) * xactArea * xactArea / (ClrCoefX * Math.Exp(ConstantTable.ap(373) * WeirLoad)))
                     VAop = ConstantTable.ap(374) * ClrCoefAj * inVAo * inVSTR
                 Else
-                    VAp = inCapFact * ClrCoefAj * (ConstantTable.ap(375) * inLLe + inLVe * ConstantTable.ap(376) * xactArea * xactArea / (ClrCoefX * Math.Exp(ConstantTable.ap(210) * sTnr)))
+                    VAp = inCapFact * ClrCoefAj * (ConstantTable.ap(375) * inLLe + inLVe * ConstantTable.ap(376) * xactArea * xactArea / (ClrCoefX * Math.Exp(ConstantTable.ap(210) * WeirLoad)))
                     VAop = inLRe * ConstantTable.ap(377) * ClrCoefAj * inVAo
                 End If
 
@@ -201,7 +201,7 @@ Public Class GtfFlood
                 End If
                 ' After the clamp at the top, the length ratio is 1 unless the chord is shorter,
                 ' e.g. a 4 ft weir with a 3 ft chord gives 1.33.
-                ARGZ = dADPD * sTnr * (wPnl.WeirLgtOutletFt * ConstantTable.ap(213) / WeirLgt) * ConstantTable.ap(76)
+                ARGZ = dADPD * WeirLoad * (wPnl.WeirLgtOutletFt * ConstantTable.ap(213) / WeirLgt) * ConstantTable.ap(76)
 
                 ARGZ = ARGZ * AreaShiftFact
                 AVP = VAp / Math.Pow(wPnl.OpenAreaSqFt, ConstantTable.ap(35))
@@ -211,14 +211,14 @@ Public Class GtfFlood
                 ApOut = SprayHtAjusted / Math.Pow(wPnl.FreeAreaSqFt, ConstantTable.ap(35))
                 VLtd = ConstantTable.ap(381) * Math.Sqrt(.LiqDensLbFt3 * .VapDensLbFt3 * (wPnl.SpacingAboveIn - inWeirHtHtil) / (AVP + VP1 + VJc + ApOut))
                 If iCalc = ConstantTable.ak(1) Then
-                    x = VLtd / TRAT
+                    x = VLtd / VapMassRate
                     RatioInv = ConstantTable.ap(2) / x
                     ' RatioInv is capped, and it sets the base of the power in inVJ1.
                     If (RatioInv > ConstantTable.ap(2)) Then
                         RatioInv = ConstantTable.ap(2)
                     End If
 
-                    VapTerm = Math.Pow(TRAT / ConstantTable.ap(381), ConstantTable.ap(35))
+                    VapTerm = Math.Pow(VapMassRate / ConstantTable.ap(381), ConstantTable.ap(35))
 
                     inVJ1 = Math.Pow(ConstantTable.ap(2) - RatioInv, ConstantTable.ap(368))
                     inVJ1 = .LiqDensLbFt3 * .VapDensLbFt3 * (inWeirHtHtil + inVJ1 * ConstantTable.ap(358) * wPnl.WeirHtIn)
@@ -246,7 +246,7 @@ Public Class GtfFlood
                     ' ratio.
                     If (.isConstLiq) Then Exit Do
                 Else
-                    fx = x - VLtd / TRAT
+                    fx = x - VLtd / VapMassRate
                     If (Me.TrayFunc.Iterate(x, fx, xBound, xLow, xHigh, xTol, iNewtonsMax, fPrev, xPrev) > ConstantTable.ak(1)) Then Exit Do
                     ' If this pass is reached without Iterate signalling an exit, GTF flood is set
                     ' to a fixed value and bRes is reset.
@@ -275,7 +275,7 @@ Public Class GtfFlood
                     EntrainArg = Math.Exp(EntrainArg)
                 End If
                 '
-                EntrainArg = EntrainArg * TRAT / (FloodFactCorr * ConstantTable.ap(0))
+                EntrainArg = EntrainArg * VapMassRate / (FloodFactCorr * ConstantTable.ap(0))
                 ' Entrainment is a percent of the liquid mass rate; a zero liquid rate or flow
                 ' ratio divides by zero.
                 wRtPnl.pctEntrainmentGTF = ConstantTable.ap(20) * EntrainArg / (.LiqRateLbHr * wRtPnl.rtLiqFlow)

@@ -31,8 +31,8 @@ Public Class TrayFloodCalculator
         Dim e As Double
         Dim M As Double
         Dim whddbm As Double
-        Dim BvDiseXLtd As Double
-        Dim F04 As Double
+        Dim LiqRateLtd As Double
+        Dim VapLiqRatio As Double
         Dim F03 As Double
         Dim GpExpPart As Double
         Dim IterationsCnt As Short
@@ -45,7 +45,7 @@ Public Class TrayFloodCalculator
         Dim LiqRate As Double
         Dim vfr As Double
         Dim VapLd As Double
-        Dim HdBrg As Double
+        Dim DisengHt As Double
 
 
         'call this function if Calculation Procedure = Flooding
@@ -84,8 +84,8 @@ Public Class TrayFloodCalculator
         LiqRate = oPanelResults.LiqRateWithoutMSDGPM / oPanel.WeirPrjLgtFt
 
         'find the minimum of the disengagement zone and the upper limit
-        HdBrg = oPanel.SpacingAboveIn
-        If HdBrg > ConstantTable.ap(253) Then HdBrg = ConstantTable.ap(253)
+        DisengHt = oPanel.SpacingAboveIn
+        If DisengHt > ConstantTable.ap(253) Then DisengHt = ConstantTable.ap(253)
 
         'modify velocity to include density factor for KERM if non-ideal density
         VDb = oTray.VapDensFact ^ ConstantTable.ap(6) / ConstantTable.ap(7)
@@ -114,16 +114,16 @@ Public Class TrayFloodCalculator
         End If
 
         'limit liquid rate per liquid backflow limit
-        BvDiseXLtd = ((HdBrg - oPanel.WeirHtIn) / whddbm) ^ ConstantTable.ap(365)
-        ' Keeps LiqRate below the backflow limit so F04 stays within the correlation's range.
-        If (If(Not (LiqRate >= BvDiseXLtd), 1, 0)) = ConstantTable.ak(1) Then LiqRate = BvDiseXLtd - ConstantTable.ap(2)
+        LiqRateLtd = ((DisengHt - oPanel.WeirHtIn) / whddbm) ^ ConstantTable.ap(365)
+        ' Keeps LiqRate below the backflow limit so VapLiqRatio stays within the correlation's range.
+        If (If(Not (LiqRate >= LiqRateLtd), 1, 0)) = ConstantTable.ak(1) Then LiqRate = LiqRateLtd - ConstantTable.ap(2)
 
-        F04 = VFRCFS / LiqRate
+        VapLiqRatio = VFRCFS / LiqRate
         ' F03 is scratch here and is overwritten inside the loop and again after it.
-        F03 = ConstantTable.ap(2) / BvDiseXLtd
+        F03 = ConstantTable.ap(2) / LiqRateLtd
 
         'now iterate for KER Ideal using the performance equation
-        Gp = ConstantTable.ap(213) * (F04 / F03) ^ ConstantTable.ap(35) / funcs.Gc / HdBrg
+        Gp = ConstantTable.ap(213) * (VapLiqRatio / F03) ^ ConstantTable.ap(35) / funcs.Gc / DisengHt
         GpExpPart = L2 * Gp ^ M
         ErrLq = ConstantTable.ap(47)       'set lower limit for difference between KERM and the equation that must be True for an answer
         DvGpp = ConstantTable.ap(9)
@@ -152,7 +152,7 @@ Public Class TrayFloodCalculator
         ' Back-solves Gpp from the converged DvGpp using the same L2 and M as the residual, so the
         ' two formulas must stay paired.
         F03 = (ConstantTable.ap(2) - DvGpp) * DvGpp ^ (M - ConstantTable.ap(2)) / L2
-        Gpp = funcs.Gc * HdBrg / ConstantTable.ap(213) * F03 ^ (ConstantTable.ap(2) / M)
+        Gpp = funcs.Gc * DisengHt / ConstantTable.ap(213) * F03 ^ (ConstantTable.ap(2) / M)
         ' VDb and BoverF were divided out of the vapor flux, so they are multiplied back here;
         ' changing either scaling means changing both places.
         VDH = Math.Sqrt(Gpp) * VDb * BoverF
