@@ -32,8 +32,7 @@ Friend NotInheritable Class ChildrenNode
         End Get
     End Property
     Private Function BuildChildrenText() As String
-        Dim missing As Boolean = _text Is Nothing
-        If missing Then
+        If _text Is Nothing Then
             _text = If(Inner, JoinText(_children), "")
         End If
         Return _text

@@ -36,8 +36,7 @@ Friend NotInheritable Class DepthNode
             Dim builder As New StringBuilder()
             builder.Append(Messages.GetString("", 59885))
             For index As Integer = 0 To _depth - 1
-                Dim notLast As Boolean = index < _depth - 1
-                If notLast Then
+                If index < _depth - 1 Then
                     builder.Append(Messages.GetString("", 63132))
                 End If
             Next

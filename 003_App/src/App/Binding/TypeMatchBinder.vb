@@ -37,13 +37,11 @@ Friend NotInheritable Class TypeMatchBinder
     Public Overrides Function BindToMethod(ByVal bindingAttr As BindingFlags, ByVal match() As System.Reflection.MethodBase, ByRef args() As Object, ByVal modifiers() As System.Reflection.ParameterModifier, ByVal culture As System.Globalization.CultureInfo, ByVal names() As String, <System.Runtime.InteropServices.Out()> ByRef state As Object) As System.Reflection.MethodBase
         state = Nothing
         For Each candidate As System.Reflection.MethodBase In match
-            Dim skip As Boolean = _isGeneric <> candidate.IsGenericMethodDefinition
-            Select Case Not skip
+            Select Case _isGeneric = candidate.IsGenericMethodDefinition
                 Case True
                     Dim parameters() As ParameterInfo
                     parameters = candidate.GetParameters()
-                    Dim matches As Boolean = ArgumentsMatch(parameters, args)
-                    Select Case matches
+                    Select Case ArgumentsMatch(parameters, args)
                         Case True
                             Return candidate
                     End Select
@@ -65,11 +63,9 @@ Friend NotInheritable Class TypeMatchBinder
     End Sub
     Public Overrides Function SelectMethod(ByVal bindingAttr As BindingFlags, ByVal match() As System.Reflection.MethodBase, ByVal types() As Type, ByVal modifiers() As System.Reflection.ParameterModifier) As System.Reflection.MethodBase
         For Each candidate As System.Reflection.MethodBase In match
-            Dim skip As Boolean = _isGeneric <> candidate.IsGenericMethodDefinition
-
             Dim parameters() As ParameterInfo
 
-            Select Case skip
+            Select Case _isGeneric <> candidate.IsGenericMethodDefinition
                 Case True
                     Continue For
             End Select
@@ -77,8 +73,7 @@ Friend NotInheritable Class TypeMatchBinder
             Select Case If(_isGeneric, 0, 1)
                 Case 0
                     Dim genericArguments() As Type = candidate.GetGenericArguments()
-                    Dim countDiffers As Boolean = genericArguments.Length <> _typeArguments.Length
-                    Select Case countDiffers
+                    Select Case genericArguments.Length <> _typeArguments.Length
                         Case True
                             Continue For
                     End Select
@@ -87,8 +82,7 @@ Friend NotInheritable Class TypeMatchBinder
             Select Case If(TypeOf candidate Is MethodInfo, 0, 1)
                 Case 0
                     Dim method As MethodInfo = DirectCast(candidate, MethodInfo)
-                    Dim makeGeneric As Boolean = _isGeneric
-                    Select Case makeGeneric
+                    Select Case _isGeneric
                         Case True
                             Try
                                 method = method.MakeGenericMethod(_typeArguments)
@@ -97,16 +91,14 @@ Friend NotInheritable Class TypeMatchBinder
                                 Continue For
                             End Try
                     End Select
-                    Dim returnMatches As Boolean = _returnType Is Nothing OrElse method.ReturnType.Equals(_returnType)
-                    Select Case returnMatches
+                    Select Case _returnType Is Nothing OrElse method.ReturnType.Equals(_returnType)
                         Case False
                             Continue For
                     End Select
             End Select
 
             parameters = candidate.GetParameters()
-            Dim matches As Boolean = ParametersMatch(parameters, types)
-            Select Case matches
+            Select Case ParametersMatch(parameters, types)
                 Case False
                     Continue For
             End Select
@@ -127,26 +119,22 @@ Friend NotInheritable Class TypeMatchBinder
     End Function
 
     Private Function ArgumentsMatch(ByVal parameters() As System.Reflection.ParameterInfo, ByVal args() As Object) As Boolean
-        Dim lengthDiffers As Boolean = parameters.Length <> args.Length
-        If lengthDiffers Then
+        If parameters.Length <> args.Length Then
             Return False
         End If
         For index As Integer = 0 To parameters.Length - 1
-            Dim differs As Boolean = Not parameters(index).ParameterType.Equals(args(index).GetType())
-            If differs Then
+            If Not parameters(index).ParameterType.Equals(args(index).GetType()) Then
                 Return False
             End If
         Next
         Return True
     End Function
     Private Shared Function ParametersMatch(ByVal parameters() As System.Reflection.ParameterInfo, ByVal types() As Type) As Boolean
-        Dim lengthDiffers As Boolean = parameters.Length <> types.Length
-        If lengthDiffers Then
+        If parameters.Length <> types.Length Then
             Return False
         End If
         For index As Integer = 0 To parameters.Length - 1
-            Dim differs As Boolean = Not parameters(index).ParameterType.Equals(types(index))
-            If differs Then
+            If Not parameters(index).ParameterType.Equals(types(index)) Then
                 Return False
             End If
         Next

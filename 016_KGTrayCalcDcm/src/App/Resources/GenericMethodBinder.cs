@@ -84,9 +84,7 @@ namespace App.Resources
             {
                 FieldInfo info = match[i];
 
-                var matched = info.FieldType.Equals(value.GetType());
-
-                if (matched) return info;
+                if (info.FieldType.Equals(value.GetType())) return info;
             }
             return null;
         }
@@ -121,9 +119,7 @@ namespace App.Resources
         {
             try
             {
-                object r = Convert.ChangeType(value, type);
-
-                return r;
+                return Convert.ChangeType(value, type);
             }
             catch (InvalidCastException)
             {
