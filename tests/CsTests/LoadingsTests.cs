@@ -64,7 +64,7 @@ namespace CsTests
         }
 
         [Fact]
-        public void Job1_OpeningACaseShowsEachZone()
+        public void OpeningACaseShowsEachZone()
         {
             LoadingsMain lm = Open(MakeCase("two.kgt"));
             Assert.Equal("Top", Box("txtZoneName0").Text);
@@ -78,7 +78,7 @@ namespace CsTests
         }
 
         [Fact]
-        public void Job2_EditingLoadsStoresThemMovesOnAndWarns()
+        public void EditingLoadsStoresThemMovesOnAndWarns()
         {
             LoadingsMain lm = Open(MakeCase("edit.kgt"));
             Type(Box("txtVaporMassRate0"), "12000", Keys.Enter);
@@ -100,7 +100,7 @@ namespace CsTests
         }
 
         [Fact]
-        public void Job3_SaveSaveAsReopenNewCaseAndRecentFiles()
+        public void SaveSaveAsReopenNewCaseAndRecentFiles()
         {
             string strFile = MakeCase("save.kgt");
             LoadingsMain lm = Open(strFile);
@@ -146,7 +146,7 @@ namespace CsTests
         }
 
         [Fact]
-        public void Job4_UnitsEnglishMetricAndCustomConvertTheLoads()
+        public void UnitsEnglishMetricAndCustomConvertTheLoads()
         {
             LoadingsMain lm = Open(MakeCase("units.kgt"));
             Menu("mnuUnitsEnglish").PerformClick();
@@ -165,7 +165,7 @@ namespace CsTests
         }
 
         [Fact]
-        public void Job5_ClosingTheCaseReturnsToTheQuoteListOrExits()
+        public void ClosingTheCaseReturnsToTheQuoteListOrExits()
         {
             LoadingsMain lm = Open(MakeCase("close.kgt"));
             short[] intReturn = null;

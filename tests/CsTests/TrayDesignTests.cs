@@ -70,7 +70,7 @@ namespace CsTests
         }
 
         [Fact]
-        public void Job1_ATrayGivenOnTheDesignScreenIsRated()
+        public void ATrayGivenOnTheDesignScreenIsRated()
         {
             LoadingsMain lm = Open();
             GiveTray();
@@ -115,7 +115,7 @@ namespace CsTests
         }
 
         [Fact]
-        public void Job3_ATrayDesignIsKeptWithItsCase()
+        public void ATrayDesignIsKeptWithItsCase()
         {
             LoadingsMain lm = Open();
             GiveTray();

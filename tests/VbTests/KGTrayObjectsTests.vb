@@ -10,7 +10,7 @@ Imports KGTrayObjects
 ''' </summary>
 Public Class KGTrayObjectsTests
 
-    ''' <summary>Job 1: tower diameter, passes and widths give chords, areas, flow path and weir lengths.</summary>
+    ''' <summary>Tower diameter, passes and widths give chords, areas, flow path and weir lengths.</summary>
     <Fact>
     Public Sub TrayGeometry_FollowsDiameterAndWidths()
         Dim uc As New VelteRio.UConv
@@ -47,7 +47,7 @@ Public Class KGTrayObjectsTests
         Assert.Equal(pnl.WeirLgtOutletFt * 12, pnl.WeirLgtOutletIn, 9)
     End Sub
 
-    ''' <summary>Job 2: user values stay, calculated ones follow, DeleteDesignParameters clears.</summary>
+    ''' <summary>User values stay, calculated ones follow, DeleteDesignParameters clears.</summary>
     <Fact>
     Public Sub UserValues_StayUntilDeleted()
         Dim pnl As New Panel
@@ -76,7 +76,7 @@ Public Class KGTrayObjectsTests
         Assert.Equal(0.08, dcm.ClearanceM)
     End Sub
 
-    ''' <summary>Job 3: separators and their heights for a tower diameter and tray spacing.</summary>
+    ''' <summary>Separators and their heights for a tower diameter and tray spacing.</summary>
     <Fact>
     Public Sub Separators_ForDiameterAndSpacing()
         Dim rate As New KGTrayCalcUF.clsRateUF

@@ -9,7 +9,7 @@ Imports VelteRio
 Public Class UConvTests
 
     ''' <summary>
-    ''' Job 1: each quantity has a factor to the current units in the metric, English and custom
+    ''' Each quantity has a factor to the current units in the metric, English and custom
     ''' unit sets, and the custom set's saved defaults change what UConv reports.
     ''' </summary>
     <Fact>
@@ -42,7 +42,7 @@ Public Class UConvTests
     End Sub
 
     ''' <summary>
-    ''' Job 2: the units dialog; OK applies the chosen unit and tells the owner, Cancel keeps the units.
+    ''' The units dialog; OK applies the chosen unit and tells the owner, Cancel keeps the units.
     ''' </summary>
     <Fact>
     Public Sub UnitsDialogOkAppliesTheChoiceAndCancelLeavesTheUnits()
@@ -71,7 +71,7 @@ Public Class UConvTests
     End Sub
 
     ''' <summary>
-    ''' Job 3: a simulator's unit text becomes the factor and code of that unit, and an unknown
+    ''' A simulator's unit text becomes the factor and code of that unit, and an unknown
     ''' unit is reported as code -1 with no factor.
     ''' </summary>
     <Fact>
