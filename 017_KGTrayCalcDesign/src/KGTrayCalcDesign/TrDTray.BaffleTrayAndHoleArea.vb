@@ -206,7 +206,7 @@ Partial Public Class TrDTray
             If _activeSection.IsFlagged = True Then
                 Return ActiveAreaSqFt * _unitConverter.M2toFt2CFac * PctHoleArea / 14
             Else
-                Return Units * po * _unitConverter.M2toFt2CFac
+                Return Units * SingleHoleAreaFt2 * _unitConverter.M2toFt2CFac
             End If
         End Get
     End Property

@@ -178,7 +178,7 @@ Namespace KGTrayCalcDesign
                 Else
                     .isPlateinDC = CBool(False)
                 End If
-                Dim TempPlateThkM As Double = pt
+                Dim TempPlateThkM As Double = PartitionPlateThkM
                 'bottom side flow path width
                 If .isSFTraysWithMF Then
                     Dim TempBtmAM2 As Double

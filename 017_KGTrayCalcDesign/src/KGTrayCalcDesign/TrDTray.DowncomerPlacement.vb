@@ -75,9 +75,9 @@ Partial Public Class TrDTray
                     End If
                 End If
 
-                ' For type 6 the second downcomer (nz) is evaluated before the first (ny).
-                If _trayType = 6 Then nz()
-                ny()
+                ' For type 6 the second downcomer (UpdateFlowToOsdc) is evaluated before the first (UpdateFlowToSdc).
+                If _trayType = 6 Then UpdateFlowToOsdc()
+                UpdateFlowToSdc()
             End If
         Else
             'calculate downcomer positions using only flooding constraints
@@ -102,7 +102,7 @@ Partial Public Class TrDTray
                         wallDist = _trayFunc.SgmWdtCalc(TowerDiameterFt, d1Set)
 
                         ' The type 4 flow fraction is fixed before the loop. The type 3 fraction
-                        ' is re-read from rtFlowToSdc on every pass after ny().
+                        ' is re-read from rtFlowToSdc on every pass after UpdateFlowToSdc().
                         If _trayType = 4 Then flowFraction = (CenterDowncomer.TopChordLgtM / 3 / (CenterDowncomer.TopChordLgtM + TowerDiameterM) + 0.27) / 3
 
                         For ip = 1 To 18
@@ -110,7 +110,7 @@ Partial Public Class TrDTray
                             .TopOffcCtoCDistM = TowerDiameterM / 3 - (wallDist * _unitConverter.MtoFtCFac)
 
                             'estimate flow and calculate mid pan liquid level
-                            ny()
+                            UpdateFlowToSdc()
 
                             If _trayType = 3 Then flowFraction = rtFlowToSdc
                             'determine mid downcomer bottom grated scenario
@@ -178,12 +178,12 @@ Partial Public Class TrDTray
                         'set first estimates
                         For ip = 1 To 18
                             'set lower downcomer to wall distance
-                            je(Downcomer)
+                            SetPartnerTopOffset(Downcomer)
 
                             .TopOffcCtoCDistM = TowerDiameterM / 3 - wallDist * _unitConverter.MtoFtCFac
 
                             'estimate flow and calculate mid pan liquid level
-                            ny()
+                            UpdateFlowToSdc()
 
                             'determine mid downcomer bottom grated scenario
                             CalculatePanelAreas()
@@ -262,24 +262,24 @@ Partial Public Class TrDTray
 
                 For ip = 1 To 18
                     'set lower downcomer to wall distance
-                    je(Downcomer)
+                    SetPartnerTopOffset(Downcomer)
 
                     With Downcomer
-                        ' Downcomer is placed and ny() run first. LeftDowncomer and nz() follow,
+                        ' Downcomer is placed and UpdateFlowToSdc() run first. LeftDowncomer and UpdateFlowToOsdc() follow,
                         ' then the panel areas are computed from both.
                         .TopOffcCtoCDistM = TowerDiameterM / 3 - dist1 * _unitConverter.MtoFtCFac
 
                         'estimate flow and calculate mid pan liquid level
-                        ny()
+                        UpdateFlowToSdc()
                     End With
 
                     'locate opposite downcomer
-                    je(LeftDowncomer)
+                    SetPartnerTopOffset(LeftDowncomer)
 
                     LeftDowncomer.TopOffcCtoCDistM = TowerDiameterM / 3 - dist2 * _unitConverter.MtoFtCFac
 
                     'estimate flow and calculate mid pan liquid level
-                    nz()
+                    UpdateFlowToOsdc()
 
                     'determine downcomer bottom grated scenarios
                     CalculatePanelAreas()

@@ -180,11 +180,11 @@ Partial Public Class TrDTray
                 End If
             ElseIf Me.isOpenAreaF And If(Me.isCompetitorDesign, 1, 0) = ConstantTable.[to](7) And If(Me.isBaffleTray, 1, 0) = ConstantTable.[to](7) And ActiveArea > ConstantTable.ts(0) Then
                 If Me.isBaffleTray Then
-                    pctOpen = ConstantTable.ts(14) * OpenAreaSqFt / pa
+                    pctOpen = ConstantTable.ts(14) * OpenAreaSqFt / BaffleReferenceArea
                 Else
                     pctOpen = ConstantTable.ts(14) * OpenAreaSqFt / ActiveAreaSqFt
                 End If
-            ElseIf ja() = ConstantTable.[to](1) Then
+            ElseIf GoverningTray() = ConstantTable.[to](1) Then
                 pctOpen = pctOpenArea1
             Else
                 pctOpen = pctOpenArea2
@@ -229,19 +229,19 @@ Partial Public Class TrDTray
             If isBaffleTray Then
                 ' pathPct stays 0 when the chosen area is not positive, so a zero area gives 0
                 ' instead of a division result. A pass count of [to](3) measures against tower
-                ' area, and other counts against pa.
+                ' area, and other counts against BaffleReferenceArea.
                 If Me.intPasses = ConstantTable.[to](3) Then
                     If Me.TwrAreaFt2 > ConstantTable.ts(0) Then
-                        pathPct = ConstantTable.ts(14) * pc / TwrAreaFt2
+                        pathPct = ConstantTable.ts(14) * OpenAreaTray1 / TwrAreaFt2
                     End If
                 Else
-                    If Me.pa > ConstantTable.ts(0) Then
-                        pathPct = ConstantTable.ts(14) * pc / pa
+                    If Me.BaffleReferenceArea > ConstantTable.ts(0) Then
+                        pathPct = ConstantTable.ts(14) * OpenAreaTray1 / BaffleReferenceArea
                     End If
                 End If
             Else
                 If ActiveArea1SqFt(ConstantTable.[to](7) <> 0) > ConstantTable.ts(0) Then
-                    pathPct = ConstantTable.ts(14) * pc / ActiveArea1SqFt(ConstantTable.[to](7) <> 0)
+                    pathPct = ConstantTable.ts(14) * OpenAreaTray1 / ActiveArea1SqFt(ConstantTable.[to](7) <> 0)
                 End If
             End If
             Return pathPct

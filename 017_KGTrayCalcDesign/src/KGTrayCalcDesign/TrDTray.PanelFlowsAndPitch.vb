@@ -125,7 +125,7 @@ Partial Public Class TrDTray
                 ' BasePitchIn is overwritten with x19 before the count is worked out, so the panel
                 ' keeps this pitch even though only the count is returned.
                 pnl.BasePitchIn = x19
-                x20 = [Of]()
+                x20 = OuterRowOffsetIn()
                 x21 = x20
                 If intValveTypeNum = 17 Then
                     If RingWdtIn > 0.78125 Then x20 = x20 + RingWdtIn - 0.78125
@@ -230,7 +230,7 @@ Partial Public Class TrDTray
                     End If
                 End If
             End If
-            r03 = [Of]()
+            r03 = OuterRowOffsetIn()
             r04 = r03
             If intValveTypeNum = 17 Then
                 r03 = r03 + RingWdtIn - 0.78125

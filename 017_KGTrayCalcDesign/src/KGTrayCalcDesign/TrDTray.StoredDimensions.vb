@@ -358,7 +358,7 @@ Partial Public Class TrDTray
     Public Property OpenAreaM2() As Double
         Get
             If _fixedValveSetting.IsFlagged Then Return _fixedValveSetting.ZoneLoad
-            If ja() = 0 Then Return pc * _unitConverter.M2toFt2CFac
+            If GoverningTray() = 0 Then Return OpenAreaTray1 * _unitConverter.M2toFt2CFac
             Return EffectiveDiameter * _unitConverter.M2toFt2CFac
         End Get
         Set(ByVal Value As Double)
@@ -387,7 +387,7 @@ Partial Public Class TrDTray
     ''' <summary> Active area of the governing tray of the pair, ft². </summary>
     Public ReadOnly Property ActiveAreaSqFt() As Double
         Get
-            If ja() = 0 Then Return ActiveArea1SqFt(False)
+            If GoverningTray() = 0 Then Return ActiveArea1SqFt(False)
             Return ActiveArea2SqFt(False)
         End Get
     End Property
@@ -405,8 +405,8 @@ Partial Public Class TrDTray
     Public ReadOnly Property UnitsFP() As Double
         Get
             If _unitsSet.IsFlagged Then Return _unitsSet.ZoneLoad
-            If ja() = 0 Then Return pu(False)
-            Return pv(False)
+            If GoverningTray() = 0 Then Return UnitsFPTray1(False)
+            Return UnitsFPTray2(False)
         End Get
     End Property
 
@@ -505,22 +505,22 @@ Partial Public Class TrDTray
 
     ''' <summary> Open area of one valve of the panel, ft²; with isWithLegs the leg openings are left in. </summary>
     Private Function ValveOpenAreaFt2(ByVal pnl As KGTrayObjects.Panel, ByVal isWithLegs As Boolean) As Double
-        Return pm(pnl, isWithLegs)
+        Return UnitNetFreeArea(pnl, isWithLegs)
     End Function
 
     ''' <summary> Open area of one Kittel unit of the panel, ft². </summary>
     Private Function KTDUnitOpAreaFt2(ByVal pnl As KGTrayObjects.Panel) As Double
-        Return pm(pnl)
+        Return UnitNetFreeArea(pnl)
     End Function
 
     ''' <summary> Area of one valve hole, ft². </summary>
     Private ReadOnly Property ValveHoleArea() As Double
         Get
-            Return po
+            Return SingleHoleAreaFt2
         End Get
     End Property
 
-    ''' <summary> Inside area of one riser, in² to ft² as pm gives it. </summary>
+    ''' <summary> Inside area of one riser, in² to ft² as UnitNetFreeArea gives it. </summary>
     Private Function RiserInnerArea(ByVal pnl As KGTrayObjects.Panel, ByVal isInches As Boolean) As Double
         Dim dblArea As Double = _unitConverter.Pi * RiserIDIn * RiserIDIn / 4
         If isInches Then Return dblArea

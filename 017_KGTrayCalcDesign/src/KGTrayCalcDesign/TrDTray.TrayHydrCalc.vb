@@ -112,7 +112,7 @@ Partial Public Class TrDTray
     ' NOTE:  returns the side receive width for SF 4.8
     Public ReadOnly Property SFSideRecWdt() As Double
         Get
-            Return pt / _unitConverter.LengthConversionFactor
+            Return PartitionPlateThkM / _unitConverter.LengthConversionFactor
         End Get
     End Property
 

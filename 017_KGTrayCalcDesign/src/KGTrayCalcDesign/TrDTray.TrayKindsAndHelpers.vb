@@ -213,7 +213,7 @@ Partial Public Class TrDTray
     ''' Which tray of the pair governs: 0 for tray 1, 1 for tray 2 when it has an active area and
     ''' less of it than tray 1.
     ''' </summary>
-    Private Function ja() As Short
+    Private Function GoverningTray() As Short
         Dim dblArea2 As Double = ActiveArea2SqFt(False)
         If dblArea2 > 0 And dblArea2 < ActiveArea1SqFt(False) Then Return 1
         Return 0
@@ -243,47 +243,47 @@ Partial Public Class TrDTray
     End Function
 
     ''' <summary> Units of tray 1 (the flag is kept for the callers; units carry no promoter part). </summary>
-    Private Function pe(ByVal isWithoutBP As Boolean) As Double
+    Private Function UnitsTray1(ByVal isWithoutBP As Boolean) As Double
         Return TraySum(False, Function(p) p.Units)
     End Function
     ''' <summary> Units of tray 2. </summary>
-    Private Function pf(ByVal isWithoutBP As Boolean) As Double
+    Private Function UnitsTray2(ByVal isWithoutBP As Boolean) As Double
         Return TraySum(True, Function(p) p.Units)
     End Function
     ''' <summary> Flexipro units of tray 1. </summary>
-    Private Function pu(ByVal isWithoutBP As Boolean) As Double
+    Private Function UnitsFPTray1(ByVal isWithoutBP As Boolean) As Double
         Return TraySum(False, Function(p) p.UnitsFP)
     End Function
     ''' <summary> Flexipro units of tray 2. </summary>
-    Private Function pv(ByVal isWithoutBP As Boolean) As Double
+    Private Function UnitsFPTray2(ByVal isWithoutBP As Boolean) As Double
         Return TraySum(True, Function(p) p.UnitsFP)
     End Function
     ''' <summary> Open area of tray 1, ft² (tray 2's is EffectiveDiameter). </summary>
-    Private ReadOnly Property pc() As Double
+    Private ReadOnly Property OpenAreaTray1() As Double
         Get
             Return TraySum(False, Function(p) p.OpenAreaSqFt)
         End Get
     End Property
     ''' <summary> Area a baffle tray's open area is taken against, ft². </summary>
-    Private ReadOnly Property pa() As Double
+    Private ReadOnly Property BaffleReferenceArea() As Double
         Get
             Return ActiveAreaSqFt
         End Get
     End Property
     ''' <summary> Area of one valve hole, ft². </summary>
-    Private ReadOnly Property po() As Double
+    Private ReadOnly Property SingleHoleAreaFt2() As Double
         Get
             Return _unitConverter.Pi * HoleDiaIn * HoleDiaIn / 4 / 144
         End Get
     End Property
     ''' <summary> Thickness of the SF partition plate, metres: the deck plate. </summary>
-    Private ReadOnly Property pt() As Double
+    Private ReadOnly Property PartitionPlateThkM() As Double
         Get
             Return TrayThkM
         End Get
     End Property
     ''' <summary> Distance of the outer valve rows from the ring, inches: half a valve. </summary>
-    Private Function [Of]() As Double
+    Private Function OuterRowOffsetIn() As Double
         Return HoleDiaIn / 2
     End Function
 
@@ -325,7 +325,7 @@ Partial Public Class TrDTray
     End Sub
 
     ''' <summary> The offset downcomer's partner takes its top position and widths. </summary>
-    Private Sub je(ByVal dcm As KGTrayObjects.Downcomer)
+    Private Sub SetPartnerTopOffset(ByVal dcm As KGTrayObjects.Downcomer)
         Dim partner As KGTrayObjects.Downcomer
         If dcm Is LeftDowncomer Then partner = FourthDowncomer Else partner = SecondaryDowncomer
         partner.TopOffcCtoCDistM = dcm.TopOffcCtoCDistM
@@ -335,16 +335,16 @@ Partial Public Class TrDTray
     ''' Liquid split after placing the first offset downcomer: the side downcomer's share follows
     ''' its weir chord against the offset downcomer's.
     ''' </summary>
-    Private Sub ny()
-        je(Downcomer)
+    Private Sub UpdateFlowToSdc()
+        SetPartnerTopOffset(Downcomer)
         If CenterDowncomer.TopChordLgtM + Downcomer.TopChordLgtM > 0 Then
             rtFlowToSdc = CenterDowncomer.TopChordLgtM / (CenterDowncomer.TopChordLgtM + Downcomer.TopChordLgtM)
         End If
     End Sub
 
     ''' <summary> The same for the second offset downcomer of six-pass trays. </summary>
-    Private Sub nz()
-        je(LeftDowncomer)
+    Private Sub UpdateFlowToOsdc()
+        SetPartnerTopOffset(LeftDowncomer)
         If CenterDowncomer2.TopChordLgtM + LeftDowncomer.TopChordLgtM > 0 Then
             rtFlowToOsdc = CenterDowncomer2.TopChordLgtM / (CenterDowncomer2.TopChordLgtM + LeftDowncomer.TopChordLgtM)
         End If

@@ -96,7 +96,7 @@ Partial Public Class TrDTray
 
 #Region " Methods "
 
-#Region " Calculate pm "
+#Region " Calculate UnitNetFreeArea "
 
     '* Net free area coefficient for the compared valve type
     Private ReadOnly Property CompValveCoefficient() As Double
@@ -326,12 +326,12 @@ Partial Public Class TrDTray
     End Property
 
     '===============================================================================================
-    'SUBR: pm()
+    'SUBR: UnitNetFreeArea()
     'DSCR: Calculates the tray net free area per tray superficial area.
     'DSCR: Handles both SI and Metric inputs.
     'CALS: NetRiseInches(), NetRiseM(), NetRiseStdIn()
     '===============================================================================================
-    Private ReadOnly Property pm(ByVal Pnl As KGTrayObjects.Panel, Optional ByVal isCalcForHydrDia As Boolean = False) As Double
+    Private ReadOnly Property UnitNetFreeArea(ByVal Pnl As KGTrayObjects.Panel, Optional ByVal isCalcForHydrDia As Boolean = False) As Double
         Get
             Dim netArea As Double
             Dim scaledArea As Double
@@ -363,10 +363,10 @@ Partial Public Class TrDTray
             Dim useRiseHeight As Boolean = ConstantTable.[to](7) <> 0
 
             ' There is no Case Else, so a valve type not listed here leaves netArea at the Double
-            ' default of 0. It then reaches pn and HydraulicDiameter as 0.
+            ' default of 0. It then reaches UnitHydraulicDiameter and HydraulicDiameter as 0.
             Select Case intValveTypeNum
                 Case 11, 31, 32, 40, 41, 43
-                    netArea = po
+                    netArea = SingleHoleAreaFt2
                 Case 7
                     workLength = NetRiseInches(Pnl)
                     ' Caps workLength at ConstantTable.ts(62) / MtoInCFac, so the polynomial below
@@ -411,7 +411,7 @@ Partial Public Class TrDTray
                     ' The correction polynomial is used only for the hydraulic diameter path. It
                     ' runs before the to(20) addition, so the added area is not passed through it.
                     If isCalcForHydrDia Then scaledArea = ConstantTable.ts(165) * scaledArea * scaledArea + ConstantTable.ts(166) * scaledArea - ConstantTable.ts(167)
-                    ' pn adds a matching amount to the wet perimeter for the same type number, so
+                    ' UnitHydraulicDiameter adds a matching amount to the wet perimeter for the same type number, so
                     ' change both together.
                     If intValveTypeNum = ConstantTable.[to](20) Then scaledArea = scaledArea + ConstantTable.ts(21) * (_unitConverter.Pi * ConstantTable.ts(21) + ConstantTable.ts(168))
                     netArea = scaledArea / ConstantTable.ts(162) / _unitConverter.M2toFt2CFac
@@ -479,7 +479,7 @@ Partial Public Class TrDTray
                 Case 6
                     netArea = ConstantTable.ts(178)
                 Case 24, 25, 44
-                    ' This diagonal is also used by pn for these types, so changing ts(179) moves
+                    ' This diagonal is also used by UnitHydraulicDiameter for these types, so changing ts(179) moves
                     ' both area and perimeter.
                     diagonal = Math.Sqrt(ConstantTable.ts(179))
                     lowerThk = LUnitThkIn * _unitConverter.MtoInCFac * ConstantTable.ts(161)
@@ -497,7 +497,7 @@ Partial Public Class TrDTray
                         netArea = netArea / _unitConverter.M2toFt2CFac
                     End If
                 Case 19, 20, 35
-                    netArea = po
+                    netArea = SingleHoleAreaFt2
                 Case 26, 27, 28, 30, 33
                     ' The thresholds are checked in ascending order, and the first bound that
                     ' TrayThkIn is below decides the area. The bounds must stay increasing, or a
@@ -527,26 +527,26 @@ Partial Public Class TrDTray
             End If
 
             ' And does not short-circuit, so isVGValveType() and the other flags are always
-            ' evaluated. netArea is capped at po only when all five 0/1 values equal
+            ' evaluated. netArea is capped at SingleHoleAreaFt2 only when all five 0/1 values equal
             ' ConstantTable.to(7).
             If (If(isVGValveType(), 1, 0) = ConstantTable.[to](7)) And (If(isKittelTray, 1, 0) = ConstantTable.[to](7)) And (If(isBaffleTray, 1, 0) = ConstantTable.[to](7)) And (If(isDualflowTray, 1, 0) = ConstantTable.[to](7)) And (If(isCalcForHydrDia, 1, 0) = ConstantTable.[to](7)) Then
-                If netArea > po Then netArea = po
+                If netArea > SingleHoleAreaFt2 Then netArea = SingleHoleAreaFt2
             End If
             Return netArea
         End Get
     End Property
 
-    Private ReadOnly Property pn(ByVal Pnl As KGTrayObjects.Panel) As Double
+    Private ReadOnly Property UnitHydraulicDiameter(ByVal Pnl As KGTrayObjects.Panel) As Double
         Get
             Dim perimeterPart As Double
             Dim runLength As Double
             Dim tanAngle As Double
             Dim wetPerimeter As Double
             Dim netRise As Double
-            ' pm is called with the hydraulic diameter flag set from ConstantTable.to(1), so the
+            ' UnitNetFreeArea is called with the hydraulic diameter flag set from ConstantTable.to(1), so the
             ' area can differ from the plain net free area. It is converted with M2toFt2CFac and
             ' ts(162) to match the perimeter units below.
-            Dim netArea As Double = pm(Pnl, ConstantTable.[to](1) <> 0) * _unitConverter.M2toFt2CFac * ConstantTable.ts(162)
+            Dim netArea As Double = UnitNetFreeArea(Pnl, ConstantTable.[to](1) <> 0) * _unitConverter.M2toFt2CFac * ConstantTable.ts(162)
             ' netRise goes through the same length conversion as wetPerimeter, so the run and
             ' slope terms stay in one unit.
             netRise = NetRiseStdIn(Pnl) * _unitConverter.MtoInCFac * ConstantTable.ts(161)
@@ -554,14 +554,14 @@ Partial Public Class TrDTray
                 Case 7
                     tanAngle = Math.Tan(ConstantTable.ts(156) * _unitConverter.Pi / ConstantTable.ts(157))
                     runLength = netRise / tanAngle
-                    ' The rim terms use the same radius and chords as case 7 in pm, with each
+                    ' The rim terms use the same radius and chords as case 7 in UnitNetFreeArea, with each
                     ' tapered end contributing its run and slope length.
                     wetPerimeter = ConstantTable.ts(3) * (_unitConverter.Pi * ConstantTable.ts(155) - ConstantTable.ts(159) - ConstantTable.ts(158)) + ConstantTable.ts(21) * runLength + ConstantTable.ts(21) * Math.Sqrt(Math.Pow(runLength, ConstantTable.ts(3)) + Math.Pow(netRise, ConstantTable.ts(3)))
                 Case 8, 36
                     tanAngle = Math.Tan(ConstantTable.ts(189) * _unitConverter.Pi / ConstantTable.ts(157))
                     runLength = netRise / tanAngle
                     wetPerimeter = ConstantTable.ts(3) * (_unitConverter.Pi * ConstantTable.ts(155) - ConstantTable.ts(159) - ConstantTable.ts(158)) + ConstantTable.ts(21) * runLength + ConstantTable.ts(21) * Math.Sqrt(Math.Pow(runLength, ConstantTable.ts(3)) + Math.Pow(netRise, ConstantTable.ts(3)))
-                    ' This matches the area added for the same type number in pm, so keep the two
+                    ' This matches the area added for the same type number in UnitNetFreeArea, so keep the two
                     ' in step.
                     If intValveTypeNum = ConstantTable.[to](20) Then wetPerimeter = wetPerimeter + ConstantTable.ts(21) * (_unitConverter.Pi * ConstantTable.ts(21) + ConstantTable.ts(21))
                 Case 9
@@ -623,13 +623,13 @@ Partial Public Class TrDTray
     'FUNC: HydraulicDiameter()
     'DSCR: Calculates the Hydraulic Diameter of a Tray.
     'DSCR: Function handles Both SI & Met Units.
-    'CALS: pn()
+    'CALS: UnitHydraulicDiameter()
     '===============================================================================================
     Public ReadOnly Property HydraulicDiameter(ByVal Pnl As KGTrayObjects.Panel) As Double
         Get
-            ' pn multiplies lengths by ConstantTable.ts(161); dividing by it here and by
+            ' UnitHydraulicDiameter multiplies lengths by ConstantTable.ts(161); dividing by it here and by
             ' SmallDimConversionFactor returns the current small-dimension unit.
-            HydraulicDiameter = pn(Pnl) / ConstantTable.ts(161) / _unitConverter.SmallDimConversionFactor
+            HydraulicDiameter = UnitHydraulicDiameter(Pnl) / ConstantTable.ts(161) / _unitConverter.SmallDimConversionFactor
         End Get
     End Property
 

@@ -28,7 +28,7 @@ Partial Public Class TrDTray
                 If intPasses = 2 Then
                     If TwrAreaFt2 > 0 Then Return 100 * EffectiveDiameter / TwrAreaFt2
                 Else
-                    If pa > 0 Then Return 100 * EffectiveDiameter / pa
+                    If BaffleReferenceArea > 0 Then Return 100 * EffectiveDiameter / BaffleReferenceArea
                 End If
             Else
                 If ActiveArea2SqFt(True) > 0 Then Return 100 * EffectiveDiameter / ActiveArea2SqFt(True)
@@ -59,11 +59,11 @@ Partial Public Class TrDTray
             If _unitsOverride.IsFlagged Then
                 Return _unitsOverride.ZoneLoad
             ElseIf isBaffleTray And isPctHoleAreaF And isHoleDiaF Then
-                Return HoleAreaFt2 / po
-            ElseIf ja() = 0 Then
-                Return pe(True)
+                Return HoleAreaFt2 / SingleHoleAreaFt2
+            ElseIf GoverningTray() = 0 Then
+                Return UnitsTray1(True)
             Else
-                Return pf(True)
+                Return UnitsTray2(True)
             End If
         End Get
     End Property
@@ -112,13 +112,13 @@ Partial Public Class TrDTray
     Private ReadOnly Property ActiveArea1Ratio() As Double
         Get
             ' If the area check fails, the ratio is 0.
-            If ActiveArea1SqFt(True) > 0 Then Return pe(True) / ActiveArea1SqFt(False)
+            If ActiveArea1SqFt(True) > 0 Then Return UnitsTray1(True) / ActiveArea1SqFt(False)
         End Get
     End Property
 
     Private ReadOnly Property ActiveArea2Ratio() As Double
         Get
-            If ActiveArea2SqFt(True) > 0 Then Return pf(True) / ActiveArea2SqFt(False)
+            If ActiveArea2SqFt(True) > 0 Then Return UnitsTray2(True) / ActiveArea2SqFt(False)
         End Get
     End Property
 

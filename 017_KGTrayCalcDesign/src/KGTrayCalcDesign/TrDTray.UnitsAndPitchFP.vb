@@ -56,7 +56,7 @@ Partial Public Class TrDTray
             Dim ratio As Double
             ' The ratio stays 0 when the area is not positive.
             If ActiveArea1SqFt(False) > 0 Then
-                ratio = pu(False) / ActiveArea1SqFt(True)
+                ratio = UnitsFPTray1(False) / ActiveArea1SqFt(True)
             End If
             Return ratio
         End Get
@@ -66,7 +66,7 @@ Partial Public Class TrDTray
         Get
             Dim ratio As Double
             If ActiveArea2SqFt(False) > 0 Then
-                ratio = pv(False) / ActiveArea2SqFt(True)
+                ratio = UnitsFPTray2(False) / ActiveArea2SqFt(True)
             End If
             Return ratio
         End Get
@@ -227,7 +227,7 @@ Partial Public Class TrDTray
 
             ' Both offsets start from the same base value. Ring and ledge widths are then added
             ' separately, each reduced by a fraction of the valve diameter.
-            ringOffset = [of]()
+            ringOffset = OuterRowOffsetIn()
             ledgeOffset = ringOffset
             ringOffset = ringOffset + RingWdtIn - valveDia * ConstantTable.ts(25)
             ledgeOffset = ledgeOffset + SupportLedgeWidthIn - valveDia * ConstantTable.ts(25)
