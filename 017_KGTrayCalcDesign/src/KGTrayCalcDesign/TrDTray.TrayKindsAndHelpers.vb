@@ -207,7 +207,7 @@ Partial Public Class TrDTray
 
 #End Region
 
-#Region " Lost helpers "
+#Region " Tray sums, areas and downcomer inputs "
 
     ''' <summary>
     ''' Which tray of the pair governs: 0 for tray 1, 1 for tray 2 when it has an active area and
