@@ -4,9 +4,9 @@ Imports VelteRio
 Namespace KGTrayObjects
 Partial Public Class wPnlRes
 
-    ''' <summary>Gives the results their unit converter (mcz).</summary>
+    ''' <summary>Gives the results their unit converter (mUConv).</summary>
     Public Sub New()
-        mcz = New UConv
+        mUConv = New UConv
     End Sub
 
     ''' <summary>

@@ -12,10 +12,10 @@ Partial Public Class wPnlRes
     ''' Results are stored in fields on a metric basis, apart from the few noted as raw. Properties
     ''' ending in In multiply by MtoInCFac when set and divide by it when read. Properties ending in
     ''' M or MS return the field unchanged. Read-only properties without a suffix divide by one of
-    ''' the display factors held in mcz. Every converting getter and setter dereferences mcz, so it
+    ''' the display factors held in mUConv. Every converting getter and setter dereferences mUConv, so it
     ''' must refer to a UConv before any of them is used.
     ''' </summary>
-    Private mcz As UConv
+    Private mUConv As UConv
     ''' <summary>
     ''' mHtOverWeir and mHtOverWeirW are separate fields. HtOverWeirIn writes only the first and
     ''' HtOverWeirInWithoutBypass writes only the second.
@@ -346,7 +346,7 @@ Partial Public Class wPnlRes
             ' mClearLiqHtInStd holds raw inches. Multiplying by MtoInCFac brings it to the metric
             ' basis before dividing by HeightConversionFactor. For example, 2 in becomes 2 ×
             ' MtoInCFac / HeightConversionFactor.
-            Return mClearLiqHtInStd * Me.mcz.MtoInCFac / Me.mcz.HeightConversionFactor
+            Return mClearLiqHtInStd * Me.mUConv.MtoInCFac / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -378,45 +378,45 @@ Partial Public Class wPnlRes
         Get
             ' The same metric field feeds three views: this display value via
             ' HeightConversionFactor, HeadLossInFinal via MtoInCFac, and HeadLossMFinal unchanged.
-            Return mHeadLossFinal / Me.mcz.HeightConversionFactor
+            Return mHeadLossFinal / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public Property HeadLossInFinal() As Double
         Get
-            Return mHeadLossFinal / Me.mcz.MtoInCFac
+            Return mHeadLossFinal / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
             ' The setter multiplies by MtoInCFac and the getter divides by it, so setting 2 reads
             ' back as 2, while HeadLossMFinal returns 2 × MtoInCFac.
-            mHeadLossFinal = Value * Me.mcz.MtoInCFac
+            mHeadLossFinal = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property HeadLossInStd() As Double
         Get
-            Return mHeadLossStd / Me.mcz.MtoInCFac
+            Return mHeadLossStd / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mHeadLossStd = Value * Me.mcz.MtoInCFac
+            mHeadLossStd = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property HeadLossInSF() As Double
         Get
-            Return mHeadLossSF / Me.mcz.MtoInCFac
+            Return mHeadLossSF / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mHeadLossSF = Value * Me.mcz.MtoInCFac
+            mHeadLossSF = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property HeadLossInTR123() As Double
         Get
-            Return mHeadLossTR123 / Me.mcz.MtoInCFac
+            Return mHeadLossTR123 / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mHeadLossTR123 = Value * Me.mcz.MtoInCFac
+            mHeadLossTR123 = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -440,7 +440,7 @@ Partial Public Class wPnlRes
     ''' <remarks>Height over the weir without bypass is stored in metric and returned in input units.</remarks>
     Public ReadOnly Property HtOverWeirWithoutBypass() As Double
         Get
-            Return mHtOverWeirW / Me.mcz.HeightConversionFactor
+            Return mHtOverWeirW / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -466,14 +466,14 @@ Partial Public Class wPnlRes
         Get
             ' Assigning to the property name sets its return value. This is the VB equivalent of
             ' Return.
-            HtOverWeirInWithoutBypass = mHtOverWeirW / Me.mcz.MtoInCFac
+            HtOverWeirInWithoutBypass = mHtOverWeirW / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
             ' Zero and negative heights are both stored as 0, so this field is never negative. For
             ' example, -0.3 is stored as 0 and 0.4 as 0.4 × MtoInCFac. ResetResults relies on this
             ' setter.
             If Value > 0.0# Then
-                mHtOverWeirW = Value * Me.mcz.MtoInCFac
+                mHtOverWeirW = Value * Me.mUConv.MtoInCFac
             Else
                 mHtOverWeirW = 0.0#
             End If
@@ -488,10 +488,10 @@ Partial Public Class wPnlRes
 
     Public Property HtOverWeirIn() As Double
         Get
-            Return mHtOverWeir / Me.mcz.MtoInCFac
+            Return mHtOverWeir / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mHtOverWeir = Value * Me.mcz.MtoInCFac
+            mHtOverWeir = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 #End Region
@@ -510,7 +510,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property FSValve() As Double
         Get
-            Return mFSValve / Me.mcz.FFactorConversionFactor
+            Return mFSValve / Me.mUConv.FFactorConversionFactor
         End Get
     End Property
 
@@ -542,7 +542,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property DesVeloc() As Double
         Get
-            Return mDesVeloc / Me.mcz.DesVelocityConversionFactor
+            Return mDesVeloc / Me.mUConv.DesVelocityConversionFactor
         End Get
     End Property
 
@@ -585,61 +585,61 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property PDropDryStd() As Double
         Get
-            Return mPDropDryStd / Me.mcz.TrayPDropConversionFactor
+            Return mPDropDryStd / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property PDropDryFinalRef() As Double
         Get
-            Return mPDropDryFinalRef / Me.mcz.TrayPDropConversionFactor
+            Return mPDropDryFinalRef / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public Property PDropDryInFinalRef() As Double
         Get
-            Return mPDropDryFinalRef / Me.mcz.MtoInCFac
+            Return mPDropDryFinalRef / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropDryFinalRef = Value * Me.mcz.MtoInCFac
+            mPDropDryFinalRef = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property PDropDryInFinalNoWeep() As Double
         Get
-            Return mPDropDryFinalNoWeep / Me.mcz.MtoInCFac
+            Return mPDropDryFinalNoWeep / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropDryFinalNoWeep = Value * Me.mcz.MtoInCFac
+            mPDropDryFinalNoWeep = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property PDropDryFinalNoWeep() As Double
         Get
-            Return mPDropDryFinalNoWeep / Me.mcz.TrayPDropConversionFactor
+            Return mPDropDryFinalNoWeep / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property PDropDryFinal() As Double
         Get
-            Return mPDropDryFinal / Me.mcz.TrayPDropConversionFactor
+            Return mPDropDryFinal / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public Property PDropDryInFinal() As Double
         Get
-            Return mPDropDryFinal / Me.mcz.MtoInCFac
+            Return mPDropDryFinal / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropDryFinal = Value * Me.mcz.MtoInCFac
+            mPDropDryFinal = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property PDropDryInStd() As Double
         Get
-            Return mPDropDryStd / Me.mcz.MtoInCFac
+            Return mPDropDryStd / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropDryStd = Value * Me.mcz.MtoInCFac
+            mPDropDryStd = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -669,19 +669,19 @@ Partial Public Class wPnlRes
 
     Public Property PDropDryInPV() As Double
         Get
-            Return mPDropDryInPV / Me.mcz.MtoInCFac
+            Return mPDropDryInPV / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropDryInPV = Value * Me.mcz.MtoInCFac
+            mPDropDryInPV = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property PDropWetInPV() As Double
         Get
-            Return mPDropWetInPV / Me.mcz.MtoInCFac
+            Return mPDropWetInPV / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropWetInPV = Value * Me.mcz.MtoInCFac
+            mPDropWetInPV = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -699,16 +699,16 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property PDropDrySF() As Double
         Get
-            Return mPDropSF / Me.mcz.TrayPDropConversionFactor
+            Return mPDropSF / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public Property PDropDryInSF() As Double
         Get
-            Return mPDropSF / Me.mcz.MtoInCFac
+            Return mPDropSF / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropSF = Value * Me.mcz.MtoInCFac
+            mPDropSF = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -720,16 +720,16 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property PDropDryTR123() As Double
         Get
-            Return mPDropTR123 / Me.mcz.TrayPDropConversionFactor
+            Return mPDropTR123 / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public Property PDropDryInTR123() As Double
         Get
-            Return mPDropTR123 / Me.mcz.MtoInCFac
+            Return mPDropTR123 / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropTR123 = Value * Me.mcz.MtoInCFac
+            mPDropTR123 = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -764,16 +764,16 @@ Partial Public Class wPnlRes
     ''' <remarks></remarks>
     Public Property ZeroSealPDropIn() As Double
         Get
-            Return mZeroSealPDrop / Me.mcz.MtoInCFac
+            Return mZeroSealPDrop / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mZeroSealPDrop = Value * Me.mcz.MtoInCFac
+            mZeroSealPDrop = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property ZeroSealPDrop() As Double
         Get
-            Return mZeroSealPDrop / Me.mcz.TrayPDropConversionFactor
+            Return mZeroSealPDrop / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
@@ -785,16 +785,16 @@ Partial Public Class wPnlRes
 
     Public Property HydraulicGradientIn() As Double
         Get
-            Return mHydraulicGradient / Me.mcz.MtoInCFac
+            Return mHydraulicGradient / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mHydraulicGradient = Value * Me.mcz.MtoInCFac
+            mHydraulicGradient = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property HydraulicGradient() As Double
         Get
-            Return mHydraulicGradient / Me.mcz.HeightConversionFactor
+            Return mHydraulicGradient / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -812,16 +812,16 @@ Partial Public Class wPnlRes
 
     Public Property InletClearLiqHtIn() As Double
         Get
-            Return mHtInletClearLiq / Me.mcz.MtoInCFac
+            Return mHtInletClearLiq / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mHtInletClearLiq = Value * Me.mcz.MtoInCFac
+            mHtInletClearLiq = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property InletClearLiqHt() As Double
         Get
-            Return mHtInletClearLiq / Me.mcz.HeightConversionFactor
+            Return mHtInletClearLiq / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -842,16 +842,16 @@ Partial Public Class wPnlRes
 
     Public Property SlotSealFRIIn() As Double
         Get
-            Return mSlotSealFRI / Me.mcz.MtoInCFac
+            Return mSlotSealFRI / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mSlotSealFRI = Value * Me.mcz.MtoInCFac
+            mSlotSealFRI = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property SlotSealFRI() As Double
         Get
-            Return mSlotSealFRI / Me.mcz.TrayPDropConversionFactor
+            Return mSlotSealFRI / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
@@ -869,10 +869,10 @@ Partial Public Class wPnlRes
     ''' <remarks></remarks>
     Public Property DumpHtIn() As Double
         Get
-            Return mDumpHt / Me.mcz.MtoInCFac
+            Return mDumpHt / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mDumpHt = Value * Me.mcz.MtoInCFac
+            mDumpHt = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -884,7 +884,7 @@ Partial Public Class wPnlRes
     ''' <remarks></remarks>
     Public ReadOnly Property DumpHt() As Double
         Get
-            Return mDumpHt / Me.mcz.HeightConversionFactor
+            Return mDumpHt / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -908,10 +908,10 @@ Partial Public Class wPnlRes
 
     Public Property PDropWetInFinal() As Double
         Get
-            Return mPDropWetInFinal / Me.mcz.MtoInCFac
+            Return mPDropWetInFinal / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropWetInFinal = Value * Me.mcz.MtoInCFac
+            mPDropWetInFinal = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -920,22 +920,22 @@ Partial Public Class wPnlRes
             ' Non-positive stored values read as 0 here, but the setter keeps negatives as given.
             ' The field can therefore be negative while this property reports 0.
             If mPDropWetInFinalRef > 0.0# Then
-                Return mPDropWetInFinalRef / Me.mcz.MtoInCFac
+                Return mPDropWetInFinalRef / Me.mUConv.MtoInCFac
             Else
                 Return 0.0#
             End If
         End Get
         Set(value As Double)
-            mPDropWetInFinalRef = Value * Me.mcz.MtoInCFac
+            mPDropWetInFinalRef = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property PDropWetInStd() As Double
         Get
-            Return mPDropWetInStd / Me.mcz.MtoInCFac
+            Return mPDropWetInStd / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropWetInStd = Value * Me.mcz.MtoInCFac
+            mPDropWetInStd = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -978,10 +978,10 @@ Partial Public Class wPnlRes
 
     Public Property PDropWetInSF() As Double
         Get
-            Return mPDropWetInSF / Me.mcz.MtoInCFac
+            Return mPDropWetInSF / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropWetInSF = Value * Me.mcz.MtoInCFac
+            mPDropWetInSF = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -990,16 +990,16 @@ Partial Public Class wPnlRes
     ''' </summary>
     Public Property PDropWetInTR123() As Double
         Get
-            Return mPDropWetInTR123 / Me.mcz.MtoInCFac
+            Return mPDropWetInTR123 / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropWetInTR123 = Value * Me.mcz.MtoInCFac
+            mPDropWetInTR123 = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property PDropUDFC() As Double
         Get
-            Return mPDropUDFC / Me.mcz.TrayPDropConversionFactor
+            Return mPDropUDFC / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
@@ -1011,22 +1011,22 @@ Partial Public Class wPnlRes
 
     Public WriteOnly Property PDropUDFCIn() As Double
         Set(value As Double)
-            mPDropUDFC = Value * Me.mcz.MtoInCFac
+            mPDropUDFC = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property BackupFinal() As Double
         Get
-            Return mBackupFinal / Me.mcz.HeightConversionFactor
+            Return mBackupFinal / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public Property BackupInFinal() As Double
         Get
-            Return mBackupFinal / Me.mcz.MtoInCFac
+            Return mBackupFinal / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mBackupFinal = Value * Me.mcz.MtoInCFac
+            mBackupFinal = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -1050,88 +1050,88 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property BackupTR123() As Double
         Get
-            Return mBackupInTR123 / Me.mcz.HeightConversionFactor
+            Return mBackupInTR123 / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property BackupTR101() As Double
         Get
-            Return mBackupInTR101 / Me.mcz.HeightConversionFactor
+            Return mBackupInTR101 / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public Property BackupInTR123() As Double
         Get
-            Return mBackupInTR123 / Me.mcz.MtoInCFac
+            Return mBackupInTR123 / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mBackupInTR123 = Value * Me.mcz.MtoInCFac
+            mBackupInTR123 = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property BackupInTR101() As Double
         Get
-            Return mBackupInTR101 / Me.mcz.MtoInCFac
+            Return mBackupInTR101 / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mBackupInTR101 = Value * Me.mcz.MtoInCFac
+            mBackupInTR101 = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property BackupBELLAVIA() As Double
         Get
-            Return mBackupBELLAVIA / Me.mcz.HeightConversionFactor
+            Return mBackupBELLAVIA / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public Property BackupInBELLAVIA() As Double
         Get
-            Return mBackupBELLAVIA / Me.mcz.MtoInCFac
+            Return mBackupBELLAVIA / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mBackupBELLAVIA = Value * Me.mcz.MtoInCFac
+            mBackupBELLAVIA = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property BackupInSellavik() As Double
         Get
-            Return mSellavikBackupIn / Me.mcz.MtoInCFac
+            Return mSellavikBackupIn / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mSellavikBackupIn = Value * Me.mcz.MtoInCFac
+            mSellavikBackupIn = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property BackupBU4900In() As Double
         Get
-            Return mBU4900BackupIn / Me.mcz.MtoInCFac
+            Return mBU4900BackupIn / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mBU4900BackupIn = Value * Me.mcz.MtoInCFac
+            mBU4900BackupIn = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property BackupNorPro() As Double
         Get
-            Return mBackupNorPro / Me.mcz.HeightConversionFactor
+            Return mBackupNorPro / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public Property BackupInNorPro() As Double
         Get
-            Return mBackupNorPro / Me.mcz.MtoInCFac
+            Return mBackupNorPro / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mBackupNorPro = Value * Me.mcz.MtoInCFac
+            mBackupNorPro = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property BackupInSF() As Double
         Get
-            Return mLiqDraw / Me.mcz.MtoInCFac
+            Return mLiqDraw / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mLiqDraw = Value * Me.mcz.MtoInCFac
+            mLiqDraw = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -1188,19 +1188,19 @@ Partial Public Class wPnlRes
     Public ReadOnly Property PDropStd() As Double
         Get
             ' The clamped metric standard total is converted to display pressure-drop units.
-            Return PDropMStd / Me.mcz.TrayPDropConversionFactor
+            Return PDropMStd / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property PDropFinal() As Double
         Get
-            Return PDropMFinal / Me.mcz.TrayPDropConversionFactor
+            Return PDropMFinal / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property PDropFinalRef() As Double
         Get
-            Return PDropMFinalRef / Me.mcz.TrayPDropConversionFactor
+            Return PDropMFinalRef / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
@@ -1220,7 +1220,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property PDropSF() As Double
         Get
-            Return PDropMSF / Me.mcz.TrayPDropConversionFactor
+            Return PDropMSF / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
@@ -1234,7 +1234,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property PDropTR123() As Double
         Get
-            Return PDropMTR123 / Me.mcz.TrayPDropConversionFactor
+            Return PDropMTR123 / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
@@ -1245,7 +1245,7 @@ Partial Public Class wPnlRes
     ''' </summary>
     Default Public ReadOnly Property PDropAbsFinal(ByVal LiqDensKgM3 As Double) As Double
         Get
-            Return PDropMFinal / Me.mcz.PDropmmHgCfac(LiqDensKgM3) / Me.mcz.AbsPDropConversionFactor
+            Return PDropMFinal / Me.mUConv.PDropmmHgCfac(LiqDensKgM3) / Me.mUConv.AbsPDropConversionFactor
         End Get
     End Property
 
@@ -1340,7 +1340,7 @@ Partial Public Class wPnlRes
         Get
             ' The cubic-foot panel rate is multiplied by M3toFt3CFac, the factor that VapLoadCFS
             ' divides by.
-            Return VapRatePnlOnlyCFS * Me.mcz.M3toFt3CFac
+            Return VapRatePnlOnlyCFS * Me.mUConv.M3toFt3CFac
         End Get
     End Property
 
@@ -1358,18 +1358,18 @@ Partial Public Class wPnlRes
         Get
             ' Multiplying by 60 turns the per-second stored rate into a per-minute rate before the
             ' display volume rate factor is applied.
-            Return mVapRateWCFS * 60 / Me.mcz.VapVolRateConversionFactor
+            Return mVapRateWCFS * 60 / Me.mUConv.VapVolRateConversionFactor
         End Get
     End Property
 
     Public Property VapLoadCFS() As Double
         Get
-            Return mVapRateWCFS / Me.mcz.M3toFt3CFac
+            Return mVapRateWCFS / Me.mUConv.M3toFt3CFac
         End Get
         Set(value As Double)
             ' The setter multiplies by M3toFt3CFac and the getter divides by it, so a value set
             ' here reads back unchanged.
-            mVapRateWCFS = Value * Me.mcz.M3toFt3CFac
+            mVapRateWCFS = Value * Me.mUConv.M3toFt3CFac
         End Set
     End Property
 
@@ -1379,13 +1379,13 @@ Partial Public Class wPnlRes
             ' with rtVapFlowNyeIns at 0.2 gives 12 / 1.2 = 10. A ratio of -1 makes the divisor
             ' zero and the result Infinity. ResetResults sets the ratio to 0, which makes this
             ' equal VapLoadCFS.
-            Return mVapRateWCFS / Me.mcz.M3toFt3CFac / (1 + rtVapFlowNyeIns)
+            Return mVapRateWCFS / Me.mUConv.M3toFt3CFac / (1 + rtVapFlowNyeIns)
         End Get
     End Property
 
     Public ReadOnly Property CFactor() As Double
         Get
-            Return mCFactorFinal / Me.mcz.CFactorConversionFactor
+            Return mCFactorFinal / Me.mUConv.CFactorConversionFactor
         End Get
     End Property
 
@@ -1397,10 +1397,10 @@ Partial Public Class wPnlRes
 
     Public Property CFactorFtS() As Double
         Get
-            Return mCFactorFinal / Me.mcz.MtoFtCFac
+            Return mCFactorFinal / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
-            mCFactorFinal = Value * Me.mcz.MtoFtCFac
+            mCFactorFinal = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
@@ -1638,16 +1638,16 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property SprayHt() As Double
         Get
-            Return mSprayHt / Me.mcz.HeightConversionFactor
+            Return mSprayHt / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public Property SprayHtIn() As Double
         Get
-            Return mSprayHt / Me.mcz.MtoInCFac
+            Return mSprayHt / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mSprayHt = Value * Me.mcz.MtoInCFac
+            mSprayHt = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -1738,43 +1738,43 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property TotalFrothHtFinal() As Double
         Get
-            Return mTotalFrothHtFinal / Me.mcz.HeightConversionFactor
+            Return mTotalFrothHtFinal / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public Property TotalFrothHtInFinal() As Double
         Get
-            Return mTotalFrothHtFinal / Me.mcz.MtoInCFac
+            Return mTotalFrothHtFinal / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mTotalFrothHtFinal = Value * Me.mcz.MtoInCFac
+            mTotalFrothHtFinal = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property TotalFrothHtInNorPro() As Double
         Get
-            Return mTotalFrothHtNorPro / Me.mcz.MtoInCFac
+            Return mTotalFrothHtNorPro / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mTotalFrothHtNorPro = Value * Me.mcz.MtoInCFac
+            mTotalFrothHtNorPro = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property TotalFrothHtInSF() As Double
         Get
-            Return mTotalFrothHtSF / Me.mcz.MtoInCFac
+            Return mTotalFrothHtSF / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mTotalFrothHtSF = Value * Me.mcz.MtoInCFac
+            mTotalFrothHtSF = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property TotalFrothHtInTR123() As Double
         Get
-            Return mTotalFrothHtTR123 / Me.mcz.MtoInCFac
+            Return mTotalFrothHtTR123 / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mTotalFrothHtTR123 = Value * Me.mcz.MtoInCFac
+            mTotalFrothHtTR123 = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -1864,7 +1864,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property EntrainmentBCap() As Double
         Get
-            Return mEntrainBCap / Me.mcz.MassRatePerAreaConversionFactor
+            Return mEntrainBCap / Me.mUConv.MassRatePerAreaConversionFactor
         End Get
     End Property
 
@@ -2037,7 +2037,7 @@ Partial Public Class wPnlRes
         Get
             ' The gpm weep rate is multiplied by m3StoFt3HrCFac and then divided by the display
             ' liquid volume rate factor.
-            Return WeepRateSFNewGPM * m3StoFt3HrCFac / Me.mcz.LiqVolRateConversionFactor
+            Return WeepRateSFNewGPM * m3StoFt3HrCFac / Me.mUConv.LiqVolRateConversionFactor
         End Get
     End Property
 
@@ -2077,7 +2077,7 @@ Partial Public Class wPnlRes
         Get
             ' This follows the same conversion path as WeepRateSFNew, starting from the clamped
             ' final weep rate.
-            Return WeepRateGPM * m3StoFt3HrCFac / Me.mcz.LiqVolRateConversionFactor
+            Return WeepRateGPM * m3StoFt3HrCFac / Me.mUConv.LiqVolRateConversionFactor
         End Get
     End Property
 
@@ -2254,21 +2254,21 @@ Partial Public Class wPnlRes
 
     Public Property DcmEscVelocFtSStd() As Double
         Get
-            Return mDcmEscVelocStd / Me.mcz.MtoFtCFac
+            Return mDcmEscVelocStd / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
-            mDcmEscVelocStd = Value * Me.mcz.MtoFtCFac
+            mDcmEscVelocStd = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
     Public Property DcmEscVelocFtSFinal() As Double
         Get
-            Return mDcmEscVelocFinal / Me.mcz.MtoFtCFac
+            Return mDcmEscVelocFinal / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
             ' DcmEscVelocFtSFinal and DcmEscVelocMSFinal share the field mDcmEscVelocFinal.
             ' Whichever is written last sets the value seen by both, and by DcmEscVelocFinal.
-            mDcmEscVelocFinal = Value * Me.mcz.MtoFtCFac
+            mDcmEscVelocFinal = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
@@ -2303,7 +2303,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property DcmEscVelocFinal() As Double
         Get
-            Return mDcmEscVelocFinal / Me.mcz.VelocityConversionFactor
+            Return mDcmEscVelocFinal / Me.mUConv.VelocityConversionFactor
         End Get
     End Property
 
@@ -2318,7 +2318,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property LiqLoadAA() As Double
         Get
-            Return mLiqLoadAA / Me.mcz.LiqLoadConversionFactor
+            Return mLiqLoadAA / Me.mUConv.LiqLoadConversionFactor
         End Get
     End Property
 
@@ -2326,13 +2326,13 @@ Partial Public Class wPnlRes
         Set(value As Double)
             ' The ft/s face velocity is multiplied by MtoFtCFac. NyeFaceVapVel then divides the
             ' stored value by VelocityConversionFactor.
-            mNyeFaceVelocMS = Value * Me.mcz.MtoFtCFac
+            mNyeFaceVelocMS = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
     Public ReadOnly Property NyeFaceVapVel() As Double
         Get
-            Return mNyeFaceVelocMS / Me.mcz.VelocityConversionFactor
+            Return mNyeFaceVelocMS / Me.mUConv.VelocityConversionFactor
         End Get
     End Property
 
@@ -2346,13 +2346,13 @@ Partial Public Class wPnlRes
         Set(value As Double)
             ' This uses M2toFt2CFac rather than MtoFtCFac. The value is read back through
             ' DesVelocityConversionFactor, the same factor DesVeloc uses.
-            mNyeFaceVH2DVL = Value * Me.mcz.M2toFt2CFac
+            mNyeFaceVH2DVL = Value * Me.mUConv.M2toFt2CFac
         End Set
     End Property
 
     Public ReadOnly Property NyeFaceVH2DVL() As Double
         Get
-            Return mNyeFaceVH2DVL / Me.mcz.DesVelocityConversionFactor
+            Return mNyeFaceVH2DVL / Me.mUConv.DesVelocityConversionFactor
         End Get
     End Property
 
@@ -2364,13 +2364,13 @@ Partial Public Class wPnlRes
 
     Public WriteOnly Property NyeBtmVapVelFpS() As Double
         Set(value As Double)
-            mNyeBtmVelocMS = Value * Me.mcz.MtoFtCFac
+            mNyeBtmVelocMS = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
     Public ReadOnly Property NyeBtmVapVel() As Double
         Get
-            Return mNyeBtmVelocMS / Me.mcz.VelocityConversionFactor
+            Return mNyeBtmVelocMS / Me.mUConv.VelocityConversionFactor
         End Get
     End Property
 
@@ -2383,13 +2383,13 @@ Partial Public Class wPnlRes
     Public WriteOnly Property NyeBtmVH2DVLFpS() As Double
         Set(value As Double)
             ' The bottom value is converted with M2toFt2CFac, the same way as the face value.
-            mNyeBtmVH2DVL = Value * Me.mcz.M2toFt2CFac
+            mNyeBtmVH2DVL = Value * Me.mUConv.M2toFt2CFac
         End Set
     End Property
 
     Public ReadOnly Property NyeBtmVH2DVL() As Double
         Get
-            Return mNyeBtmVH2DVL / Me.mcz.DesVelocityConversionFactor
+            Return mNyeBtmVH2DVL / Me.mUConv.DesVelocityConversionFactor
         End Get
     End Property
 
@@ -2401,18 +2401,18 @@ Partial Public Class wPnlRes
 
     Public Property VapRateCFMPerValve2() As Double
         Get
-            Return mVapRateValveM3Hr / Me.mcz.M3HrtoCFMCFac
+            Return mVapRateValveM3Hr / Me.mUConv.M3HrtoCFMCFac
         End Get
         Set(value As Double)
             ' This round-trips through M3HrtoCFMCFac: the setter multiplies and the getter
             ' divides, so a value set here reads back unchanged.
-            mVapRateValveM3Hr = Value * Me.mcz.M3HrtoCFMCFac
+            mVapRateValveM3Hr = Value * Me.mUConv.M3HrtoCFMCFac
         End Set
     End Property
 
     Public ReadOnly Property VapLoadPerValveAirBasis() As Double
         Get
-            Return mVapLoadPerValve / Me.mcz.VapLoadConversionFactor
+            Return mVapLoadPerValve / Me.mUConv.VapLoadConversionFactor
         End Get
     End Property
 
@@ -2420,7 +2420,7 @@ Partial Public Class wPnlRes
         Set(value As Double)
             ' This writes mVapLoadPerValve, which VapLoadPerValveAirBasis reads. It shares no
             ' storage with VapRateCFMPerValve2.
-            mVapLoadPerValve = Value * Me.mcz.M3HrtoCFMCFac
+            mVapLoadPerValve = Value * Me.mUConv.M3HrtoCFMCFac
         End Set
     End Property
 
@@ -2472,7 +2472,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property WeirLoad() As Double
         Get
-            Return mWeirLoadLMinMM / Me.mcz.WeirLoadConversionFactor
+            Return mWeirLoadLMinMM / Me.mUConv.WeirLoadConversionFactor
         End Get
     End Property
 
@@ -2480,7 +2480,7 @@ Partial Public Class wPnlRes
         Get
             ' This divides the same field by the same factor as WeirLoad, so both return the same
             ' number.
-            Return mWeirLoadLMinMM / Me.mcz.WeirLoadConversionFactor
+            Return mWeirLoadLMinMM / Me.mUConv.WeirLoadConversionFactor
         End Get
     End Property
 
@@ -2492,7 +2492,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property BtmChordLoad() As Double
         Get
-            Return mBtmChordLoadLMinMM / Me.mcz.WeirLoadConversionFactor
+            Return mBtmChordLoadLMinMM / Me.mUConv.WeirLoadConversionFactor
         End Get
     End Property
 
@@ -2514,7 +2514,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property LoadNyeInsert() As Double
         Get
-            Return mWeirLoadNyeInsertLMinMM / Me.mcz.WeirLoadConversionFactor
+            Return mWeirLoadNyeInsertLMinMM / Me.mUConv.WeirLoadConversionFactor
         End Get
     End Property
 
@@ -2566,7 +2566,7 @@ Partial Public Class wPnlRes
         Get
             ' The ×60 scaling matches VapLoadPnl: the per-second insert rate becomes per-minute
             ' before display conversion.
-            Return NyeInsVapRateCFS * 60 / Me.mcz.VapVolRateConversionFactor
+            Return NyeInsVapRateCFS * 60 / Me.mUConv.VapVolRateConversionFactor
         End Get
     End Property
 
@@ -2581,7 +2581,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property NyeInsVapRate() As Double
         Get
-            Return mNyeInsVapRateLbS / Me.mcz.MassRateConversionFactor
+            Return mNyeInsVapRateLbS / Me.mUConv.MassRateConversionFactor
         End Get
     End Property
 
@@ -2598,7 +2598,7 @@ Partial Public Class wPnlRes
         Get
             ' mNyeInsertHt holds raw inches, so it is multiplied by MtoInCFac to reach the metric
             ' basis before the display height factor is applied.
-            Return mNyeInsertHt * Me.mcz.MtoInCFac / Me.mcz.HeightConversionFactor
+            Return mNyeInsertHt * Me.mUConv.MtoInCFac / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -2628,7 +2628,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property NyeFacePDropDry() As Double
         Get
-            Return mNyeFacePDropStd / Me.mcz.TrayPDropConversionFactor
+            Return mNyeFacePDropStd / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
@@ -2640,16 +2640,16 @@ Partial Public Class wPnlRes
 
     Public Property NyeFacePDropDryIn() As Double
         Get
-            Return mNyeFacePDropStd / Me.mcz.MtoInCFac
+            Return mNyeFacePDropStd / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mNyeFacePDropStd = Value * Me.mcz.MtoInCFac
+            mNyeFacePDropStd = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property NyeBtmPDropDry() As Double
         Get
-            Return mNyeBtmPDropStd / Me.mcz.TrayPDropConversionFactor
+            Return mNyeBtmPDropStd / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
@@ -2661,10 +2661,10 @@ Partial Public Class wPnlRes
 
     Public Property NyeBtmPDropDryIn() As Double
         Get
-            Return mNyeBtmPDropStd / Me.mcz.MtoInCFac
+            Return mNyeBtmPDropStd / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mNyeBtmPDropStd = Value * Me.mcz.MtoInCFac
+            mNyeBtmPDropStd = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -2687,16 +2687,16 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property NyeInsPDrop() As Double
         Get
-            Return mNyeInsPDrop / Me.mcz.TrayPDropConversionFactor
+            Return mNyeInsPDrop / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public Property NyeInsPDropIn() As Double
         Get
-            Return mNyeInsPDrop / Me.mcz.MtoInCFac
+            Return mNyeInsPDrop / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mNyeInsPDrop = Value * Me.mcz.MtoInCFac
+            mNyeInsPDrop = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -2738,16 +2738,16 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property NyeWeirInsBackPres() As Double
         Get
-            Return mNyeWeirInsBackPres / Me.mcz.HeightConversionFactor
+            Return mNyeWeirInsBackPres / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public Property NyeWeirInsBackPresIn() As Double
         Get
-            Return mNyeWeirInsBackPres / Me.mcz.MtoInCFac
+            Return mNyeWeirInsBackPres / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mNyeWeirInsBackPres = Value * Me.mcz.MtoInCFac
+            mNyeWeirInsBackPres = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -2759,7 +2759,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property HtOverInlWeir() As Double
         Get
-            Return mHtOverInlWeir / Me.mcz.HeightConversionFactor
+            Return mHtOverInlWeir / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -2771,22 +2771,22 @@ Partial Public Class wPnlRes
 
     Public WriteOnly Property HtOverInlWeirIn() As Double
         Set(value As Double)
-            mHtOverInlWeir = Value * Me.mcz.MtoInCFac
+            mHtOverInlWeir = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public ReadOnly Property NyeInsGapOverCrest() As Double
         Get
-            Return mNyeInsGapOverCrest / Me.mcz.HeightConversionFactor
+            Return mNyeInsGapOverCrest / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public Property NyeInsGapOverCrestIn() As Double
         Get
-            Return mNyeInsGapOverCrest / Me.mcz.MtoInCFac
+            Return mNyeInsGapOverCrest / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mNyeInsGapOverCrest = Value * Me.mcz.MtoInCFac
+            mNyeInsGapOverCrest = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -2798,7 +2798,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property NyeSealDiff() As Double
         Get
-            Return mNyeSealDiffStd / Me.mcz.HeightConversionFactor
+            Return mNyeSealDiffStd / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -2810,7 +2810,7 @@ Partial Public Class wPnlRes
 
     Public WriteOnly Property NyeSealDiffIn() As Double
         Set(value As Double)
-            mNyeSealDiffStd = Value * Me.mcz.MtoInCFac
+            mNyeSealDiffStd = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -2827,10 +2827,10 @@ Partial Public Class wPnlRes
         Get
             ' This getter divides by MtoInCFac, and MSDHt divides the same field by
             ' HeightConversionFactor for display.
-            Return mMSDHtFinal / Me.mcz.MtoInCFac
+            Return mMSDHtFinal / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mMSDHtFinal = Value * Me.mcz.MtoInCFac
+            mMSDHtFinal = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -2857,13 +2857,13 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property MSDHt() As Double
         Get
-            Return mMSDHtFinal / Me.mcz.HeightConversionFactor
+            Return mMSDHtFinal / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property MSDBackup() As Double
         Get
-            Return mMSDBackupFinal / Me.mcz.HeightConversionFactor
+            Return mMSDBackupFinal / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -2896,7 +2896,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property MSDHeadLoss() As Double
         Get
-            Return mMSDHeadLossFinal / Me.mcz.HeightConversionFactor
+            Return mMSDHeadLossFinal / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -3179,7 +3179,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property DcmOutStraightLgt() As Double
         Get
-            Return mDcmOutStraightLgtM / Me.mcz.HeightConversionFactor
+            Return mDcmOutStraightLgtM / Me.mUConv.HeightConversionFactor
         End Get
     End Property
 
@@ -3191,10 +3191,10 @@ Partial Public Class wPnlRes
 
     Public Property DcmOutStraightLgtIn() As Double
         Get
-            Return mDcmOutStraightLgtM / Me.mcz.MtoInCFac
+            Return mDcmOutStraightLgtM / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mDcmOutStraightLgtM = Value * Me.mcz.MtoInCFac
+            mDcmOutStraightLgtM = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -3220,7 +3220,7 @@ Partial Public Class wPnlRes
         Get
             ' The square-foot area is multiplied by M2toFt2CFac. AreaUDSqFt itself is stored as
             ' set.
-            Return AreaUDSqFt * Me.mcz.M2toFt2CFac
+            Return AreaUDSqFt * Me.mUConv.M2toFt2CFac
         End Get
     End Property
 
@@ -3256,44 +3256,44 @@ Partial Public Class wPnlRes
         ' mVapStaticHeadIn, which is kept in raw inches, is scaled by col58 / col57 and added to
         ' it. ResetResults zeroes mVapStaticHeadIn directly, so after a reset only the
         ' pressure-drop term remains.
-        Return PDropM / Me.mcz.PDropmmHgCfac(LiqDensKgM3) + mVapStaticHeadIn * col58 / col57
+        Return PDropM / Me.mUConv.PDropmmHgCfac(LiqDensKgM3) + mVapStaticHeadIn * col58 / col57
     End Function
 
     Public ReadOnly Property PDropVSHFinal(ByVal LiqDensKgM3 As Double) As Double
         Get
             ' The final metric total pressure drop is passed to mPDropVSH, and the result is then
             ' divided by the absolute pressure display factor.
-            Return mPDropVSH(PDropMFinal, LiqDensKgM3) / Me.mcz.AbsPDropConversionFactor
+            Return mPDropVSH(PDropMFinal, LiqDensKgM3) / Me.mUConv.AbsPDropConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property FHFactor() As Double
         Get
-            Return mFHFactor / Me.mcz.CFactorConversionFactor
+            Return mFHFactor / Me.mUConv.CFactorConversionFactor
         End Get
     End Property
 
     Public Property FHFactorFtS() As Double
         Get
-            Return mFHFactor / Me.mcz.MtoFtCFac
+            Return mFHFactor / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
-            mFHFactor = Value * Me.mcz.MtoFtCFac
+            mFHFactor = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
     Public ReadOnly Property FHSafeDesign() As Double
         Get
-            Return mFHSafeDesign / Me.mcz.CFactorConversionFactor
+            Return mFHSafeDesign / Me.mUConv.CFactorConversionFactor
         End Get
     End Property
 
     Public Property FHSafeDesignFtS() As Double
         Get
-            Return mFHSafeDesign / Me.mcz.MtoFtCFac
+            Return mFHSafeDesign / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
-            mFHSafeDesign = Value * Me.mcz.MtoFtCFac
+            mFHSafeDesign = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
@@ -3368,16 +3368,16 @@ Partial Public Class wPnlRes
     ''' <remarks></remarks>
     Public ReadOnly Property CbAtWeepPoint() As Double
         Get
-            Return mCbAtWeepPointFinal / Me.mcz.CFactorConversionFactor
+            Return mCbAtWeepPointFinal / Me.mUConv.CFactorConversionFactor
         End Get
     End Property
 
     Public Property CbAtWeepPointFtS() As Double
         Get
-            Return mCbAtWeepPointFinal / Me.mcz.MtoFtCFac
+            Return mCbAtWeepPointFinal / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
-            mCbAtWeepPointFinal = Value * Me.mcz.MtoFtCFac
+            mCbAtWeepPointFinal = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
@@ -3398,13 +3398,13 @@ Partial Public Class wPnlRes
     ''' <remarks></remarks>
     Public ReadOnly Property DryDPSFNew() As Double
         Get
-            Return mPDropDryInSFNew / Me.mcz.TrayPDropConversionFactor
+            Return mPDropDryInSFNew / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property DryDPSFNewNoWeep() As Double
         Get
-            Return mPDropDryInSFNewNoWeep / Me.mcz.TrayPDropConversionFactor
+            Return mPDropDryInSFNewNoWeep / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
@@ -3422,28 +3422,28 @@ Partial Public Class wPnlRes
 
     Public Property DryDPSFNewNoWeepIn() As Double
         Get
-            Return mPDropDryInSFNewNoWeep / Me.mcz.MtoInCFac
+            Return mPDropDryInSFNewNoWeep / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropDryInSFNewNoWeep = Value * Me.mcz.MtoInCFac
+            mPDropDryInSFNewNoWeep = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property DryDPSFNewIn() As Double
         Get
-            Return mPDropDryInSFNew / Me.mcz.MtoInCFac
+            Return mPDropDryInSFNew / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropDryInSFNew = Value * Me.mcz.MtoInCFac
+            mPDropDryInSFNew = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
     Public Property WetDPSFNewIn() As Double
         Get
-            Return mPDropWetInSFNew / Me.mcz.MtoInCFac
+            Return mPDropWetInSFNew / Me.mUConv.MtoInCFac
         End Get
         Set(value As Double)
-            mPDropWetInSFNew = Value * Me.mcz.MtoInCFac
+            mPDropWetInSFNew = Value * Me.mUConv.MtoInCFac
         End Set
     End Property
 
@@ -3455,13 +3455,13 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property WetDPSFNew() As Double
         Get
-            Return mPDropWetInSFNew / Me.mcz.TrayPDropConversionFactor
+            Return mPDropWetInSFNew / Me.mUConv.TrayPDropConversionFactor
         End Get
     End Property
 
     Public ReadOnly Property CbAt10SFNew() As Double
         Get
-            Return mCbAt10Pctent_SFNew / Me.mcz.CFactorConversionFactor
+            Return mCbAt10Pctent_SFNew / Me.mUConv.CFactorConversionFactor
         End Get
     End Property
 
@@ -3473,40 +3473,40 @@ Partial Public Class wPnlRes
 
     Public Property CbAt10SFNewFtS() As Double
         Get
-            Return mCbAt10Pctent_SFNew / Me.mcz.MtoFtCFac
+            Return mCbAt10Pctent_SFNew / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
-            mCbAt10Pctent_SFNew = Value * Me.mcz.MtoFtCFac
+            mCbAt10Pctent_SFNew = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
     Public ReadOnly Property CbAt50SFNew() As Double
         Get
-            Return mCbAt50Pctent_SFNew / Me.mcz.CFactorConversionFactor
+            Return mCbAt50Pctent_SFNew / Me.mUConv.CFactorConversionFactor
         End Get
     End Property
 
     Public Property CbAt50SFNewFtS() As Double
         Get
-            Return mCbAt50Pctent_SFNew / Me.mcz.MtoFtCFac
+            Return mCbAt50Pctent_SFNew / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
-            mCbAt50Pctent_SFNew = Value * Me.mcz.MtoFtCFac
+            mCbAt50Pctent_SFNew = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
     Public Property CbAtDCFloodFtS() As Double
         Get
-            Return mCbAtDCFlood / Me.mcz.MtoFtCFac
+            Return mCbAtDCFlood / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
-            mCbAtDCFlood = Value * Me.mcz.MtoFtCFac
+            mCbAtDCFlood = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
     Public ReadOnly Property CbAtDCFlood() As Double
         Get
-            Return mCbAtDCFlood / Me.mcz.CFactorConversionFactor
+            Return mCbAtDCFlood / Me.mUConv.CFactorConversionFactor
         End Get
     End Property
 
@@ -3523,7 +3523,7 @@ Partial Public Class wPnlRes
 
     Public ReadOnly Property LLoadAtDCFlood() As Double
         Get
-            Return mLLoadAtDCFlood / Me.mcz.LiqLoadConversionFactor
+            Return mLLoadAtDCFlood / Me.mUConv.LiqLoadConversionFactor
         End Get
     End Property
 
@@ -3544,34 +3544,34 @@ Partial Public Class wPnlRes
 
     Public Property HoleVelocityFtS() As Double
         Get
-            Return mHoleVelocityFtS / Me.mcz.MtoFtCFac
+            Return mHoleVelocityFtS / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
             ' The ft/s input is multiplied by MtoFtCFac. HoleVelocity divides that stored value by
             ' VelocityConversionFactor.
-            mHoleVelocityFtS = Value * Me.mcz.MtoFtCFac
+            mHoleVelocityFtS = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
     Public ReadOnly Property HoleVelocity() As Double
         Get
-            Return mHoleVelocityFtS / Me.mcz.VelocityConversionFactor
+            Return mHoleVelocityFtS / Me.mUConv.VelocityConversionFactor
         End Get
     End Property
 
     Public Property CriticalHoleVelocityFtS() As Double
         Get
-            Return mCriticalHoleVelocityFtS / Me.mcz.MtoFtCFac
+            Return mCriticalHoleVelocityFtS / Me.mUConv.MtoFtCFac
         End Get
         Set(value As Double)
             ' The critical hole velocity follows the same storage rule as HoleVelocityFtS.
-            mCriticalHoleVelocityFtS = Value * Me.mcz.MtoFtCFac
+            mCriticalHoleVelocityFtS = Value * Me.mUConv.MtoFtCFac
         End Set
     End Property
 
     Public ReadOnly Property CriticalHoleVelocity() As Double
         Get
-            Return mCriticalHoleVelocityFtS / Me.mcz.VelocityConversionFactor
+            Return mCriticalHoleVelocityFtS / Me.mUConv.VelocityConversionFactor
         End Get
     End Property
 
@@ -3615,7 +3615,7 @@ Partial Public Class wPnlRes
         ' ResetResults zeroes only the results listed here. Every other field keeps its value from
         ' the previous trial, including the SF and TR123 pressure drops, the Nye insert values and
         ' the backups other than the final one. Most lines go through property setters that read
-        ' mcz, so mcz must refer to a UConv before this is called. Otherwise the first conversion
+        ' mUConv, so mUConv must refer to a UConv before this is called. Otherwise the first conversion
         ' throws a NullReferenceException.
         pctDcmAerFloodTR123 = 0.0#
         HtOverWeirIn = 0.0#
