@@ -272,11 +272,12 @@ namespace DalroTia
                     }
                     else
                     {
-                        // j reaching 12 means no later tray box is usable, so focus wraps to the
-                        // first side downcomer box when it is shown, or else back to tray box 0.
+                        // Boxes 10 and 11 are reached only through the order above, so j passing 9
+                        // means no later tray box is usable and focus wraps to the first side
+                        // downcomer box when it is shown, or else back to tray box 0.
                         for (j = (short)(intIndex + 1); j <= 12; j++)
                         {
-                            if (j <= 11)
+                            if (j <= 9)
                             {
                                 // Hidden and read-only boxes are skipped so focus only lands where
                                 // input is possible.

@@ -115,6 +115,21 @@ namespace CsTests
         }
 
         [Fact]
+        public void EnterFromTheDiameterOnAOnePassTrayWalksTheTrayBoxesToTheSideDowncomer()
+        {
+            Open();
+            frmDesign.cboPasses.SelectedIndex = 0;
+            frmDesign.txtTray0.Focus();
+            var strWalk = new System.Collections.Generic.List<string> { frmDesign.ActiveControl.Name };
+            while (strWalk.Count < 15 && strWalk.Last().StartsWith("txtTray"))
+            {
+                typeof(Control).GetMethod("OnKeyDown", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(frmDesign.ActiveControl, new object[] { new KeyEventArgs(Keys.Enter) });
+                strWalk.Add(frmDesign.ActiveControl.Name);
+            }
+            Assert.Equal("txtTray0 txtTray1 txtTray2 txtTray3 txtTray4 txtTray10 txtTray5 txtTray6 txtDcmSide0", string.Join(" ", strWalk));
+        }
+
+        [Fact]
         public void ATrayDesignIsKeptWithItsCase()
         {
             LoadingsMain lm = Open();
