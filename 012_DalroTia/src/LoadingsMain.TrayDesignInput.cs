@@ -473,7 +473,7 @@ namespace DalroTia
 
                     break;
                 case modGeneral.MC_LOADFLDS.DCM_CENTER:
-                    for (j = (short)(intIndex - 1); j >= 0; j--)
+                    for (j = (short)(intIndex - 1); j >= -1; j--)
                     {
                         if (j < 0)
                         {
@@ -499,7 +499,7 @@ namespace DalroTia
 
                     break;
                 case modGeneral.MC_LOADFLDS.DCM_2NDOFF:
-                    for (j = (short)(intIndex - 1); j >= 0; j--)
+                    for (j = (short)(intIndex - 1); j >= -1; j--)
                     {
                         if (j < 0)
                         {

@@ -130,6 +130,20 @@ namespace CsTests
         }
 
         [Fact]
+        public void UpFromTheTopOfTheCenterAndOffCenterColumnsGoesToTheSideColumn()
+        {
+            Open();
+            foreach (var (intPasses, strBox) in new[] { (1, "txtDcmCenter0"), (3, "txtDcmOffcenter0") })
+            {
+                frmDesign.cboPasses.SelectedIndex = intPasses;
+                Control txt = frmDesign.Controls.Find(strBox, true)[0];
+                txt.Focus();
+                typeof(Control).GetMethod("OnKeyDown", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(txt, new object[] { new KeyEventArgs(Keys.Up) });
+                Assert.StartsWith("txtDcmSide", frmDesign.ActiveControl.Name);
+            }
+        }
+
+        [Fact]
         public void ATrayDesignIsKeptWithItsCase()
         {
             LoadingsMain lm = Open();
