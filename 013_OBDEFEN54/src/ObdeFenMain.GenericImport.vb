@@ -74,7 +74,9 @@ Partial Module ObdeFenMain
 					Case "Order"
 						WriteLine(FileOutID, "ZSOR = " & ROW(cc).ToString)
 					Case "Zone"
-						WriteLine(FileOutID, "ZONE = " & ROW(cc).ToString)
+						' The zone number is the row's 0-based position, not the cell value, so
+						' the first row is always zone 0.
+						WriteLine(FileOutID, "ZONE = " & ImportedData.Rows.IndexOf(ROW).ToString)
 					Case "ZoneBed"
 						WriteLine(FileOutID, "ZOID = " & ROW(cc).ToString)
 					Case "VaporMassRate"

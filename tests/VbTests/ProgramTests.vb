@@ -224,14 +224,18 @@ Public Class ProgramTests
         frm.mnuImportGenericFile.PerformClick()
         Assert.True(Application.OpenForms.OfType(Of frmGenericFileImport).Single().Visible)
         Dim tblImport As New Data.DataTable
-        For Each strCol As String In {"Customer", "TowerName", "CaseName", "Zone", "VaporMassRate", "ModifiedDay", "ModifiedMonth", "ModifiedYear"}
+        For Each strCol As String In {"Customer", "TowerName", "CaseName", "Zone", "ZoneBed", "VaporMassRate", "ModifiedDay", "ModifiedMonth", "ModifiedYear"}
             tblImport.Columns.Add(strCol)
         Next
-        tblImport.Rows.Add("Delta", "T-9", "Imported", "2", "1500", "1", "3", "2026")
+        For i As Integer = 1 To 5
+            tblImport.Rows.Add("Delta", "T-9", "Imported", i, "Bed" & i, "1500", "1", "3", "2026")
+        Next
         ObdeFenMain.ImportGenericFile(tblImport, "gen.kgt")
-        Assert.Contains("""ZONE = 2""", File.ReadAllLines(Path.Combine(strQuotes, "gen.kgt")))
         Assert.Equal({"gen.kgt", "c.kgt", "a.kgt"}, Column(frm, "lblFile"))
         Assert.Equal({"Delta", "T-9", "Imported"}, {"lblCustomer", "lblTower", "lblCase"}.Select(Function(c) Column(frm, c)(0)))
+        frm.cmnuLoad.PerformClick()
+        Assert.Contains("[gen.kgt]", Hub().Text)
+        Assert.Equal({"Bed1", "Bed2", "Bed3", "Bed4", "Bed5"}, Enumerable.Range(0, 5).Select(Function(z) Hub().Controls("txtZoneName" & z).Text))
     End Sub
 
     <Fact>
