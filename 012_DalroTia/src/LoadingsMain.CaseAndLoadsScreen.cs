@@ -220,10 +220,10 @@ namespace DalroTia
             {
                 bool isUsed = (p.get_ZoneName(z) ?? "") + p.get_Description(z) + p.get_TrayBedNo(z) != ""
                     || p.get_VapMassRateKgHr(z) > 0 || p.get_LiqMassRateKgHr(z) > 0 || p.get_VapDensKgM3(z) > 0 || p.get_LiqDensKgM3(z) > 0;
+                if (isUsed) WriteKey(intFile, "ZONE", z);
                 if (z == 0 || isUsed)
                     foreach (string strLine in mstrOtherLines[z]) FileSystem.WriteLine(intFile, strLine);
                 if (!isUsed) continue;
-                WriteKey(intFile, "ZONE", z);
                 WriteKey(intFile, "ZOID", p.get_ZoneName(z));
                 WriteKey(intFile, "ZDSC", p.get_Description(z));
                 WriteKey(intFile, "ZTBN", p.get_TrayBedNo(z));

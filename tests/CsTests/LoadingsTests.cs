@@ -130,6 +130,19 @@ namespace CsTests
         }
 
         [Fact]
+        public void KeptLinesStayInTheirZoneAfterAnEmptyZone()
+        {
+            string strFile = MakeCase("gap.kgt");
+            File.WriteAllText(strFile, File.ReadAllText(strFile).Replace("ZONE = 1\"", "ZONE = 2\"\n\"PKTY = 9\""));
+            Open(strFile);
+            Menu("mnuSave").PerformClick();
+            Open(strFile);
+            Menu("mnuSave").PerformClick();
+            string[] strLines = File.ReadAllLines(strFile);
+            Assert.Equal(Array.IndexOf(strLines, "\"ZONE=2\"") + 1, Array.IndexOf(strLines, "\"PKTY = 9\""));
+        }
+
+        [Fact]
         public void EnterThroughBoxesWithoutTypingKeepsTheSavedRates()
         {
             string strFile = MakeCase("enter.kgt");
