@@ -4,7 +4,8 @@ Imports KGTrayObjects
 ''' <summary>
 ''' 017 tray design: a tray built from its downcomers, and the design store. Rating and designing
 ''' run through 010's PressureDropWetCalc, whose arrays are sized by hidden constants that the
-''' stand-in's 1 leaves too small, so they are not tested here.
+''' stand-in's 1 leaves too small, so they are tested only on a Kittel tray, whose wet pressure drop
+''' needs none of those arrays.
 ''' </summary>
 Public Class TrayDesignTests
 
@@ -76,6 +77,20 @@ Public Class TrayDesignTests
         Assert.Equal(1.5, designs.TwrDiaM(0))
         Assert.Equal(0.2, designs.DcmSide(0).TopWdtM)
         Assert.Equal(2S, designs.intPasses(0))
+    End Sub
+
+    <Fact>
+    Public Sub RatingLoadsThePanelPerInchOfWeirAndChord()
+        ' A Kittel tray rated at load 1: the panel's loads are gpm per inch of outlet weir and of
+        ' the feeding downcomer's bottom chord.
+        Dim tray As TrDTray = NewTray()
+        tray.intValveTypeNum = TrayHelper.ValveType.VT_9B
+        Dim zone As TrDZone = tray.LoadByNumber(1)
+        tray.HydrCalcForLoad(zone)
+        With zone.PanelA
+            Assert.Equal(.LiqRateWithoutMSDGPM / tray.PanelA.WeirLgtOutletIn, .LoadInWeirWithoutBypass, 9)
+            Assert.Equal(.LiqRateGPM / tray.DcmSide.BtmChordLgtIn, .LoadInBtmChord, 9)
+        End With
     End Sub
 
 End Class

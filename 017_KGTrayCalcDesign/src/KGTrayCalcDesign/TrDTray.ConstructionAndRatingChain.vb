@@ -200,13 +200,13 @@ Partial Public Class TrDTray
     End Sub
 
     ''' <summary>
-    ''' Liquid loads of one panel: per foot of its outlet weir, and per foot of the bottom chord of
+    ''' Liquid loads of one panel: per inch of its outlet weir, and per inch of the bottom chord of
     ''' the downcomer feeding it.
     ''' </summary>
     Private Sub CalcPanelLoads(ByVal res As KGTrayObjects.wPnlRes, ByVal pnl As KGTrayObjects.Panel)
-        If pnl.WeirLgtOutletFt > 0 Then res.LoadInWeirWithoutBypass = res.LiqRateWithoutMSDGPM / pnl.WeirLgtOutletFt
-        Dim dblChordFt As Double = DcmIn(pnl, False).BtmChordLgtM / _unitConverter.MtoFtCFac
-        If dblChordFt > 0 Then res.LoadInBtmChord = res.LiqRateGPM / dblChordFt
+        If pnl.WeirLgtOutletIn > 0 Then res.LoadInWeirWithoutBypass = res.LiqRateWithoutMSDGPM / pnl.WeirLgtOutletIn
+        Dim dblChordIn As Double = DcmIn(pnl, False).BtmChordLgtIn
+        If dblChordIn > 0 Then res.LoadInBtmChord = res.LiqRateGPM / dblChordIn
     End Sub
 
     ''' <summary>
