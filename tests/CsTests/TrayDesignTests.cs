@@ -53,6 +53,14 @@ namespace CsTests
         }
 
         /// <summary>
+        /// Presses a key in a box of the design screen, as a user does.
+        /// </summary>
+        private static void Press(Control ctl, Keys intKey)
+        {
+            typeof(Control).GetMethod("OnKeyDown", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(ctl, new object[] { new KeyEventArgs(intKey) });
+        }
+
+        /// <summary>
         /// A one-pass valve tray with its side downcomer but no clearance, as the screen gives it.
         /// </summary>
         private void GiveTray()
@@ -109,7 +117,7 @@ namespace CsTests
             {
                 Control txt = frmDesign.Controls.Find(strBox, true)[0];
                 txt.Focus();
-                typeof(Control).GetMethod("OnKeyDown", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(txt, new object[] { new KeyEventArgs(intKey) });
+                Press(txt, intKey);
                 Assert.Equal(strNext, frmDesign.ActiveControl.Name);
             }
         }
@@ -123,7 +131,7 @@ namespace CsTests
             var strWalk = new System.Collections.Generic.List<string> { frmDesign.ActiveControl.Name };
             while (strWalk.Count < 15 && strWalk.Last().StartsWith("txtTray"))
             {
-                typeof(Control).GetMethod("OnKeyDown", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(frmDesign.ActiveControl, new object[] { new KeyEventArgs(Keys.Enter) });
+                Press(frmDesign.ActiveControl, Keys.Enter);
                 strWalk.Add(frmDesign.ActiveControl.Name);
             }
             Assert.Equal("txtTray0 txtTray1 txtTray2 txtTray3 txtTray4 txtTray10 txtTray5 txtTray6 txtDcmSide0", string.Join(" ", strWalk));
@@ -138,7 +146,7 @@ namespace CsTests
                 frmDesign.cboPasses.SelectedIndex = intPasses;
                 Control txt = frmDesign.Controls.Find(strBox, true)[0];
                 txt.Focus();
-                typeof(Control).GetMethod("OnKeyDown", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(txt, new object[] { new KeyEventArgs(Keys.Up) });
+                Press(txt, Keys.Up);
                 Assert.StartsWith("txtDcmSide", frmDesign.ActiveControl.Name);
             }
         }
