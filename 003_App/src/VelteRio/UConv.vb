@@ -484,6 +484,8 @@ Partial Public Class UConv
                     Case Else
                         uTo = -1
                 End Select
+            Case Else
+                uTo = -1
         End Select
 
         ' The four families named here (LookupString 11005, 10977, 11000 and 10963) still return
