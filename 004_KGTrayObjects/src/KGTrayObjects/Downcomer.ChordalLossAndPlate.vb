@@ -176,7 +176,7 @@ Partial Public Class Downcomer
                         Case isDcmNetLgtF
                             PlateHtM = SpacingAboveM - DcmNetLgtAboveM
                         Case isSFTrays3T
-                            PlateHtM = cDbl12
+                            PlateHtM = cDbl12 * uconvdc.MtoInCFac
                         Case Else
                             PlateHtM = cDbl10 * uconvdc.MtoInCFac
                     End Select
