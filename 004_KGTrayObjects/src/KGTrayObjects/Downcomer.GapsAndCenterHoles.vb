@@ -147,9 +147,9 @@ Partial Public Class Downcomer
                 ' When no diameter is fixed, the default depends only on the 19 mm flag. The 13 mm
                 ' flag is not consulted here.
                 If Not isCenterHoleDia19Mm = True Then
-                    CenterHoleDiaM = sampledef.inb / cz.MtoInCFac
+                    CenterHoleDiaM = sampledef.inb * cz.MtoInCFac
                 Else
-                    CenterHoleDiaM = sampledef.inch / cz.MtoInCFac
+                    CenterHoleDiaM = sampledef.inch * cz.MtoInCFac
                 End If
             End If
         End Get
