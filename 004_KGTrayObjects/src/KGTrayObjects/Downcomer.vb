@@ -547,15 +547,15 @@ Partial Public Class Downcomer
 			' 3, so they take precedence over both here. The order differs from the top chord.
 			If fisMultiChordDCOptF = True Or fisSingleChordDCOptF = True Then
 				If intType = 1 Then
-					' Only a zero count picks the arc form here. Unlike the top chord, the
-					' single-chord option on its own does not force it.
-					If intNumberOfChords = 0 Then
+					' As for the top chord, a zero count or the single-chord option picks the
+					' arc form here.
+					If intNumberOfChords = 0 Or fisSingleChordDCOptF = True Then
 						BtmChordLgt_M = m_Convert.Pi * (mvartopCrDistM - 0.5 * BtmWdtM)
 					Else
 						BtmChordAngle = 0.5 * m_Convert.Pi / intNumberOfChords
 						BtmChordLgt_M = intNumberOfChords * clsTray.ChordLgt(mvartopCrDistM - 0.5 * BtmWdtM, BtmChordAngle)
 					End If
-				ElseIf intNumberOfChords = 0 Then
+				ElseIf intNumberOfChords = 0 Or fisSingleChordDCOptF = True Then
 					BtmChordLgt_M = m_Convert.Pi * BtmWdtM
 				Else
 					BtmChordAngle = 0.5 * m_Convert.Pi / intNumberOfChords
