@@ -222,7 +222,17 @@ Partial Public Class Downcomer
 
     Public Property SealPanDamHtM(ByVal MaxLiqHtM As Double) As Double
         Get
-            Return dx.Value
+            ' The default is the recommended height, in the same unit system as
+            ' SealPanClearanceHorizM.
+            If dx.IsFixed Then
+                Return dx.Value
+            Else
+                If eu Then
+                    Return RecommendedSealPanDamHtM(MaxLiqHtM)
+                Else
+                    Return RecommendedSealPanDamHtIn(MaxLiqHtM) * cz.MtoInCFac
+                End If
+            End If
         End Get
         Set(ByVal Value As Double)
             ' This follows the same rule as SealPanBtmWdtM. Values not above yx(0) leave dx.Value
