@@ -75,7 +75,8 @@ Public Class frmOCPosition
         RaiseEvent KeyPressAction(KeyAscii)
     End Sub
 
-    Private Sub frmOCPosition_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmOCPosition_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If eventArgs.CloseReason = System.Windows.Forms.CloseReason.UserClosing Then eventArgs.Cancel = True
         Me.Hide()
 
         ' Val reads only the leading number and ignores the culture: "3.5 in" gives 3.5, empty or
