@@ -87,13 +87,13 @@ Public Class frmOpt
     End Sub
 
     Private Sub optFloodLimits_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optFloodLimits.CheckedChanged
-        ' CheckedChanged fires on both check and uncheck, so switching options raises one event
-        ' from each button.
-        RaiseEvent OptFormAction(feOptions.ACTION_DOWNLOAD_DEFAULT_FLOOD_LIMIT)
+        ' CheckedChanged fires on both check and uncheck, so only the button being checked
+        ' raises its event.
+        If optFloodLimits.Checked Then RaiseEvent OptFormAction(feOptions.ACTION_DOWNLOAD_DEFAULT_FLOOD_LIMIT)
     End Sub
 
     Private Sub optDCArea_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optDCArea.CheckedChanged
-        RaiseEvent OptFormAction(feOptions.ACTION_DOWNLOAD_DEFAULT_DCAREA)
+        If optDCArea.Checked Then RaiseEvent OptFormAction(feOptions.ACTION_DOWNLOAD_DEFAULT_DCAREA)
     End Sub
 
     Private Sub optStraight_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optStraight.CheckedChanged
