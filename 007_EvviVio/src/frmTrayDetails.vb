@@ -50,7 +50,8 @@ Public Class frmTrayDetails
         RaiseEvent ChangeMaterial(cboMaterial.SelectedIndex)
     End Sub
 
-    Private Sub frmTrayDetails_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmTrayDetails_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If eventArgs.CloseReason = System.Windows.Forms.CloseReason.UserClosing Then eventArgs.Cancel = True
         Me.Hide()
     End Sub
 
