@@ -43,12 +43,12 @@ Partial Public Class TowerForm
         RaiseEvent ShowTower(Me._currentSectionIndex)
     End Sub
     Private Sub RaiseSetTowerSaveFirst(ByVal sender As Object, ByVal e As System.EventArgs) Handles optPack.CheckedChanged
-        ' CheckedChanged also fires when an option is unchecked, so switching between packing and
-        ' trays raises SetTowerSave twice, once with each value.
-        RaiseEvent SetTowerSave(Me._currentSectionIndex, False)
+        ' CheckedChanged also fires when an option is unchecked, so only the option being
+        ' checked raises SetTowerSave.
+        If Me.optPack.Checked Then RaiseEvent SetTowerSave(Me._currentSectionIndex, False)
     End Sub
     Private Sub RaiseSetTowerSaveSecond(ByVal sender As Object, ByVal e As System.EventArgs) Handles optTray.CheckedChanged
-        RaiseEvent SetTowerSave(Me._currentSectionIndex, True)
+        If Me.optTray.Checked Then RaiseEvent SetTowerSave(Me._currentSectionIndex, True)
     End Sub
     Private Sub RaiseDisplayCuts(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboCutNames.SelectedIndexChanged
         'Show the selected cut
