@@ -268,6 +268,7 @@ Partial Class frmComments
     'cmdCancel
     '
     Me.cmdCancel.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+    Me.cmdCancel.CausesValidation = False
     Me.cmdCancel.Cursor = System.Windows.Forms.Cursors.Default
     Me.cmdCancel.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
     Me.cmdCancel.ForeColor = System.Drawing.SystemColors.ControlText
@@ -820,7 +821,7 @@ Partial Class frmComments
     Me.txtRevision0.AcceptsReturn = True
     Me.txtRevision0.BackColor = System.Drawing.Color.White
     Me.txtRevision0.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-    Me.txtRevision0.CausesValidation = False
+    Me.txtRevision0.CausesValidation = True
     Me.txtRevision0.Cursor = System.Windows.Forms.Cursors.IBeam
     Me.txtRevision0.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
     Me.txtRevision0.ForeColor = System.Drawing.Color.Black
@@ -837,7 +838,7 @@ Partial Class frmComments
     Me.txtRevision7.AcceptsReturn = True
     Me.txtRevision7.BackColor = System.Drawing.Color.White
     Me.txtRevision7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-    Me.txtRevision7.CausesValidation = False
+    Me.txtRevision7.CausesValidation = True
     Me.txtRevision7.Cursor = System.Windows.Forms.Cursors.IBeam
     Me.txtRevision7.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
     Me.txtRevision7.ForeColor = System.Drawing.Color.Black
@@ -854,7 +855,7 @@ Partial Class frmComments
     Me.txtRevision6.AcceptsReturn = True
     Me.txtRevision6.BackColor = System.Drawing.Color.White
     Me.txtRevision6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-    Me.txtRevision6.CausesValidation = False
+    Me.txtRevision6.CausesValidation = True
     Me.txtRevision6.Cursor = System.Windows.Forms.Cursors.IBeam
     Me.txtRevision6.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
     Me.txtRevision6.ForeColor = System.Drawing.Color.Black
@@ -871,7 +872,7 @@ Partial Class frmComments
     Me.txtRevision5.AcceptsReturn = True
     Me.txtRevision5.BackColor = System.Drawing.Color.White
     Me.txtRevision5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-    Me.txtRevision5.CausesValidation = False
+    Me.txtRevision5.CausesValidation = True
     Me.txtRevision5.Cursor = System.Windows.Forms.Cursors.IBeam
     Me.txtRevision5.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
     Me.txtRevision5.ForeColor = System.Drawing.Color.Black
@@ -888,7 +889,7 @@ Partial Class frmComments
     Me.txtRevision4.AcceptsReturn = True
     Me.txtRevision4.BackColor = System.Drawing.Color.White
     Me.txtRevision4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-    Me.txtRevision4.CausesValidation = False
+    Me.txtRevision4.CausesValidation = True
     Me.txtRevision4.Cursor = System.Windows.Forms.Cursors.IBeam
     Me.txtRevision4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
     Me.txtRevision4.ForeColor = System.Drawing.Color.Black
@@ -905,7 +906,7 @@ Partial Class frmComments
     Me.txtRevision3.AcceptsReturn = True
     Me.txtRevision3.BackColor = System.Drawing.Color.White
     Me.txtRevision3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-    Me.txtRevision3.CausesValidation = False
+    Me.txtRevision3.CausesValidation = True
     Me.txtRevision3.Cursor = System.Windows.Forms.Cursors.IBeam
     Me.txtRevision3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
     Me.txtRevision3.ForeColor = System.Drawing.Color.Black
@@ -922,7 +923,7 @@ Partial Class frmComments
     Me.txtRevision2.AcceptsReturn = True
     Me.txtRevision2.BackColor = System.Drawing.Color.White
     Me.txtRevision2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-    Me.txtRevision2.CausesValidation = False
+    Me.txtRevision2.CausesValidation = True
     Me.txtRevision2.Cursor = System.Windows.Forms.Cursors.IBeam
     Me.txtRevision2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
     Me.txtRevision2.ForeColor = System.Drawing.Color.Black
@@ -939,7 +940,7 @@ Partial Class frmComments
     Me.txtRevision1.AcceptsReturn = True
     Me.txtRevision1.BackColor = System.Drawing.Color.White
     Me.txtRevision1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-    Me.txtRevision1.CausesValidation = False
+    Me.txtRevision1.CausesValidation = True
     Me.txtRevision1.Cursor = System.Windows.Forms.Cursors.IBeam
     Me.txtRevision1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
     Me.txtRevision1.ForeColor = System.Drawing.Color.Black

@@ -62,7 +62,7 @@ Partial Public Class frmComments
     Dim KeyAscii As Short = Asc(e.KeyChar)
     Dim Index As Short = CType(sender, System.Windows.Forms.TextBox).Tag
     ' Backspace never moves focus, so deleting on a full row stays on that row.
-    If KeyAscii <> System.Windows.Forms.Keys.Back And KeyAscii <> System.Windows.Forms.Keys.Left Then
+    If KeyAscii <> System.Windows.Forms.Keys.Back Then
       ' KeyPress runs before the key is applied, so a row fills to MaxLength (80) and the next key
       ' moves focus on. Row 7 keeps focus.
       If txtComment(Index).TextLength >= txtComment(Index).MaxLength Then
@@ -99,12 +99,13 @@ Partial Public Class frmComments
         txtRevDate(Index).Focus()
     End Select
   End Sub
-  Private Sub txtRevision_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRevision7.Leave, txtRevision6.Leave, txtRevision5.Leave, txtRevision4.Leave, txtRevision3.Leave, txtRevision2.Leave, txtRevision1.Leave, txtRevision0.Leave
-    ' An empty revision number cannot be left. Focus is put back on the box, whatever the user
-    ' moved to.
+  Private Sub txtRevision_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtRevision7.Validating, txtRevision6.Validating, txtRevision5.Validating, txtRevision4.Validating, txtRevision3.Validating, txtRevision2.Validating, txtRevision1.Validating, txtRevision0.Validating
+    ' An empty revision number is refused, and focus stays on it, when focus moves on to a
+    ' control that causes validation (another revision box, OK or New Revision) or the form
+    ' closes. Cancel and the other boxes cause none.
     If eventSender.text = "" Then
       MsgBox("Please specify revision number.")
-      eventSender.focus()
+      eventArgs.Cancel = True
     End If
   End Sub
 
