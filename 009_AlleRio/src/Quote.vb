@@ -344,14 +344,14 @@ Public Class Quote
         ResetCasesAndTowers()
     End Sub
     ''' <summary>
-    ''' Clears the count and the flags for slots 0 to 199 but leaves the names in place. The setters
+    ''' Clears the count and the flags for slots 0 to 200 but leaves the names in place. The setters
     ''' only search slots 1 up to the count, so older names beyond it are overwritten as designs are
     ''' added again.
     ''' </summary>
     Sub ResetDesigns()
         Dim intCase As Short
         mintTotalDesigns = 0
-        For intCase = 0 To 199
+        For intCase = 0 To 200
             misDesignUsedInOtherCases(intCase) = False
             misDesignUsedInCurrentCase(intCase) = False
         Next
