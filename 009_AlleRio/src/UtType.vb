@@ -676,14 +676,19 @@ L0:
         Next
         isFoundDecimal = False
         ' Keys in this list hold text, so their commas are kept. This list is not the same as the
-        ' one further down: NMRX and ZDSG appear only here, while QCMX, DHLC and FLDS appear only
-        ' in the lower list.
+        ' one further down: NMRX, ZDSG, NMZX, NMUX and NMOX appear only here.
         If _
             strTx1 <> "NMTX" And _
             strTx1 <> "NMCX" And _
             strTx1 <> "NCBY" And _
             strTx1 <> "NMBX" And _
             strTx1 <> "NMRX" And _
+            strTx1 <> "QCMX" And _
+            strTx1 <> "DHLC" And _
+            strTx1 <> "FLDS" And _
+            strTx1 <> "NMZX" And _
+            strTx1 <> "NMUX" And _
+            strTx1 <> "NMOX" And _
             strTx1 <> "NMDX" And _
             strTx1 <> "CMMX" And _
             strTx1 <> "NMPX" And _
