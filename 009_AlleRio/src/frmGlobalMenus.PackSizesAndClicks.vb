@@ -243,12 +243,14 @@ Public Sub SetPackSizes(ByVal intPackType As Short, ByVal strMaterial As String,
 			intMaxIndex = 2
 			
 		Case 5
-			' The tower branch shows only items 0 and 1 and sets no Text on item 0, so item 0
-			' shows its earlier label. Item 4 gets Text but stays hidden.
+			' The tower branch shows only items 0 and 1, carrying "2-45" and "3-45" with the
+			' same codes as in the full list.
 			If isObdeFen Then
 				intMaxIndex = 1
-				cmnuPSize1.Text = "2-45"
-				cmnuPSize4.Text = "3-45"
+				cmnuPSize0.Text = "2-45"
+				cmnuPSize0.Tag = 1
+				cmnuPSize1.Text = "3-45"
+				cmnuPSize1.Tag = 4
 			Else
 				cmnuPSize0.Text = "2-33"
 				cmnuPSize1.Text = "2-45"
