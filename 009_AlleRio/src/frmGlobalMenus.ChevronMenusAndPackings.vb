@@ -32,7 +32,7 @@ Partial Public Class frmGlobalMenus
                     Else
                         ' Trim applies only to this test. The name returned is the untrimmed one,
                         ' with ".kgf" appended when the test fails.
-                        If Strings.Right(Trim(strFName), 4) <> ".kgf" Then
+                        If LCase(Strings.Right(Trim(strFName), 4)) <> ".kgf" Then
                             strFName = strFName & ".kgf"
                         End If
                         fncRetVal = strFName
