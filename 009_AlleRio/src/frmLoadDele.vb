@@ -32,6 +32,7 @@ Public Class frmLoadDele
         ' from a number range.
         If fraKGDS.Visible = True Then
             RaiseEvent ReturnFromLoadDele("KGDS", cboKGDSSheets.Text)
+            Me.Hide()
         Else
             RaiseEvent ReturnFromLoadDele(medStart.Text, medEnd.Text)
             Me.Hide()
