@@ -281,7 +281,7 @@ Partial Public Class DryPressureDrop
                             ' The same Not (<=) form puts a NaN in either drop on the same side as
                             ' PDropA > PDropB.
                             If (Not (PDropA <= PDropB)) = CBool(ConstantTable.ce(1)) Then
-                                wPnlRes.UnitRefLights = ConstantTable.ci(4) * VapLBal / XLights
+                                If XLights > ConstantTable.ci(9) Then wPnlRes.UnitRefLights = ConstantTable.ci(4) * VapLBal / XLights
                                 wPnlRes.PDropDryInStd = PDropA
                                 wPnlRes.ChForVibration = NetRiseInOne
                             Else
@@ -317,8 +317,8 @@ Partial Public Class DryPressureDrop
                                         ' The coefficients returned for the light and heavy units
                                         ' are averaged for vibration.
                                         wPnlRes.ChForVibration = (NetRiseInOne + FCOne) / ConstantTable.ci(17)
-                                        If XLights > ConstantTable.ci(9) Then wPnlRes.UnitRefLights = ConstantTable.ci(4) * VapL / XLights
-                                        If XHeavys > ConstantTable.ci(9) Then wPnlRes.UnitRefHeavys = ConstantTable.ci(4) * VapH / XHeavys
+                                        If XLights > ConstantTable.ci(9) Then wPnlRes.UnitRefLights = ConstantTable.ci(4) * If(.intValveTypeNum = ConstantTable.ce(33), Sqrt(VapL / XLights), VapL / XLights)
+                                        If XHeavys > ConstantTable.ci(9) Then wPnlRes.UnitRefHeavys = ConstantTable.ci(4) * If(.intValveTypeNum = ConstantTable.ce(33), Sqrt(VapH / XHeavys), VapH / XHeavys)
                                         Exit For
                                     End If
                                     ' Passing ce(42) without acceptance sets isBalancedDryDropLH
@@ -351,8 +351,8 @@ Partial Public Class DryPressureDrop
                                             wPnlRes.isBalancedDryDropLH = CBool(ConstantTable.ce(9))
                                             wPnlRes.PDropDryInStd = PDropL
                                             wPnlRes.ChForVibration = (NetRiseInOne + FCOne) / ConstantTable.ci(17)
-                                            If XLights > ConstantTable.ci(9) Then wPnlRes.UnitRefLights = ConstantTable.ci(4) * VapL / XLights
-                                            If XHeavys > ConstantTable.ci(9) Then wPnlRes.UnitRefHeavys = ConstantTable.ci(4) * VapH / XHeavys
+                                            If XLights > ConstantTable.ci(9) Then wPnlRes.UnitRefLights = ConstantTable.ci(4) * If(.intValveTypeNum = ConstantTable.ce(33), Sqrt(VapL / XLights), VapL / XLights)
+                                            If XHeavys > ConstantTable.ci(9) Then wPnlRes.UnitRefHeavys = ConstantTable.ci(4) * If(.intValveTypeNum = ConstantTable.ce(33), Sqrt(VapH / XHeavys), VapH / XHeavys)
                                             Exit For
                                         End If
                                     Next
@@ -512,7 +512,11 @@ Partial Public Class DryPressureDrop
                 ' the balancing block is kept.
                 If ValveIntStatus = CBool(ConstantTable.ce(1)) Or wPnlRes.PDropDryInStd = ConstantTable.ci(9) Then
                     wPnlRes.ParK2 = ParK2Out
-                    wPnlRes.ChForVibration = (ChL + PitchIn) / ConstantTable.ci(17)
+                    If FC.pctHeavys = ConstantTable.ci(9) Then
+                        wPnlRes.ChForVibration = ChL
+                    Else
+                        wPnlRes.ChForVibration = (ChL + PitchIn) / ConstantTable.ci(17)
+                    End If
                     wPnlRes.PDropDryInStd = PDropL
                 End If
             End If
@@ -789,7 +793,7 @@ Partial Public Class DryPressureDrop
         Dim IterX, IterStep, IterErr, IterTol As Double
         Dim IterCount As Short = ConstantTable.ce(9)
         Dim IterMem1, IterMem2, IterMin, IterMax, BestX, PrevX, BestErr, Ratio, BtmHolesCalc, VapRateCFS As Double
-        Dim CalcHoles As Boolean
+        Dim CalcHoles, BtmHolesFixed As Boolean
         Dim FaceHoles, BtmHoles, InsertFaceArea, FaceHoleArea, BtmHoleArea, AreaRatio, FaceVelFtS, BtmVelFtS, FaceCoef, BtmCoef As Double
         Dim FaceHolesCalc, FsHole, rtDiaToThk, ExpCoef, ExpFactor, PDropWet, CrestHt As Double
 
@@ -809,6 +813,7 @@ Partial Public Class DryPressureDrop
                 If (Tray.isDesignSet Or FC.isNyeBtmHolesF) And FC.NyeBtmHoles > ConstantTable.ci(9) Then
                     BtmHoles = FC.NyeBtmHoles
                     .NyeBtmHoles = BtmHoles
+                    BtmHolesFixed = CBool(ConstantTable.ce(1))
                 Else
                     Ratio = FC.NyeFaceHoleDiaIn / FC.NyeBtmHoleDiaIn
                     ' Bottom holes scale with the square of the face-to-bottom diameter ratio. For
@@ -821,6 +826,9 @@ Partial Public Class DryPressureDrop
                 End If
             Else
                 CalcHoles = CBool(ConstantTable.ce(9))
+                FaceHoles = FC.NyeFaceHoles
+                .NyeFaceHoles = FaceHoles
+                BtmHoles = FC.NyeBtmHoles
                 .pctNyeBalFlow = FC.pctNyeBalFlow
                 ' With detail design and a fixed NyeRatio, the balance flow is derived from that
                 ' ratio. A zero result is replaced by ci(4) on the next line.
@@ -873,7 +881,7 @@ Partial Public Class DryPressureDrop
                 If CalcHoles Then
                     FaceHoles = IterX * FC.NyeInsertFaceLgtFt
                     Ratio = FC.NyeFaceHoleDiaIn / FC.NyeBtmHoleDiaIn
-                    BtmHoles = ConstantTable.ci(310) * FaceHoles * Ratio * Ratio
+                    If Not BtmHolesFixed Then BtmHoles = ConstantTable.ci(310) * FaceHoles * Ratio * Ratio
                 End If
                 InsertFaceArea = .NyeInsertHtIn * FC.NyeInsertFaceLgtFt / ConstantTable.ci(80)
                 FaceHoleArea = FaceHoles * oConv.Pi * FC.NyeFaceHoleDiaIn ^ ConstantTable.ci(17) * ConstantTable.ci(88) / ConstantTable.ci(98)
@@ -953,7 +961,7 @@ Partial Public Class DryPressureDrop
                 If IterX < ConstantTable.ci(313) And Ratio > ConstantTable.ci(313) Or IterX < ConstantTable.ci(315) And Ratio > ConstantTable.ci(315) Or IterX < ConstantTable.ci(317) And Ratio > ConstantTable.ci(317) Then .NyeFaceHoles = Fix(FaceHolesCalc + ConstantTable.ci(6))
                 Ratio = FC.NyeFaceHoleDiaIn / FC.NyeBtmHoleDiaIn
                 ' Bottom holes follow the unrounded FaceHolesCalc, not the rounded NyeFaceHoles.
-                .NyeBtmHoles = Fix(ConstantTable.ci(310) * FaceHolesCalc * Ratio * Ratio + ConstantTable.ci(49))
+                If Not BtmHolesFixed Then .NyeBtmHoles = Fix(ConstantTable.ci(310) * FaceHolesCalc * Ratio * Ratio + ConstantTable.ci(49))
             Else
                 .pctNyeBalFlow = IterX
                 .NyeBtmHoles = BtmHoles
@@ -983,7 +991,7 @@ Partial Public Class DryPressureDrop
             .NyeFaceVH2DVLFpS = FaceVelFtS * FaceVelFtS * Tray.VapDensLbFt3 / Tray.LiqDensLbFt3
             .NyeBtmVH2DVLFpS = BtmVelFtS * BtmVelFtS * Tray.VapDensLbFt3 / Tray.LiqDensLbFt3
             ' These results are written onto FC as well as into wPnlRes.
-            FC.FaceUnitHolesFt = FC.NyeFaceHoles / FC.NyeInsertFaceLgtFt
+            FC.FaceUnitHolesFt = .NyeFaceHoles / FC.NyeInsertFaceLgtFt
             FC.NyeInsertHtIn = .NyeInsertHtIn
         End With
     End Sub
