@@ -300,6 +300,7 @@ Skip:
                     If Pnl.DcmEscVelocFtS > ConstantTable.ci(9) Then
                         PnlRes.AreaUDSqFt = Tray.LiqRateCFS * PnlRes.rtLiqFlow / Pnl.DcmEscVelocFtS
                         Pnl.OrificeAreaFt2 = PnlRes.AreaUDSqFt
+                        .HeadLossInStd = OrificeDPCalc(.LiqRateWithoutMSDGPM, .AreaUDSqFt, Pnl.RadiusIn, Tray.isNyeTrays, SQtest)
                     End If
                 Else
                     Pnl.DcmEscVelocFtS = Tray.LiqRateCFS * PnlRes.rtLiqFlow / Pnl.DcmInEscapeAreaSqFt
