@@ -596,9 +596,9 @@ Namespace KGTrayCalcPDrop
                                 ByVal slotWdtTop As Double, ByVal slotWdtBtm As Double, ByVal slotPitch As Double, _
                                 ByVal ringHt As Double, ByVal skirtHt As Double, ByVal noOfSlots As Double, _
                                 ByRef opening As Double)
-            ' The opening starts at the full slot height and is corrected by the residual for up
-            ' to ce(11) passes. If the residual never drops below ci(8), the last opening is
-            ' returned.
+            ' The opening starts at the full slot height and is corrected by the Newton step,
+            ' residual over derivative, for up to ce(11) passes. If the step never drops below
+            ' ci(8), the last opening is returned.
             Dim target As Double
             Dim func As Double
             Dim deriv As Double
@@ -667,7 +667,7 @@ Namespace KGTrayCalcPDrop
                 deriv = slotWdtTop * (rootOpen - rootSlot)
                 deriv += (slotWdtBtm - slotWdtTop) * (ConstantTable.ci(17) * openTerm3 + slotTerm3 - ConstantTable.ci(84) * openTerm2 * rootSlot) / (ConstantTable.ci(84) * slotHt)
                 deriv += slotPitch * (rootRing - rootSkirt)
-                stepSize = func
+                stepSize = func / deriv
                 converged = Abs(stepSize) < ConstantTable.ci(8)
                 If converged Then Exit Sub
                 opening = opening - stepSize
@@ -728,7 +728,7 @@ Namespace KGTrayCalcPDrop
                     flowArea = levelHt * freeRiserWall + (mSkirtClearanceIn - levelHt) * freeRiser + mCapHtIn * freeCap + (liqHt - mCapHtIn - mSkirtClearanceIn) * rowLen
                     perimeter = perimHigh + freeRiser + capRim + capWidth
                 End If
-            ElseIf If(Not (liqHt <= mCapHtIn + mSkirtClearanceIn), 1, 0) = ConstantTable.ce(1) Then
+            ElseIf If(Not (levelHt <= mCapHtIn + mSkirtClearanceIn), 1, 0) = ConstantTable.ce(1) Then
                 If If(Not (liqHt <= mSkirtClearanceIn), 1, 0) = ConstantTable.ce(1) Then
                     flowArea = liqHt * freeRiserWall
                     perimeter = perimLow + freeRiserWall
