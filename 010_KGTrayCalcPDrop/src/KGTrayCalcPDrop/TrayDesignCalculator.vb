@@ -394,7 +394,7 @@ Partial Public Class TrayDesignCalculator
                 ' previous and current density. Example: StepHt 0.01 with densities 0.6 and 0.7
                 ' adds 0.0065.
                 HeadCheck = StepHt * (DensPrev + DensCur) / ConstantTable.ci(17)
-                If HeadCheck < ConstantTable.ci(9) Then isHDcmResOK = ConstantTable.ce(9) <> 0
+                If HeadCheck < ConstantTable.ci(9) Then isHDcmResOK = ConstantTable.ce(1) <> 0
                 CumHead += StepHt * (DensPrev + DensCur) / ConstantTable.ci(17)
                 ' The bracketing search below assumes CumHeads rises with Idx, so it has a single
                 ' crossing. A step with negative density breaks that, and HeadCheck reports it
@@ -780,6 +780,11 @@ Partial Public Class TrayDesignCalculator
                     ' Here HeadBase is the friction head just computed, whereas CalcPDrTR1B uses
                     ' HeadM.
                     HeadBase = PDrFricKPa
+                    If AreaUDM2 > ConstantTable.ci(9) Then
+                        VelExit = DcmRate / (AreaUDM2 * FrothFrac)
+                    Else
+                        VelExit = ConstantTable.ci(91)
+                    End If
                     HeadLoss = (ConstantTable.ci(391) - Math.Exp(ConstantTable.ci(392) / KadjustM ^ ConstantTable.ci(47))) * (BtmAreaM2 / TopAreaM2) ^ ConstantTable.ci(49) * KLiqM
                     hDcmRes = Math.Exp(ConstantTable.ci(393) * (Panel.RadiusIn * U.MtoInCFac)) / ConstantTable.ci(17) / TF.GSI * (VelExit / ConstantTable.ci(118)) ^ ConstantTable.ci(17) * MixDens / wT.LiqDensKgM3
                     HeadAcc = ConstantTable.ci(5) / TF.GSI * VelDcm ^ ConstantTable.ci(17) * (HeadBase + HeadLoss + hDcmRes) / HydDiaM
