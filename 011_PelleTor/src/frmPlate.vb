@@ -23,7 +23,7 @@ Public Class frmPlate
         End If
         ' Val returns 0 for non-numeric text, so the owner gets 0 rather than an error.
         RaiseEvent UpdateOpenArea(Val(txtPctOpenArea.Text))
-        cboPctOpenAreaMustLoad = True
+        cboPctOpenAreaMustLoad = False
     End Sub
 
     Public Event UpdateOpenArea(ByVal PctOpenArea As Double)
