@@ -25,7 +25,6 @@ Public Class frmGenericFileImport
             SelectedFilePath = .FileName
         End With
         Me.prgrsLoadFile.Value = 0     'Reset Progress Bar
-        Dim TextLine As String = ""
         ' Clearing the columns also drops every row, so a second load starts from an empty grid.
         Me.DGVImportFile.Columns.Clear()     'Clear the whole datgridview prior to data loading
         ' The designer makes the grid ReadOnly. It has to be writable so the Import checkboxes can
@@ -33,15 +32,16 @@ Public Class frmGenericFileImport
         DGVImportFile.ReadOnly = False
         DGVImportFile.Enabled = True
         If System.IO.File.Exists(SelectedFilePath) = True Then
-            Using oFReader As New System.IO.StreamReader(SelectedFilePath, System.Text.Encoding.ASCII)
+            Using oFReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(SelectedFilePath, System.Text.Encoding.UTF8)
+                oFReader.SetDelimiters(",")
+                oFReader.TrimWhiteSpace = False
                 Dim loopcount As Integer = 0
-                Do While oFReader.Peek <> -1
-                    TextLine = oFReader.ReadLine()
+                Do While Not oFReader.EndOfData
+                    Dim SplitData As String() = oFReader.ReadFields()    'Split values by comma into a string array 
                     ' The first line is taken as the header. Column 0 is an extra "Import" column
                     ' placed before the file's own columns.
                     If loopcount = 0 Then   'Create datagridview coloumns
                         Dim GVRowCol As New DataGridViewRowCollection(Me.DGVImportFile)    'Create a new collection for data to be ported to datagridview
-                        Dim SplitData As String() = Split(TextLine, ",")    'Split values by comma into a string array 
                         Dim GVColumn As New DataGridViewColumn   'create a datagridview line
                         GVColumn.CellTemplate = New DataGridViewTextBoxCell    'create a textboxcell template
                         GVColumn.HeaderText = "Import"        'give the Control Values
@@ -53,7 +53,6 @@ Public Class frmGenericFileImport
                             DGVImportFile.Columns.Add(GVColumn)
                         Next
                     Else    'Fill Table for other lines
-                        Dim SplitData As String() = Split(TextLine, ",")    'Split values by comma into a string array 
                         'String array is filled in the loop.
                         'Filling the Grid....
                         Dim GVRow As New DataGridViewRow
@@ -90,8 +89,8 @@ Public Class frmGenericFileImport
         Dim FileInfo As System.IO.FileInfo
         'Prepare datatable columns from the datagridview for the selected rows....
         For Each col As DataGridViewColumn In DGVImportFile.Columns
-            ' The checkbox column is found by its header text rather than its position.
-            If col.HeaderText = "Import" Then GoTo SkipCheckBox     'Do not insert first column (checkbox column)
+            ' The checkbox column is found by its position rather than its header text.
+            If col.Index = 0 Then GoTo SkipCheckBox     'Do not insert first column (checkbox column)
             Import2DGV.Columns.Add(col.HeaderText) 'Add a column from the datagridview to datatable
 SkipCheckBox:
         Next
@@ -111,9 +110,10 @@ SkipCheckBox:
             End If
 
         Next
+        If txtboxImportFile.Text = "" Then Exit Sub
         FileInfo = New System.IO.FileInfo(txtboxImportFile.Text)
         ' For example, C:\data\feed.csv becomes feed.kgt, with no directory.
-        KGTFilename = FileInfo.Name.Replace(FileInfo.Extension, ".kgt")
+        KGTFilename = System.IO.Path.ChangeExtension(FileInfo.Name, ".kgt")
         'Try to Import datatable to KGT:
         ObdeFenMain.ImportGenericFile(Import2DGV, KGTFilename)
         MsgBox("Import Successfully Completed!")
