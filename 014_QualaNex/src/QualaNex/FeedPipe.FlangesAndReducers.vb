@@ -228,7 +228,7 @@ Partial Public Class FeedPipe
                     dblLgIDIn = DefaultPipeInnerDiaIn(PipeItemXS, dblLgNominalDiaIn)
                 End If
             Else
-                dblSmIDIn = DefaultPipeInnerDiaIn(strPipeType, dblLgNominalDiaIn)
+                dblSmIDIn = DefaultPipeInnerDiaIn(strPipeType, dblSmNominalDiaIn)
                 dblLgIDIn = DefaultPipeInnerDiaIn(strPipeType, dblLgNominalDiaIn)
             End If
 
