@@ -516,7 +516,12 @@ Partial Public Class Evenflow
     End Property
     Private ReadOnly Property ExtensionAfterLastVaneMm() As Double
         Get
-            ExtensionAfterLastVaneMm = ConstantLookup.agy(622)
+            Select Case mdblExtensionAfterLastVaneMm
+                Case Is > ConstantLookup.agy(492)
+                    Return mdblExtensionAfterLastVaneMm
+                Case Else
+                    Return ConstantLookup.agy(622)
+            End Select
         End Get
     End Property
     Public WriteOnly Property ExtensionAfterLastVaneMmSet() As Double
@@ -2512,8 +2517,8 @@ Partial Public Class Evenflow
         mdblPlateKActualWidthMm = mintMaxNumOfBladesKType * mdblActualVanePitchMm
 
         ' Counts the blades left after the L plates, the M plates and the end-plate blades, using
-        ' the uncapped per-plate counts. Example: 40 − 2 × 3 − 2 × 4 − 2 = 24.
-        mintRemainingNumOfBlades = mintNumOfVanes - mintNumOfLPlates * mintNumOfBladesLType - mintNumOfMPlates * mintNumOfBladesMorKType - mintEndPlatesToFitManway
+        ' the capped per-plate counts. Example: 40 − 2 × 3 − 2 × 4 − 2 = 24.
+        mintRemainingNumOfBlades = mintNumOfVanes - mintNumOfLPlates * mintMaxNumOfBladesLType - mintNumOfMPlates * mintMaxNumOfBladesMType - mintEndPlatesToFitManway
         ' Takes the remainder after filling whole K plates: 24 − Floor(24 / 5) × 5 = 4. A K
         ' capacity of zero makes this NaN, and the Short assignment throws OverflowException.
         mintBladesRequiredToCoverKPlates = mintRemainingNumOfBlades - (Math.Floor(mintRemainingNumOfBlades / (mintMaxNumOfBladesKType)) * mintMaxNumOfBladesKType)
@@ -2595,12 +2600,12 @@ Partial Public Class Evenflow
     End Property
     Private ReadOnly Property MEndPlatesWidthMm() As Double
         Get
-            MEndPlatesWidthMm = mdblEndPlateWidthMm + FinalNumOfMBlades * ActualVanePitch
+            MEndPlatesWidthMm = mdblEndPlateWidthMm + FinalNumOfMBlades * mdblActualVanePitchMm
         End Get
     End Property
     Private ReadOnly Property LEndPlatesWidthMm() As Double
         Get
-            LEndPlatesWidthMm = mdblEndPlateWidthMm + intFinalNumOfLBlades * ActualVanePitch
+            LEndPlatesWidthMm = mdblEndPlateWidthMm + intFinalNumOfLBlades * mdblActualVanePitchMm
         End Get
     End Property
     Public ReadOnly Property intNumOfVanesToBeCoveredByKPlates() As Double
