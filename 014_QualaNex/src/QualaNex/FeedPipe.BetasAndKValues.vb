@@ -32,7 +32,7 @@ Partial Public Class FeedPipe
     '--------------------------------------------------------------------------------
     Public ReadOnly Property HeaderToTPipeBeta(ByVal intDIndex As Short) As Double
         Get
-            If (Me.TPipeDiaIn(intDIndex) > 0 And Me.HeaderDiaIn(intDIndex)) > 0 Then
+            If (Me.TPipeDiaIn(intDIndex) > 0 And Me.HeaderDiaIn(intDIndex) > 0) Then
                 If Me.HeaderDiaIn(intDIndex) < Me.TPipeDiaIn(intDIndex) Then
                     HeaderToTPipeBeta = Me.HeaderDiaIn(intDIndex) / Me.TPipeDiaIn(intDIndex)
                 Else
@@ -49,7 +49,7 @@ Partial Public Class FeedPipe
     '--------------------------------------------------------------------------------
     Public ReadOnly Property HeaderToLateralBeta(ByVal intDIndex As Short) As Double
         Get
-            If (Me.LateralDiaIn(intDIndex, 2) > 0 And Me.HeaderDiaIn(intDIndex)) > 0 Then
+            If (Me.LateralDiaIn(intDIndex, 2) > 0 And Me.HeaderDiaIn(intDIndex) > 0) Then
                 If Me.HeaderDiaIn(intDIndex) < Me.LateralDiaIn(intDIndex, 2) Then
                     HeaderToLateralBeta = Me.HeaderDiaIn(intDIndex) / Me.LateralDiaIn(intDIndex, 2)
                 Else
