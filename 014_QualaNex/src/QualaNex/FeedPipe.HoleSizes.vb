@@ -61,7 +61,7 @@ Partial Public Class FeedPipe
         '
         Get
             ' Types that have no openings report zero, whatever counts are stored.
-            If (strFeedPipeType(intDIndex) = App.StringTable.agu(26076) Or strFeedPipeType(intDIndex) = App.StringTable.agu(26074)) Then
+            If (_pipeRecords(intDIndex).TroughNote = App.StringTable.agu(26076) Or _pipeRecords(intDIndex).TroughNote = App.StringTable.agu(26074)) Then
                 intNumOfHolesOrSlots = 0
             Else
                 If isRODesign(intDIndex) Then
