@@ -356,11 +356,11 @@ Partial Public Class FeedPipe
     ''' <remarks>Ref IPS-E-PR-370 C° 5.2.3. #3.a. </remarks>
     Public Property TargetPctFlowToSectionA(ByVal intDIndex As Int16) As Double
         Get
-            ' A stored share above 1/2 is returned as is. Anything at or below 1/2, including an
-            ' unset 0 or an exact 1/2, reads back as 1, so all flow goes to section A. For
+            ' A stored share of 1/2 or more is returned as is. Anything below 1/2, including an
+            ' unset 0, reads back as 1, so all flow goes to section A. For
             ' example, stored 0.6 gives A = 0.6 and B = 0.4, while stored 0.4 gives A = 1 and B =
             ' 0.
-            If _pipeRecords(intDIndex).HeaderScale > 1 / 2 Then
+            If _pipeRecords(intDIndex).HeaderScale >= 1 / 2 Then
                 Return _pipeRecords(intDIndex).HeaderScale
             Else
                 Return 1
