@@ -376,7 +376,7 @@ Partial Public Class FeedPipe
 
     Public ReadOnly Property TPipeAreaIn2(ByVal intDIndex As Short) As Double
         Get
-            TPipeAreaIn2 = Me.TPipeAreaM2(intDIndex) / _unitConverter.M2toFt2CFac * 1.55
+            TPipeAreaIn2 = Me.TPipeAreaM2(intDIndex) / (_unitConverter.MtoInCFac * _unitConverter.MtoInCFac)
         End Get
     End Property
 
