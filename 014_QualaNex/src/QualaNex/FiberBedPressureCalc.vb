@@ -136,7 +136,7 @@ Public Class FiberBedPressureCalc
                     PressureDropAW = Alpha * Velocity ^ Exponent * BedThickness * BedDensLbFt3 * (App.ConstantLookup.agy(1324) / FiberDia) ^ q * G
                 Else
                     'Velocity
-                    Velocity = (PDrop90 * App.ConstantLookup.agy(555) / (Alpha * BedThickness * BedDensLbFt3 * G)) ^ (App.ConstantLookup.agy(222) / Exponent)
+                    Velocity = (PDrop90 * App.ConstantLookup.agy(555) / (Alpha * BedThickness * BedDensLbFt3 * (App.ConstantLookup.agy(1324) / FiberDia) ^ q * G)) ^ (App.ConstantLookup.agy(222) / Exponent)
                 End If
             End If
         End If
