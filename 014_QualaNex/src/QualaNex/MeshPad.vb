@@ -227,12 +227,12 @@ Partial Public Class MeshPad
 
     ''' <summary>
     ''' While the pad is flagged as sized on capacity, the getter reports the design's
-    ''' MaxAllowablePctFlood and ignores the stored value. The setter always stores.
+    ''' flood limit from MaxPctFloodX and ignores the stored value. The setter always stores.
     ''' </summary>
     Public Property PctVapLoadCapacity(ByVal intLIndex As Short, ByVal intDindex As Short) As Double
         Get
             If Me.isPadSizedOnCapacityLimit(intLIndex) Then
-                PctVapLoadCapacity = Me.MaxAllowablePctFlood(intDindex)
+                PctVapLoadCapacity = Me.MaxPctFloodX(intDindex)
             Else
                 PctVapLoadCapacity = mPad(intLIndex).PctVapLoadCapacity
             End If
@@ -1783,7 +1783,7 @@ isaDesignNote:
 
         If isEntrainedF Then
             ALiqLoad = aLoading.EntrainedLiquidLoadGpmFt2(intLIndex, _
-                        aLoading.rtVapRate(intLIndex, AVapRate <> ConstantLookup.agy(492), ALiqRate <> ConstantLookup.agy(492)), _
+                        aLoading.rtVapRate(intLIndex, isMinRate, isMaxRate), _
                         aLoading.rtLiqRate(intLIndex, isMinRate, isMaxRate))
         Else
             ' With a set area, the starting load is the entrained part of the liquid over that
