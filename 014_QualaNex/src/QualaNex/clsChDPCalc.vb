@@ -112,7 +112,7 @@ Partial Public Class clsChDPCalc
             Case 16
                 DPMat = New Object() {ConstantLookup.GetDouble(118), ConstantLookup.GetDouble(119), ConstantLookup.GetDouble(44), ConstantLookup.GetDouble(120), ConstantLookup.GetDouble(12), _
                     ConstantLookup.GetDouble(121), ConstantLookup.GetDouble(122), ConstantLookup.GetDouble(123), ConstantLookup.GetDouble(124), ConstantLookup.GetDouble(125)}
-            Case -1
+            Case 17
                 DPMat = New Object() {ConstantLookup.GetDouble(126), ConstantLookup.GetDouble(127), ConstantLookup.GetDouble(15), ConstantLookup.GetDouble(128), ConstantLookup.GetDouble(44), _
                     ConstantLookup.GetDouble(129), ConstantLookup.GetDouble(130), ConstantLookup.GetDouble(59), ConstantLookup.GetDouble(131), ConstantLookup.GetDouble(132)}
             Case 18
