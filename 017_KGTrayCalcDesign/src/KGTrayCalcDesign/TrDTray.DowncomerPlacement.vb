@@ -164,10 +164,10 @@ Partial Public Class TrDTray
                         If intOCRule = 1 Then wallDist = TowerDiameterFt * 0.28 Else wallDist = TowerDiameterFt * 0.27
                     End If
 
-                    ' A start value on or beyond either bound is replaced by 0.25 * (minDist1 +
+                    ' A start value on or beyond either bound is replaced by 0.5 * (minDist1 +
                     ' maxDist1).
                     If wallDist <= minDist1 Or wallDist >= maxDist1 Then
-                        wallDist = 0.25 * (minDist1 + maxDist1)
+                        wallDist = 0.5 * (minDist1 + maxDist1)
                     End If
 
                     isOK = 1
@@ -223,7 +223,7 @@ Partial Public Class TrDTray
                             ' A positive return from Iterate ends the loop.
                             If _trayFunc.Iterate(wallDist, convFunc, hKRaw, iterLimit, minDist1, maxDist1, isOK, alfRaw, rtIni) > 0 Then Exit For
 
-                            If ip > 42 Then
+                            If ip >= 18 Then
                                 'set error message
                                 _errorMessage = KGMessages.Message(9602) 'Cannot successfully align flood curves for calculations
                                 _calculationValid = False
@@ -301,7 +301,7 @@ Partial Public Class TrDTray
                     If _trayFunc.Iterate2(dist1, dist2, func1, func2, step1, step2, iterLimit, low1, low2, high1, high2, _
                                         isOK, iterWork1, iterWork2, iterWork3, iterWork4, iterWork5, iterWork6) > 0 Then Exit For
 
-                    If ip > 43 Then
+                    If ip >= 18 Then
                         'set error message
                         _errorMessage = KGMessages.Message(9602) 'Cannot successfully align flood curves for calculations
                         _calculationValid = False
