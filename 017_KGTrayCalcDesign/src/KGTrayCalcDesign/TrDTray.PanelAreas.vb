@@ -374,7 +374,7 @@ Partial Public Class TrDTray
                 ' This also relies on .EtoWDistM being set on the previous line.
                 dblEffectivePanelWdt = CenterDowncomer2.TopEtoWDistM - .EtoWDistM
                 If isClampingBarStraight Then
-                    dblPlateArea = _trayFunc.SgmAreaCalc(TowerDiameterM, CenterDowncomer2.TopEtoWDistM, WallDistanceActM) - _trayFunc.SgmAreaCalc(TowerDiameterM, Downcomer.TopCtoWDistM + Downcomer.TopWdtM / ConstantTable.DoubleValue(3), WallDistanceActM) + Downcomer.BtmExtraAreaForStraightBarsM2
+                    dblPlateArea = _trayFunc.SgmAreaCalc(TowerDiameterM, CenterDowncomer2.TopEtoWDistM, WallDistanceActM) - _trayFunc.SgmAreaCalc(TowerDiameterM, Downcomer.BtmCtoWDistM + Downcomer.TopWdtM / ConstantTable.DoubleValue(3), WallDistanceActM) + Downcomer.BtmExtraAreaForStraightBarsM2
                 Else
                     dblPlateArea = _trayFunc.SgmAreaCalc(TowerDiameterM, CenterDowncomer2.TopEtoWDistM, WallDistanceActM) - _trayFunc.SgmAreaCalc(TowerDiameterM, Downcomer.BtmCtoWDistM + Downcomer.ReceiveWdtM / ConstantTable.DoubleValue(3), WallDistanceActM)
                 End If
