@@ -616,13 +616,12 @@ Partial Public Class TrDTray
                                                 _rowPitchOverride.IsFlagged = False
                                             Else
                                                 If FourthPanel.isRowPitchF Or FourthPanel.isNoOfRowsPerPathF Then
-                                                    _rowPitchOverride.IsFlagged = False
-                                                End If
-                                                If _trayType = 4 Then
-                                                    _rowPitchOverride.IsFlagged = False
-                                                Else
-                                                    If FifthPanel.isRowPitchF Or FifthPanel.isNoOfRowsPerPathF Or FifthPanel.isRowPitchF Or FifthPanel.isNoOfRowsPerPathF Then
+                                                    If _trayType = 4 Then
                                                         _rowPitchOverride.IsFlagged = False
+                                                    Else
+                                                        If FifthPanel.isRowPitchF Or FifthPanel.isNoOfRowsPerPathF Or FifthPanel.isRowPitchF Or FifthPanel.isNoOfRowsPerPathF Then
+                                                            _rowPitchOverride.IsFlagged = False
+                                                        End If
                                                     End If
                                                 End If
                                             End If
