@@ -584,7 +584,7 @@ Partial Public Class TrDTray
                         End If
                     Else
                         If .OpenAreaSqFt > 0 And isBaffleTray = False Then
-                            .SetUnits = 1 + Fix(.OpenAreaSqFt / ValveOpenAreaFt2(pn, False) - 25)
+                            .SetUnits = 1 + Fix(.OpenAreaSqFt / ValveOpenAreaFt2(pn, False) - 0.25)
                         Else
                             .SetUnits = 0
                         End If
