@@ -165,8 +165,8 @@ Partial Public Class TrDTray
                 If x02 < ManholeDiaIn Then x31 = 3
                 If intValveTypeNum = 17 Then
                     m01 = Math.Floor((x02 - x10 - 0.78125) / x18 + 25 / 64)
-                    m03 = (x04 - x20 - x21 - x09 * x31) / x19
-                    m02 = (x04 - x20 - x21 - x09 * x31 - x22) / x19
+                    m03 = (x04 - x09 * x31) / x19
+                    m02 = (x04 - x09 * x31 - x22) / x19
                 Else
                     m01 = 4.5 + (x04 - HoleDiaIn - x09 * x31) / x18
                     m03 = 4.5 + (x02 - x10 - HoleDiaIn) / x19
