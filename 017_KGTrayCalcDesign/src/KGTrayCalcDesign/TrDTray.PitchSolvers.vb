@@ -293,7 +293,7 @@ Partial Public Class TrDTray
         If fir Then
             ' The warning can only be raised when the start pitches already met vp2, depending on
             ' how far the count is below vp2 and how little base pitch exceeds vp.
-            If (rp < vp2 - 0.22 And vp1 < vp + 3.15) Or (rp < vp2 * 2.22 And vp1 < vp + 2.75) Then
+            If (rp < vp2 - 0.22 And vp1 < vp + 3.15) Or (rp < vp2 - 2.22 And vp1 < vp + 2.75) Then
                 _hasPitchWarning = True
             End If
         End If
