@@ -141,7 +141,11 @@ Partial Public Class TrDTray
             End If
         Else
             ' Only downcomers that already carry MF or 3T devices take the new type, and each pair
-            ' follows its first member. Nothing changes here without a center downcomer.
+            ' follows its first member. Beyond the side downcomer, nothing changes here without a
+            ' center downcomer.
+            If CenterDowncomer.isSFTraysWithMF Or CenterDowncomer.isSFTrays3T Then
+                CenterDowncomer.SetintSFType = intNewType
+            End If
             If isCenterDcm() Then
                 If CenterDowncomer2.isSFTraysWithMF Or CenterDowncomer2.isSFTrays3T Then
                     CenterDowncomer2.SetintSFType = intNewType
