@@ -222,8 +222,8 @@ Partial Public Class TrDTray
                     .DcmOffCenter.DcmVelocityM3HRM2 = ConstantTable.GetDouble(372) * _tray.LiqRateM3S * .DcmOffCenter.rtLiqRate / DcmOffCenterToC.TopNetAreaSqFt / _unitConverter.M2toFt2CFac
 
                     .DcmCenter.PctDCChokeFloodNewSF = .PnlF.PctDCChokeFloodSFNew
-                    .DcmOffCenter.PctDCChokeFloodNewSF = (.PnlB.PctDCChokeFloodSFNew + .PnlC.PctDCChokeFloodSFNew) / ConstantTable.GetDouble(3)
-                    .DcmOffSide.PctDCChokeFloodNewSF = (.PnlD.PctDCChokeFloodSFNew + .PnlE.PctDCChokeFloodSFNew) / ConstantTable.GetDouble(3)
+                    .DcmOffCenter.PctDCChokeFloodNewSF = (.PnlE.PctDCChokeFloodSFNew + .PnlF.PctDCChokeFloodSFNew) / ConstantTable.GetDouble(3)
+                    .DcmOffSide.PctDCChokeFloodNewSF = (.PnlA.PctDCChokeFloodSFNew + .PnlB.PctDCChokeFloodSFNew) / ConstantTable.GetDouble(3)
             End Select
 
             ' Zone rates go onto the shared downcomer objects for every pass count, so these must
