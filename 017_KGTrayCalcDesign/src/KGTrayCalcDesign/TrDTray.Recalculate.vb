@@ -116,7 +116,7 @@ Partial Public Class TrDTray
 
     ''' <summary>
     ''' Steps the downcomer clearance until the worst head loss (MaxFrac) or worst escape velocity
-    ''' meets its target. Every downcomer gets the same clearance. On a normal exit, intRatesType is
+    ''' meets its target. Every downcomer gets the same clearance. On every exit, intRatesType is
     ''' put back afterwards.
     ''' </summary>
     Private Sub CalculateDowncomerClearances()
@@ -186,7 +186,7 @@ Partial Public Class TrDTray
                     End If
                 End If
                 loadCurrent = Nothing
-                If If(_calculationValid, 1, 0) = ConstantTable.GetInt32(7) Then Exit Sub
+                If If(_calculationValid, 1, 0) = ConstantTable.GetInt32(7) Then intRatesType = intSavedRatesType : Exit Sub
                 intLoad = CShort(intLoad + ConstantTable.GetInt32(1))
             Loop While intLoad <= ConstantTable.GetInt32(4)
 
