@@ -537,7 +537,7 @@ Partial Public Class TrDTray
                     Else
                         If .isNoBoxx Then
                             dAPnOveride = SecondaryDowncomer.BtmChordLgtIn
-                        Else : dAPnOveride = .BoxLgtM / _unitConverter.MtoInCFac
+                        Else : dAPnOveride = SecondaryDowncomer.BoxLgtM / _unitConverter.MtoInCFac
                         End If
                         dAPnOveride2 = dAPnOveride * dAPdarea2
                         If dAPnOveride2 < dAPnOveride - 0.75 Then SecondaryDowncomer.BtmEfChordLgt = dAPnOveride2 * _unitConverter.MtoInCFac / _unitConverter.LengthConversionFactor 'move
