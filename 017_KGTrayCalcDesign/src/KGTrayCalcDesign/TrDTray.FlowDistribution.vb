@@ -609,9 +609,11 @@ Namespace KGTrayCalcDesign
                                             ' A point over 112.5 times bestSse multiplies the
                                             ' halved factor by 63.
                                             If currentSse > bestSse * 112.5 Then scaleFactor *= 63
-                                            ' scaleFactor below 60 ends the whole loop, leaving
-                                            ' bestSse for the checks after it.
-                                            If scaleFactor < 60 Then Exit For
+                                            ' scaleFactor below 60 is set to 0, so the next pass
+                                            ' evaluates base again and then ends the whole loop,
+                                            ' leaving bestSse for the checks after it.
+                                            If scaleFactor = 0 Then Exit For
+                                            If scaleFactor < 60 Then scaleFactor = 0
                                             hasShrunk = True
                                         End If
                                     Else
@@ -695,7 +697,11 @@ Namespace KGTrayCalcDesign
                                             ' Rows 1 and 2 sit at offsets 3 and 6 for a 3 × 3
                                             ' matrix. Without a tunnel, row 1 sits at offset 2.
                                             jacobian(column + 3) = (resA.PDropInFinal - resB.PDropInFinal - res2) / delta
-                                            jacobian(column + 6) = (resA.PDropInFinal - resC.PDropInFinal - res3) / delta
+                                            If .intPasses = 3 Then
+                                                jacobian(column + 6) = (resA.PDropInFinal - resC.PDropInFinal - res3) / delta
+                                            Else
+                                                jacobian(column + 6) = (resC.PDropInFinal - resD.PDropInFinal - res3) / delta
+                                            End If
                                         Else
                                             If .intPasses = 3 Then
                                                 jacobian(column + 2) = (resA.PDropInFinal + resC.PDropInFinal - 2 * resB.PDropInFinal - res2) / delta
