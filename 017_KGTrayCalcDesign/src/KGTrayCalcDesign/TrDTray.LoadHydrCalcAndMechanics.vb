@@ -159,6 +159,7 @@ Namespace KGTrayCalcDesign
         Public Sub AddCompInfoToNote()
             Dim intCc As Short
             Dim strCompInfo As String
+            Dim strNotePrefix As String
             If isCompBDDesign Then
                 If LegLgtComp > 0 Then
                     strCompInfo = "Supports " & Format(intTrayThkGaComp, "0.00") & "" & Chr(34) & " Thick, " & Format(LegLgtComp, "0.00") & " ft Long"
@@ -169,14 +170,15 @@ Namespace KGTrayCalcDesign
                 ' "#" suppresses the leading zero, so 0.5 prints as ".5 in" and 1.5 as "1.5 in".
                 strCompInfo = "Supports " & Format(NetRiseCompIn, "#.# in") & "; "
             End If
+            strNotePrefix = "Compartment " & Format(intCompUnits, "0.00") & ", "
             For intCc = 0 To 7
                 ' Only the first eight note slots are scanned. The first one that is empty or
-                ' starts with the 23-character prefix "Compartment Thickness: " is overwritten,
+                ' starts with this compartment's prefix "Compartment n.nn, " is overwritten,
                 ' and the method stops there. If every slot is taken by other text, no note is
                 ' written.
-                If DesignNote(intCc) = "" Or Left(DesignNote(intCc), 23) = "Compartment Thickness: " Then
+                If DesignNote(intCc) = "" Or Left(DesignNote(intCc), Len(strNotePrefix)) = strNotePrefix Then
                     ' The compartment number gets two decimals, so 3 prints as "3.00".
-                    DesignNote(intCc) = "Compartment " & Format(intCompUnits, "0.00") & ", " & strCompValveName & strCompInfo
+                    DesignNote(intCc) = strNotePrefix & strCompValveName & strCompInfo
                     Exit Sub
                 End If
             Next
