@@ -424,7 +424,7 @@ Partial Public Class TrDTray
                 isFirstTrial = False
             Next
             ' Fine stage: when the count fell short, the same pitch shrinks by a smaller step
-            ' until the count stops falling below the previous one.
+            ' until a further step would take the count above target.
             If units < targetUnits Then
                 For trial = 1 To ConstantTable.IntValue(46)
                     If wasRowFixed Or .isNoOfRowsPerPathFPF Then
@@ -444,9 +444,10 @@ Partial Public Class TrDTray
                     .RowPitchFPIn = rowPitch
                     .isRowPitchFPF = True
                     newUnits = CalcRowLayout(1, .RowPitchFPIn, .BasePitchFPIn, panel)
-                    If newUnits >= units Then
+                    If newUnits > targetUnits Then
                         Exit For
                     End If
+                    units = newUnits
                 Next
                 ' If the last fine step overshot the earlier count, it is undone and the layout is
                 ' recomputed once.
