@@ -154,7 +154,7 @@ Partial Public Class TrDTray
                 ' The setter multiplies and the getter divides by the same factor, so the value
                 ' set is the value read back.
                 _netRiseSetting.ZoneLoad = Value * _unitConverter.MtoInCFac
-                _netRiseSetting.IsFlagged = False
+                _netRiseSetting.IsFlagged = True
 
                 ' For dual-flow trays, a new pitch also flags the unit-count and density settings
                 ' as well as the pitch setting.
