@@ -17,6 +17,7 @@ Public Class FldBubCap
             result, weirHt, spacingRatio, crest, weirLoad, _
             correlationA, correlationB, capacity As Double
         Dim iterIndex, pass As Short
+        Dim unconverged As Boolean = False
 
         weirHt = wP.WeirHtIn
         ' Only the local copy is floored; the spacing check below still reads wP.WeirHtIn.
@@ -76,12 +77,15 @@ Public Class FldBubCap
                 End If
                 If pass = ConstantTable.GetInteger(2) Then
                     result = ConstantTable.GetDouble(19)
+                    unconverged = True
                     Exit For
                 End If
             End If
         Next
 
-        result = ConstantTable.GetDouble(20) / flowFactor / wT.SystemFactor
+        If Not unconverged Then
+            result = ConstantTable.GetDouble(20) / flowFactor / wT.SystemFactor
+        End If
 
         ' crest keeps its value from the last loop pass; each correlation is rearranged around
         ' the actual CFactorFtS and the exponential taken.
