@@ -76,6 +76,21 @@ Public Class KGTrayObjectsTests
         Assert.Equal(0.08, dcm.ClearanceM)
     End Sub
 
+    ''' <summary>Downcomer defaults given in inches come back in metres.</summary>
+    <Fact>
+    Public Sub DowncomerDefaults_InchesGiveMetres()
+        Dim uc As New VelteRio.UConv
+        Dim dcm As New Downcomer
+        dcm.TopWdtM = 0.3
+        dcm.isPlateinDC = True
+        dcm.isSFrTrays = True
+        dcm.SetintSFType = 5
+        Assert.True(dcm.isSFTrays3T)
+        Assert.Equal(12.0, dcm.PlateHtIn, 9)
+        Assert.True(dcm.CenterHoleDiaM < dcm.TopWdtM)
+        Assert.Equal(dcm.RecommendedSealPanDamHtIn(0.1), dcm.SealPanDamHtM(0.1) / uc.MtoInCFac, 9)
+    End Sub
+
     ''' <summary>Separators and their heights for a tower diameter and tray spacing.</summary>
     <Fact>
     Public Sub Separators_ForDiameterAndSpacing()

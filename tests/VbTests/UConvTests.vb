@@ -88,6 +88,10 @@ Public Class UConvTests
         dblFactor = u.GetConversionConstant(ResourceStrings.LookupString(10512), intCode, "no such unit", False)
         Assert.Equal(-1S, intCode)
         Assert.Equal(0.0, dblFactor)
+
+        dblFactor = u.GetConversionConstant("no such family", intCode, ResourceStrings.LookupString(11716), False)
+        Assert.Equal(-1S, intCode)
+        Assert.Equal(0.0, dblFactor)
     End Sub
 
 End Class
