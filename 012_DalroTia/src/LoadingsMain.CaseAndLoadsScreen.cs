@@ -482,7 +482,7 @@ namespace DalroTia
                 GasDensity54.frmGasDensity.DefInstance.Dispose();
             }
             foreach (Form frm in new Form[] { mfrmLoadings, mfrmLoadingsXL, _mfrmTrayDesign, _mfrmTrayDesignXL, _mfrmTrayResults, _mfrmTrayResultsXL,
-                _mfrmTrayHPTResults, _mfrmTrayHPTResultsXL, _mfrmTrayDetails, _mfrmPacking, _mfrmPackingXL, _mfrmPictures, _mfrmMesh, _mfrmMeshXL, _mfrmComment })
+                _mfrmTrayHPTResults, _mfrmTrayHPTResultsXL, _mfrmTrayDetails, _mfrmOCPosition, _mfrmPacking, _mfrmPackingXL, _mfrmPictures, _mfrmMesh, _mfrmMeshXL, _mfrmComment })
                 frm?.Dispose();
             ModuleReturn?.Invoke(0, (short)(isExit ? 1 : 0), Path.GetFileName(strActiveFileName ?? ""));
         }
