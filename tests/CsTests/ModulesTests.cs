@@ -271,6 +271,24 @@ namespace CsTests
         }
 
         [Fact]
+        public void TrayDetailsAndOffCenterScreensHideWhenClosedAndGoWithTheCase()
+        {
+            Open();
+            Form frmLoads = Last<frmLoadsKGT50>();
+            Menu(frmLoads, "mnuWindowTrayDesign").PerformClick();
+            Button[] cmdOpen = { (Button)Find(Last<EvviVio.frmTrayDesign>(), "cmdTrayDet"), (Button)Find(Last<EvviVio.frmTrayDesign>(), "cmdOCPos") };
+            foreach (Button cmd in cmdOpen) cmd.PerformClick();
+            Form[] frmTools = { Last<EvviVio.frmTrayDetails>(), Last<EvviVio.frmOCPosition>() };
+            foreach (Form frm in frmTools) frm.Close();
+            Assert.All(frmTools, f => Assert.False(f.Visible));
+            foreach (Button cmd in cmdOpen) cmd.PerformClick();
+            Assert.All(frmTools, f => Assert.True(f.Visible));
+            Menu(frmLoads, "mnuSave").PerformClick();
+            Menu(frmLoads, "mnuWindowMain").PerformClick();
+            Assert.All(frmTools, f => Assert.True(f.IsDisposed));
+        }
+
+        [Fact]
         public void PrintPreviewsFillTheReportWithTheZonesAndAskForTheirReport()
         {
             LoadingsMain lm = Open();
