@@ -80,4 +80,15 @@ Public Class SimImportTests
             Assert.Equal(1S, intExported)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub SaveOptionSendsOnlyThePickedKind()
+        Dim strLog As String = ""
+        Using f As New frmTwr()
+            AddHandler f.SetTowerSave, Sub(t, isT) strLog &= isT & " "
+            f.optTray.Checked = True
+            f.optPack.Checked = True
+            Assert.Equal("True False ", strLog)
+        End Using
+    End Sub
 End Class

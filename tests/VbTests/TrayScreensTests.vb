@@ -122,4 +122,13 @@ Public Class TrayScreensTests
         Assert.Equal("T2", strLog)
     End Sub
 
+    <Fact>
+    Public Sub OptionsDefaultsButtonAsksOnlyForThePickedDefaults()
+        Dim strLog As String = ""
+        Dim frm As New frmOpt
+        AddHandler frm.OptFormAction, Sub(a) strLog &= a & " "
+        frm.optFloodLimits.Checked = True
+        Assert.Equal("1 ", strLog)
+    End Sub
+
 End Class
