@@ -195,4 +195,17 @@ Public Class AlleRioTests
             Assert.Equal("II 2X-12 (M):V", m.cmnuN0.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TowerGridSizeShownIsTheSizePicked()
+        Using m As New frmGlobalMenus()
+            Dim intStyle As Short = -1
+            AddHandler m.SetPackingStyle, Sub(s) intStyle = s
+            m.SetPackSizes(0, "METAL", False, False, True)
+            m.SetPackSizes(5, "METAL", False, False, True)
+            Assert.Equal("2-45", m.cmnuPSize0.Text)
+            m.cmnuPSize0.PerformClick()
+            Assert.Equal(CShort(22), intStyle)
+        End Using
+    End Sub
 End Class
