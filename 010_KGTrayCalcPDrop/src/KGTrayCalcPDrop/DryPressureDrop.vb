@@ -281,7 +281,7 @@ Partial Public Class DryPressureDrop
                             ' The same Not (<=) form puts a NaN in either drop on the same side as
                             ' PDropA > PDropB.
                             If (Not (PDropA <= PDropB)) = CBool(ConstantTable.ce(1)) Then
-                                If XLights > ConstantTable.ci(9) Then wPnlRes.UnitRefLights = ConstantTable.ci(4) * VapLBal / XLights
+                                If XLights > ConstantTable.ci(9) Then wPnlRes.UnitRefLights = ConstantTable.ci(4) * If(.intValveTypeNum = ConstantTable.ce(33), Sqrt(VapLBal / XLights), VapLBal / XLights)
                                 wPnlRes.PDropDryInStd = PDropA
                                 wPnlRes.ChForVibration = NetRiseInOne
                             Else
