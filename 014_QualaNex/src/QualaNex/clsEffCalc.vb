@@ -263,7 +263,7 @@ Partial Public Class clsEffCalc
                 ChevConst = New Object() {ConstantLookup.GetDouble(1126), ConstantLookup.GetDouble(1127), ConstantLookup.GetDouble(1128), ConstantLookup.GetDouble(21)}
             Case 16
                 ChevConst = New Object() {ConstantLookup.GetDouble(1129), ConstantLookup.GetDouble(1130), ConstantLookup.GetDouble(1131), ConstantLookup.GetDouble(625)}
-            Case -1
+            Case 17
                 ChevConst = New Object() {ConstantLookup.GetDouble(1132), ConstantLookup.GetDouble(1133), ConstantLookup.GetDouble(1134), ConstantLookup.GetDouble(21)}
             Case 18
                 ChevConst = New Object() {ConstantLookup.GetDouble(1111), ConstantLookup.GetDouble(1135), ConstantLookup.GetDouble(1136), ConstantLookup.GetDouble(1137)}
