@@ -208,4 +208,22 @@ Public Class FeedCoalescerTests
         Assert.True(bed.DPinW(d) < dblDP)
     End Sub
 
+    ''' <summary>
+    ''' The DOE model solves for pressure drop above the velocity limit and for velocity below it,
+    ''' from the pressure drop it is given; both ways must agree for fibres of any diameter.
+    ''' </summary>
+    <Fact>
+    Public Sub FiberBedVelocityFromPressureDropUndoesThePressureDrop()
+        Dim calc As New FiberBedPressureCalc
+        Dim dblArea, dblVel, dblVelA, dblOut, dblOutInner, dblDPAW, dblDP90, dblFs, dblOutGlobal As Double
+        calc.CalculateFiberBedPressureDrop(5, 0, 90000, 0, 2, 2, 10, 4, 24, 100, 0.1, 0, 0, False, 0.012, dblArea,
+            dblVel, dblVelA, dblOut, dblOutInner, dblDPAW, dblDP90, False, True, 1, 1, 1, 1, 1, 1, 1, 1, 1, dblFs, dblOutGlobal)
+        Dim dblForwardVel As Double = dblVel
+        Assert.True(dblForwardVel > 1 And dblDP90 > 0)
+        ' A gas rate below the limit hands the same pressure drop back for the velocity.
+        calc.CalculateFiberBedPressureDrop(5, 0, 900, 0, 2, 2, 10, 4, 24, 100, 0.1, 0, 0, False, 0.012, dblArea,
+            dblVel, dblVelA, dblOut, dblOutInner, dblDPAW, dblDP90, False, True, 1, 1, 1, 1, 1, 1, 1, 1, 1, dblFs, dblOutGlobal)
+        Assert.Equal(dblForwardVel, dblVel, 9)
+    End Sub
+
 End Class
