@@ -477,7 +477,7 @@ Partial Public Class TrDTray
             ' warning flags a count well short of target while base pitch is still close to
             ' startPitch.
             If isFirstTrial Then
-                If units < targetUnits - ConstantTable.DoubleValue(22) And basePitch < startPitch + ConstantTable.DoubleValue(315) Or units < targetUnits * ConstantTable.DoubleValue(222) And basePitch < startPitch + ConstantTable.DoubleValue(275) Then _hasPitchWarning = True
+                If units < targetUnits - ConstantTable.DoubleValue(22) And basePitch < startPitch + ConstantTable.DoubleValue(315) Or units < targetUnits - ConstantTable.DoubleValue(222) And basePitch < startPitch + ConstantTable.DoubleValue(275) Then _hasPitchWarning = True
             End If
         End With
     End Sub
