@@ -93,4 +93,23 @@ Public Class TrayDesignTests
         End With
     End Sub
 
+#Region "Downcomer seal types"
+
+    <Fact>
+    Public Sub NewSealTypeReachesTheSideDowncomer()
+        ' A two-pass SUPERFRAC tray whose side and center downcomers both carry MF devices: a new
+        ' 3T type reaches both of them.
+        Dim tray As New TrDTray
+        tray.intPasses = 2
+        For Each dcm As Downcomer In {tray.DcmSide, tray.DcmCenter}
+            dcm.isSFrTrays = True
+            dcm.SetintSFType = 6
+        Next
+        tray.UpdateSFTypes(0, 5)
+        Assert.True(tray.DcmCenter.isSFTrays3T)
+        Assert.True(tray.DcmSide.isSFTrays3T)
+    End Sub
+
+#End Region
+
 End Class
