@@ -112,4 +112,22 @@ Public Class TrayDesignTests
 
 #End Region
 
+    <Fact>
+    Public Sub CompartmentNoteIsReplacedNotRepeated()
+        ' Adding a compartment's note again replaces its earlier note; another compartment gets
+        ' its own.
+        Dim tray As New TrDTray
+        tray.intCompUnitsSet = 2
+        tray.NetRiseCompIn = 0.5
+        tray.AddCompInfoToNote()
+        tray.NetRiseCompIn = 1.5
+        tray.AddCompInfoToNote()
+        Assert.StartsWith("Compartment 2.00, ", tray.DesignNote(0))
+        Assert.Contains("1.5 in", tray.DesignNote(0))
+        Assert.True(String.IsNullOrEmpty(tray.DesignNote(1)))
+        tray.intCompUnitsSet = 3
+        tray.AddCompInfoToNote()
+        Assert.StartsWith("Compartment 3.00, ", tray.DesignNote(1))
+    End Sub
+
 End Class
