@@ -258,7 +258,8 @@ Partial Public Class TrDTray
                 inp.isRowPitchF = 1
                 rpn = ComputeActiveRowCount(1, inp.RowPitchIn, inp.BasePitchIn, pl)
 
-                If rpn >= rp Then Exit For
+                If rpn > vp2 Then Exit For
+                rp = rpn
             Next n
             If rpn > rp Then
                 'step back to the last pitch
