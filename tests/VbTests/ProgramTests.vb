@@ -239,6 +239,31 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub GenericImportReadsQuotedAndAccentedFieldsOfTheFileChosen()
+        Dim frm As frmQuotes = Start()
+        frm.mnuImportGenericFile.PerformClick()
+        Dim frmImport As frmGenericFileImport = Application.OpenForms.OfType(Of frmGenericFileImport).Single()
+        frmImport.btn_ImportSelected.PerformClick()
+        Dim strCsv As String = Path.Combine(strProgram, "feed.csv")
+        File.WriteAllLines(strCsv, {"Customer,TowerName,CaseName,Zone", """Nord, AG"",T-5,Müller,1"})
+        frmImport.OpenFileDialog1.InitialDirectory = strProgram
+        Using tmr As Timer = OnDialogs(Sub(d)
+                                           d.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strCsv
+                                           ClickButton(d, "Open")
+                                       End Sub)
+            frmImport.btnOpenImportFile.PerformClick()
+        End Using
+        frmImport.DGVImportFile.Rows(0).Cells(0).Value = 1
+        Using tmr As Timer = OnDialogs(Sub(d) ClickButton(d, "OK"))
+            frmImport.btn_ImportSelected.PerformClick()
+        End Using
+        Dim strLines() As String = File.ReadAllLines(Path.Combine(strQuotes, "feed.kgt"))
+        Assert.Contains("""NMZX = Nord, AG""", strLines)
+        Assert.Contains("""NMCX = Müller""", strLines)
+        Assert.Contains("Nord, AG", Column(frm, "lblCustomer"))
+    End Sub
+
+    <Fact>
     Public Sub PreferencesShowTheStoredChoicesAndLargeFontsSwapToTheLargeList()
         Dim isShownAsStored As Boolean
         SaveSetting("KGHPCV", "Param", "Units", "1")
