@@ -76,7 +76,7 @@ Partial Public Class TrDTray
                         .NetRiseIn = ValveNetRiseIn(pn)
                     Else
                         strDesignMsg = coded_dsgn_inputs  '"Please enter desired valve height."
-                        _hasDesignError = False
+                        _isUnitsOK = False
                         ' Only the first panel raises DesignUpdate, so a pass over all panels
                         ' reports the missing height once.
                         If Index = 1 Then RaiseEvent DesignUpdate()
@@ -169,10 +169,10 @@ Partial Public Class TrDTray
             End If
             grossArea = .GrossActiveAreaSqFt * _unitConverter.M2toFt2CFac
             ' A zero gross area would divide by zero in the percentages below, so no layout is
-            ' done. Only the message is set, and _hasDesignError stays False.
+            ' done. The message is set and _isUnitsOK is set to False.
             If grossArea = 0 Then
                 _errorMessage = ErrNoPanelGrossActiveArea
-                _hasDesignError = False
+                _isUnitsOK = False
             Else
                 netArea = grossArea
                 .BPromOpenAreaFt2 = 0
@@ -723,7 +723,7 @@ Partial Public Class TrDTray
                 End If
 
                 ' A panel with no valves is reported through _errorMessage only, and
-                ' _hasDesignError stays False. Baffle trays are exempt because they carry no
+                ' _isUnitsOK is set to False. Baffle trays are exempt because they carry no
                 ' valves.
                 If pn.Units = 0 And isBaffleTray = False Then
                     If isCompetitorDesign Then
@@ -731,7 +731,7 @@ Partial Public Class TrDTray
                     Else
                         _errorMessage = "Panel cannot accommodate valves"
                     End If
-                    _hasDesignError = False
+                    _isUnitsOK = False
                 End If
             End If
         End With

@@ -18,7 +18,7 @@ Partial Public Class TrDTray
         If _ufCalcsComplete = False Then Exit Sub                               'UF Calcs in Progress
         ' The flag starts True for this run. Each panel pass below is followed by a check, and the
         ' method ends at the first check where it reads False.
-        _hasDesignError = True
+        _isUnitsOK = True
         If isGeomNeed = False Then Exit Sub
         _hasPitchWarning = False
         ResetZones()
@@ -314,7 +314,7 @@ Partial Public Class TrDTray
                 ' The flexipro path ends at the first pass that leaves no design error, raising
                 ' DesignUpdate only for ctrlSetIndex 1.
                 UpdatePanelValues(ctrlSetIndex, FirstPanel, False)
-                If _hasDesignError = False Then
+                If _isUnitsOK = False Then
                     If ctrlSetIndex = 1 Then
                         RaiseEvent DesignUpdate()
                     End If
@@ -323,7 +323,7 @@ Partial Public Class TrDTray
                 If _trayType > 1 Then
                     'Subsequent Panels Set
                     UpdatePanelValues(ctrlSetIndex, SecondPanel, False)
-                    If _hasDesignError = False Then
+                    If _isUnitsOK = False Then
                         If ctrlSetIndex = 1 Then
                             RaiseEvent DesignUpdate()
                         End If
@@ -332,7 +332,7 @@ Partial Public Class TrDTray
                 End If
                 If _trayType = 3 Then
                     UpdatePanelValues(ctrlSetIndex, ThirdPanel, False)
-                    If _hasDesignError = False Then
+                    If _isUnitsOK = False Then
                         If ctrlSetIndex = 1 Then
                             RaiseEvent DesignUpdate()
                         End If
@@ -343,7 +343,7 @@ Partial Public Class TrDTray
                     UpdatePanelValues(ctrlSetIndex, ThirdPanel, False)
                     UpdatePanelValues(ctrlSetIndex, FourthPanel, False)
                 End If
-                If _hasDesignError = False Then
+                If _isUnitsOK = False Then
                     If ctrlSetIndex = 1 Then
                         RaiseEvent DesignUpdate()
                     End If
@@ -355,7 +355,7 @@ Partial Public Class TrDTray
                     UpdatePanelValues(ctrlSetIndex, FifthPanel, False)
                     UpdatePanelValues(ctrlSetIndex, SixthPanel, False)
                 End If
-                If _hasDesignError = False Then
+                If _isUnitsOK = False Then
                     If ctrlSetIndex = 1 Then
                         RaiseEvent DesignUpdate()
                     End If
@@ -700,7 +700,7 @@ Partial Public Class TrDTray
             ' This follows the same early-exit pattern as the flexipro path: passes run panel by
             ' panel and the method ends at the first pass that clears the design error.
             ApplyDesignToPanel(ctrlSetIndex, FirstPanel, False)
-            If _hasDesignError = False Then
+            If _isUnitsOK = False Then
                 If ctrlSetIndex = 1 Then
                     If isFlexiproTray And ispctOpenAreaF = False Then
                         ' These lines write back the per-panel percent open area locks saved
@@ -718,7 +718,7 @@ Partial Public Class TrDTray
             Else
                 If _trayType > 1 Then
                     ApplyDesignToPanel(ctrlSetIndex, SecondPanel, False)
-                    If _hasDesignError = False Then
+                    If _isUnitsOK = False Then
                         If ctrlSetIndex = 1 Then
                             If isFlexiproTray And ispctOpenAreaF = False Then
                                 FirstPanel.ispctOpenAreaF = ispctOpenAreaFBeforeFixedVFATLH
@@ -735,7 +735,7 @@ Partial Public Class TrDTray
                 End If
                 If _trayType = 3 Then
                     ApplyDesignToPanel(ctrlSetIndex, ThirdPanel, False)
-                    If _hasDesignError = False Then
+                    If _isUnitsOK = False Then
                         If ctrlSetIndex = 1 Then
                             If isFlexiproTray And ispctOpenAreaF = False Then
                                 FirstPanel.ispctOpenAreaF = ispctOpenAreaFBeforeFixedVFATLH
@@ -776,7 +776,7 @@ Partial Public Class TrDTray
                         End If
                     End If
                 End If
-                If _hasDesignError = False Then
+                If _isUnitsOK = False Then
                     If ctrlSetIndex = 1 Then
                         If isFlexiproTray And ispctOpenAreaF = False Then
                             FirstPanel.ispctOpenAreaF = ispctOpenAreaFBeforeFixedVFATLH
@@ -818,7 +818,7 @@ Partial Public Class TrDTray
                             End If
                         End If
                     End If
-                    If _hasDesignError = False Then
+                    If _isUnitsOK = False Then
                         If ctrlSetIndex = 1 Then
                             If isFlexiproTray And ispctOpenAreaF = False Then
                                 FirstPanel.ispctOpenAreaF = ispctOpenAreaFBeforeFixedVFATLH

@@ -30,8 +30,8 @@ Partial Public Class TrDTray
         ' The valve type matching to(34) skips these gates and takes the separate branch below.
         If Not (intValveTypeNum = [Shared].ConstantTable.[to](34)) Then
 
-            ' The remaining checks run only while _hasDesignError is True.
-            If Not CBool(_hasDesignError) Then Exit Sub
+            ' The remaining checks run only while _isUnitsOK is True.
+            If Not CBool(_isUnitsOK) Then Exit Sub
 
             If Not isBaffleTray And Not isDualflowTray Then
 
@@ -306,7 +306,7 @@ Partial Public Class TrDTray
                 .PDrop35UFM = _rateCalc.UFPressureDropCalcmmHg(CShort([Shared].ConstantTable.[to](5)), _tray)
                 ' These flags gate the other valve types at the top of this method.
                 .isHydraulicsOK = True
-                _hasDesignError = True
+                _isUnitsOK = True
                 _escAreaOkFlag = True
             End With
         Else

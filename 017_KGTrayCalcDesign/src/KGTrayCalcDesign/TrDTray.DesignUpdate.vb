@@ -19,7 +19,7 @@ Partial Public Class TrDTray
             ' Listeners are told only for update type 1; other types change state silently.
             If intUpdateType = 1 Then RaiseEvent DesignUpdate()
         Else
-            If _hasDesignError = False Then
+            If _isUnitsOK = False Then
                 ResetZones()
                 If intUpdateType = 1 Then RaiseEvent DesignUpdate()
             Else

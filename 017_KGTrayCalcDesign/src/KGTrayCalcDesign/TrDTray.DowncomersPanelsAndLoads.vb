@@ -314,7 +314,7 @@ Partial Public Class TrDTray
     Public ReadOnly Property isUnitsOK As Boolean            'Are units parameters OK
         Get
             ' This returns the field exactly as stored; there is no inversion here.
-            Return _hasDesignError
+            Return _isUnitsOK
         End Get
     End Property
 

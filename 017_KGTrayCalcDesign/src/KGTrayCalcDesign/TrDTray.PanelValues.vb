@@ -137,7 +137,7 @@ Partial Public Class TrDTray
             ' equal to this constant sets only the error text and leaves the panel untouched.
             If grossArea = ConstantTable.DoubleValue(0) Then
                 _errorMessage = ResourceLoader.LookupString(10532)
-                _hasDesignError = False
+                _isUnitsOK = False
             Else
                 activeArea = grossArea
                 .BPromOpenAreaFt2 = ConstantTable.DoubleValue(0)

@@ -168,7 +168,7 @@ Partial Public Class TrDTray
         ' Every assignment from here on comes after the defaults routine, so any of these fields
         ' it sets are overwritten by the values below.
         _detailDesignFlag = CBOOLFALSE
-        _hasDesignError = CBOOLFALSE
+        _isUnitsOK = CBOOLFALSE
         _isDrawnFd = CBOOLFALSE
         _defaultBubblePromoterType = 1
         _isBeOpen = CBOOLTRUE

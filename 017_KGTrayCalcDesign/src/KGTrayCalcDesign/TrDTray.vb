@@ -192,7 +192,7 @@ Partial Public Class TrDTray
     Dim _punchDownFlag As Boolean
     Dim _heaviesFlag As Boolean
     Dim _calculationValid As Boolean
-    Dim _hasDesignError As Boolean
+    Dim _isUnitsOK As Boolean
     Dim _unitsDensOkFlag As Boolean
     Dim _escAreaOkFlag As Boolean
     Dim _trayParamOkFlag As Boolean
