@@ -30,7 +30,7 @@ Partial Public Class Downcomer
                 If Value <= 0 Then 'Do not overwrite calculated value with 0 or negative value
                     mvarisBtmEfChordLgtSet = False
                 Else
-                    mvarBtmEfChordLgt.hb = Value * cz.MtoFtCFac
+                    mvarBtmEfChordLgt.Value = Value * cz.MtoFtCFac
                     mvarisBtmEfChordLgtSet = True
                 End If
             End If
@@ -42,7 +42,7 @@ Partial Public Class Downcomer
             ' The order matters: a fixed or entered length (mvarBtmEfChordLgt.hc or mvarisBtmEfChordLgtSet) comes first, then
             ' BtmChordLgtM when fp or mvarisDiscAndDonutTray is set, and only then the geometric calculation.
             If mvarBtmEfChordLgt.hc Or mvarisBtmEfChordLgtSet Then
-                BtmEfChordLgtM = mvarBtmEfChordLgt.hb
+                BtmEfChordLgtM = mvarBtmEfChordLgt.Value
             ElseIf fp Or mvarisDiscAndDonutTray Then
                 BtmEfChordLgtM = BtmChordLgtM
             Else
@@ -150,7 +150,7 @@ Partial Public Class Downcomer
         End Get
         Set(ByVal Value As Double)
             If ej.hc = False Then
-                ej.hb = Value * cz.MtoInCFac
+                ej.Value = Value * cz.MtoInCFac
             End If
         End Set
 
@@ -161,7 +161,7 @@ Partial Public Class Downcomer
             ' The value is taken in metres without conversion and is ignored while the clearance
             ' is fixed.
             If ej.hc = False Then
-                ej.hb = Value
+                ej.Value = Value
             End If
 
         End Set
@@ -214,7 +214,7 @@ Partial Public Class Downcomer
                     WeirHtM = 14 * cz.MtoInCFac
                 End If
             Else
-                WeirHtM = dv.hb
+                WeirHtM = dv.Value
             End If
 
         End Get
@@ -226,8 +226,8 @@ Partial Public Class Downcomer
             Else
                 dv.hc = False
             End If
-            dv.hb = Value
-            RaiseEvent WeirHtUpdate(dv.hb)
+            dv.Value = Value
+            RaiseEvent WeirHtUpdate(dv.Value)
         End Set
 
     End Property
@@ -242,7 +242,7 @@ Partial Public Class Downcomer
         Set(ByVal Value As Double)
             ' Fixed heights are left alone, and no WeirHtUpdate event is raised.
             If dv.hc = False Then
-                dv.hb = Value
+                dv.Value = Value
             End If
 
         End Set
@@ -252,8 +252,8 @@ Partial Public Class Downcomer
         Set(ByVal Value As Double)
             ' This fills the height only when the stored value is exactly 0, whether or not it is
             ' fixed.
-            If dv.hb = 0 Then
-                dv.hb = Value
+            If dv.Value = 0 Then
+                dv.Value = Value
             End If
 
         End Set
@@ -262,7 +262,7 @@ Partial Public Class Downcomer
     WriteOnly Property SetWeirHtIn() As Double
         Set(ByVal Value As Double)
             If dv.hc = False Then
-                dv.hb = Value * cz.MtoInCFac
+                dv.Value = Value * cz.MtoInCFac
             End If
 
         End Set

@@ -19,7 +19,7 @@ Partial Public Class Downcomer
     Public WriteOnly Property SetFWClearanceM() As Double
         Set(ByVal Value As Double)
             If Value > 0 Then
-                mvarFWClearance.hb = Value
+                mvarFWClearance.Value = Value
                 el = True
             End If
         End Set
@@ -102,14 +102,14 @@ Partial Public Class Downcomer
     Dim mvarGapWdt As sd
     Public Property GapWdtM() As Double
         Get
-            Return mvarGapWdt.hb
+            Return mvarGapWdt.Value
         End Get
         Set(ByVal Value As Double)
-            ' A non-positive value only clears the fixed flag. The previous width stays in mvarGapWdt.hb
+            ' A non-positive value only clears the fixed flag. The previous width stays in mvarGapWdt.Value
             ' and is still returned.
             If Value > 0 Then
                 mvarGapWdt.hc = True
-                mvarGapWdt.hb = Value
+                mvarGapWdt.Value = Value
             Else
                 mvarGapWdt.hc = False
             End If
@@ -142,7 +142,7 @@ Partial Public Class Downcomer
     Public Property CenterHoleDiaM() As Double
         Get
             If mvarCenterHoleDia.hc Then
-                CenterHoleDiaM = mvarCenterHoleDia.hb
+                CenterHoleDiaM = mvarCenterHoleDia.Value
             Else
                 ' When no diameter is fixed, the default depends only on the 19 mm flag. The 13 mm
                 ' flag is not consulted here.
@@ -156,7 +156,7 @@ Partial Public Class Downcomer
         Set(ByVal Value As Double)
             If Value > 0.0# Then
                 mvarCenterHoleDia.hc = True
-                mvarCenterHoleDia.hb = Value
+                mvarCenterHoleDia.Value = Value
             Else
                 mvarCenterHoleDia.hc = False
             End If
@@ -209,7 +209,7 @@ Partial Public Class Downcomer
     Public Property GapLgtM() As Double
         Get
             If mvarGapLgt.hc Then
-                GapLgtM = mvarGapLgt.hb
+                GapLgtM = mvarGapLgt.Value
             Else
                 ' Length is derived only when both area and width are fixed. For example, 0.05 m²
                 ' / 0.025 m = 2 m.
@@ -219,7 +219,7 @@ Partial Public Class Downcomer
 
                 Else
                     ' Otherwise the last stored length is returned even though it is not fixed.
-                    GapLgtM = mvarGapLgt.hb
+                    GapLgtM = mvarGapLgt.Value
                 End If
             End If
 
@@ -227,7 +227,7 @@ Partial Public Class Downcomer
         Set(ByVal Value As Double)
             If Value > 0 Then
                 mvarGapLgt.hc = True
-                mvarGapLgt.hb = Value
+                mvarGapLgt.Value = Value
             Else
                 mvarGapLgt.hc = False
             End If
@@ -241,7 +241,7 @@ Partial Public Class Downcomer
             If Not isGapLgtF = False Then
                 Exit Property
             End If
-            mvarGapLgt.hb = Value
+            mvarGapLgt.Value = Value
         End Set
     End Property
 

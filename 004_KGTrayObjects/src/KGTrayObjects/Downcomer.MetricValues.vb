@@ -109,7 +109,7 @@ Partial Public Class Downcomer
 
     Public Property NyeInsertWdtM() As Double
         Get
-            Return mvarNyeInsertWdt.hb
+            Return mvarNyeInsertWdt.Value
         End Get
         Set(ByVal Value As Double)
             mvarNyeInsertWdt.SetUserValue(Value)
@@ -118,7 +118,7 @@ Partial Public Class Downcomer
 
     Public Property InlWeirHtM() As Double
         Get
-            Return mvarInlWeirHt.hb
+            Return mvarInlWeirHt.Value
         End Get
         Set(ByVal Value As Double)
             mvarInlWeirHt.SetUserValue(Value)
@@ -127,7 +127,7 @@ Partial Public Class Downcomer
 
     Public Property ClearanceM() As Double
         Get
-            Return ej.hb
+            Return ej.Value
         End Get
         Set(ByVal Value As Double)
             ej.SetUserValue(Value)
@@ -136,7 +136,7 @@ Partial Public Class Downcomer
 
     Public Property FWClearanceM() As Double
         Get
-            Return mvarFWClearance.hb
+            Return mvarFWClearance.Value
         End Get
         Set(ByVal Value As Double)
             mvarFWClearance.SetUserValue(Value)
@@ -217,7 +217,7 @@ Partial Public Class Downcomer
 #Region "Areas (m2)"
     Public Property TopGrossAreaM2() As Double
         Get
-            Return mvarTopGrossArea.hb
+            Return mvarTopGrossArea.Value
         End Get
         Set(ByVal Value As Double)
             mvarTopGrossArea.SetUserValue(Value)
@@ -255,7 +255,7 @@ Partial Public Class Downcomer
     Public WriteOnly Property SetBtmAreaM2() As Double
         Set(ByVal Value As Double)
             If mvarBtmNetArea.hc = False Then
-                mvarBtmNetArea.hb = Value
+                mvarBtmNetArea.Value = Value
                 gb = Value > 0
             End If
         End Set

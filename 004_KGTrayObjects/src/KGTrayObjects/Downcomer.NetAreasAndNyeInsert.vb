@@ -73,19 +73,19 @@ Partial Public Class Downcomer
 					End If
 				End If
 			Else
-				TopNetAreaM2 = mvarTopNetArea.hb
+				TopNetAreaM2 = mvarTopNetArea.Value
 			End If
 		End Get
 		Set(value As Double)
 			Dim isAboveGrossArea As Boolean
 			If value > 0 Then
 				mvarTopNetArea.hc = True
-				mvarTopNetArea.hb = value
-				' A top net area above TopGrossAreaM2 is also written into mvarTopGrossArea.hb, so the stored
+				mvarTopNetArea.Value = value
+				' A top net area above TopGrossAreaM2 is also written into mvarTopGrossArea.Value, so the stored
 				' gross value is never left below it.
 				isAboveGrossArea = value > TopGrossAreaM2
 				If isAboveGrossArea Then
-					mvarTopGrossArea.hb = value
+					mvarTopGrossArea.Value = value
 				End If
 			Else
 				' Zero or negative clears mvarTopNetArea.hc, so the getter goes back to computing the area
@@ -109,7 +109,7 @@ Partial Public Class Downcomer
 			' Unlike the top area, the fp/mvarisDiscAndDonutTray layouts are only reached when isNoBoxx is True.
 			' Otherwise box length times bottom width is used.
 			If mvarBtmNetArea.hc Or gb Then
-				BtmNetAreaM2 = mvarBtmNetArea.hb
+				BtmNetAreaM2 = mvarBtmNetArea.Value
 			ElseIf isNoBoxx = True Then
 				Dim startofFirstInnerChordLocationM As Double
 				If fp Or mvarisDiscAndDonutTray Then
@@ -144,9 +144,9 @@ Partial Public Class Downcomer
 		Set(value As Double)
 			If value > 0 Then
 				mvarBtmNetArea.hc = True
-				mvarBtmNetArea.hb = value
+				mvarBtmNetArea.Value = value
 			Else
-				' Both mvarBtmNetArea.hc and gb must be cleared, or the stored mvarBtmNetArea.hb would still be returned.
+				' Both mvarBtmNetArea.hc and gb must be cleared, or the stored mvarBtmNetArea.Value would still be returned.
 				mvarBtmNetArea.hc = False
 				gb = False
 			End If
@@ -194,7 +194,7 @@ Partial Public Class Downcomer
 	End Property
 	Public Property NyeInsertHtM() As Double
 		Get
-			NyeInsertHtM = mvarNyeInsertHt.hb
+			NyeInsertHtM = mvarNyeInsertHt.Value
 		End Get
 		Set(ByVal Value As Double)
 			mvarNyeInsertHt.SetUserValue(Value)
@@ -207,7 +207,7 @@ Partial Public Class Downcomer
 		Set(value As Double)
 			' Once mvarNyeInsertHt.hc is set, inch input is ignored.
 			If mvarNyeInsertHt.hc = True Then Exit Property
-			mvarNyeInsertHt.hb = value * cz.MtoInCFac
+			mvarNyeInsertHt.Value = value * cz.MtoInCFac
 		End Set
 	End Property
 	Public ReadOnly Property NyeInsertHt() As Double
@@ -237,12 +237,12 @@ Partial Public Class Downcomer
 	End Property
 	Public ReadOnly Property DcmEscVelocFpS() As Double
 		Get
-			DcmEscVelocFpS = mvarDcmEscVeloc.hb / cz.MtoFtCFac
+			DcmEscVelocFpS = mvarDcmEscVeloc.Value / cz.MtoFtCFac
 		End Get
 	End Property
 	Public Property DcmEscVelocMS() As Double
 		Get
-			DcmEscVelocMS = mvarDcmEscVeloc.hb
+			DcmEscVelocMS = mvarDcmEscVeloc.Value
 		End Get
 		Set(ByVal Value As Double)
 			mvarDcmEscVeloc.SetUserValue(Value)
@@ -257,7 +257,7 @@ Partial Public Class Downcomer
 		Set(value As Double)
 			' The stored velocity is only overwritten while mvarDcmEscVeloc.hc is False.
 			If mvarDcmEscVeloc.hc = False Then
-				mvarDcmEscVeloc.hb = value
+				mvarDcmEscVeloc.Value = value
 			End If
 			' With ej.hc True, mvarDcmEscVeloc.hc stays False, so later writes keep replacing the value.
 			If ej.hc = True Then

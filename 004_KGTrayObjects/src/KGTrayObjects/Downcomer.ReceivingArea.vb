@@ -36,7 +36,7 @@ Partial Public Class Downcomer
     End Property
     Public Property RadiusM() As Double
         Get
-            RadiusM = mvarRadius.hb
+            RadiusM = mvarRadius.Value
         End Get
         Set(ByVal Value As Double)
             ' A positive radius marks it as entered; zero or below marks it as calculated, so
@@ -47,16 +47,16 @@ Partial Public Class Downcomer
                 mvarRadius.hc = False
             End If
 
-            mvarRadius.hb = Value
+            mvarRadius.Value = Value
 
-            RaiseEvent RadiusUpdate(mvarRadius.hb)
+            RaiseEvent RadiusUpdate(mvarRadius.Value)
         End Set
     End Property
     Public WriteOnly Property SetRadius() As Double
         Set(ByVal Value As Double)
             ' Only a calculated radius is overwritten, so an entered value survives recalculation.
             If mvarRadius.hc = False Then
-                mvarRadius.hb = Value
+                mvarRadius.Value = Value
             End If
         End Set
     End Property
@@ -76,22 +76,22 @@ Partial Public Class Downcomer
             If mvarisNyeTrays Or mvarisSFrTrays Or isPlateinDC Then
                 SmpDepthM = 0
             Else
-                SmpDepthM = mvarSmpDepth.hb
+                SmpDepthM = mvarSmpDepth.Value
             End If
         End Get
         Set(ByVal Value As Double)
             If Value > 0 Then
-                mvarSmpDepth.hb = Value
+                mvarSmpDepth.Value = Value
                 mvarSmpDepth.hc = True
             Else
                 ' Clearing a sump that was set also zeroes the stored receiving width when mvarReceiveWdt.hc
                 ' is set.
-                If mvarSmpDepth.hb > 0 Then
+                If mvarSmpDepth.Value > 0 Then
                     If mvarReceiveWdt.hc Then
                         ReceiveWdtM = 0
                     End If
                 End If
-                mvarSmpDepth.hb = 0
+                mvarSmpDepth.Value = 0
                 mvarSmpDepth.hc = False
             End If
         End Set
@@ -104,7 +104,7 @@ Partial Public Class Downcomer
     Public WriteOnly Property SetSmpDepthM() As Double
         Set(ByVal Value As Double)
             If mvarSmpDepth.hc = False Then
-                mvarSmpDepth.hb = Value
+                mvarSmpDepth.Value = Value
             End If
         End Set
     End Property
@@ -131,9 +131,9 @@ Partial Public Class Downcomer
             ' Entered weir heights are kept; calculated ones below zero are stored as 0.
             If Not mvarInlWeirHt.hc = True Then    'True= Input Value, False = Output
                 If Value > 0 Then
-                    mvarInlWeirHt.hb = Value
+                    mvarInlWeirHt.Value = Value
                 Else
-                    mvarInlWeirHt.hb = 0
+                    mvarInlWeirHt.Value = 0
                 End If
             End If
         End Set
@@ -158,7 +158,7 @@ Partial Public Class Downcomer
             If isPlateinDC Then
                 If isSFTrays3T Then
                     If isReceiveWdtF Then
-                        ReceiveWdtM = mvarReceiveWdt.hb
+                        ReceiveWdtM = mvarReceiveWdt.Value
                     Else
                         ReceiveWdtM = SFrReceiveWdtM
                     End If
@@ -168,7 +168,7 @@ Partial Public Class Downcomer
                     ReceiveWdtM = 0
                 End If
             ElseIf isReceiveWdtF Then
-                ReceiveWdtM = mvarReceiveWdt.hb
+                ReceiveWdtM = mvarReceiveWdt.Value
             ElseIf mvarSFrReceiveWdt.hc Then
                 ReceiveWdtM = SFrReceiveWdtM
             ElseIf (SmpDepth > 0 Or InlWeirHt > 0) And mvarisSFrTrays = False Then
@@ -210,7 +210,7 @@ Partial Public Class Downcomer
             If (Me.isSFType2) Then
                 SFrReceiveWdtM = 0
             Else
-                SFrReceiveWdtM = mvarSFrReceiveWdt.hb
+                SFrReceiveWdtM = mvarSFrReceiveWdt.Value
             End If
         End Get
         Set(ByVal Value As Double)
@@ -257,7 +257,7 @@ Partial Public Class Downcomer
                 If Value <= 0 Then
                     mvarisBtmEfChordLgtSet = False
                 Else
-                    mvarBtmEfChordLgt.hb = Value * cz.LengthConversionFactor
+                    mvarBtmEfChordLgt.Value = Value * cz.LengthConversionFactor
                     mvarisBtmEfChordLgtSet = True
                 End If
             End If

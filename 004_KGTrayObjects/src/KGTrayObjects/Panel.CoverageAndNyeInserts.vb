@@ -48,7 +48,7 @@ Partial Public Class Panel
                     ' This is the area one unit occupies, in sq ft. For example, pitches of 12 in
                     ' and 12 in give 144/144 = 1 sq ft.
                     temp = BasePitchIn * RowPitchIn / 144
-                    ' If either test fails, mvarpctCoverage.hb keeps whatever it held before, so the getter can
+                    ' If either test fails, mvarpctCoverage.Value keeps whatever it held before, so the getter can
                     ' return a stale value.
                     isOK = UnitsDens > 0 And temp > 0
                     If isOK Then
@@ -56,15 +56,15 @@ Partial Public Class Panel
                         ' reduces to 100 * temp * UnitsDenspSqFt. For example, 1 sq ft at 0.3
                         ' units per sq ft gives 30 percent.
                         temp2 = 1 / temp / UnitsDenspSqFt
-                        mvarpctCoverage.hb = 100 / temp2
+                        mvarpctCoverage.Value = 100 / temp2
                     End If
                 End If
                 ' The derived coverage never exceeds 40. For example, 1.5 sq ft at 0.4 units per
                 ' sq ft gives 60, which is stored as 40.
-                If mvarpctCoverage.hb > 40 Then mvarpctCoverage.hb = 40
+                If mvarpctCoverage.Value > 40 Then mvarpctCoverage.Value = 40
             End If
-            ' The getter writes to mvarpctCoverage.hb, so reading this property can change the stored value.
-            pctCoverage = mvarpctCoverage.hb
+            ' The getter writes to mvarpctCoverage.Value, so reading this property can change the stored value.
+            pctCoverage = mvarpctCoverage.Value
         End Get
 	End Property
 
@@ -74,7 +74,7 @@ Partial Public Class Panel
 			' 40.
 			If Value > 0 Then
 				mvarpctCoverage.hc = True
-                mvarpctCoverage.hb = Value
+                mvarpctCoverage.Value = Value
             Else
                 mvarpctCoverage.hc = False
                 mvarisCoverageGiven = False
@@ -266,7 +266,7 @@ Partial Public Class Panel
     Public ReadOnly Property EffNyeInsertArea() As Double ' _EffArea
         Get
             ' local Insert Effective Area
-            EffNyeInsertArea = mvarEffNyeInsertArea.hb / m_Convert.AreaConversionFactor
+            EffNyeInsertArea = mvarEffNyeInsertArea.Value / m_Convert.AreaConversionFactor
         End Get
     End Property
 
@@ -285,19 +285,19 @@ Partial Public Class Panel
     Public Property EffNyeInsertAreaSqFt() As Double ' _EffArea
         Get
             ' local Insert Effective Area, ft^2
-            EffNyeInsertAreaSqFt = mvarEffNyeInsertArea.hb / m_Convert.M2toFt2CFac
+            EffNyeInsertAreaSqFt = mvarEffNyeInsertArea.Value / m_Convert.M2toFt2CFac
         End Get
         Set(ByVal Value As Double)
             ' The value is ignored while mvarEffNyeInsertArea.hc is True, so a fixed effective area cannot be
             ' overwritten here.
-            If mvarEffNyeInsertArea.hc = False Then mvarEffNyeInsertArea.hb = Value * m_Convert.M2toFt2CFac
+            If mvarEffNyeInsertArea.hc = False Then mvarEffNyeInsertArea.Value = Value * m_Convert.M2toFt2CFac
         End Set
     End Property
 
     Public Property EffNyeInsertAreaM2() As Double ' _EffArea
         Get
             ' local Insert Effective Area, m^2
-            EffNyeInsertAreaM2 = mvarEffNyeInsertArea.hb
+            EffNyeInsertAreaM2 = mvarEffNyeInsertArea.Value
         End Get
         Set(ByVal Value As Double)
             mvarEffNyeInsertArea.SetUserValue(Value)
@@ -376,7 +376,7 @@ Partial Public Class Panel
     Public ReadOnly Property NyeInsertFaceHoleArea() As Double
         Get
             ' nye insert face hole area
-            NyeInsertFaceHoleArea = mvarNyeFaceHoles.hb * m_Convert.Pi * 0.25 * NyeFaceHoleDiaM ^ 2 / m_Convert.AreaConversionFactor
+            NyeInsertFaceHoleArea = mvarNyeFaceHoles.Value * m_Convert.Pi * 0.25 * NyeFaceHoleDiaM ^ 2 / m_Convert.AreaConversionFactor
 
         End Get
 
@@ -390,7 +390,7 @@ Partial Public Class Panel
     Public ReadOnly Property NyeInsertBtmHoleAreaM2() As Double
         Get
             ' Returned in m2 so that it can be divided by mvarNyeInsertAreaM2, which is also in m2.
-            NyeInsertBtmHoleAreaM2 = mvarNyeBtmHoles.hb * m_Convert.Pi * 0.25 * NyeBtmHoleDiaM ^ 2
+            NyeInsertBtmHoleAreaM2 = mvarNyeBtmHoles.Value * m_Convert.Pi * 0.25 * NyeBtmHoleDiaM ^ 2
         End Get
     End Property
 #End Region
@@ -433,7 +433,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property pctNyeBalFlow() As Double
         Get
-            pctNyeBalFlow = mvarpctNyeBalFlow.hb
+            pctNyeBalFlow = mvarpctNyeBalFlow.Value
         End Get
     End Property
 
@@ -442,7 +442,7 @@ Partial Public Class Panel
             ' The value is ignored while the flag is set, so a fixed balance flow survives
             ' recalculation.
             If mvarpctNyeBalFlow.hc = False Then
-                mvarpctNyeBalFlow.hb = Value
+                mvarpctNyeBalFlow.Value = Value
             End If
         End Set
     End Property
@@ -456,7 +456,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property NyeFaceHoles() As Double ' _Holes
         Get
-            NyeFaceHoles = mvarNyeFaceHoles.hb
+            NyeFaceHoles = mvarNyeFaceHoles.Value
         End Get
     End Property
 
@@ -466,7 +466,7 @@ Partial Public Class Panel
             ' alone.
             If Value > 0 Then
                 mvarNyeFaceHoles.hc = True
-                mvarNyeFaceHoles.hb = Value
+                mvarNyeFaceHoles.Value = Value
             Else
                 ' A non-positive value keeps the old count and only unfixes it, so the next
                 ' SetNyeFaceHoles replaces it.
@@ -479,7 +479,7 @@ Partial Public Class Panel
             ' This setter is the one for computed counts. It only writes when the count is not
             ' fixed.
             If mvarNyeFaceHoles.hc = False Then
-                mvarNyeFaceHoles.hb = Value
+                mvarNyeFaceHoles.Value = Value
             End If
         End Set
     End Property
@@ -491,13 +491,13 @@ Partial Public Class Panel
 
     Public ReadOnly Property NyeBtmHoles() As Double ' _BtmHoles
         Get
-            NyeBtmHoles = mvarNyeBtmHoles.hb
+            NyeBtmHoles = mvarNyeBtmHoles.Value
         End Get
     End Property
     Public WriteOnly Property SetNyeBtmHoles() As Double ' _BtmHoles
         Set(ByVal Value As Double)
             If mvarNyeBtmHoles.hc = False Then
-                mvarNyeBtmHoles.hb = Value
+                mvarNyeBtmHoles.Value = Value
             End If
         End Set
     End Property
@@ -520,15 +520,15 @@ Partial Public Class Panel
     Public Property NyeFaceHoleDiaM() As Double ' _HoleDiaM
         Get
             ' face hole dia, m
-            NyeFaceHoleDiaM = mvarNyeFaceHoleDia.hb
+            NyeFaceHoleDiaM = mvarNyeFaceHoleDia.Value
         End Get
         Set(ByVal Value As Double)
             ' A positive diameter is stored and marked as fixed.
             If Value > 0 Then
-                mvarNyeFaceHoleDia.hb = Value
+                mvarNyeFaceHoleDia.Value = Value
                 mvarNyeFaceHoleDia.hc = True
             Else
-                ' A non-positive value leaves the previous diameter in mvarNyeFaceHoleDia.hb and only clears the
+                ' A non-positive value leaves the previous diameter in mvarNyeFaceHoleDia.Value and only clears the
                 ' flag.
                 mvarNyeFaceHoleDia.hc = False
             End If

@@ -59,9 +59,9 @@ Partial Public Class Panel
 
     Public ReadOnly Property NyeRatio() As Double
         Get
-            ' When the mvarNyeRatio.hc flag is set the stored mvarNyeRatio.hb value is returned as it is; otherwise the
+            ' When the mvarNyeRatio.hc flag is set the stored mvarNyeRatio.Value value is returned as it is; otherwise the
             ' ratio is worked out from the two members on each read.
-            Return If(mvarNyeRatio.hc, mvarNyeRatio.hb, EffNyeInsertAreaM2 + rtNyeInserttoAA)
+            Return If(mvarNyeRatio.hc, mvarNyeRatio.Value, EffNyeInsertAreaM2 + rtNyeInserttoAA)
         End Get
     End Property
 
@@ -113,7 +113,7 @@ Partial Public Class Panel
     End Property
 
     ''' <summary>
-    ''' Only the .hb values of the composite fields are cleared here; their .hc flags keep whatever
+    ''' Only the .Value values of the composite fields are cleared here; their .hc flags keep whatever
     ''' they held. Setters that honour a flag, such as SetNoOfLouvres, leave their value unchanged
     ''' while that flag is set.
     ''' </summary>
@@ -124,7 +124,7 @@ Partial Public Class Panel
             Me.EffNyeInsertAreaM2 = 0
             BubblePromSet = 0
             PushValvesOverallSet = 0
-            jf.hb = 0
+            jf.Value = 0
             OpenAreaM2 = 0
             MSDHtM = 0
             MSDpctBtmOpenSet = 0
@@ -134,28 +134,28 @@ Partial Public Class Panel
             NoOfRowsPerPathSet = 0
             SetNoOfLouvres = 0
             RowPitchM = 0
-            kn.hb = 0
+            kn.Value = 0
             PitchFPM = 0
             ClampingBarWdtM = 0
             PushValvesUnderPlateSet = 0
-            kl.hb = 0
+            kl.Value = 0
             BasePitchM = 0
-            ko.hb = 0
+            ko.Value = 0
             UnitsSet = 0
-            f.hb = 0
+            f.Value = 0
             UnitsDenspM2 = 0
             mvarisNyeBtmPunchDownF = 0
             t = 1
-            mvarNyeBtmHoleDia.hb = 0
+            mvarNyeBtmHoleDia.Value = 0
             pctCoverageSet = 0
-            mvarpctCoverage.hb = 0
+            mvarpctCoverage.Value = 0
             GrossActiveAreaM2 = 0
             MSDpctBypassSet = 0
             mvarintBubblePromType = 1
-            kk.hb = 0
+            kk.Value = 0
             PitchM = 0
-            mvarBasePitchFP.hb = 0
-            mvarRowPitchFP.hb = 0
+            mvarBasePitchFP.Value = 0
+            mvarRowPitchFP.Value = 0
             RowPitchFPM = 0
             LouvreDiaM = 0
             FlowPathLgtM = 0
@@ -163,20 +163,20 @@ Partial Public Class Panel
             MSDLgtM = 0
             MSDTopWdtM = 0
             MSDBtmWdtM = 0
-            ji.hb = 0
+            ji.Value = 0
             pctOpenAreaSet = 0
-            e.hb = 0
+            e.Value = 0
             NyeBtmHolesSet = 0
             NyeFaceHoleDiaM = 0
             NyeBtmHoleDiaM = 0
             s = 0
             pctNyeBalFlowSet = 0
             NyeFaceHolesSet = 0
-            mvarPitchFP.hb = 0
+            mvarPitchFP.Value = 0
             BasePitchFPM = 0
-            jc.hb = 0
-            mvarrtLiqFlow.hb = 0
-            ' Going through the rtVapFlow setter with 0 only clears mvarrtVapFlow.hc. The old mvarrtVapFlow.hb value
+            jc.Value = 0
+            mvarrtLiqFlow.Value = 0
+            ' Going through the rtVapFlow setter with 0 only clears mvarrtVapFlow.hc. The old mvarrtVapFlow.Value value
             ' stays and is still returned by rtVapFlow.
             rtVapFlow = 0
             PctOpenAreaUnderPlateSet = 0
@@ -194,7 +194,7 @@ Partial Public Class Panel
             ' A value is taken only while mvarNoOfRowsPerPath.hc is clear, so a row count the user has fixed is not
             ' overwritten by a calculated one.
             If mvarNoOfRowsPerPath.hc = 0 Then
-                mvarNoOfRowsPerPath.hb = vData
+                mvarNoOfRowsPerPath.Value = vData
             End If
         End Set
     End Property
@@ -220,13 +220,13 @@ Partial Public Class Panel
 
     Public Property rtLiqFlow() As Double
         Get
-            Return mvarrtLiqFlow.hb
+            Return mvarrtLiqFlow.Value
         End Get
         Set(ByVal Value As Double)
             If Value = 0 Then
                 mvarrtLiqFlow.hc = 0
             Else
-                mvarrtLiqFlow.hb = Value
+                mvarrtLiqFlow.Value = Value
                 mvarrtLiqFlow.hc = 1
             End If
         End Set
@@ -240,15 +240,15 @@ Partial Public Class Panel
 
     Public Property rtVapFlow() As Double
         Get
-            Return mvarrtVapFlow.hb
+            Return mvarrtVapFlow.Value
         End Get
         Set(ByVal Value As Double)
-            ' Zero means "not specified". It clears the flag and leaves mvarrtVapFlow.hb as it was, so
+            ' Zero means "not specified". It clears the flag and leaves mvarrtVapFlow.Value as it was, so
             ' isrtVapFlowF must be checked before trusting the value.
             If Value = 0 Then
                 mvarrtVapFlow.hc = 0
             Else
-                mvarrtVapFlow.hb = Value
+                mvarrtVapFlow.Value = Value
                 mvarrtVapFlow.hc = 1
             End If
         End Set

@@ -11,7 +11,7 @@ Partial Public Class Panel
     ''' </summary>
     Public Property RowPitchM() As Double
         Get
-            Return kn.hb
+            Return kn.Value
         End Get
         Set(ByVal Value As Double)
             kn.SetUserValue(Value)
@@ -20,7 +20,7 @@ Partial Public Class Panel
 
     Public Property BasePitchM() As Double
         Get
-            Return ko.hb
+            Return ko.Value
         End Get
         Set(ByVal Value As Double)
             ko.SetUserValue(Value)
@@ -29,7 +29,7 @@ Partial Public Class Panel
 
     Public Property BasePitchFPM() As Double
         Get
-            Return mvarBasePitchFP.hb
+            Return mvarBasePitchFP.Value
         End Get
         Set(ByVal Value As Double)
             mvarBasePitchFP.SetUserValue(Value)
@@ -38,7 +38,7 @@ Partial Public Class Panel
 
     Public Property ClampingBarWdtM() As Double
         Get
-            Return mvarClampingBarWdt.hb
+            Return mvarClampingBarWdt.Value
         End Get
         Set(ByVal Value As Double)
             mvarClampingBarWdt.SetUserValue(Value)
@@ -106,13 +106,13 @@ Partial Public Class Panel
 
     Public ReadOnly Property NoOfRowsPerPath() As Double
         Get
-            Return mvarNoOfRowsPerPath.hb
+            Return mvarNoOfRowsPerPath.Value
         End Get
     End Property
 
     Public ReadOnly Property NoOfRowsPerPathFP() As Double
         Get
-            Return mvarNoOfRowsPerPathFP.hb
+            Return mvarNoOfRowsPerPathFP.Value
         End Get
     End Property
 
@@ -124,7 +124,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property pctPushOverall() As Double
         Get
-            Return mvarpctPush.hb
+            Return mvarpctPush.Value
         End Get
     End Property
 
@@ -132,7 +132,7 @@ Partial Public Class Panel
     Public WriteOnly Property SetpctCoverage() As Double
         Set(ByVal Value As Double)
             If mvarpctCoverage.hc = False Then
-                mvarpctCoverage.hb = Value
+                mvarpctCoverage.Value = Value
                 mvarisCoverageGiven = True
             End If
         End Set

@@ -36,13 +36,13 @@ Partial Public Class Panel
     Public Property NyeBtmHoleDiaM() As Double ' 09/10/07
         Get
 
-            If mvarNyeBtmHoleDia.hb > 0 Then Return mvarNyeBtmHoleDia.hb Else Return c.h7
+            If mvarNyeBtmHoleDia.Value > 0 Then Return mvarNyeBtmHoleDia.Value Else Return c.h7
 
         End Get
         Set(ByVal Value As Double)
 
             If Value > 0 Then
-                mvarNyeBtmHoleDia.hb = Value : mvarNyeBtmHoleDia.hc = True
+                mvarNyeBtmHoleDia.Value = Value : mvarNyeBtmHoleDia.hc = True
             Else
                 mvarNyeBtmHoleDia.hc = False
             End If
@@ -60,7 +60,7 @@ Partial Public Class Panel
         End Get
         Set(ByVal Value As Double)
 
-            If Me.mvarNyeBtmHoleDia.hc = False Then mvarNyeBtmHoleDia.hb = Value * Me.m_Convert.MtoInCFac
+            If Me.mvarNyeBtmHoleDia.hc = False Then mvarNyeBtmHoleDia.Value = Value * Me.m_Convert.MtoInCFac
 
         End Set
     End Property
@@ -173,7 +173,7 @@ Partial Public Class Panel
             If Value > 0 Then
                 Me.mvarpctPush.hc = True
                 Me.kh.hc = False
-                Me.mvarpctPush.hb = Value
+                Me.mvarpctPush.Value = Value
             Else
                 Me.mvarpctPush.hc = False
             End If
@@ -217,13 +217,13 @@ Partial Public Class Panel
     End Property
     Public Property MSDLgtM() As Double ' 03/17/17
         Get
-            Return Me.ij.hb
+            Return Me.ij.Value
         End Get
         Set(ByVal Value As Double)
 
             If Value > 0 Then
                 Me.ij.hc = True
-                Me.ij.hb = Value
+                Me.ij.Value = Value
             Else
                 Me.ij.hc = False
             End If
@@ -242,13 +242,13 @@ Partial Public Class Panel
     End Property
     Public Property MSDTopWdtM() As Double ' 03/17/17
         Get
-            Return Me.mvarMSDTopWdt.hb
+            Return Me.mvarMSDTopWdt.Value
         End Get
         Set(ByVal Value As Double)
 
             If Value > 0 Then
                 Me.mvarMSDTopWdt.hc = True
-                Me.mvarMSDTopWdt.hb = Value
+                Me.mvarMSDTopWdt.Value = Value
             Else
                 Me.mvarMSDTopWdt.hc = False
             End If

@@ -12,7 +12,7 @@ Partial Public Class Panel
 	Private abh As Short
 	Private he, hf, hg, dv As Double
 	''' <summary>
-	''' Each of these pairs a value (hb) with a flag (hc); a set flag marks the value as user-fixed,
+	''' Each of these pairs a value (Value) with a flag (hc); a set flag marks the value as user-fixed,
 	''' and the Set… writers then leave it alone.
 	''' </summary>
 	Private ej, e As a
@@ -45,7 +45,7 @@ Partial Public Class Panel
   Public ReadOnly Property UnitsDens() As Double
     Get
       ' The density is stored per square metre; this divides by the display-unit factor.
-      UnitsDens = Me.kk.hb / Me.m_Convert.UnitDensityConversionFactor
+      UnitsDens = Me.kk.Value / Me.m_Convert.UnitDensityConversionFactor
     End Get
   End Property
 
@@ -60,7 +60,7 @@ Partial Public Class Panel
 
   Public Property UnitsDenspM2() As Double
     Get
-      UnitsDenspM2 = Me.kk.hb
+      UnitsDenspM2 = Me.kk.Value
     End Get
       Set(ByVal Value As Double)
           kk.SetUserValue(Value)
@@ -71,7 +71,7 @@ Partial Public Class Panel
     Set(Value As Double)
       ' A user-fixed density is never overwritten by a calculated one.
       If (Me.kk.hc = False) Then
-        Me.kk.hb = Value
+        Me.kk.Value = Value
       End If
     End Set
   End Property
@@ -100,14 +100,14 @@ Partial Public Class Panel
 
   Public Property PitchM() As Double
     Get
-      PitchM = Me.kl.hb
+      PitchM = Me.kl.Value
     End Get
     Set(Value As Double)
       ' Only a positive pitch fixes it; zero or negative only clears the fixed flag and keeps the
       ' stored value.
       If (Value > 0.0) Then
         Me.kl.hc = True
-        Me.kl.hb = Value
+        Me.kl.Value = Value
         ' A new pitch makes the density recalculable.
         Me.kk.hc = False
 
@@ -139,7 +139,7 @@ Partial Public Class Panel
         Else
           Me.km = False
         End If
-        Me.kl.hb = Value
+        Me.kl.Value = Value
       End If
     End Set
   End Property
@@ -162,7 +162,7 @@ Partial Public Class Panel
     Set(Value As Double)
       ' A user-fixed row pitch is never overwritten.
       If (Me.kn.hc = False) Then
-        Me.kn.hb = Value
+        Me.kn.Value = Value
       End If
     End Set
   End Property
@@ -171,7 +171,7 @@ Partial Public Class Panel
       RowPitchIn = Me.RowPitchM / Me.m_Convert.MtoInCFac
     End Get
       Set(ByVal Value As Double)
-          If Me.kn.hc = False Then Me.kn.hb = Value * Me.m_Convert.MtoInCFac
+          If Me.kn.hc = False Then Me.kn.Value = Value * Me.m_Convert.MtoInCFac
       End Set
   End Property
   Public Property isRowPitchF() As Boolean
@@ -195,7 +195,7 @@ Partial Public Class Panel
       ' The value is stored in metres: the setter multiplies inches by the factor that the getter
       ' divides by.
       If (Me.ko.hc = False) Then
-        Me.ko.hb = Value * Me.m_Convert.MtoInCFac
+        Me.ko.Value = Value * Me.m_Convert.MtoInCFac
       End If
     End Set
   End Property
@@ -319,7 +319,7 @@ Partial Public Class Panel
   End Property
   Public ReadOnly Property Clearance() As Double
     Get
-      Clearance = Me.ej.hb / Me.m_Convert.HeightConversionFactor
+      Clearance = Me.ej.Value / Me.m_Convert.HeightConversionFactor
     End Get
   End Property
   Public Property isClearanceF() As Boolean

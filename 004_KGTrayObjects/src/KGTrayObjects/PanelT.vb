@@ -102,7 +102,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property UnitsFP As Double
         Get
-            Return (mvarUnitsFP.hb)
+            Return (mvarUnitsFP.Value)
         End Get
     End Property
 
@@ -135,7 +135,7 @@ Partial Public Class Panel
                 mvarUnitsFP.hc = False
                 Exit Property
             End If
-            mvarUnitsFP.hb = value
+            mvarUnitsFP.Value = value
         End Set
     End Property
 
@@ -145,7 +145,7 @@ Partial Public Class Panel
             ' flag is set, and they apply no range check.
             Dim lcl As Boolean = (mvarUnitsFP.hc = True)
             If lcl = True Then Exit Property
-            mvarUnitsFP.hb = value
+            mvarUnitsFP.Value = value
         End Set
     End Property
 
@@ -160,13 +160,13 @@ Partial Public Class Panel
 
     Public ReadOnly Property UnitsDensFP As Double
         Get
-            Return (mvarUnitsDensFP.hb / m_Convert.UnitDensityConversionFactor)
+            Return (mvarUnitsDensFP.Value / m_Convert.UnitDensityConversionFactor)
         End Get
     End Property
 
     Public ReadOnly Property UnitsDensFPpSqFt As Double
         Get
-            ' The density factor cancels out, so this is mvarUnitsDensFP.hb times M2toFt2CFac. mvarUnitsDensFP.hb holds the
+            ' The density factor cancels out, so this is mvarUnitsDensFP.Value times M2toFt2CFac. mvarUnitsDensFP.Value holds the
             ' density per square metre.
             Return UnitsDensFP * m_Convert.UnitDensityConversionFactor * m_Convert.M2toFt2CFac
 
@@ -175,7 +175,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property UnitsDensFPpM2 As Double
         Get
-            Return (mvarUnitsDensFP.hb)
+            Return (mvarUnitsDensFP.Value)
         End Get
     End Property
 
@@ -184,7 +184,7 @@ Partial Public Class Panel
             Dim lcl As Boolean
             lcl = (mvarUnitsDensFP.hc = True)
             If lcl = True Then Exit Property
-            mvarUnitsDensFP.hb = value
+            mvarUnitsDensFP.Value = value
         End Set
     End Property
 
@@ -211,7 +211,7 @@ Partial Public Class Panel
 
     Public Property PitchFPM As Double
         Get
-            Return mvarPitchFP.hb
+            Return mvarPitchFP.Value
         End Get
         Set(value As Double)
             Dim lcl, lcl2, lcl3 As Boolean
@@ -242,7 +242,7 @@ Partial Public Class Panel
                 kl.hc = True
                 Exit Property
             End If
-            mvarPitchFP.hb = value
+            mvarPitchFP.Value = value
         End Set
     End Property
 
@@ -254,12 +254,12 @@ Partial Public Class Panel
             lcl2 = (value > 0)
             If lcl2 = True Then
                 ' kb records whether the last global pitch applied was positive. A zero or
-                ' negative value is still stored in mvarPitchFP.hb.
+                ' negative value is still stored in mvarPitchFP.Value.
                 kb = True
             Else
                 kb = False
             End If
-            mvarPitchFP.hb = value
+            mvarPitchFP.Value = value
         End Set
     End Property
 
@@ -282,7 +282,7 @@ Partial Public Class Panel
         Set(value As Double)
             Dim lcl As Boolean = (mvarRowPitchFP.hc = True)
             If lcl = True Then Exit Property
-            mvarRowPitchFP.hb = value
+            mvarRowPitchFP.Value = value
         End Set
     End Property
     Public Property RowPitchFPIn As Double
@@ -290,19 +290,19 @@ Partial Public Class Panel
             Return (RowPitchFPM / m_Convert.MtoInCFac)
         End Get
         Set(ByVal Value As Double)
-            If mvarRowPitchFP.hc = False Then mvarRowPitchFP.hb = Value * m_Convert.MtoInCFac
+            If mvarRowPitchFP.hc = False Then mvarRowPitchFP.Value = Value * m_Convert.MtoInCFac
         End Set
     End Property
 
     Public Property RowPitchFPM As Double
         Get
-            Return mvarRowPitchFP.hb
+            Return mvarRowPitchFP.Value
         End Get
         Set(value As Double)
             ' Both branches reset ji.ho and e.ho. A zero or negative value marks mvarRowPitchFP fixed and
             ' leaves the old row pitch in place.
             If value > 0 = True Then
-                mvarRowPitchFP.hb = value
+                mvarRowPitchFP.Value = value
                 ji.ho = Nothing
                 e.ho = Nothing
             Else
@@ -335,9 +335,9 @@ Partial Public Class Panel
         Set(value As Double)
             Dim lcl As Boolean = (mvarBasePitchFP.hc = True)
             If lcl = True Then Exit Property
-            ' Inches are converted with the same factor the getter divides by, so mvarBasePitchFP.hb holds
+            ' Inches are converted with the same factor the getter divides by, so mvarBasePitchFP.Value holds
             ' metres.
-            mvarBasePitchFP.hb = value * m_Convert.MtoInCFac
+            mvarBasePitchFP.Value = value * m_Convert.MtoInCFac
         End Set
     End Property
 
@@ -354,7 +354,7 @@ Partial Public Class Panel
         Set(value As Double)
             Dim lcl As Boolean = (mvarNoOfRowsPerPathFP.hc = True)
             If lcl = True Then Exit Property
-            mvarNoOfRowsPerPathFP.hb = value
+            mvarNoOfRowsPerPathFP.Value = value
         End Set
     End Property
 

@@ -27,14 +27,6 @@ Friend Structure a
     End Sub
 
 #Region "Other names of Value"
-    Public Property hb() As Double
-        Get
-            Return Value
-        End Get
-        Set(ByVal v As Double)
-            Value = v
-        End Set
-    End Property
     Public Property Val() As Double
         Get
             Return Value
