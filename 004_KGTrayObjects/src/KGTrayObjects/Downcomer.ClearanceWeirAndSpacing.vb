@@ -23,9 +23,9 @@ Partial Public Class Downcomer
             BtmEfChordLgtFt = BtmEfChordLgtM / cz.MtoFtCFac
         End Get
         Set(ByVal Value As Double)
-            If mvarBtmEfChordLgt.hc = False And bd.hc = False Then
+            If mvarBtmEfChordLgt.IsFixed = False And bd.IsFixed = False Then
                 ' A value of zero or less keeps the stored length but clears mvarisBtmEfChordLgtSet, so the getter
-                ' goes back to computing it. The whole setter is ignored while mvarBtmEfChordLgt.hc or bd.hc is
+                ' goes back to computing it. The whole setter is ignored while mvarBtmEfChordLgt.IsFixed or bd.IsFixed is
                 ' set.
                 If Value <= 0 Then 'Do not overwrite calculated value with 0 or negative value
                     mvarisBtmEfChordLgtSet = False
@@ -39,9 +39,9 @@ Partial Public Class Downcomer
 
     Property BtmEfChordLgtM() As Double 'Downcomer effective bottom chord length
         Get
-            ' The order matters: a fixed or entered length (mvarBtmEfChordLgt.hc or mvarisBtmEfChordLgtSet) comes first, then
+            ' The order matters: a fixed or entered length (mvarBtmEfChordLgt.IsFixed or mvarisBtmEfChordLgtSet) comes first, then
             ' BtmChordLgtM when fp or mvarisDiscAndDonutTray is set, and only then the geometric calculation.
-            If mvarBtmEfChordLgt.hc Or mvarisBtmEfChordLgtSet Then
+            If mvarBtmEfChordLgt.IsFixed Or mvarisBtmEfChordLgtSet Then
                 BtmEfChordLgtM = mvarBtmEfChordLgt.Value
             ElseIf fp Or mvarisDiscAndDonutTray Then
                 BtmEfChordLgtM = BtmChordLgtM
@@ -126,11 +126,11 @@ Partial Public Class Downcomer
     End Property 'ReceiveChordLgtM
 
     ''' <summary>
-    ''' This reports only mvarBtmEfChordLgt.hc; a length entered through BtmEfChordLgtFt sets mvarisBtmEfChordLgtSet instead.
+    ''' This reports only mvarBtmEfChordLgt.IsFixed; a length entered through BtmEfChordLgtFt sets mvarisBtmEfChordLgtSet instead.
     ''' </summary>
     ReadOnly Property isBtmEfChordLgtF() As Boolean
         Get
-            isBtmEfChordLgtF = mvarBtmEfChordLgt.hc
+            isBtmEfChordLgtF = mvarBtmEfChordLgt.IsFixed
         End Get
     End Property
 
@@ -149,7 +149,7 @@ Partial Public Class Downcomer
             ClearanceIn = ClearanceM / cz.MtoInCFac
         End Get
         Set(ByVal Value As Double)
-            If ej.hc = False Then
+            If ej.IsFixed = False Then
                 ej.Value = Value * cz.MtoInCFac
             End If
         End Set
@@ -160,7 +160,7 @@ Partial Public Class Downcomer
         Set(ByVal Value As Double)
             ' The value is taken in metres without conversion and is ignored while the clearance
             ' is fixed.
-            If ej.hc = False Then
+            If ej.IsFixed = False Then
                 ej.Value = Value
             End If
 
@@ -169,10 +169,10 @@ Partial Public Class Downcomer
 
     Property isClearanceF() As Boolean
         Get
-            isClearanceF = ej.hc
+            isClearanceF = ej.IsFixed
         End Get
         Set(ByVal Value As Boolean)
-            ej.hc = Value
+            ej.IsFixed = Value
         End Set
     End Property
 
@@ -203,7 +203,7 @@ Partial Public Class Downcomer
             ' The stepped default applies only when fo is set and the height is not fixed. mvarNominalCapSizeIn
             ' below 15 gives 12 in, 15 to 16 gives 16 in, 16 to 17 gives 15 in, and 17 or more
             ' gives 14 in.
-            If fo And dv.hc = False Then
+            If fo And dv.IsFixed = False Then
                 If mvarNominalCapSizeIn < 15 Then
                     WeirHtM = 12 * cz.MtoInCFac
                 ElseIf mvarNominalCapSizeIn < 16 Then
@@ -222,9 +222,9 @@ Partial Public Class Downcomer
             ' Zero or a negative value clears the fixed flag but is still stored and still raises
             ' WeirHtUpdate.
             If Value > 0 Then
-                dv.hc = True
+                dv.IsFixed = True
             Else
-                dv.hc = False
+                dv.IsFixed = False
             End If
             dv.Value = Value
             RaiseEvent WeirHtUpdate(dv.Value)
@@ -241,7 +241,7 @@ Partial Public Class Downcomer
     WriteOnly Property SetWeirHtM() As Double
         Set(ByVal Value As Double)
             ' Fixed heights are left alone, and no WeirHtUpdate event is raised.
-            If dv.hc = False Then
+            If dv.IsFixed = False Then
                 dv.Value = Value
             End If
 
@@ -261,7 +261,7 @@ Partial Public Class Downcomer
 
     WriteOnly Property SetWeirHtIn() As Double
         Set(ByVal Value As Double)
-            If dv.hc = False Then
+            If dv.IsFixed = False Then
                 dv.Value = Value * cz.MtoInCFac
             End If
 
@@ -270,10 +270,10 @@ Partial Public Class Downcomer
 
     Property isWeirHtF() As Boolean
         Get
-            isWeirHtF = dv.hc
+            isWeirHtF = dv.IsFixed
         End Get
         Set(ByVal Value As Boolean)
-            dv.hc = Value
+            dv.IsFixed = Value
         End Set
     End Property
 

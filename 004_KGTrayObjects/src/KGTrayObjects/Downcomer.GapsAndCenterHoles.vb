@@ -14,7 +14,7 @@ Partial Public Class Downcomer
 
     Dim mvarFWAreaM2 As Double
     ''' <summary>
-    ''' Non-positive values are ignored. This sets el but not mvarFWClearance.hc, so isFWClearanceF is unchanged.
+    ''' Non-positive values are ignored. This sets el but not mvarFWClearance.IsFixed, so isFWClearanceF is unchanged.
     ''' </summary>
     Public WriteOnly Property SetFWClearanceM() As Double
         Set(ByVal Value As Double)
@@ -45,10 +45,10 @@ Partial Public Class Downcomer
 
     Public Property isFWClearanceF() As Boolean
         Get
-            isFWClearanceF = mvarFWClearance.hc
+            isFWClearanceF = mvarFWClearance.IsFixed
         End Get
         Set(ByVal Value As Boolean)
-            mvarFWClearance.hc = Value
+            mvarFWClearance.IsFixed = Value
         End Set
     End Property
 
@@ -108,20 +108,20 @@ Partial Public Class Downcomer
             ' A non-positive value only clears the fixed flag. The previous width stays in mvarGapWdt.Value
             ' and is still returned.
             If Value > 0 Then
-                mvarGapWdt.hc = True
+                mvarGapWdt.IsFixed = True
                 mvarGapWdt.Value = Value
             Else
-                mvarGapWdt.hc = False
+                mvarGapWdt.IsFixed = False
             End If
         End Set
     End Property
 
     Public Property isGapWdtF() As Boolean
         Get
-            isGapWdtF = mvarGapWdt.hc
+            isGapWdtF = mvarGapWdt.IsFixed
         End Get
         Set(ByVal Value As Boolean)
-            mvarGapWdt.hc = Value
+            mvarGapWdt.IsFixed = Value
         End Set
     End Property
 #End Region ' GapWdt
@@ -141,7 +141,7 @@ Partial Public Class Downcomer
 
     Public Property CenterHoleDiaM() As Double
         Get
-            If mvarCenterHoleDia.hc Then
+            If mvarCenterHoleDia.IsFixed Then
                 CenterHoleDiaM = mvarCenterHoleDia.Value
             Else
                 ' When no diameter is fixed, the default depends only on the 19 mm flag. The 13 mm
@@ -155,21 +155,21 @@ Partial Public Class Downcomer
         End Get
         Set(ByVal Value As Double)
             If Value > 0.0# Then
-                mvarCenterHoleDia.hc = True
+                mvarCenterHoleDia.IsFixed = True
                 mvarCenterHoleDia.Value = Value
             Else
-                mvarCenterHoleDia.hc = False
+                mvarCenterHoleDia.IsFixed = False
             End If
         End Set
     End Property
 
     Public Property isCenterHoleDiaF() As Boolean
         Get
-            isCenterHoleDiaF = mvarCenterHoleDia.hc
+            isCenterHoleDiaF = mvarCenterHoleDia.IsFixed
 
         End Get
         Set(ByVal Value As Boolean)
-            mvarCenterHoleDia.hc = Value
+            mvarCenterHoleDia.IsFixed = Value
         End Set
     End Property
 
@@ -208,7 +208,7 @@ Partial Public Class Downcomer
     End Property
     Public Property GapLgtM() As Double
         Get
-            If mvarGapLgt.hc Then
+            If mvarGapLgt.IsFixed Then
                 GapLgtM = mvarGapLgt.Value
             Else
                 ' Length is derived only when both area and width are fixed. For example, 0.05 m²
@@ -226,10 +226,10 @@ Partial Public Class Downcomer
         End Get
         Set(ByVal Value As Double)
             If Value > 0 Then
-                mvarGapLgt.hc = True
+                mvarGapLgt.IsFixed = True
                 mvarGapLgt.Value = Value
             Else
-                mvarGapLgt.hc = False
+                mvarGapLgt.IsFixed = False
             End If
         End Set
     End Property
@@ -247,10 +247,10 @@ Partial Public Class Downcomer
 
     Public Property isGapLgtF() As Boolean
         Get
-            isGapLgtF = mvarGapLgt.hc
+            isGapLgtF = mvarGapLgt.IsFixed
         End Get
         Set(ByVal Value As Boolean)
-            mvarGapLgt.hc = Value
+            mvarGapLgt.IsFixed = Value
         End Set
     End Property
 #End Region  'GapLgt

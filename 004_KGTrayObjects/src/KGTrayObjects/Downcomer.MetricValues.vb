@@ -254,7 +254,7 @@ Partial Public Class Downcomer
     ''' <summary>Calculated bottom area; kept until BtmNetAreaM2 = 0 frees it (a set area stays).</summary>
     Public WriteOnly Property SetBtmAreaM2() As Double
         Set(ByVal Value As Double)
-            If mvarBtmNetArea.hc = False Then
+            If mvarBtmNetArea.IsFixed = False Then
                 mvarBtmNetArea.Value = Value
                 gb = Value > 0
             End If
@@ -320,13 +320,13 @@ Partial Public Class Downcomer
 
     Public ReadOnly Property isReceiveWdtF() As Boolean
         Get
-            Return mvarReceiveWdt.hc
+            Return mvarReceiveWdt.IsFixed
         End Get
     End Property
 
     Public ReadOnly Property isSmpDepthF() As Boolean
         Get
-            Return mvarSmpDepth.hc
+            Return mvarSmpDepth.IsFixed
         End Get
     End Property
 

@@ -33,7 +33,7 @@ Partial Public Class Downcomer
 	Public Property TopNetAreaM2() As Double 	'topnetarea m2
 		Get
 
-			If mvarTopNetArea.hc = False Then
+			If mvarTopNetArea.IsFixed = False Then
 				If fp Or mvarisDiscAndDonutTray Then
 					Dim startofFirstInnerChordLocationM As Double
 					' Isotriangular: the ring between the tower circle and a circle shrunk by
@@ -79,7 +79,7 @@ Partial Public Class Downcomer
 		Set(value As Double)
 			Dim isAboveGrossArea As Boolean
 			If value > 0 Then
-				mvarTopNetArea.hc = True
+				mvarTopNetArea.IsFixed = True
 				mvarTopNetArea.Value = value
 				' A top net area above TopGrossAreaM2 is also written into mvarTopGrossArea.Value, so the stored
 				' gross value is never left below it.
@@ -88,9 +88,9 @@ Partial Public Class Downcomer
 					mvarTopGrossArea.Value = value
 				End If
 			Else
-				' Zero or negative clears mvarTopNetArea.hc, so the getter goes back to computing the area
+				' Zero or negative clears mvarTopNetArea.IsFixed, so the getter goes back to computing the area
 				' from geometry.
-				mvarTopNetArea.hc = False
+				mvarTopNetArea.IsFixed = False
 			End If
 		End Set
 	End Property
@@ -108,7 +108,7 @@ Partial Public Class Downcomer
 		Get
 			' Unlike the top area, the fp/mvarisDiscAndDonutTray layouts are only reached when isNoBoxx is True.
 			' Otherwise box length times bottom width is used.
-			If mvarBtmNetArea.hc Or gb Then
+			If mvarBtmNetArea.IsFixed Or gb Then
 				BtmNetAreaM2 = mvarBtmNetArea.Value
 			ElseIf isNoBoxx = True Then
 				Dim startofFirstInnerChordLocationM As Double
@@ -143,11 +143,11 @@ Partial Public Class Downcomer
 		End Get
 		Set(value As Double)
 			If value > 0 Then
-				mvarBtmNetArea.hc = True
+				mvarBtmNetArea.IsFixed = True
 				mvarBtmNetArea.Value = value
 			Else
-				' Both mvarBtmNetArea.hc and gb must be cleared, or the stored mvarBtmNetArea.Value would still be returned.
-				mvarBtmNetArea.hc = False
+				' Both mvarBtmNetArea.IsFixed and gb must be cleared, or the stored mvarBtmNetArea.Value would still be returned.
+				mvarBtmNetArea.IsFixed = False
 				gb = False
 			End If
 		End Set
@@ -205,8 +205,8 @@ Partial Public Class Downcomer
 			NyeInsertHtIn = NyeInsertHtM / cz.MtoInCFac
 		End Get
 		Set(value As Double)
-			' Once mvarNyeInsertHt.hc is set, inch input is ignored.
-			If mvarNyeInsertHt.hc = True Then Exit Property
+			' Once mvarNyeInsertHt.IsFixed is set, inch input is ignored.
+			If mvarNyeInsertHt.IsFixed = True Then Exit Property
 			mvarNyeInsertHt.Value = value * cz.MtoInCFac
 		End Set
 	End Property
@@ -217,7 +217,7 @@ Partial Public Class Downcomer
 	End Property
 	Public ReadOnly Property isNyeInsertHtF() As Boolean
 		Get
-			isNyeInsertHtF = mvarNyeInsertHt.hc
+			isNyeInsertHtF = mvarNyeInsertHt.IsFixed
 		End Get
 	End Property
 	Public ReadOnly Property NyeInsertWdtIn() As Double
@@ -232,7 +232,7 @@ Partial Public Class Downcomer
 	End Property
 	Public ReadOnly Property isNyeInsertWdtF() As Boolean
 		Get
-			isNyeInsertWdtF = mvarNyeInsertWdt.hc
+			isNyeInsertWdtF = mvarNyeInsertWdt.IsFixed
 		End Get
 	End Property
 	Public ReadOnly Property DcmEscVelocFpS() As Double
@@ -255,23 +255,23 @@ Partial Public Class Downcomer
 	End Property
 	Public WriteOnly Property SetDcmEscVeloc() As Double
 		Set(value As Double)
-			' The stored velocity is only overwritten while mvarDcmEscVeloc.hc is False.
-			If mvarDcmEscVeloc.hc = False Then
+			' The stored velocity is only overwritten while mvarDcmEscVeloc.IsFixed is False.
+			If mvarDcmEscVeloc.IsFixed = False Then
 				mvarDcmEscVeloc.Value = value
 			End If
-			' With ej.hc True, mvarDcmEscVeloc.hc stays False, so later writes keep replacing the value.
-			If ej.hc = True Then
+			' With ej.IsFixed True, mvarDcmEscVeloc.IsFixed stays False, so later writes keep replacing the value.
+			If ej.IsFixed = True Then
 				Exit Property
 			End If
-			mvarDcmEscVeloc.hc = True
+			mvarDcmEscVeloc.IsFixed = True
 		End Set
 	End Property
 	Public Property isDcmEscVelocF() As Boolean
 		Get
-			isDcmEscVelocF = mvarDcmEscVeloc.hc
+			isDcmEscVelocF = mvarDcmEscVeloc.IsFixed
 		End Get
 		Set(value As Boolean)
-			mvarDcmEscVeloc.hc = value
+			mvarDcmEscVeloc.IsFixed = value
 
 		End Set
 	End Property

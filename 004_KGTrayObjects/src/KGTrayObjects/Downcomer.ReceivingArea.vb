@@ -42,9 +42,9 @@ Partial Public Class Downcomer
             ' A positive radius marks it as entered; zero or below marks it as calculated, so
             ' later SetRadius calls may overwrite it.
             If Value > 0 Then
-                mvarRadius.hc = True '(True = Input False = Ouput Value)
+                mvarRadius.IsFixed = True '(True = Input False = Ouput Value)
             Else
-                mvarRadius.hc = False
+                mvarRadius.IsFixed = False
             End If
 
             mvarRadius.Value = Value
@@ -55,14 +55,14 @@ Partial Public Class Downcomer
     Public WriteOnly Property SetRadius() As Double
         Set(ByVal Value As Double)
             ' Only a calculated radius is overwritten, so an entered value survives recalculation.
-            If mvarRadius.hc = False Then
+            If mvarRadius.IsFixed = False Then
                 mvarRadius.Value = Value
             End If
         End Set
     End Property
     Public ReadOnly Property isRadiusF() As Boolean
         Get
-            isRadiusF = mvarRadius.hc
+            isRadiusF = mvarRadius.IsFixed
         End Get
     End Property
 #End Region
@@ -82,17 +82,17 @@ Partial Public Class Downcomer
         Set(ByVal Value As Double)
             If Value > 0 Then
                 mvarSmpDepth.Value = Value
-                mvarSmpDepth.hc = True
+                mvarSmpDepth.IsFixed = True
             Else
-                ' Clearing a sump that was set also zeroes the stored receiving width when mvarReceiveWdt.hc
+                ' Clearing a sump that was set also zeroes the stored receiving width when mvarReceiveWdt.IsFixed
                 ' is set.
                 If mvarSmpDepth.Value > 0 Then
-                    If mvarReceiveWdt.hc Then
+                    If mvarReceiveWdt.IsFixed Then
                         ReceiveWdtM = 0
                     End If
                 End If
                 mvarSmpDepth.Value = 0
-                mvarSmpDepth.hc = False
+                mvarSmpDepth.IsFixed = False
             End If
         End Set
     End Property
@@ -103,7 +103,7 @@ Partial Public Class Downcomer
     End Property
     Public WriteOnly Property SetSmpDepthM() As Double
         Set(ByVal Value As Double)
-            If mvarSmpDepth.hc = False Then
+            If mvarSmpDepth.IsFixed = False Then
                 mvarSmpDepth.Value = Value
             End If
         End Set
@@ -129,7 +129,7 @@ Partial Public Class Downcomer
     Public WriteOnly Property SetInlWeirHtM() As Double
         Set(ByVal Value As Double)
             ' Entered weir heights are kept; calculated ones below zero are stored as 0.
-            If Not mvarInlWeirHt.hc = True Then    'True= Input Value, False = Output
+            If Not mvarInlWeirHt.IsFixed = True Then    'True= Input Value, False = Output
                 If Value > 0 Then
                     mvarInlWeirHt.Value = Value
                 Else
@@ -141,10 +141,10 @@ Partial Public Class Downcomer
 
     Public Property isInlWeirHtF() As Boolean
         Get
-            isInlWeirHtF = mvarInlWeirHt.hc
+            isInlWeirHtF = mvarInlWeirHt.IsFixed
         End Get
         Set(ByVal Value As Boolean)
-            mvarInlWeirHt.hc = Value
+            mvarInlWeirHt.IsFixed = Value
         End Set
     End Property
 #End Region
@@ -153,7 +153,7 @@ Partial Public Class Downcomer
 #Region " DC/RCVG/WdtM "
     Public Property ReceiveWdtM() As Double
         Get
-            ' Checks run in priority order: plate in downcomer, entered width, mvarSFrReceiveWdt.hc, sump or
+            ' Checks run in priority order: plate in downcomer, entered width, mvarSFrReceiveWdt.IsFixed, sump or
             ' weir, mvarisNyeTrays, radius, then bottom width alone.
             If isPlateinDC Then
                 If isSFTrays3T Then
@@ -169,7 +169,7 @@ Partial Public Class Downcomer
                 End If
             ElseIf isReceiveWdtF Then
                 ReceiveWdtM = mvarReceiveWdt.Value
-            ElseIf mvarSFrReceiveWdt.hc Then
+            ElseIf mvarSFrReceiveWdt.IsFixed Then
                 ReceiveWdtM = SFrReceiveWdtM
             ElseIf (SmpDepth > 0 Or InlWeirHt > 0) And mvarisSFrTrays = False Then
                 ReceiveWdtM = TopWdtM
@@ -218,7 +218,7 @@ Partial Public Class Downcomer
         End Set
     End Property
     Public Sub ResetSFrReceiveWdt()
-        mvarSFrReceiveWdt.hc = False
+        mvarSFrReceiveWdt.IsFixed = False
     End Sub
 #End Region
 
@@ -253,7 +253,7 @@ Partial Public Class Downcomer
             BtmEfChordLgt = BtmEfChordLgtM / cz.LengthConversionFactor
         End Get
         Set(ByVal Value As Double)
-            If mvarBtmEfChordLgt.hc = False And bd.hc = False Then
+            If mvarBtmEfChordLgt.IsFixed = False And bd.IsFixed = False Then
                 If Value <= 0 Then
                     mvarisBtmEfChordLgtSet = False
                 Else

@@ -427,19 +427,19 @@ Partial Public Class Downcomer
 
     ReadOnly Property isTopGrossAreaF() As Boolean
         Get
-            Return mvarTopGrossArea.hc
+            Return mvarTopGrossArea.IsFixed
         End Get
     End Property
 
     ReadOnly Property isTopNetAreaF() As Boolean
         Get
-            Return mvarTopNetArea.hc
+            Return mvarTopNetArea.IsFixed
         End Get
     End Property
 
     ReadOnly Property isBtmAreaF() As Boolean
         Get
-            Return mvarBtmNetArea.hc
+            Return mvarBtmNetArea.IsFixed
         End Get
     End Property
 

@@ -41,7 +41,7 @@ Partial Public Class Panel
             Dim temp2 As Double
 			' When the flag is set, the stored value is returned unchanged and neither recomputed
 			' nor capped.
-			If mvarpctCoverage.hc = False Then
+			If mvarpctCoverage.IsFixed = False Then
                 ' When mvarisCoverageGiven is True, the last stored value is kept, but it is still capped at 40
                 ' below.
                 If mvarisCoverageGiven = False Then
@@ -73,10 +73,10 @@ Partial Public Class Panel
 			' A positive value pins the coverage, so the getter returns it as given, even above
 			' 40.
 			If Value > 0 Then
-				mvarpctCoverage.hc = True
+				mvarpctCoverage.IsFixed = True
                 mvarpctCoverage.Value = Value
             Else
-                mvarpctCoverage.hc = False
+                mvarpctCoverage.IsFixed = False
                 mvarisCoverageGiven = False
 			End If
 		End Set
@@ -84,10 +84,10 @@ Partial Public Class Panel
 
 	Public Property ispctCoverageF() As Boolean
 		Get
-            ispctCoverageF = mvarpctCoverage.hc
+            ispctCoverageF = mvarpctCoverage.IsFixed
 		End Get
 		Set(ByVal Value As Boolean)
-            mvarpctCoverage.hc = Value
+            mvarpctCoverage.IsFixed = Value
 		End Set
 	End Property
 
@@ -288,9 +288,9 @@ Partial Public Class Panel
             EffNyeInsertAreaSqFt = mvarEffNyeInsertArea.Value / m_Convert.M2toFt2CFac
         End Get
         Set(ByVal Value As Double)
-            ' The value is ignored while mvarEffNyeInsertArea.hc is True, so a fixed effective area cannot be
+            ' The value is ignored while mvarEffNyeInsertArea.IsFixed is True, so a fixed effective area cannot be
             ' overwritten here.
-            If mvarEffNyeInsertArea.hc = False Then mvarEffNyeInsertArea.Value = Value * m_Convert.M2toFt2CFac
+            If mvarEffNyeInsertArea.IsFixed = False Then mvarEffNyeInsertArea.Value = Value * m_Convert.M2toFt2CFac
         End Set
     End Property
 
@@ -312,7 +312,7 @@ Partial Public Class Panel
 
     Public ReadOnly Property isEffNyeInsertAreaF() As Boolean
         Get
-            isEffNyeInsertAreaF = mvarEffNyeInsertArea.hc
+            isEffNyeInsertAreaF = mvarEffNyeInsertArea.IsFixed
         End Get
     End Property
 
@@ -441,14 +441,14 @@ Partial Public Class Panel
         Set(ByVal Value As Double)
             ' The value is ignored while the flag is set, so a fixed balance flow survives
             ' recalculation.
-            If mvarpctNyeBalFlow.hc = False Then
+            If mvarpctNyeBalFlow.IsFixed = False Then
                 mvarpctNyeBalFlow.Value = Value
             End If
         End Set
     End Property
     Public ReadOnly Property isPctNyeBalFlowF() As Boolean
         Get
-            isPctNyeBalFlowF = mvarpctNyeBalFlow.hc
+            isPctNyeBalFlowF = mvarpctNyeBalFlow.IsFixed
         End Get
     End Property
 
@@ -465,12 +465,12 @@ Partial Public Class Panel
             ' A positive value fixes the face hole count, and SetNyeFaceHoles will then leave it
             ' alone.
             If Value > 0 Then
-                mvarNyeFaceHoles.hc = True
+                mvarNyeFaceHoles.IsFixed = True
                 mvarNyeFaceHoles.Value = Value
             Else
                 ' A non-positive value keeps the old count and only unfixes it, so the next
                 ' SetNyeFaceHoles replaces it.
-                mvarNyeFaceHoles.hc = False
+                mvarNyeFaceHoles.IsFixed = False
             End If
         End Set
     End Property
@@ -478,14 +478,14 @@ Partial Public Class Panel
         Set(ByVal Value As Double)
             ' This setter is the one for computed counts. It only writes when the count is not
             ' fixed.
-            If mvarNyeFaceHoles.hc = False Then
+            If mvarNyeFaceHoles.IsFixed = False Then
                 mvarNyeFaceHoles.Value = Value
             End If
         End Set
     End Property
     Public ReadOnly Property isNyeFaceHolesF() As Boolean
         Get
-            isNyeFaceHolesF = mvarNyeFaceHoles.hc
+            isNyeFaceHolesF = mvarNyeFaceHoles.IsFixed
         End Get
     End Property
 
@@ -496,14 +496,14 @@ Partial Public Class Panel
     End Property
     Public WriteOnly Property SetNyeBtmHoles() As Double ' _BtmHoles
         Set(ByVal Value As Double)
-            If mvarNyeBtmHoles.hc = False Then
+            If mvarNyeBtmHoles.IsFixed = False Then
                 mvarNyeBtmHoles.Value = Value
             End If
         End Set
     End Property
     Public ReadOnly Property isNyeBtmHolesF() As Boolean
         Get
-            isNyeBtmHolesF = mvarNyeBtmHoles.hc
+            isNyeBtmHolesF = mvarNyeBtmHoles.IsFixed
         End Get
     End Property
 #End Region
@@ -526,11 +526,11 @@ Partial Public Class Panel
             ' A positive diameter is stored and marked as fixed.
             If Value > 0 Then
                 mvarNyeFaceHoleDia.Value = Value
-                mvarNyeFaceHoleDia.hc = True
+                mvarNyeFaceHoleDia.IsFixed = True
             Else
                 ' A non-positive value leaves the previous diameter in mvarNyeFaceHoleDia.Value and only clears the
                 ' flag.
-                mvarNyeFaceHoleDia.hc = False
+                mvarNyeFaceHoleDia.IsFixed = False
             End If
         End Set
     End Property
@@ -543,7 +543,7 @@ Partial Public Class Panel
     End Property
     Public ReadOnly Property isNyeFaceHoleDiaF() As Boolean
         Get
-            isNyeFaceHoleDiaF = mvarNyeFaceHoleDia.hc
+            isNyeFaceHoleDiaF = mvarNyeFaceHoleDia.IsFixed
         End Get
     End Property
 #End Region

@@ -59,15 +59,15 @@ Partial Public Class Panel
 
     Public ReadOnly Property NyeRatio() As Double
         Get
-            ' When the mvarNyeRatio.hc flag is set the stored mvarNyeRatio.Value value is returned as it is; otherwise the
+            ' When the mvarNyeRatio.IsFixed flag is set the stored mvarNyeRatio.Value value is returned as it is; otherwise the
             ' ratio is worked out from the two members on each read.
-            Return If(mvarNyeRatio.hc, mvarNyeRatio.Value, EffNyeInsertAreaM2 + rtNyeInserttoAA)
+            Return If(mvarNyeRatio.IsFixed, mvarNyeRatio.Value, EffNyeInsertAreaM2 + rtNyeInserttoAA)
         End Get
     End Property
 
     Public ReadOnly Property isNyeRatioF() As Boolean
         Get
-            Return mvarNyeRatio.hc
+            Return mvarNyeRatio.IsFixed
         End Get
     End Property
 
@@ -113,7 +113,7 @@ Partial Public Class Panel
     End Property
 
     ''' <summary>
-    ''' Only the .Value values of the composite fields are cleared here; their .hc flags keep whatever
+    ''' Only the .Value values of the composite fields are cleared here; their .IsFixed flags keep whatever
     ''' they held. Setters that honour a flag, such as SetNoOfLouvres, leave their value unchanged
     ''' while that flag is set.
     ''' </summary>
@@ -176,7 +176,7 @@ Partial Public Class Panel
             BasePitchFPM = 0
             jc.Value = 0
             mvarrtLiqFlow.Value = 0
-            ' Going through the rtVapFlow setter with 0 only clears mvarrtVapFlow.hc. The old mvarrtVapFlow.Value value
+            ' Going through the rtVapFlow setter with 0 only clears mvarrtVapFlow.IsFixed. The old mvarrtVapFlow.Value value
             ' stays and is still returned by rtVapFlow.
             rtVapFlow = 0
             PctOpenAreaUnderPlateSet = 0
@@ -191,19 +191,19 @@ Partial Public Class Panel
 
     Public WriteOnly Property SetNoOfRowsPerPath() As Double
         Set(ByVal vData As Double)
-            ' A value is taken only while mvarNoOfRowsPerPath.hc is clear, so a row count the user has fixed is not
+            ' A value is taken only while mvarNoOfRowsPerPath.IsFixed is clear, so a row count the user has fixed is not
             ' overwritten by a calculated one.
-            If mvarNoOfRowsPerPath.hc = 0 Then
+            If mvarNoOfRowsPerPath.IsFixed = 0 Then
                 mvarNoOfRowsPerPath.Value = vData
             End If
         End Set
     End Property
     Public Property isNoOfRowsPerPathF() As Boolean
         Get
-            Return mvarNoOfRowsPerPath.hc
+            Return mvarNoOfRowsPerPath.IsFixed
         End Get
         Set(ByVal Value As Boolean)
-            mvarNoOfRowsPerPath.hc = Value
+            mvarNoOfRowsPerPath.IsFixed = Value
         End Set
     End Property
 
@@ -224,17 +224,17 @@ Partial Public Class Panel
         End Get
         Set(ByVal Value As Double)
             If Value = 0 Then
-                mvarrtLiqFlow.hc = 0
+                mvarrtLiqFlow.IsFixed = 0
             Else
                 mvarrtLiqFlow.Value = Value
-                mvarrtLiqFlow.hc = 1
+                mvarrtLiqFlow.IsFixed = 1
             End If
         End Set
     End Property
 
     Public ReadOnly Property isrtLiqFlowF() As Boolean
         Get
-            Return mvarrtLiqFlow.hc
+            Return mvarrtLiqFlow.IsFixed
         End Get
     End Property
 
@@ -246,17 +246,17 @@ Partial Public Class Panel
             ' Zero means "not specified". It clears the flag and leaves mvarrtVapFlow.Value as it was, so
             ' isrtVapFlowF must be checked before trusting the value.
             If Value = 0 Then
-                mvarrtVapFlow.hc = 0
+                mvarrtVapFlow.IsFixed = 0
             Else
                 mvarrtVapFlow.Value = Value
-                mvarrtVapFlow.hc = 1
+                mvarrtVapFlow.IsFixed = 1
             End If
         End Set
     End Property
 
     Public ReadOnly Property isrtVapFlowF() As Boolean
         Get
-            Return mvarrtVapFlow.hc
+            Return mvarrtVapFlow.IsFixed
         End Get
     End Property
 

@@ -131,7 +131,7 @@ Partial Public Class Panel
     ''' <summary>Calculated coverage: kept (but still capped at 40) until pctCoverageSet frees it.</summary>
     Public WriteOnly Property SetpctCoverage() As Double
         Set(ByVal Value As Double)
-            If mvarpctCoverage.hc = False Then
+            If mvarpctCoverage.IsFixed = False Then
                 mvarpctCoverage.Value = Value
                 mvarisCoverageGiven = True
             End If

@@ -42,9 +42,9 @@ Partial Public Class Panel
         Set(ByVal Value As Double)
 
             If Value > 0 Then
-                mvarNyeBtmHoleDia.Value = Value : mvarNyeBtmHoleDia.hc = True
+                mvarNyeBtmHoleDia.Value = Value : mvarNyeBtmHoleDia.IsFixed = True
             Else
-                mvarNyeBtmHoleDia.hc = False
+                mvarNyeBtmHoleDia.IsFixed = False
             End If
 
         End Set
@@ -60,13 +60,13 @@ Partial Public Class Panel
         End Get
         Set(ByVal Value As Double)
 
-            If Me.mvarNyeBtmHoleDia.hc = False Then mvarNyeBtmHoleDia.Value = Value * Me.m_Convert.MtoInCFac
+            If Me.mvarNyeBtmHoleDia.IsFixed = False Then mvarNyeBtmHoleDia.Value = Value * Me.m_Convert.MtoInCFac
 
         End Set
     End Property
     Public ReadOnly Property isNyeBtmHoleDiaF() As Boolean ' 06/07/17
         Get
-            Return Me.mvarNyeBtmHoleDia.hc
+            Return Me.mvarNyeBtmHoleDia.IsFixed
         End Get
     End Property
 
@@ -171,11 +171,11 @@ Partial Public Class Panel
         Set(ByVal Value As Double)
 
             If Value > 0 Then
-                Me.mvarpctPush.hc = True
-                Me.kh.hc = False
+                Me.mvarpctPush.IsFixed = True
+                Me.kh.IsFixed = False
                 Me.mvarpctPush.Value = Value
             Else
-                Me.mvarpctPush.hc = False
+                Me.mvarpctPush.IsFixed = False
             End If
 
         End Set
@@ -187,7 +187,7 @@ Partial Public Class Panel
     End Property
     Public ReadOnly Property ispctPushF() As Boolean ' 02/14/17
         Get
-            Return mvarpctPush.hc
+            Return mvarpctPush.IsFixed
         End Get
     End Property
     Public ReadOnly Property ClampingBarWdt() As Double ' 11/16/16
@@ -206,7 +206,7 @@ Partial Public Class Panel
     End Property
     Public ReadOnly Property isClampingBarWdtF() As Boolean ' 10/16/07
         Get
-            Return Me.mvarClampingBarWdt.hc
+            Return Me.mvarClampingBarWdt.IsFixed
         End Get
     End Property
 
@@ -222,17 +222,17 @@ Partial Public Class Panel
         Set(ByVal Value As Double)
 
             If Value > 0 Then
-                Me.ij.hc = True
+                Me.ij.IsFixed = True
                 Me.ij.Value = Value
             Else
-                Me.ij.hc = False
+                Me.ij.IsFixed = False
             End If
 
         End Set
     End Property
     Public ReadOnly Property isMSDLgtF() As Boolean ' 03/17/17
         Get
-            Return Me.ij.hc
+            Return Me.ij.IsFixed
         End Get
     End Property
     Public ReadOnly Property MSDTopWdt() As Double ' 03/17/17
@@ -247,10 +247,10 @@ Partial Public Class Panel
         Set(ByVal Value As Double)
 
             If Value > 0 Then
-                Me.mvarMSDTopWdt.hc = True
+                Me.mvarMSDTopWdt.IsFixed = True
                 Me.mvarMSDTopWdt.Value = Value
             Else
-                Me.mvarMSDTopWdt.hc = False
+                Me.mvarMSDTopWdt.IsFixed = False
             End If
 
         End Set

@@ -12,7 +12,7 @@ Partial Public Class Panel
 	Private abh As Short
 	Private he, hf, hg, dv As Double
 	''' <summary>
-	''' Each of these pairs a value (Value) with a flag (hc); a set flag marks the value as user-fixed,
+	''' Each of these pairs a value (Value) with a flag (IsFixed); a set flag marks the value as user-fixed,
 	''' and the Set… writers then leave it alone.
 	''' </summary>
 	Private ej, e As a
@@ -70,7 +70,7 @@ Partial Public Class Panel
   Public WriteOnly Property SetUnitsDens() As Double
     Set(Value As Double)
       ' A user-fixed density is never overwritten by a calculated one.
-      If (Me.kk.hc = False) Then
+      If (Me.kk.IsFixed = False) Then
         Me.kk.Value = Value
       End If
     End Set
@@ -78,10 +78,10 @@ Partial Public Class Panel
 
   Public Property isUnitsDensF() As Boolean
     Get
-      isUnitsDensF = Me.kk.hc
+      isUnitsDensF = Me.kk.IsFixed
     End Get
     Set(Value As Boolean)
-      Me.kk.hc = Value
+      Me.kk.IsFixed = Value
     End Set
   End Property
 
@@ -106,24 +106,24 @@ Partial Public Class Panel
       ' Only a positive pitch fixes it; zero or negative only clears the fixed flag and keeps the
       ' stored value.
       If (Value > 0.0) Then
-        Me.kl.hc = True
+        Me.kl.IsFixed = True
         Me.kl.Value = Value
         ' A new pitch makes the density recalculable.
-        Me.kk.hc = False
+        Me.kk.IsFixed = False
 
         ' And binds tighter than Or, so this is true when ks is False or when ks and kr are both
         ' True.
         Dim resetDependents As Boolean = (Me.ks = False) Or Me.ks And Me.kr
         If (resetDependents) Then
-          Me.ji.hc = False
-          Me.e.hc = False
+          Me.ji.IsFixed = False
+          Me.e.IsFixed = False
         End If
         ' The f flag is cleared only while fo is False.
         If (Me.fo = False) Then
-          Me.f.hc = False
+          Me.f.IsFixed = False
         End If
       Else
-        Me.kl.hc = False
+        Me.kl.IsFixed = False
       End If
 
     End Set
@@ -133,7 +133,7 @@ Partial Public Class Panel
     Set(Value As Double)
       ' A global pitch never replaces a user-fixed pitch. When it applies, it is stored even if
       ' not positive, and km records whether it was positive.
-      If (Me.kl.hc = False) Then
+      If (Me.kl.IsFixed = False) Then
         If (Value > 0.0) Then
           Me.km = True
         Else
@@ -146,10 +146,10 @@ Partial Public Class Panel
 
   Public Property isPitchF() As Boolean
     Get
-      isPitchF = Me.kl.hc
+      isPitchF = Me.kl.IsFixed
     End Get
     Set(Value As Boolean)
-      Me.kl.hc = Value
+      Me.kl.IsFixed = Value
     End Set
   End Property
   Public ReadOnly Property RowPitch() As Double
@@ -161,7 +161,7 @@ Partial Public Class Panel
   Public WriteOnly Property SetRowPitch() As Double
     Set(Value As Double)
       ' A user-fixed row pitch is never overwritten.
-      If (Me.kn.hc = False) Then
+      If (Me.kn.IsFixed = False) Then
         Me.kn.Value = Value
       End If
     End Set
@@ -171,15 +171,15 @@ Partial Public Class Panel
       RowPitchIn = Me.RowPitchM / Me.m_Convert.MtoInCFac
     End Get
       Set(ByVal Value As Double)
-          If Me.kn.hc = False Then Me.kn.Value = Value * Me.m_Convert.MtoInCFac
+          If Me.kn.IsFixed = False Then Me.kn.Value = Value * Me.m_Convert.MtoInCFac
       End Set
   End Property
   Public Property isRowPitchF() As Boolean
     Get
-      isRowPitchF = Me.kn.hc
+      isRowPitchF = Me.kn.IsFixed
     End Get
     Set(Value As Boolean)
-      Me.kn.hc = Value
+      Me.kn.IsFixed = Value
     End Set
   End Property
   Public ReadOnly Property BasePitch() As Double
@@ -194,17 +194,17 @@ Partial Public Class Panel
     Set(Value As Double)
       ' The value is stored in metres: the setter multiplies inches by the factor that the getter
       ' divides by.
-      If (Me.ko.hc = False) Then
+      If (Me.ko.IsFixed = False) Then
         Me.ko.Value = Value * Me.m_Convert.MtoInCFac
       End If
     End Set
   End Property
   Public Property isBasePitchF() As Boolean
     Get
-      isBasePitchF = Me.ko.hc
+      isBasePitchF = Me.ko.IsFixed
     End Get
     Set(Value As Boolean)
-      Me.ko.hc = Value
+      Me.ko.IsFixed = Value
     End Set
   End Property
   Public Property BasePitchMinIn() As Double
@@ -324,10 +324,10 @@ Partial Public Class Panel
   End Property
   Public Property isClearanceF() As Boolean
     Get
-      isClearanceF = Me.ej.hc
+      isClearanceF = Me.ej.IsFixed
     End Get
     Set(Value As Boolean)
-      Me.ej.hc = Value
+      Me.ej.IsFixed = Value
     End Set
   End Property
   Public ReadOnly Property WeirHt() As Double

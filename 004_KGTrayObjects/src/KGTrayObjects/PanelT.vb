@@ -120,19 +120,19 @@ Partial Public Class Panel
                         lcl = False
                 End Select
                 If lcl = True Then
-                    mvarUnitsFP.hc = True
+                    mvarUnitsFP.IsFixed = True
                 Else
-                    If ji.hc = True Then ji.hc = False
-                    If e.hc = True Then e.hc = False
+                    If ji.IsFixed = True Then ji.IsFixed = False
+                    If e.IsFixed = True Then e.IsFixed = False
                     ' kl is marked fixed only while fo is off.
-                    If fo = False Then kl.hc = True
-                    mvarPitchFP.hc = True
+                    If fo = False Then kl.IsFixed = True
+                    mvarPitchFP.IsFixed = True
                 End If
                 ' Any positive count always releases the fixed flag on the unit density.
-                mvarUnitsDensFP.hc = False
+                mvarUnitsDensFP.IsFixed = False
             Else
                 ' A zero or negative count clears the fixed flag and keeps the old count.
-                mvarUnitsFP.hc = False
+                mvarUnitsFP.IsFixed = False
                 Exit Property
             End If
             mvarUnitsFP.Value = value
@@ -143,7 +143,7 @@ Partial Public Class Panel
         Set(value As Double)
             ' The Set* properties are soft writes. They change nothing while the matching fixed
             ' flag is set, and they apply no range check.
-            Dim lcl As Boolean = (mvarUnitsFP.hc = True)
+            Dim lcl As Boolean = (mvarUnitsFP.IsFixed = True)
             If lcl = True Then Exit Property
             mvarUnitsFP.Value = value
         End Set
@@ -151,10 +151,10 @@ Partial Public Class Panel
 
     Public Property isUnitsFPF As Boolean
         Get
-            Return (mvarUnitsFP.hc)
+            Return (mvarUnitsFP.IsFixed)
         End Get
         Set(value As Boolean)
-            mvarUnitsFP.hc = value
+            mvarUnitsFP.IsFixed = value
         End Set
     End Property
 
@@ -182,7 +182,7 @@ Partial Public Class Panel
     Public WriteOnly Property SetUnitsDensFP As Double
         Set(value As Double)
             Dim lcl As Boolean
-            lcl = (mvarUnitsDensFP.hc = True)
+            lcl = (mvarUnitsDensFP.IsFixed = True)
             If lcl = True Then Exit Property
             mvarUnitsDensFP.Value = value
         End Set
@@ -190,10 +190,10 @@ Partial Public Class Panel
 
     Public Property isUnitsDensFPF As Boolean
         Get
-            Return mvarUnitsDensFP.hc
+            Return mvarUnitsDensFP.IsFixed
         End Get
         Set(value As Boolean)
-            mvarUnitsDensFP.hc = value
+            mvarUnitsDensFP.IsFixed = value
         End Set
     End Property
 
@@ -225,7 +225,7 @@ Partial Public Class Panel
                         lcl = False
                 End Select
                 If lcl = True Then
-                    mvarPitchFP.hc = True
+                    mvarPitchFP.IsFixed = True
                 Else
                     lcl2 = (fo = True)
                     If lcl2 = True Then
@@ -233,13 +233,13 @@ Partial Public Class Panel
                     Else
                         lcl3 = False
                     End If
-                    If lcl3 = False Then f.hc = True
-                    If ji.hc = True Then ji.hc = False
-                    If e.hc = True Then e.hc = False
+                    If lcl3 = False Then f.IsFixed = True
+                    If ji.IsFixed = True Then ji.IsFixed = False
+                    If e.IsFixed = True Then e.IsFixed = False
                 End If
             Else
                 ' A zero or negative pitch is never stored. It only marks kl as fixed.
-                kl.hc = True
+                kl.IsFixed = True
                 Exit Property
             End If
             mvarPitchFP.Value = value
@@ -248,7 +248,7 @@ Partial Public Class Panel
 
     Public WriteOnly Property SetGlobalPitchFP As Double
         Set(value As Double)
-            Dim lcl As Boolean = (mvarPitchFP.hc = False)
+            Dim lcl As Boolean = (mvarPitchFP.IsFixed = False)
             Dim lcl2 As Boolean
             If lcl = False Then Exit Property
             lcl2 = (value > 0)
@@ -265,10 +265,10 @@ Partial Public Class Panel
 
     Public Property isPitchFPF As Boolean
         Get
-            Return mvarPitchFP.hc
+            Return mvarPitchFP.IsFixed
         End Get
         Set(value As Boolean)
-            mvarPitchFP.hc = value
+            mvarPitchFP.IsFixed = value
         End Set
     End Property
 
@@ -280,7 +280,7 @@ Partial Public Class Panel
 
     Public WriteOnly Property SetRowPitchFP As Double
         Set(value As Double)
-            Dim lcl As Boolean = (mvarRowPitchFP.hc = True)
+            Dim lcl As Boolean = (mvarRowPitchFP.IsFixed = True)
             If lcl = True Then Exit Property
             mvarRowPitchFP.Value = value
         End Set
@@ -290,7 +290,7 @@ Partial Public Class Panel
             Return (RowPitchFPM / m_Convert.MtoInCFac)
         End Get
         Set(ByVal Value As Double)
-            If mvarRowPitchFP.hc = False Then mvarRowPitchFP.Value = Value * m_Convert.MtoInCFac
+            If mvarRowPitchFP.IsFixed = False Then mvarRowPitchFP.Value = Value * m_Convert.MtoInCFac
         End Set
     End Property
 
@@ -306,7 +306,7 @@ Partial Public Class Panel
                 ji.ho = Nothing
                 e.ho = Nothing
             Else
-                mvarRowPitchFP.hc = True
+                mvarRowPitchFP.IsFixed = True
                 ji.ho = Nothing
                 e.ho = Nothing
             End If
@@ -315,10 +315,10 @@ Partial Public Class Panel
 
     Public Property isRowPitchFPF As Boolean
         Get
-            Return mvarRowPitchFP.hc
+            Return mvarRowPitchFP.IsFixed
         End Get
         Set(value As Boolean)
-            mvarRowPitchFP.hc = value
+            mvarRowPitchFP.IsFixed = value
         End Set
     End Property
 
@@ -333,7 +333,7 @@ Partial Public Class Panel
             Return (BasePitchFPM / m_Convert.MtoInCFac)
         End Get
         Set(value As Double)
-            Dim lcl As Boolean = (mvarBasePitchFP.hc = True)
+            Dim lcl As Boolean = (mvarBasePitchFP.IsFixed = True)
             If lcl = True Then Exit Property
             ' Inches are converted with the same factor the getter divides by, so mvarBasePitchFP.Value holds
             ' metres.
@@ -343,16 +343,16 @@ Partial Public Class Panel
 
     Public Property isBasePitchFPF As Boolean
         Get
-            Return mvarBasePitchFP.hc
+            Return mvarBasePitchFP.IsFixed
         End Get
         Set(value As Boolean)
-            mvarBasePitchFP.hc = value
+            mvarBasePitchFP.IsFixed = value
         End Set
     End Property
 
     Public WriteOnly Property SetNoOfRowsPerPathFP As Double
         Set(value As Double)
-            Dim lcl As Boolean = (mvarNoOfRowsPerPathFP.hc = True)
+            Dim lcl As Boolean = (mvarNoOfRowsPerPathFP.IsFixed = True)
             If lcl = True Then Exit Property
             mvarNoOfRowsPerPathFP.Value = value
         End Set
@@ -360,10 +360,10 @@ Partial Public Class Panel
 
     Public Property isNoOfRowsPerPathFPF As Boolean
         Get
-            Return mvarNoOfRowsPerPathFP.hc
+            Return mvarNoOfRowsPerPathFP.IsFixed
         End Get
         Set(value As Boolean)
-            mvarNoOfRowsPerPathFP.hc = value
+            mvarNoOfRowsPerPathFP.IsFixed = value
         End Set
     End Property
 
