@@ -299,16 +299,16 @@ Partial Public Class Panel
             Return mvarRowPitchFP.Value
         End Get
         Set(value As Double)
-            ' Both branches reset ji.ho and e.ho. A zero or negative value marks mvarRowPitchFP fixed and
+            ' Both branches reset ji.IsFixed and e.IsFixed. A zero or negative value marks mvarRowPitchFP fixed and
             ' leaves the old row pitch in place.
             If value > 0 = True Then
                 mvarRowPitchFP.Value = value
-                ji.ho = Nothing
-                e.ho = Nothing
+                ji.IsFixed = Nothing
+                e.IsFixed = Nothing
             Else
                 mvarRowPitchFP.IsFixed = True
-                ji.ho = Nothing
-                e.ho = Nothing
+                ji.IsFixed = Nothing
+                e.IsFixed = Nothing
             End If
         End Set
     End Property

@@ -62,14 +62,6 @@ Friend Structure a
 #End Region
 
 #Region "Other names of IsFixed"
-    Public Property ho() As Boolean
-        Get
-            Return IsFixed
-        End Get
-        Set(ByVal v As Boolean)
-            IsFixed = v
-        End Set
-    End Property
     Public Property HasVal() As Boolean
         Get
             Return IsFixed
