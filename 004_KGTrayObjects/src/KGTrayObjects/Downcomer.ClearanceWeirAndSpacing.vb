@@ -7,9 +7,9 @@ Partial Public Class Downcomer
 
     Private da As AlleRio.TrayFunc
 
-    Private mvarBtmEfChordLgt As a
+    Private mvarBtmEfChordLgt As FlaggedValue
     Private mvarisBtmEfChordLgtSet As Boolean
-    Private bd, dv, ej As a
+    Private bd, dv, ej As FlaggedValue
     Private mvarRefClearanceIn As Double
     Private fb, fc As Double
     Private fo, fp As Boolean

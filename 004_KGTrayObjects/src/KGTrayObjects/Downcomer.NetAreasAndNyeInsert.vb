@@ -16,16 +16,16 @@ Partial Public Class Downcomer
 
 	Private mvarManholeDia As Double        							'manholedia
 	Private mvarRingWdtM As Double        							'ringwdt
-	Private mvarNyeInsertHt As a
-	Private mvarNyeInsertWdt As a
-	Private mvarDcmEscVeloc As a
+	Private mvarNyeInsertHt As FlaggedValue
+	Private mvarNyeInsertWdt As FlaggedValue
+	Private mvarDcmEscVeloc As FlaggedValue
 
 	Private mvarisProValveTrays As Boolean       							'isProValveTrays
 	Private mvarintSFType As Short       								'SFtype
 	Private fm As Boolean
-	Private mvarTopNetArea As a
-	Private mvarTopGrossArea As a
-	Private mvarBtmNetArea As a
+	Private mvarTopNetArea As FlaggedValue
+	Private mvarTopGrossArea As FlaggedValue
+	Private mvarBtmNetArea As FlaggedValue
 	Private gb As Boolean
 
 	Private mvarClampingBarWdtM As Double

@@ -12,11 +12,11 @@ Partial Public Class Downcomer
     Dim mvarEnvelopeWdtM As Double 'DC/RCVG/WallThickness
     Dim mvarOffcOffsetToWM As Double
 
-    Dim mvarRadius As a 'DC/RCVG/RadiusM
-    Dim mvarReceiveWdt As a
-    Dim mvarSFrReceiveWdt As a 'DC/RCVG/SFrReceiveWdt
-    Dim mvarInlWeirHt As a 'DC/RCVG/InletWeirHt
-    Dim mvarSmpDepth As a 'DC/RCVG/SmpDepth
+    Dim mvarRadius As FlaggedValue 'DC/RCVG/RadiusM
+    Dim mvarReceiveWdt As FlaggedValue
+    Dim mvarSFrReceiveWdt As FlaggedValue 'DC/RCVG/SFrReceiveWdt
+    Dim mvarInlWeirHt As FlaggedValue 'DC/RCVG/InletWeirHt
+    Dim mvarSmpDepth As FlaggedValue 'DC/RCVG/SmpDepth
 
     Dim mvarisNyeTrays As Boolean
     Dim mvarisSFrTrays As Boolean

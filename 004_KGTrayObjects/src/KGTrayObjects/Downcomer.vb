@@ -29,58 +29,58 @@ Partial Public Class Downcomer
 
     Private TopClampingBarUpDCLgtM As Double
     Private mvarTopEtoWDistM As Double
-    Private mvarGussetNF As A 'local copy
-    Private mvarGussetBendF As A 'local copy
-    Private mvarClampingBarLgtF As A
-    Private clsDCLgt As A
-    Private clsGussetLgt As A
-    Private clsGussetBendLgt As A
-    Private clsBendToWall As A
+    Private mvarGussetNF As FlaggedValue 'local copy
+    Private mvarGussetBendF As FlaggedValue 'local copy
+    Private mvarClampingBarLgtF As FlaggedValue
+    Private clsDCLgt As FlaggedValue
+    Private clsGussetLgt As FlaggedValue
+    Private clsGussetBendLgt As FlaggedValue
+    Private clsBendToWall As FlaggedValue
     Private ClosedUpDCLgtOptF As Boolean
     Private mvarCtrBending As Boolean 'local copy
-    Private clsBtmThick As A
-    Private CA_OpeningWdtF As A
-    Private CA_ClearUpStubLgtF As A
-    Private clsWeirLgt As A
-	Private clsMinDCClearance As A
-	Private clsUpDCClearance As A
-	Private clsMinCollapseClear As A
-	Private clsDownCGGuessF As A
-	Private clsNeckAreaGuessF As A
-	Private clsUpDCExitLoss As A
+    Private clsBtmThick As FlaggedValue
+    Private CA_OpeningWdtF As FlaggedValue
+    Private CA_ClearUpStubLgtF As FlaggedValue
+    Private clsWeirLgt As FlaggedValue
+	Private clsMinDCClearance As FlaggedValue
+	Private clsUpDCClearance As FlaggedValue
+	Private clsMinCollapseClear As FlaggedValue
+	Private clsDownCGGuessF As FlaggedValue
+	Private clsNeckAreaGuessF As FlaggedValue
+	Private clsUpDCExitLoss As FlaggedValue
 	Private mvarlipclearanceM As Double 'local copy
 	Private mvarHoleBlkgPerP As Double
-	Private clsUpDCVelocityF As A
+	Private clsUpDCVelocityF As FlaggedValue
 	Private mvarlipclearanceF As Boolean 'local copy
 	Private mvarMinDCClear_fixed As Boolean 'local copy
     Private msTempTopCrDist As Double
     Private mvarDescription As String
-	Private mvarLossCoefF As A
-	Private mvarLossFactorF As A
-	Private clsOutletWier As A
-	Private mvarisGussetSegmentF As A
+	Private mvarLossCoefF As FlaggedValue
+	Private mvarLossFactorF As FlaggedValue
+	Private clsOutletWier As FlaggedValue
+	Private mvarisGussetSegmentF As FlaggedValue
 	Private mvarMinCollapsClear_fixedF As Boolean 'local copy
     Private msTempTopWdth As Double
-	Private mvarfVaneLowF As A
-	Private mvareSideThickF As A
-	Private clsIEDCLoss As A
+	Private mvarfVaneLowF As FlaggedValue
+	Private mvareSideThickF As FlaggedValue
+	Private clsIEDCLoss As FlaggedValue
 	Private mvarCoolGas As Boolean 'local copy
 	Private mvarfAreRecessedF As Boolean
     Private m_fIsRateBaseActive As Boolean
     Private m_fComputeRBRateValueF As Boolean
     Private mvarBtmEtoSpacer_F As Boolean
-	Private mvarIEDCLossF As A
+	Private mvarIEDCLossF As FlaggedValue
     Private mvarFlag01 As Boolean
     Private mvarFlag02 As Boolean
     Private CAUpDCLgtOptF As Double
-	Private mvarIEUDClearanceF As A
-    Private clsClampingBar As A
+	Private mvarIEUDClearanceF As FlaggedValue
+    Private clsClampingBar As FlaggedValue
     Private mvarWallDistance As Double 'local copy
     Private mvarValue01 As Double
     Private mvarFlag03 As Boolean
-    Private clsDC_Area_Thick As A
-    Private clsGussetA As A
-    Private clsGussetB As A
+    Private clsDC_Area_Thick As FlaggedValue
+    Private clsGussetA As FlaggedValue
+    Private clsGussetB As FlaggedValue
     Private mvarCount01 As Short
     Private mvarCount02 As Short
     Private mvarCount03 As Short
@@ -102,22 +102,22 @@ Partial Public Class Downcomer
     Private mvarValue02 As Double
     Private mvarValue03 As Double
     Private mvarValue04 As Double
-    Private clsTopNetAreaBase As A
-    Private clsNetArea As A
-    Private clsGrossArea As A
+    Private clsTopNetAreaBase As FlaggedValue
+    Private clsNetArea As FlaggedValue
+    Private clsGrossArea As FlaggedValue
     Private mvarFlag15 As Boolean
-    Private clsDCArea As A
+    Private clsDCArea As FlaggedValue
     Private mvarFlag16 As Boolean
-    Private clsAreaA As A
+    Private clsAreaA As FlaggedValue
     Private mvarValue05 As Double
-    Private clsAreaB As A
-    Private clsAreaC As A
-    Private clsAreaD As A
+    Private clsAreaB As FlaggedValue
+    Private clsAreaC As FlaggedValue
+    Private clsAreaD As FlaggedValue
     Private mvarValue06 As Double
     Private mvarValue07 As Double
     Private mvarValue08 As Double
     Private mvarValue09 As Double
-    Private clsAreaE As A
+    Private clsAreaE As FlaggedValue
     Private mvarFlag17 As Boolean
     Private mvarValue10 As Double
     Private mvarFlag18 As Boolean
@@ -155,7 +155,7 @@ Partial Public Class Downcomer
 ' Top width of downcomer
 '--------------------------------------------------------------------------------
 	
-	Dim clsTopWdth As A
+	Dim clsTopWdth As FlaggedValue
 	
 	''' <summary>
 	''' Top width of downcomer in meters
@@ -230,7 +230,7 @@ Partial Public Class Downcomer
 	
 #Region " Top width of flat"
 	
-	Dim clsTopWdthFlat As A
+	Dim clsTopWdthFlat As FlaggedValue
 	
 	''' <summary>
 	''' Top width of flat
@@ -256,7 +256,7 @@ Partial Public Class Downcomer
 	
 #Region " Kick-back distance"
 	
-	Dim clsKickBack As A
+	Dim clsKickBack As FlaggedValue
 	
 	''' <summary>
 	''' Kick-back distance (if applicable)
@@ -294,7 +294,7 @@ Partial Public Class Downcomer
 	
 #Region " Bottom width of downcomer"
 	
-	Dim clsBtmWdth As A
+	Dim clsBtmWdth As FlaggedValue
 	
 	ReadOnly Property BtmWdtFt() As Double
 		Get
@@ -343,7 +343,7 @@ Partial Public Class Downcomer
 	
 #Region " Bottom width of flat"
 	
-	Dim clsBtmWdthFlat As A
+	Dim clsBtmWdthFlat As FlaggedValue
 	
 	ReadOnly Property BtmWdtFlat() As Double
 		Get
@@ -361,7 +361,7 @@ Partial Public Class Downcomer
 	
 #Region " Center to wall distance"
 	
-	Dim clsTopCtoWDist As A
+	Dim clsTopCtoWDist As FlaggedValue
 	
 	ReadOnly Property TopCtoWDistFt() As Double
 		Get
@@ -369,7 +369,7 @@ Partial Public Class Downcomer
 		End Get
 	End Property
 	
-	Dim clsBtmCtoWDist As A
+	Dim clsBtmCtoWDist As FlaggedValue
 	
 	ReadOnly Property BtmCtoWDistFt() As Double
 		Get
@@ -381,7 +381,7 @@ Partial Public Class Downcomer
 	
 #Region " Edge to wall distance"
 	
-	Dim clsTopEtoWDist As A
+	Dim clsTopEtoWDist As FlaggedValue
 	
 	ReadOnly Property TopEtoWDistFt() As Double
 		Get
@@ -389,7 +389,7 @@ Partial Public Class Downcomer
 		End Get
 	End Property
 	
-	Dim clsBtmEtoWDist As A
+	Dim clsBtmEtoWDist As FlaggedValue
 	
 	ReadOnly Property BtmEtoWDistFt() As Double
 		Get
@@ -397,7 +397,7 @@ Partial Public Class Downcomer
 		End Get
 	End Property
 
-    Dim clsRecEtoWDist As A
+    Dim clsRecEtoWDist As FlaggedValue
 
     ReadOnly Property RecEtoWDistFt() As Double
         Get
@@ -406,7 +406,7 @@ Partial Public Class Downcomer
 
     End Property
 
-    Dim clsTopGrossArea As A
+    Dim clsTopGrossArea As FlaggedValue
 
     ReadOnly Property TopGrossArea() As Double
         Get
@@ -447,9 +447,9 @@ Partial Public Class Downcomer
 	
 #Region " Top Arc of Downcomer"
 
-    Dim clsTopCrDist As A
+    Dim clsTopCrDist As FlaggedValue
 
-    Dim clsTopWeirLgt As A
+    Dim clsTopWeirLgt As FlaggedValue
 
     ''' <summary>
     ''' Weir length in current measurement system

@@ -5,7 +5,7 @@ Imports System.Math
 Namespace KGTrayObjects
 Partial Public Class Panel
 
-	Private mvarpctCoverage As a			 'PctCoverageV (degree of coverage)
+	Private mvarpctCoverage As FlaggedValue			 'PctCoverageV (degree of coverage)
 	Private mvarisCoverageGiven As Boolean
 	Private mvarDcmOutTopWdtFt As Double
 	Private mvarDcmOutBtmWdtFt As Double
@@ -19,16 +19,16 @@ Partial Public Class Panel
 	Private mvarNyeInsertFaceHt As Double 'NyeInsertFaceHt (panel height)
 	Private mvarNyeInsertHtIn As Double 'NyeInsertHtIn (panel height)
 
-	Private mvarEffNyeInsertArea As a					 ' eff total insert area value
+	Private mvarEffNyeInsertArea As FlaggedValue					 ' eff total insert area value
 	Private mvarNyeInsertAreaM2 As Double 'NyeInsertAreaM2
 	Private mvarNyeInsertFaceLgtM As Double 'NyeInsertFaceLgtM
 	Private mvarNyeInsertFaceLgtFt As Double 'NyeInsertFaceLgtFt
 	Private mvarFaceUnitHoles As Double
 	Private mvarisUnitsDensOK As Boolean
-	Private mvarpctNyeBalFlow As a					 ' percent nye balance flow value
-	Private mvarNyeFaceHoles As a
-    Private mvarNyeBtmHoles As a
-	Private mvarNyeFaceHoleDia As a
+	Private mvarpctNyeBalFlow As FlaggedValue					 ' percent nye balance flow value
+	Private mvarNyeFaceHoles As FlaggedValue
+    Private mvarNyeBtmHoles As FlaggedValue
+	Private mvarNyeFaceHoleDia As FlaggedValue
 
 
 	' pct coverage is defined as the pct the panel covers the tower base, whereas active

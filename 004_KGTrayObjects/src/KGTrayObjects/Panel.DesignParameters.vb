@@ -13,18 +13,18 @@ Partial Public Class Panel
     '------Bubble Promoters-------
 
     '------Caps in Row GUI------
-    Private mvarNyeRatio As a
+    Private mvarNyeRatio As FlaggedValue
     'fractional pitch to inner ID
     Private mvarLouvreDiaM As Double    'Cap Diameter
     ' Distributor Piping % deltaP in a Velocity sense
     Private mvarBtmSlopeAngle As Double    'angle of selected trapezoidal sloped ceiling (This has been misspelt as BtmSlopeAngle for ages- now adopted)   
     'Product Outflow Length for HTFS Froth Height
-    Private mvarNoOfRowsPerPath As a
-    Private jc As a
+    Private mvarNoOfRowsPerPath As FlaggedValue
+    Private jc As FlaggedValue
     Private jd As Double
 
     '----Distributor Design descriptors
-    Private jf As a         'Backslope Orientation factor (0.46 for rising backslopes against a downcomer, 1 for levelled backslopes
+    Private jf As FlaggedValue         'Backslope Orientation factor (0.46 for rising backslopes against a downcomer, 1 for levelled backslopes
 
     Private mvarBPromOpenAreaFt2 As Double    'a Calculated vs pctOpenNyeSlot
     Private mvarPushValvesOpenAreaFt2 As Double    'calculated vs PctValvesF
@@ -32,8 +32,8 @@ Partial Public Class Panel
     Private mvarNumberOfNotches As Double    'Number of valve notches (not used except for glich resolv)
 
     '---------Bubbler Design Variables
-    Private mvarrtLiqFlow As a
-    Private mvarrtVapFlow As a
+    Private mvarrtLiqFlow As FlaggedValue
+    Private mvarrtVapFlow As FlaggedValue
 
     '-------Downcomer Design variables
 

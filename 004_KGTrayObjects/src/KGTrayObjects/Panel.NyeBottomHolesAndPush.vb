@@ -12,21 +12,21 @@ Partial Public Class Panel
     Private mvarisNyeBtmPunchDownF As Boolean ' 09/04/07  isNyeBtmPunchDownF
     Private t As Boolean ' 09/07/07  isNyeFacePunchOut
 
-    Private mvarNyeBtmHoleDia As a ' 09/10/07  NyeBtmHoleDiaM/In/F
+    Private mvarNyeBtmHoleDia As FlaggedValue ' 09/10/07  NyeBtmHoleDiaM/In/F
     Private ie As Double ' 09/10/07  DcmEscVelocFtS
     Private ig As Boolean ' 09/10/07  isDcmEscVelocF
     Private ih As Double ' 09/10/07  DcmInBtmEfChordLgtFt
     Private ii As Boolean ' 09/10/07  isBtmEfChordLgtF
     Private cm As Short ' 09/10/07  intSFType
 
-    Private ij As a ' 09/10/07  MSDLgtM/F
-    Private mvarMSDTopWdt As a ' 09/10/07  MSDTopWdtM/F
+    Private ij As FlaggedValue ' 09/10/07  MSDLgtM/F
+    Private mvarMSDTopWdt As FlaggedValue ' 09/10/07  MSDTopWdtM/F
     Private iv As Boolean ' 09/10/07  isLowSFInletLoad
-    Private mvarClampingBarWdt As a ' 10/16/07  isClampingBarWdtF
+    Private mvarClampingBarWdt As FlaggedValue ' 10/16/07  isClampingBarWdtF
     Private iy As Double ' 10/16/07  DefaultBarWdtIn
     Private je As Boolean ' 03/21/14
 
-    Private kh As a ' 03/17/17
+    Private kh As FlaggedValue ' 03/17/17
 
     Private mvarisSieveTray As Boolean ' 06/01/08
 #End Region

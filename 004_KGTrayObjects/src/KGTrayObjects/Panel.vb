@@ -15,12 +15,12 @@ Partial Public Class Panel
 	''' Each of these pairs a value (Value) with a flag (IsFixed); a set flag marks the value as user-fixed,
 	''' and the Set… writers then leave it alone.
 	''' </summary>
-	Private ej, e As a
+	Private ej, e As FlaggedValue
 	Private hh, bx As Double
   Private hi, hj As Double
 	Private fb, fc As Double
-  Private mvarpctPush As a
-	Private ac, ji, f, kk, kl, kn, ko As a
+  Private mvarpctPush As FlaggedValue
+	Private ac, ji, f, kk, kl, kn, ko As FlaggedValue
 	Private jq, jr, kj As Double
   Private kp, kq As Double
 	Private kr, ks, km, k, fo As Boolean

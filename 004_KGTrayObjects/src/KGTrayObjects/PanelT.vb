@@ -7,13 +7,13 @@ Partial Public Class Panel
     Dim clsTray As TrayFunc
 
     Private mvarTwrDia As Double
-    Private mvarNoOfRowsPerPathFP As a
-    Private mvarUnitsFP As a
-    Private mvarUnitsDensFP As a
-    Private mvarPitchFP As a
+    Private mvarNoOfRowsPerPathFP As FlaggedValue
+    Private mvarUnitsFP As FlaggedValue
+    Private mvarUnitsDensFP As FlaggedValue
+    Private mvarPitchFP As FlaggedValue
     Private kb As Boolean
-    Private mvarRowPitchFP As a
-    Private mvarBasePitchFP As a
+    Private mvarRowPitchFP As FlaggedValue
+    Private mvarBasePitchFP As FlaggedValue
     Private go, an As Double
     Private lc, ld, le, lf As Double
     Private mvarisProvalve As Boolean
