@@ -9,7 +9,7 @@ Partial Public Class Downcomer
 
 #Region "FW outlet weir"
 
-    Dim mvarFWClearance As sd
+    Dim mvarFWClearance As FlaggedValue
     Private el As Boolean
 
     Dim mvarFWAreaM2 As Double
@@ -99,7 +99,7 @@ Partial Public Class Downcomer
         End Get
     End Property
 
-    Dim mvarGapWdt As sd
+    Dim mvarGapWdt As FlaggedValue
     Public Property GapWdtM() As Double
         Get
             Return mvarGapWdt.Value
@@ -135,7 +135,7 @@ Partial Public Class Downcomer
         End Get
     End Property
 
-    Dim mvarCenterHoleDia As sd
+    Dim mvarCenterHoleDia As FlaggedValue
     Dim mvarisCenterHoleDia19Mm As Boolean '19 mm
     Dim mvarisCenterHoleDia13Mm As Boolean
 
@@ -199,7 +199,7 @@ Partial Public Class Downcomer
 
 #End Region  'CenterHoleDia
 #Region "GapLgt"
-    Dim mvarGapLgt As sd
+    Dim mvarGapLgt As FlaggedValue
     Public ReadOnly Property GapLgt() As Double
         Get
             GapLgt = GapLgtM / cz.LengthConversionFactor

@@ -5,7 +5,7 @@ Namespace KGTrayObjects
 ''' <summary>
 ''' One stored value with the flag that says the user set it (True = input, False = calculated).
 ''' The Set… writers leave a flagged value alone. The objects' files name this type FlaggedValue,
-''' PanelValue, FlagDoublePanel, sd, cVariable, DValueC, SealPanVar, objNumVar and
+''' PanelValue, FlagDoublePanel, cVariable, DValueC, SealPanVar, objNumVar and
 ''' sngl_dbl_boolean (the project imports the other names as aliases of it), and read its two
 ''' parts under the names below.
 ''' </summary>
