@@ -3,8 +3,8 @@
 Option Strict Off
 Option Explicit On
 
-' Called as Global.a.ar / Global.a.aq. A namespace, not a type, so that 004's own value holder
-' KGTrayObjects.a keeps the plain name a, and a stray plain a outside it fails instead of binding here.
+' Called as Global.a.ar / Global.a.aq. A namespace, not a type, so that a stray plain a fails
+' instead of binding here.
 Namespace a
     ''' <summary> Hidden numbers of 004 (DowncomerVB: yx, ys) and 011 (frmCalcArea: zl, zo). </summary>
     Public NotInheritable Class ar
