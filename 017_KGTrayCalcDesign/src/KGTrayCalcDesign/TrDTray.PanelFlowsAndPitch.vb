@@ -79,14 +79,14 @@ Partial Public Class TrDTray
             ' third of RowPitchIn only while it is still zero, so a value already set is kept.
             ComputeBasePitch = ComputeActiveRowCount(layoutMode, pnl.RowPitchIn, pnl.BasePitchIn, pnl)
         Else
-            Dim x02, x03, x04, x09, x10, x13, x18, x19, x20, x21, x22, x23, x31, m01, m02, m03 As Double
+            Dim flowPathIn, activeAreaIn2, activeWidthIn, x09, x10, x13, x18, x19, ringSideAllowanceIn, ledgeSideAllowanceIn, longPathAllowanceIn, x23, x31, m01, m02, m03 As Double
             With pnl
                 '  ALLOWANCE FOR BUBBLE PROM.
-                x02 = .FlowPathLgtFt * 12
-                x03 = .GrossActiveAreaSqFt * 144
+                flowPathIn = .FlowPathLgtFt * 12
+                activeAreaIn2 = .GrossActiveAreaSqFt * 144
                 If (isSFrType3or4Trays Or CenterDowncomer.isSFTrays3T Or isSFrType1Trays) And .BubbleProm > 0 Then
-                    x02 = x02 - .BPromLgtIn
-                    x03 = x03 - .ActiveAreaBPromSqFt * 144
+                    flowPathIn = flowPathIn - .BPromLgtIn
+                    activeAreaIn2 = activeAreaIn2 - .ActiveAreaBPromSqFt * 144
                 End If
                 x10 = 4.250000001
                 If intValveTypeNum = 10 Or isMiniValve() Or isDualflowTray Then
@@ -125,23 +125,23 @@ Partial Public Class TrDTray
                 ' BasePitchIn is overwritten with x19 before the count is worked out, so the panel
                 ' keeps this pitch even though only the count is returned.
                 pnl.BasePitchIn = x19
-                x20 = OuterRowOffsetIn()
-                x21 = x20
+                ringSideAllowanceIn = OuterRowOffsetIn()
+                ledgeSideAllowanceIn = ringSideAllowanceIn
                 If intValveTypeNum = 17 Then
-                    If RingWdtIn > 0.78125 Then x20 = x20 + RingWdtIn - 0.78125
-                    If SupportLedgeWidthIn > 0.78125 Then x21 = x21 + SupportLedgeWidthIn - 0.78125
+                    If RingWdtIn > 0.78125 Then ringSideAllowanceIn = ringSideAllowanceIn + RingWdtIn - 0.78125
+                    If SupportLedgeWidthIn > 0.78125 Then ledgeSideAllowanceIn = ledgeSideAllowanceIn + SupportLedgeWidthIn - 0.78125
                 Else
-                    If RingWdtIn > HoleDiaIn * (25 / 64) Then x20 = x20 + RingWdtIn - HoleDiaIn * (25 / 64)
-                    If SupportLedgeWidthIn > HoleDiaIn * (25 / 64) Then x21 = x21 + SupportLedgeWidthIn - HoleDiaIn * (25 / 64)
+                    If RingWdtIn > HoleDiaIn * (25 / 64) Then ringSideAllowanceIn = ringSideAllowanceIn + RingWdtIn - HoleDiaIn * (25 / 64)
+                    If SupportLedgeWidthIn > HoleDiaIn * (25 / 64) Then ledgeSideAllowanceIn = ledgeSideAllowanceIn + SupportLedgeWidthIn - HoleDiaIn * (25 / 64)
                 End If
                 ' Without a wall distance, the support-ledge side takes the ring-side allowance,
                 ' so both sides match.
-                If _hasWallDistance = False Then x21 = x20
-                x22 = 0
+                If _hasWallDistance = False Then ledgeSideAllowanceIn = ringSideAllowanceIn
+                longPathAllowanceIn = 0
                 ' The 5/3 allowance applies only to flow paths longer than 8 in. It is the only
                 ' difference between m02 and m03.
-                If x02 > 8 Then x22 = 5 / 3
-                x04 = x03 / x02 - x20 - x21
+                If flowPathIn > 8 Then longPathAllowanceIn = 5 / 3
+                activeWidthIn = activeAreaIn2 / flowPathIn - ringSideAllowanceIn - ledgeSideAllowanceIn
                 x13 = .Chord1Lgt / _unitConverter.MtoInCFac
                 If x13 < .Chord2Lgt / _unitConverter.MtoInCFac Then x13 = .Chord2Lgt / _unitConverter.MtoInCFac
                 ' Tray type 1, and panel type 2 on tray type 3, use the full tower diameter
@@ -162,15 +162,15 @@ Partial Public Class TrDTray
                 ' Together with the line above, this means x31 ends at 3 or more whatever the
                 ' chord.
                 If x31 < 3 Then x31 = 3
-                If x02 < ManholeDiaIn Then x31 = 3
+                If flowPathIn < ManholeDiaIn Then x31 = 3
                 If intValveTypeNum = 17 Then
-                    m01 = Math.Floor((x02 - x10 - 0.78125) / x18 + 25 / 64)
-                    m03 = (x04 - x09 * x31) / x19
-                    m02 = (x04 - x09 * x31 - x22) / x19
+                    m01 = Math.Floor((flowPathIn - x10 - 0.78125) / x18 + 25 / 64)
+                    m03 = (activeWidthIn - x09 * x31) / x19
+                    m02 = (activeWidthIn - x09 * x31 - longPathAllowanceIn) / x19
                 Else
-                    m01 = 4.5 + (x04 - HoleDiaIn - x09 * x31) / x18
-                    m03 = 4.5 + (x02 - x10 - HoleDiaIn) / x19
-                    m02 = 4.5 + (x02 - x10 - HoleDiaIn - x22) / x19
+                    m01 = 4.5 + (activeWidthIn - HoleDiaIn - x09 * x31) / x18
+                    m03 = 4.5 + (flowPathIn - x10 - HoleDiaIn) / x19
+                    m02 = 4.5 + (flowPathIn - x10 - HoleDiaIn - longPathAllowanceIn) / x19
                 End If
                 If layoutMode > 0 Then
                     m01 = Fix(m01 + 13 / 16)
