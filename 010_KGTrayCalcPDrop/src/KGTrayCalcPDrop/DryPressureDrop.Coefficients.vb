@@ -18,11 +18,11 @@ Partial Public Class DryPressureDrop
 
     ''' <summary>
     ''' Orifice coefficient of a perforated deck, so that the dry drop in inches of liquid is
-    ''' bo * Fs^2 / liquid density (Fs the hole F-factor, ft/s (lb/ft3)^0.5): the sieve-tray
-    ''' orifice form bo = 0.186 / Co^2, with Co = 0.74 Ah/Aa + Exp(0.29 t/d - 0.56).
+    ''' OrificeCoef * Fs^2 / liquid density (Fs the hole F-factor, ft/s (lb/ft3)^0.5): the sieve-tray
+    ''' orifice form OrificeCoef = 0.186 / Co^2, with Co = 0.74 Ah/Aa + Exp(0.29 t/d - 0.56).
     ''' Punched-down holes have a rounded entry and take Co 10 per cent higher.
     ''' </summary>
-    Friend Function bo(ByVal dblPctOpenArea As Double, ByVal dblHoleDiaToThk As Double, ByVal isPunchDown As Boolean) As Double
+    Friend Function OrificeCoef(ByVal dblPctOpenArea As Double, ByVal dblHoleDiaToThk As Double, ByVal isPunchDown As Boolean) As Double
         Dim dblCo As Double
         dblCo = 0.74 * dblPctOpenArea / 100 + Exp(0.29 / dblHoleDiaToThk - 0.56)
         If isPunchDown Then dblCo = 1.1 * dblCo

@@ -374,7 +374,7 @@ Partial Public Class DryPressureDrop
             If Tray.intValveTypeNum = ConstantTable.ce(6) Then
                 HoleFs = VapVelFtS / FC.HoleAreaSqFt * Sqrt(Tray.VapDensLbFt3)
                 rtHoleDiaToThk = Tray.HoleDiaIn / Tray.TrayThkIn
-                DryCoef = bo(FC.pctOpenArea, rtHoleDiaToThk, FC.isPunchDown)
+                DryCoef = OrificeCoef(FC.pctOpenArea, rtHoleDiaToThk, FC.isPunchDown)
                 ' ParS5 is reset to ci(201) at the top of every call and is replaced by the
                 ' computed coefficient only for this type.
                 wPnlRes.ParS5 = DryCoef
@@ -887,7 +887,7 @@ Partial Public Class DryPressureDrop
                 FaceHoleArea = FaceHoles * oConv.Pi * FC.NyeFaceHoleDiaIn ^ ConstantTable.ci(17) * ConstantTable.ci(88) / ConstantTable.ci(98)
                 AreaRatio = FaceHoleArea / InsertFaceArea
                 rtDiaToThk = FC.NyeFaceHoleDiaIn / Tray.TrayThkIn
-                FaceCoef = bo(AreaRatio * ConstantTable.ci(4), rtDiaToThk, FC.isNyeFacePunchOut = CBool(ConstantTable.ce(1)))
+                FaceCoef = OrificeCoef(AreaRatio * ConstantTable.ci(4), rtDiaToThk, FC.isNyeFacePunchOut = CBool(ConstantTable.ce(1)))
                 FaceVelFtS = .NyeInsVapRateCFS / FaceHoleArea
                 ExpCoef = ConstantTable.ci(246)
                 FsHole = FaceVelFtS * Sqrt(Tray.VapDensLbFt3)
@@ -901,7 +901,7 @@ Partial Public Class DryPressureDrop
                 BtmVelFtS = .NyeInsVapRateCFS / BtmHoleArea
                 AreaRatio = BtmHoleArea / FC.NyeInsertAreaSqFt
                 rtDiaToThk = FC.NyeBtmHoleDiaIn / Tray.TrayThkIn
-                BtmCoef = bo(AreaRatio * ConstantTable.ci(4), rtDiaToThk, FC.isNyeBtmPunchDown)
+                BtmCoef = OrificeCoef(AreaRatio * ConstantTable.ci(4), rtDiaToThk, FC.isNyeBtmPunchDown)
                 FsHole = BtmVelFtS * Sqrt(Tray.VapDensLbFt3)
                 .NyeBtmPDropDryIn = BtmCoef * FsHole * FsHole / Tray.LiqDensLbFt3
                 .ChForVibration = (ExpFactor * FaceCoef + BtmCoef) / ConstantTable.ci(17)
