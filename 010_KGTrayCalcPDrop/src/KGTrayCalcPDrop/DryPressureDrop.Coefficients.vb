@@ -12,7 +12,7 @@ Partial Public Class DryPressureDrop
     ''' clear liquid in the wet drop, taken as the deck's solid fraction, 1 - open area / 100.
     ''' The hole diameter does not enter this form.
     ''' </summary>
-    Friend Function bp(ByVal dblPctOpenArea As Double, ByVal dblHoleDiaIn As Double) As Double
+    Friend Function WeirHtFactor(ByVal dblPctOpenArea As Double, ByVal dblHoleDiaIn As Double) As Double
         Return 1 - dblPctOpenArea / 100
     End Function
 

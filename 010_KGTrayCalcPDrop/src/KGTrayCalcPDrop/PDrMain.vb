@@ -52,7 +52,7 @@ Public Class PDrMain
         If isSieveTray Then
             ' ParS6 is set before the early exits below, so sieve trays get it even when the rest
             ' is skipped.
-            PnlRes.ParS6 = dryCalc.bp(Pnl.pctOpenArea, Tray.HoleDiaIn)
+            PnlRes.ParS6 = dryCalc.WeirHtFactor(Pnl.pctOpenArea, Tray.HoleDiaIn)
         End If
 
         'Test Show stopper Areas 
