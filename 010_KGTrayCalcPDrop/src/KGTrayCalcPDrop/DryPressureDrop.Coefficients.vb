@@ -36,7 +36,7 @@ Partial Public Class DryPressureDrop
     ''' the partly open line weight + ChMin * VH2DVL, option 0 the larger of the two, which is the
     ''' actual drop, with its coefficient in dblChOut. Unit option 2 or 4 takes the heavy units.
     ''' </summary>
-    Private Function bn(ByVal Tray As wTray, ByVal dblVH2DVL As Double, ByVal intPDropOpt As Short, ByVal intUnitOpt As Short, ByRef dblChOut As Double) As Double
+    Private Function UnitPDropFromCoefs(ByVal Tray As wTray, ByVal dblVH2DVL As Double, ByVal intPDropOpt As Short, ByVal intUnitOpt As Short, ByRef dblChOut As Double) As Double
         Dim dblRise, dblThk, dblRef, dblChK, dblChMin, dblWeight, dblOpen, dblHeld As Double
         With Tray
             If intUnitOpt = 2 Or intUnitOpt = 4 Then

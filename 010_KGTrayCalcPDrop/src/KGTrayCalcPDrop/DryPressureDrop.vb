@@ -197,8 +197,8 @@ Partial Public Class DryPressureDrop
                             IterMax = ConstantTable.ci(245)
                             For IterNo = ConstantTable.ce(9) To ConstantTable.ce(39)
                                 If .intValveTypeNum = ConstantTable.ce(33) Then
-                                    PDropA = bn(Tray, IterX, ConstantTable.ce(9), IntOpt, PitchIn)
-                                    PDropB = bn(Tray, IterX, ConstantTable.ce(12), IntOpt, PitchIn)
+                                    PDropA = UnitPDropFromCoefs(Tray, IterX, ConstantTable.ce(9), IntOpt, PitchIn)
+                                    PDropB = UnitPDropFromCoefs(Tray, IterX, ConstantTable.ce(12), IntOpt, PitchIn)
                                 Else
                                     PDropA = GetValvePDrop(Tray, FC, IterX, ConstantTable.ce(9), IntOpt + IntWeight * ConstantTable.ce(12), PitchIn)
                                     PDropB = GetValvePDrop(Tray, FC, IterX, ConstantTable.ce(12), IntOpt + IntWeight * ConstantTable.ce(12), PitchIn)
@@ -229,7 +229,7 @@ Partial Public Class DryPressureDrop
 
                     If FC.pctHeavys = ConstantTable.ci(9) Then
                         If .intValveTypeNum = ConstantTable.ce(33) Then
-                            wPnlRes.PDropDryInStd = bn(Tray, VapFlLiq, ConstantTable.ce(1), ConstantTable.ce(9), PitchIn)
+                            wPnlRes.PDropDryInStd = UnitPDropFromCoefs(Tray, VapFlLiq, ConstantTable.ce(1), ConstantTable.ce(9), PitchIn)
                             wPnlRes.ChForVibration = PitchIn
                             ' The guard skips the division when the search never set XLights. For
                             ' ce(33) the search ran on the VapFlLiq scale, so the square root of
@@ -243,12 +243,12 @@ Partial Public Class DryPressureDrop
                         End If
                     Else
                         If .intValveTypeNum = ConstantTable.ce(33) Then
-                            PDropL = bn(Tray, VapFlLiq, ConstantTable.ce(1), ConstantTable.ce(9), NetRiseInOne)
+                            PDropL = UnitPDropFromCoefs(Tray, VapFlLiq, ConstantTable.ce(1), ConstantTable.ce(9), NetRiseInOne)
                             ' Same divisor as VapL in the split searches below.
                             VapLBal = VapFlLiq / (ConstantTable.ci(3) - ConstantTable.ci(90) * FC.pctHeavys)
-                            PDropA = bn(Tray, VapLBal, ConstantTable.ce(1), ConstantTable.ce(9), PitchIn)
-                            PDropH = bn(Tray, VapFlLiq, ConstantTable.ce(1), ConstantTable.ce(12), FCOne)
-                            PDropB = bn(Tray, ConstantTable.ci(90), ConstantTable.ce(1), ConstantTable.ce(12), ChForLimit)
+                            PDropA = UnitPDropFromCoefs(Tray, VapLBal, ConstantTable.ce(1), ConstantTable.ce(9), PitchIn)
+                            PDropH = UnitPDropFromCoefs(Tray, VapFlLiq, ConstantTable.ce(1), ConstantTable.ce(12), FCOne)
+                            PDropB = UnitPDropFromCoefs(Tray, ConstantTable.ci(90), ConstantTable.ce(1), ConstantTable.ce(12), ChForLimit)
                         Else
                             PDropL = GetValvePDrop(Tray, FC, VapRateCFS2, ConstantTable.ce(1), ConstantTable.ce(9), NetRiseInOne)
                             VapLBal = VapRateCFS2 / (ConstantTable.ci(3) - ConstantTable.ci(90) * FC.pctHeavys)
@@ -298,11 +298,11 @@ Partial Public Class DryPressureDrop
                                 For IterNo = ConstantTable.ce(9) To ConstantTable.ce(10)
                                     If .intValveTypeNum = ConstantTable.ce(33) Then
                                         VapL = VapFlLiq * IterX / (ConstantTable.ci(3) - ConstantTable.ci(90) * FC.pctHeavys)
-                                        PDropL = bn(Tray, VapL, ConstantTable.ce(1), ConstantTable.ce(9), NetRiseInOne)
+                                        PDropL = UnitPDropFromCoefs(Tray, VapL, ConstantTable.ce(1), ConstantTable.ce(9), NetRiseInOne)
                                         ' VapL and VapH use the complementary fractions IterX and
                                         ' ci(3) - IterX of the total rate.
                                         VapH = VapFlLiq * (ConstantTable.ci(3) - IterX) / (ConstantTable.ci(90) * FC.pctHeavys)
-                                        PDropH = bn(Tray, VapH, ConstantTable.ce(1), ConstantTable.ce(12), FCOne)
+                                        PDropH = UnitPDropFromCoefs(Tray, VapH, ConstantTable.ce(1), ConstantTable.ce(12), FCOne)
                                     Else
                                         VapL = VapRateCFS2 * IterX / (ConstantTable.ci(3) - ConstantTable.ci(90) * FC.pctHeavys)
                                         PDropL = GetValvePDrop(Tray, FC, VapL, ConstantTable.ce(1), ConstantTable.ce(9), NetRiseInOne)
@@ -337,9 +337,9 @@ Partial Public Class DryPressureDrop
                                     For IterNo = ConstantTable.ce(9) To ConstantTable.ce(10)
                                         If .intValveTypeNum = ConstantTable.ce(33) Then
                                             VapL = VapFlLiq * IterX / (ConstantTable.ci(3) - ConstantTable.ci(90) * FC.pctHeavys)
-                                            PDropL = bn(Tray, VapL, ConstantTable.ce(1), ConstantTable.ce(9), NetRiseInOne)
+                                            PDropL = UnitPDropFromCoefs(Tray, VapL, ConstantTable.ce(1), ConstantTable.ce(9), NetRiseInOne)
                                             VapH = VapFlLiq * (ConstantTable.ci(3) - IterX) / (ConstantTable.ci(90) * FC.pctHeavys)
-                                            PDropH = bn(Tray, VapH, ConstantTable.ce(1), ConstantTable.ce(12), FCOne)
+                                            PDropH = UnitPDropFromCoefs(Tray, VapH, ConstantTable.ce(1), ConstantTable.ce(12), FCOne)
                                         Else
                                             VapL = VapRateCFS2 * IterX / (ConstantTable.ci(3) - ConstantTable.ci(90) * FC.pctHeavys)
                                             PDropL = GetValvePDrop(Tray, FC, VapL, ConstantTable.ce(1), ConstantTable.ce(9), NetRiseInOne)
