@@ -71,7 +71,7 @@ Partial Public Class DryPressureDrop
     ''' diameter times net rise). dblVapRateCFM is the rate per valve, ft3/min; dblChFroth is the
     ''' orifice coefficient 1 / 0.6^2 plus the deck thickness over the hole diameter.
     ''' </summary>
-    Private Function bk(ByVal dblNetRiseIn As Double, ByVal dblTrayThkIn As Double, ByVal intValveType As Short, ByVal dblVapDensLbFt3 As Double,
+    Private Function OpenValvePDrop(ByVal dblNetRiseIn As Double, ByVal dblTrayThkIn As Double, ByVal intValveType As Short, ByVal dblVapDensLbFt3 As Double,
                         ByVal dblHoleDiaIn As Double, ByVal dblValveDiaIn As Double, ByVal dblVapRateCFM As Double, ByVal intCoefIndex As Short,
                         ByRef dblChFroth As Double) As Double
         Dim dblAreaFt2, dblVelFtS As Double

@@ -717,7 +717,7 @@ Partial Public Class DryPressureDrop
                         NetRise = .HUnitNetRiseIn
                         UnitThk = .HUnitThkIn
                 End Select
-                PDropFroth = bk(NetRise, TrayThk, .intValveTypeNum, .VapDensLbFt3, HoleDia, .ValveDiaIn, VapRate, CoefIndex, ChFroth)
+                PDropFroth = OpenValvePDrop(NetRise, TrayThk, .intValveTypeNum, .VapDensLbFt3, HoleDia, .ValveDiaIn, VapRate, CoefIndex, ChFroth)
                 WeightTerm = UnitThk * .ValveMatDensLbFt3 * ThkFactor / ConstantTable.ci(242)
                 ExpFactor = Exp(ConstantTable.ci(288) + ConstantTable.ci(289) * WeightTerm)
                 If .intValveTypeNum = ConstantTable.ce(12) Then ExpFactor *= ConstantTable.ci(290)
@@ -729,7 +729,7 @@ Partial Public Class DryPressureDrop
                 ' Dimpled valves cap PDropSum at the drop for NetRiseDimple, only for UnitOpt
                 ' below ce(20).
                 If .isDimpledValve And UnitOpt < ConstantTable.ce(20) Then
-                    PDropDimple = bk(NetRiseDimple, TrayThk, .intValveTypeNum, .VapDensLbFt3, HoleDia, .ValveDiaIn, VapRate, CoefIndex, ChDimple)
+                    PDropDimple = OpenValvePDrop(NetRiseDimple, TrayThk, .intValveTypeNum, .VapDensLbFt3, HoleDia, .ValveDiaIn, VapRate, CoefIndex, ChDimple)
                     If PDropSum > PDropDimple Then PDropSum = PDropDimple
                 End If
                 If UnitNo = ConstantTable.ce(9) Then
