@@ -2,7 +2,7 @@ Imports KGTrayObjects
 
 Namespace KGTrayCalcPDrop
 Partial Public Class TrayDesignCalculator
-    Private PD As New DryPressureDrop
+    Private dryCalc As New DryPressureDrop
 
     ''' <summary>
     ''' TR-123 hydraulics of one panel into PnlRes, through CalcPDrTR1C with the liquid passing to
@@ -34,7 +34,7 @@ Partial Public Class TrayDesignCalculator
         PnlRes.ClearLiqHtInTR123 = dblKLiq / U.MtoInCFac
         PnlRes.PDropWetInTR123 = dblFric / U.MtoInCFac
         If Panel.OpenAreaSqFt > 0 Then dblFs = wT.VapRateCFS * PnlRes.rtVapFlow / Panel.OpenAreaSqFt * System.Math.Sqrt(wT.VapDensLbFt3)
-        PnlRes.PDropDryInTR123 = PD.OrificeCoef(Panel.pctOpenArea, wT.HoleDiaIn / wT.TrayThkIn, Panel.isPunchDown) * dblFs * dblFs / wT.LiqDensLbFt3
+        PnlRes.PDropDryInTR123 = dryCalc.OrificeCoef(Panel.pctOpenArea, wT.HoleDiaIn / wT.TrayThkIn, Panel.isPunchDown) * dblFs * dblFs / wT.LiqDensLbFt3
         If isTray245Only Then Exit Sub
 
         PnlRes.BackupInTR123 = dblHDcm / U.MtoInCFac
