@@ -26,22 +26,22 @@ Partial Public Class TrayDesignCalculator
         isMSD = Panel.MSDTopAreaM2 > 0
 
         CalcPDrTR1C(wT, Panel, PanelB, PnlRes, PnlResB, isValid, dblKadjust, dblKLiq, dblFric, dblDryRatio, dblPerf, dblHDcm, dblHtb, dblHDrilq,
-                    dblFrothFrac, 0, isDcmFull, Panel.GrossActiveAreaM2, dblDcmLiq, wT.SystemFactor, dblPerimM, Panel.ClearanceIn * U.MtoInCFac,
+                    dblFrothFrac, 0, isDcmFull, Panel.GrossActiveAreaM2, dblDcmLiq, wT.SystemFactor, dblPerimM, Panel.ClearanceIn * oConv.MtoInCFac,
                     dblVapLoad, dblHdcmRes, isTray245Only, isMSD)
 
         PnlRes.isTR123ResultOK = isValid
         PnlRes.isPDropTR123OK = isValid
-        PnlRes.ClearLiqHtInTR123 = dblKLiq / U.MtoInCFac
-        PnlRes.PDropWetInTR123 = dblFric / U.MtoInCFac
+        PnlRes.ClearLiqHtInTR123 = dblKLiq / oConv.MtoInCFac
+        PnlRes.PDropWetInTR123 = dblFric / oConv.MtoInCFac
         If Panel.OpenAreaSqFt > 0 Then dblFs = wT.VapRateCFS * PnlRes.rtVapFlow / Panel.OpenAreaSqFt * System.Math.Sqrt(wT.VapDensLbFt3)
         PnlRes.PDropDryInTR123 = dryCalc.OrificeCoef(Panel.pctOpenArea, wT.HoleDiaIn / wT.TrayThkIn, Panel.isPunchDown) * dblFs * dblFs / wT.LiqDensLbFt3
         If isTray245Only Then Exit Sub
 
-        PnlRes.BackupInTR123 = dblHDcm / U.MtoInCFac
-        PnlRes.TotalFrothHtInTR123 = dblHDrilq / U.MtoInCFac
+        PnlRes.BackupInTR123 = dblHDcm / oConv.MtoInCFac
+        PnlRes.TotalFrothHtInTR123 = dblHDrilq / oConv.MtoInCFac
         PnlRes.AvgFrothDensTR123 = dblHtb
         PnlRes.BtmFrothDensTR123 = dblFrothFrac
-        PnlRes.HeadLossInTR123 = dblHdcmRes / U.MtoInCFac
+        PnlRes.HeadLossInTR123 = dblHdcmRes / oConv.MtoInCFac
         PnlRes.isTR123DcmFloodOK = Not isDcmFull
         If isFirstSpacing Then dblSpacingIn = Panel.SpacingAboveIn Else dblSpacingIn = wT.SpacingBelowIn
         If dblSpacingIn + Panel.WeirHtIn > 0 Then dblPct = 100 * PnlRes.TotalFrothHtInTR123 / (dblSpacingIn + Panel.WeirHtIn)
@@ -77,7 +77,7 @@ Partial Public Class TrayDesignCalculator
     ''' </summary>
     Default Friend ReadOnly Property EqHoleDiaIn(ByVal intValveType As Short, ByVal dblUnitOpAreaFt2 As Double, ByVal dblValveDiaIn As Double) As Double
         Get
-            Return System.Math.Min(System.Math.Sqrt(4 * dblUnitOpAreaFt2 * 144 / U.Pi), dblValveDiaIn)
+            Return System.Math.Min(System.Math.Sqrt(4 * dblUnitOpAreaFt2 * 144 / oConv.Pi), dblValveDiaIn)
         End Get
     End Property
 

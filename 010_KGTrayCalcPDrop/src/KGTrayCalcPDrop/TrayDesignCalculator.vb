@@ -3,7 +3,7 @@ Imports App.Dynamic
 Namespace KGTrayCalcPDrop
 Partial Public Class TrayDesignCalculator
     Private TF As New AlleRio.TrayFunc
-    Private U As New VelteRio.UConv
+    Private oConv As New VelteRio.UConv
     Private PW As New PressureDropWetCalc
 
     '**************************************************************************
@@ -534,7 +534,7 @@ Partial Public Class TrayDesignCalculator
         Dim Interp As Double
         Dim WeirLgtM As Double = Panel.WeirLgtOutletM
         Dim AreaUDM2 As Double = PnlResB.AreaUDM2
-        Dim FlowWidthM As Double = Panel.GrossActiveAreaSqFt / Panel.FlowPathLgtFt * U.MtoFtCFac
+        Dim FlowWidthM As Double = Panel.GrossActiveAreaSqFt / Panel.FlowPathLgtFt * oConv.MtoFtCFac
         Dim DensRatio, ratVLdens, nHolePerAreaM2 As Double
         Dim openFrac As Double = Panel.pctOpenArea * ConstantTable.ci(90)
         Dim AvgAreaM2, HydDiaM, BtmAreaM2, TopAreaM2, LiqRate, DcmRate, MSDPerimM, ViscL As Double
@@ -552,8 +552,8 @@ Partial Public Class TrayDesignCalculator
                 MSDPerimM = ConstantTable.ci(17) * Panel.MSDLgtM + Panel.MSDTopWdtM + Panel.MSDBtmWdtM
                 HydDiaM = ConstantTable.ci(47) * AvgAreaM2 / MSDPerimM
             Else
-                TopAreaM2 = U.M2toFt2CFac * Panel.DcmOutTopNetAreaSqFt * PnlRes.rtDcmLiqFlow
-                BtmAreaM2 = U.M2toFt2CFac * Panel.DcmOutBtmNetAreaSqFt * PnlRes.rtDcmLiqFlow
+                TopAreaM2 = oConv.M2toFt2CFac * Panel.DcmOutTopNetAreaSqFt * PnlRes.rtDcmLiqFlow
+                BtmAreaM2 = oConv.M2toFt2CFac * Panel.DcmOutBtmNetAreaSqFt * PnlRes.rtDcmLiqFlow
                 If If(Not (TopAreaM2 <= BtmAreaM2), 1, 0) = ConstantTable.ce(1) Then
                     AvgAreaM2 = TopAreaM2
                 Else
@@ -786,7 +786,7 @@ Partial Public Class TrayDesignCalculator
                         VelExit = ConstantTable.ci(91)
                     End If
                     HeadLoss = (ConstantTable.ci(391) - Math.Exp(ConstantTable.ci(392) / KadjustM ^ ConstantTable.ci(47))) * (BtmAreaM2 / TopAreaM2) ^ ConstantTable.ci(49) * KLiqM
-                    hDcmRes = Math.Exp(ConstantTable.ci(393) * (Panel.RadiusIn * U.MtoInCFac)) / ConstantTable.ci(17) / TF.GSI * (VelExit / ConstantTable.ci(118)) ^ ConstantTable.ci(17) * MixDens / wT.LiqDensKgM3
+                    hDcmRes = Math.Exp(ConstantTable.ci(393) * (Panel.RadiusIn * oConv.MtoInCFac)) / ConstantTable.ci(17) / TF.GSI * (VelExit / ConstantTable.ci(118)) ^ ConstantTable.ci(17) * MixDens / wT.LiqDensKgM3
                     HeadAcc = ConstantTable.ci(5) / TF.GSI * VelDcm ^ ConstantTable.ci(17) * (HeadBase + HeadLoss + hDcmRes) / HydDiaM
                     HDcmM = HeadLoss + (HeadBase + hDcmRes + HeadAcc) * wT.LiqDensFact
                     VelBtm2 = VelBtm * VelBtm
@@ -832,7 +832,7 @@ Partial Public Class TrayDesignCalculator
                         End If
                         MixDens = DensEst * wT.LiqDensKgM3 + (ConstantTable.ci(3) - DensEst) * wT.VapDensKgM3
                         HeadLoss = (ConstantTable.ci(391) - Math.Exp(ConstantTable.ci(392) / KadjustM ^ ConstantTable.ci(47))) * (BtmAreaM2 / TopAreaM2) ^ ConstantTable.ci(49) * KLiqM
-                        hDcmRes = Math.Exp(ConstantTable.ci(393) * (Panel.RadiusIn * U.MtoInCFac)) / ConstantTable.ci(17) / TF.GSI * (VelExit / ConstantTable.ci(118)) ^ ConstantTable.ci(17) * MixDens / wT.LiqDensKgM3
+                        hDcmRes = Math.Exp(ConstantTable.ci(393) * (Panel.RadiusIn * oConv.MtoInCFac)) / ConstantTable.ci(17) / TF.GSI * (VelExit / ConstantTable.ci(118)) ^ ConstantTable.ci(17) * MixDens / wT.LiqDensKgM3
                         HeadAcc = ConstantTable.ci(5) / TF.GSI * VelDcm ^ ConstantTable.ci(17) * (HeadBase + HeadLoss + hDcmRes) / HydDiaM
                         HDcmM = HeadLoss + (HeadBase + hDcmRes + HeadAcc) * wT.LiqDensFact
                         If CumHeads(Pos) < HDcmM Then
