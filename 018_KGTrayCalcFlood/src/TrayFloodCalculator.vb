@@ -15,7 +15,7 @@ Public Class TrayFloodCalculator
     Private funcs As New TrayFunc
     Friend Function EvaluateFlooding(oTray As wTray, oPanel As KGTrayObjects.Panel, ByRef oPanelResults As wPnlRes, ByRef pctKER As Double, _
                                EntAreaCorrToVap As Boolean, ApplyPKMSD As Boolean, ApplyMSD As Boolean) As Boolean
-        Dim k As Short
+        Dim intPass As Short
         Dim M1 As Double
         Dim y0 As Double
         Dim dy0 As Double
@@ -132,7 +132,7 @@ Public Class TrayFloodCalculator
         dy0 = ConstantTable.ap(0)
         ErrGp = ConstantTable.ap(48)      'set lower limit for difference between Gp and y0 that must be True for an answer
         DvGppUpper = ConstantTable.ap(2)
-        k = CShort(ConstantTable.ak(1))
+        intPass = CShort(ConstantTable.ak(1))
         Do
             F03 = (ConstantTable.ap(2) - DvGpp) / DvGpp ^ (ConstantTable.ap(2) + M)
             y0 = GpExpPart / F03 - ConstantTable.ap(2)
@@ -141,14 +141,14 @@ Public Class TrayFloodCalculator
                 Exit Do
             End If
             'flag when the iteration limit is reached
-            If k = ConstantTable.ak(2) Then
+            If intPass = ConstantTable.ak(2) Then
                 ' Reaching the last pass raises the flag, which also turns on the KER calculation
                 ' below.
                 ApplyConeFact = ConstantTable.ak(1) <> 0
                 Exit Do
             End If
-            k = CShort(k + ConstantTable.ak(0))
-        Loop While k <= ConstantTable.ak(2)
+            intPass = CShort(intPass + ConstantTable.ak(0))
+        Loop While intPass <= ConstantTable.ak(2)
         ' Back-solves Gpp from the converged DvGpp using the same L2 and M as the residual, so the
         ' two formulas must stay paired.
         F03 = (ConstantTable.ap(2) - DvGpp) * DvGpp ^ (M - ConstantTable.ap(2)) / L2
