@@ -32,7 +32,7 @@ namespace GarvoNor
             double rCatch = 0;
             double Load25 = default;
             double CombLoad = default;
-            short j = default;
+            short iterSwitch = default;
             short i = default;
             double OP = 0;
 
@@ -80,7 +80,7 @@ namespace GarvoNor
                     }
                     else
                     {
-                        j = (short)p(0);
+                        iterSwitch = (short)p(0);
                         Load = t(35);
                         r = t(36);
                         offLoad = t(30);
@@ -90,7 +90,7 @@ namespace GarvoNor
                         {
                             LoadPerc = fWpDNorPro.WpNorPro(Pnl, PnlRes, Tray, t(9) - offLoad);
                             OP = t(9) - LoadPerc / t(15);
-                            if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, r, CombLoad, Load25, ref j, ref rL, ref rCatch) > p(4))
+                            if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, r, CombLoad, Load25, ref iterSwitch, ref rL, ref rCatch) > p(4))
                             {
                                 break;
                             }
@@ -151,7 +151,7 @@ namespace GarvoNor
                             else
                             {
                                 //Standard
-                                j = (short)p(0); //-intIterSwitch-
+                                iterSwitch = (short)p(0); //-intIterSwitch-
                                 Load = t(35); //-btnValveOpenPcnt and sngCatchPcnt
                                 r = t(36); //-sizeSngRange and sngCatchCalc
                                 offLoad = t(30);
@@ -161,7 +161,7 @@ namespace GarvoNor
                                 {
                                     LoadPerc = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(9) - offLoad, ref isWorking, p(4) != 0);
                                     OP = t(9) - LoadPerc / t(15);
-                                    if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, r, CombLoad, Load25, ref j, ref rL, ref rCatch) > p(4))
+                                    if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, r, CombLoad, Load25, ref iterSwitch, ref rL, ref rCatch) > p(4))
                                     {
                                         break;
                                     }
