@@ -27,7 +27,7 @@ namespace GarvoNor
             double Load = 0;
             double LoadPerc = 0;
             double offLoad = 0;
-            double r = 0;
+            double tol = 0;
             double rL = 0;
             double rCatch = 0;
             double Load25 = default;
@@ -82,7 +82,7 @@ namespace GarvoNor
                     {
                         iterSwitch = (short)p(0);
                         Load = t(35);
-                        r = t(36);
+                        tol = t(36);
                         offLoad = t(30);
                         CombLoad = t(38);
                         Load25 = t(9);
@@ -90,7 +90,7 @@ namespace GarvoNor
                         {
                             LoadPerc = fWpDNorPro.WpNorPro(Pnl, PnlRes, Tray, t(9) - offLoad);
                             OP = t(9) - LoadPerc / t(15);
-                            if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, r, CombLoad, Load25, ref iterSwitch, ref rL, ref rCatch) > p(4))
+                            if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, tol, CombLoad, Load25, ref iterSwitch, ref rL, ref rCatch) > p(4))
                             {
                                 break;
                             }
@@ -153,7 +153,7 @@ namespace GarvoNor
                                 //Standard
                                 iterSwitch = (short)p(0); //-intIterSwitch-
                                 Load = t(35); //-btnValveOpenPcnt and sngCatchPcnt
-                                r = t(36); //-sizeSngRange and sngCatchCalc
+                                tol = t(36); //-sizeSngRange and sngCatchCalc
                                 offLoad = t(30);
                                 CombLoad = t(51);
                                 Load25 = t(9);
@@ -161,7 +161,7 @@ namespace GarvoNor
                                 {
                                     LoadPerc = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(9) - offLoad, ref isWorking, p(4) != 0);
                                     OP = t(9) - LoadPerc / t(15);
-                                    if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, r, CombLoad, Load25, ref iterSwitch, ref rL, ref rCatch) > p(4))
+                                    if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, tol, CombLoad, Load25, ref iterSwitch, ref rL, ref rCatch) > p(4))
                                     {
                                         break;
                                     }
