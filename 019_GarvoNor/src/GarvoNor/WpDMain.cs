@@ -28,8 +28,8 @@ namespace GarvoNor
             double LoadPerc = 0;
             double offLoad = 0;
             double tol = 0;
-            double rL = 0;
-            double rCatch = 0;
+            double prevOffLoad = 0;
+            double prevOP = 0;
             double Load25 = default;
             double CombLoad = default;
             short iterSwitch = default;
@@ -90,7 +90,7 @@ namespace GarvoNor
                         {
                             LoadPerc = fWpDNorPro.WpNorPro(Pnl, PnlRes, Tray, t(9) - offLoad);
                             OP = t(9) - LoadPerc / t(15);
-                            if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, tol, CombLoad, Load25, ref iterSwitch, ref rL, ref rCatch) > p(4))
+                            if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, tol, CombLoad, Load25, ref iterSwitch, ref prevOffLoad, ref prevOP) > p(4))
                             {
                                 break;
                             }
@@ -161,7 +161,7 @@ namespace GarvoNor
                                 {
                                     LoadPerc = fWpDGli.ComputeLiquidLoad(Pnl, PnlRes, Tray, t(9) - offLoad, ref isWorking, p(4) != 0);
                                     OP = t(9) - LoadPerc / t(15);
-                                    if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, tol, CombLoad, Load25, ref iterSwitch, ref rL, ref rCatch) > p(4))
+                                    if (fWpDFunc.Iterate(ref offLoad, OP, ref Load, tol, CombLoad, Load25, ref iterSwitch, ref prevOffLoad, ref prevOP) > p(4))
                                     {
                                         break;
                                     }
