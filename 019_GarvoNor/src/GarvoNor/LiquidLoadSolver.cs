@@ -36,7 +36,7 @@ namespace GarvoNor
             double hroot1;
             double dhw;
             double howex;
-            double h;
+            double step;
             double z;
             double sfact;
             double vflod;
@@ -58,9 +58,9 @@ namespace GarvoNor
             // Converts gpm to the units the later ratios use; 3780 gpm gives liqflow = 1.
             liqflow = PnlRes.LiqRateGPM / 3780.0;
             iterSwitch = 0;
-            h = .25;
+            step = .25;
             temlast = 10.0;
-            // Starting guess for the iterated fraction; Iterate updates plx, h, iterSwitch, iterx and
+            // Starting guess for the iterated fraction; Iterate updates plx, step, iterSwitch, iterx and
             // itery between passes.
             plx = 0.1875;
             a101 = 0.411;
@@ -144,7 +144,7 @@ namespace GarvoNor
                     // The residual compares the computed weep with the vapour load at the current
                     // plx; Iterate returning more than 1 means converged.
                     assumedweep = 1.0 - weep / (plx * PnlRes.VapLoadCFS);
-                    if (tfunc.Iterate(ref plx, assumedweep, ref h, temlast, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0)
+                    if (tfunc.Iterate(ref plx, assumedweep, ref step, temlast, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0)
                     {
                         break;
                     }
@@ -222,7 +222,7 @@ namespace GarvoNor
                     };
 
                     vcsev = fFlowPrevPnl - vflod / (PnlRes.LiqRateGPM * plx);
-                    if ((tfunc.Iterate(ref plx, vcsev, ref h, temlast, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0))
+                    if ((tfunc.Iterate(ref plx, vcsev, ref step, temlast, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0))
                     {
                         break;
                     };
