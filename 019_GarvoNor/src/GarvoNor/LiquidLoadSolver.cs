@@ -26,7 +26,7 @@ namespace GarvoNor
             double assumedweep;
             double wsv;
             double xh;
-            double temlast;
+            double tol;
             double a101;
             double a102;
             double tcsev;
@@ -59,7 +59,7 @@ namespace GarvoNor
             liqflow = PnlRes.LiqRateGPM / 3780.0;
             iterSwitch = 0;
             step = .25;
-            temlast = 10.0;
+            tol = 10.0;
             // Starting guess for the iterated fraction; Iterate updates plx, step, iterSwitch, iterx and
             // itery between passes.
             plx = 0.1875;
@@ -144,7 +144,7 @@ namespace GarvoNor
                     // The residual compares the computed weep with the vapour load at the current
                     // plx; Iterate returning more than 1 means converged.
                     assumedweep = 1.0 - weep / (plx * PnlRes.VapLoadCFS);
-                    if (tfunc.Iterate(ref plx, assumedweep, ref step, temlast, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0)
+                    if (tfunc.Iterate(ref plx, assumedweep, ref step, tol, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0)
                     {
                         break;
                     }
@@ -222,7 +222,7 @@ namespace GarvoNor
                     };
 
                     vcsev = fFlowPrevPnl - vflod / (PnlRes.LiqRateGPM * plx);
-                    if ((tfunc.Iterate(ref plx, vcsev, ref step, temlast, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0))
+                    if ((tfunc.Iterate(ref plx, vcsev, ref step, tol, a101, a102, ref iterSwitch, ref iterx, ref itery) > 1.0))
                     {
                         break;
                     };
