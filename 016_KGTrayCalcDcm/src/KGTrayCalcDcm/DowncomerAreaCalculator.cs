@@ -110,7 +110,6 @@ namespace KGTrayCalcDcm
 
             double netArea = area + upperHeight * wuDcm.TopNetAreaSqFt;
             double totalArea = netArea + crestHeight * wuDcm.TopGrossAreaSqFt;
-            wuDcm = null;
             return totalArea;
         }
     }
