@@ -697,7 +697,7 @@ namespace DalroTia
         {
             switch (intField)
             {
-                case 21: return this[intZ] || get_isDensRatioWarning(intZ);
+                case 21: return get_isVapDensWarning(intZ) || get_isDensRatioWarning(intZ);
                 case 23: return get_isVapViscWarning(intZ);
                 case 31: return get_isLiqDensWarning(intZ) || get_isDensRatioWarning(intZ);
                 case 33: return get_isLiqViscWarning(intZ);

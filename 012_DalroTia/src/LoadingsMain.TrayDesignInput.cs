@@ -561,18 +561,13 @@ namespace DalroTia
         }
 
         /// <summary>
-        /// The indexer is exposed as isVapDensWarning. It flags a valid packing load case whose
-        /// vapour density is above 8 lb/ft3.
+        /// Flags a valid packing load case whose vapour density is above 8 lb/ft3.
         /// </summary>
-        [System.Runtime.CompilerServices.IndexerName("isVapDensWarning")]
-        private bool this[short intLoadIndex]
+        private bool get_isVapDensWarning(short intLoadIndex)
         {
-            get
-            {
-                if (mLoading.get_VapDensLbFt3(intLoadIndex, "PACK") > 8d && mLoading.isValidLoad(intLoadIndex, "PACK"))
-                    return true;
-                return false;
-            }
+            if (mLoading.get_VapDensLbFt3(intLoadIndex, "PACK") > 8d && mLoading.isValidLoad(intLoadIndex, "PACK"))
+                return true;
+            return false;
         }
 
         private bool get_isLiqDensWarning(short intLoadIndex)
