@@ -5,7 +5,6 @@ Partial Module ObdeFenMain
 	''' </summary>
 	Public Sub ImportGenericFile(ImportedData As Data.DataTable, ByVal strFileNameGenericImport As String)
 		Dim FileOutID As Short
-		Dim ii As Integer = 0
 		Dim ZoneName As String = ""
 		Dim QuoteNR As String = ""
 		strFileNameGenericImport = mTextFilesPath & "/" & strFileNameGenericImport
@@ -19,7 +18,6 @@ Partial Module ObdeFenMain
 		' quotes, so every line is written as a quoted string.
 		FileOpen(FileOutID, strFileNameGenericImport, OpenMode.Output)
 
-		Dim li As Integer = ImportedData.Columns.Count
 		For Each ROW As System.Data.DataRow In ImportedData.Rows
 			If ImportedData.Rows.IndexOf(ROW) = 0 Then
 				WriteLine(FileOutID, "VERSION = EVROVEL-DESIGN 4.8.2")
