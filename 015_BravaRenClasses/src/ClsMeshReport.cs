@@ -14,7 +14,7 @@ namespace BravaRen.Classes
         /// field in the report layout therefore stops the whole report rather than leaving one box
         /// blank.
         /// </summary>
-        public void LoadMeshReport(ReportViewer rw, LoadingsMain loadingsMain)
+        public void LoadMeshReport(ReportViewer reportViewer, LoadingsMain loadingsMain)
         {
             BravaRen.Reports.MeshReport objrep = new BravaRen.Reports.MeshReport();
 
@@ -214,8 +214,8 @@ namespace BravaRen.Classes
             // RefreshReport then renders this instance as it stands, so any field set after this
             // point would not appear until another refresh.
             InstanceReportSource instanceReportSource = new InstanceReportSource { ReportDocument = objrep };
-            rw.ReportSource = instanceReportSource;
-            rw.RefreshReport();
+            reportViewer.ReportSource = instanceReportSource;
+            reportViewer.RefreshReport();
         }
     }
 }

@@ -12,7 +12,7 @@ namespace BravaRen.Classes
         /// the [0] index throws IndexOutOfRangeException, and the cast throws if the item is not a
         /// TextBox.
         /// </summary>
-        public void LoadPackReport(ReportViewer rw, DalroTia.LoadingsMain loadingsMain)
+        public void LoadPackReport(ReportViewer reportViewer, DalroTia.LoadingsMain loadingsMain)
         {
             BravaRen.Reports.PackReport report = new BravaRen.Reports.PackReport();
 
@@ -385,8 +385,8 @@ namespace BravaRen.Classes
             // this point would not appear until the viewer is refreshed again.
             var instanceReportSource = new Telerik.Reporting.InstanceReportSource();
             instanceReportSource.ReportDocument = report;
-            rw.ReportSource = instanceReportSource;
-            rw.RefreshReport();
+            reportViewer.ReportSource = instanceReportSource;
+            reportViewer.RefreshReport();
           
         }
         /// <summary>
@@ -395,7 +395,7 @@ namespace BravaRen.Classes
         /// of packing data. Each field name must exist in the TrayResults template, or the [0]
         /// index throws.
         /// </summary>
-        public void LoadTrayResults(ReportViewer rw, DalroTia.LoadingsMain loadingsMain)
+        public void LoadTrayResults(ReportViewer reportViewer, DalroTia.LoadingsMain loadingsMain)
         {
             BravaRen.Reports.TrayResults report = new BravaRen.Reports.TrayResults();
             TextBox txtValue = new TextBox();
@@ -795,8 +795,8 @@ namespace BravaRen.Classes
             // reflects every value set above.
             var instanceReportSource = new Telerik.Reporting.InstanceReportSource();
             instanceReportSource.ReportDocument = report;
-            rw.ReportSource = instanceReportSource;
-            rw.RefreshReport();
+            reportViewer.ReportSource = instanceReportSource;
+            reportViewer.RefreshReport();
         }
     }
 }

@@ -27,7 +27,7 @@ namespace BravaRen.Classes
         /// stops the fill part-way. Values are assigned as they are, so whatever string the result
         /// holds is what the layout prints.
         /// </summary>
-        public void LoadTrayReport(ReportViewer rw, LoadingsMain loadingsMain)
+        public void LoadTrayReport(ReportViewer reportViewer, LoadingsMain loadingsMain)
         {
             // Initialize report
             TrayReport report = new TrayReport();
@@ -365,11 +365,11 @@ namespace BravaRen.Classes
 
             // The source must be assigned before refreshing. Otherwise the refresh would process
             // whatever report the viewer held before.
-            rw.ReportSource = reportSource;
+            reportViewer.ReportSource = reportSource;
             // Processing and rendering start only here. All text box values must already be set,
             // because later changes to the report object are not shown until the viewer refreshes
             // again.
-            rw.RefreshReport();
+            reportViewer.RefreshReport();
         }
 
         /// <summary>
@@ -384,7 +384,7 @@ namespace BravaRen.Classes
         /// pressure drop fields are assigned twice with the same values. The second write sets the
         /// same value, so the printed result does not change.
         /// </summary>
-        public void LoadTrayReportHPT(ReportViewer rw, LoadingsMain loadingsMain)
+        public void LoadTrayReportHPT(ReportViewer reportViewer, LoadingsMain loadingsMain)
         {
             // Initialize report
             TrayReportHPT report = new TrayReportHPT();
@@ -580,10 +580,10 @@ namespace BravaRen.Classes
 
             // This replaces any report the viewer was showing, including a standard tray report
             // from an earlier call.
-            rw.ReportSource = reportSource;
+            reportViewer.ReportSource = reportSource;
             // Rendering starts here, after every field is set. Changes made to the report after
             // this call are not shown until the viewer refreshes again.
-            rw.RefreshReport();
+            reportViewer.RefreshReport();
         }
     }
 }
