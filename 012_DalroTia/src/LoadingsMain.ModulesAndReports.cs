@@ -514,30 +514,30 @@ namespace DalroTia
         private void ResponseToCopyLoads(string strSource, string strFrom, string strTo, bool isDesign)
         {
             if (strTo == "Cancel") return;
-            short s = (short)(Conversion.Val(strSource) - 1);
+            short intSourceZone = (short)(Conversion.Val(strSource) - 1);
             int intFrom = (int)Conversion.Val(strFrom) - 1, intTo = (int)Conversion.Val(strTo) - 1;
             KGLoadings.clsLoadings p = mLoading;
-            if (s < 0 || s > 4) return;
+            if (intSourceZone < 0 || intSourceZone > 4) return;
             for (short d = (short)Math.Max(Math.Min(intFrom, intTo), 0); d <= Math.Min(Math.Max(intFrom, intTo), 4); d++)
             {
-                if (d == s) continue;
-                p.set_VapMassRateKgHr(d, "", p.get_VapMassRateKgHr(s));
-                p.set_VapDensKgM3(d, "", p.get_VapDensKgM3(s));
-                p.set_VapVisc(d, "", p.get_VapVisc(s));
-                p.set_LiqMassRateKgHr(d, "", p.get_LiqMassRateKgHr(s));
-                p.set_LiqDensKgM3(d, "", p.get_LiqDensKgM3(s));
-                p.set_LiqVisc(d, "", p.get_LiqVisc(s));
-                p.set_SurfTension(d, "", p.get_SurfTension(s));
-                p.set_pctMinLoadVap(d, p.get_pctMinLoadVap(s));
-                p.set_pctMaxLoadVap(d, p.get_pctMaxLoadVap(s));
-                p.set_pctMinLoadLiq(d, p.get_pctMinLoadLiq(s));
-                p.set_pctMaxLoadLiq(d, p.get_pctMaxLoadLiq(s));
+                if (d == intSourceZone) continue;
+                p.set_VapMassRateKgHr(d, "", p.get_VapMassRateKgHr(intSourceZone));
+                p.set_VapDensKgM3(d, "", p.get_VapDensKgM3(intSourceZone));
+                p.set_VapVisc(d, "", p.get_VapVisc(intSourceZone));
+                p.set_LiqMassRateKgHr(d, "", p.get_LiqMassRateKgHr(intSourceZone));
+                p.set_LiqDensKgM3(d, "", p.get_LiqDensKgM3(intSourceZone));
+                p.set_LiqVisc(d, "", p.get_LiqVisc(intSourceZone));
+                p.set_SurfTension(d, "", p.get_SurfTension(intSourceZone));
+                p.set_pctMinLoadVap(d, p.get_pctMinLoadVap(intSourceZone));
+                p.set_pctMaxLoadVap(d, p.get_pctMaxLoadVap(intSourceZone));
+                p.set_pctMinLoadLiq(d, p.get_pctMinLoadLiq(intSourceZone));
+                p.set_pctMaxLoadLiq(d, p.get_pctMaxLoadLiq(intSourceZone));
                 if (!isDesign) continue;
-                p.set_intPackingID(d, p.get_intPackingID(s));
-                p.set_TraySpacingM(d, p.get_TraySpacingM(s));
-                p.set_isTraySpacingF(d, p.get_isTraySpacingF(s));
-                p.set_TwrDiaM(d, "", p.get_TwrDiaM(s));
-                p.set_isTwrDiaF(d, p.get_isTwrDiaF(s));
+                p.set_intPackingID(d, p.get_intPackingID(intSourceZone));
+                p.set_TraySpacingM(d, p.get_TraySpacingM(intSourceZone));
+                p.set_isTraySpacingF(d, p.get_isTraySpacingF(intSourceZone));
+                p.set_TwrDiaM(d, "", p.get_TwrDiaM(intSourceZone));
+                p.set_isTwrDiaF(d, p.get_isTwrDiaF(intSourceZone));
             }
             isLoadChange = true;
             RefreshAllZones(true);
