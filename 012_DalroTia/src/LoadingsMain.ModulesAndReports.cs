@@ -518,26 +518,26 @@ namespace DalroTia
             int intFrom = (int)Conversion.Val(strFrom) - 1, intTo = (int)Conversion.Val(strTo) - 1;
             KGLoadings.clsLoadings p = mLoading;
             if (intSourceZone < 0 || intSourceZone > 4) return;
-            for (short d = (short)Math.Max(Math.Min(intFrom, intTo), 0); d <= Math.Min(Math.Max(intFrom, intTo), 4); d++)
+            for (short intZone = (short)Math.Max(Math.Min(intFrom, intTo), 0); intZone <= Math.Min(Math.Max(intFrom, intTo), 4); intZone++)
             {
-                if (d == intSourceZone) continue;
-                p.set_VapMassRateKgHr(d, "", p.get_VapMassRateKgHr(intSourceZone));
-                p.set_VapDensKgM3(d, "", p.get_VapDensKgM3(intSourceZone));
-                p.set_VapVisc(d, "", p.get_VapVisc(intSourceZone));
-                p.set_LiqMassRateKgHr(d, "", p.get_LiqMassRateKgHr(intSourceZone));
-                p.set_LiqDensKgM3(d, "", p.get_LiqDensKgM3(intSourceZone));
-                p.set_LiqVisc(d, "", p.get_LiqVisc(intSourceZone));
-                p.set_SurfTension(d, "", p.get_SurfTension(intSourceZone));
-                p.set_pctMinLoadVap(d, p.get_pctMinLoadVap(intSourceZone));
-                p.set_pctMaxLoadVap(d, p.get_pctMaxLoadVap(intSourceZone));
-                p.set_pctMinLoadLiq(d, p.get_pctMinLoadLiq(intSourceZone));
-                p.set_pctMaxLoadLiq(d, p.get_pctMaxLoadLiq(intSourceZone));
+                if (intZone == intSourceZone) continue;
+                p.set_VapMassRateKgHr(intZone, "", p.get_VapMassRateKgHr(intSourceZone));
+                p.set_VapDensKgM3(intZone, "", p.get_VapDensKgM3(intSourceZone));
+                p.set_VapVisc(intZone, "", p.get_VapVisc(intSourceZone));
+                p.set_LiqMassRateKgHr(intZone, "", p.get_LiqMassRateKgHr(intSourceZone));
+                p.set_LiqDensKgM3(intZone, "", p.get_LiqDensKgM3(intSourceZone));
+                p.set_LiqVisc(intZone, "", p.get_LiqVisc(intSourceZone));
+                p.set_SurfTension(intZone, "", p.get_SurfTension(intSourceZone));
+                p.set_pctMinLoadVap(intZone, p.get_pctMinLoadVap(intSourceZone));
+                p.set_pctMaxLoadVap(intZone, p.get_pctMaxLoadVap(intSourceZone));
+                p.set_pctMinLoadLiq(intZone, p.get_pctMinLoadLiq(intSourceZone));
+                p.set_pctMaxLoadLiq(intZone, p.get_pctMaxLoadLiq(intSourceZone));
                 if (!isDesign) continue;
-                p.set_intPackingID(d, p.get_intPackingID(intSourceZone));
-                p.set_TraySpacingM(d, p.get_TraySpacingM(intSourceZone));
-                p.set_isTraySpacingF(d, p.get_isTraySpacingF(intSourceZone));
-                p.set_TwrDiaM(d, "", p.get_TwrDiaM(intSourceZone));
-                p.set_isTwrDiaF(d, p.get_isTwrDiaF(intSourceZone));
+                p.set_intPackingID(intZone, p.get_intPackingID(intSourceZone));
+                p.set_TraySpacingM(intZone, p.get_TraySpacingM(intSourceZone));
+                p.set_isTraySpacingF(intZone, p.get_isTraySpacingF(intSourceZone));
+                p.set_TwrDiaM(intZone, "", p.get_TwrDiaM(intSourceZone));
+                p.set_isTwrDiaF(intZone, p.get_isTwrDiaF(intSourceZone));
             }
             isLoadChange = true;
             RefreshAllZones(true);
