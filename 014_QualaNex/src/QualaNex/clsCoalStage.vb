@@ -6,7 +6,7 @@ Imports QualaNex.QuanoTro
 Namespace QualaNex
 Partial Public Class clsCoalStage
     Private mUConv As VelteRio.UConv
-    Private dg As Short    'Stages' type
+    Private mStageType As Short    'Stages' type
     Private dh As Short    'MeteringSilo's device ID
     Private di As Double   'Sheet thickness
     Private mNoOfElements As Double   'Number of elements
@@ -29,10 +29,10 @@ Partial Public Class clsCoalStage
 
     Public Property intStageType() As Short
         Get
-            Return Me.dg
+            Return Me.mStageType
         End Get
         Set(ByVal Value As Short)
-            Me.dg = Value
+            Me.mStageType = Value
         End Set
     End Property
 
