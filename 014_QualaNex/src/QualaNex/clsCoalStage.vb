@@ -7,7 +7,7 @@ Namespace QualaNex
 Partial Public Class clsCoalStage
     Private mUConv As VelteRio.UConv
     Private mStageType As Short    'Stages' type
-    Private dh As Short    'MeteringSilo's device ID
+    Private mDeviceID As Short    'MeteringSilo's device ID
     Private di As Double   'Sheet thickness
     Private mNoOfElements As Double   'Number of elements
     Private dk As Boolean  'Sheet orientation xx (xxx is vert, is horiz.)
@@ -38,10 +38,10 @@ Partial Public Class clsCoalStage
 
     Public Property intDeviceID() As Short
         Get
-            Return Me.dh
+            Return Me.mDeviceID
         End Get
         Set(ByVal Value As Short)
-            Me.dh = Value
+            Me.mDeviceID = Value
         End Set
     End Property
     'Determines how the element-holding canisters are arranged
