@@ -8,7 +8,7 @@ Partial Public Class clsCoalStage
     Private mUConv As VelteRio.UConv
     Private mStageType As Short    'Stages' type
     Private mDeviceID As Short    'MeteringSilo's device ID
-    Private di As Double   'Sheet thickness
+    Private mThicknessM As Double   'Sheet thickness
     Private mNoOfElements As Double   'Number of elements
     Private dk As Boolean  'Sheet orientation xx (xxx is vert, is horiz.)
     Private dl As Boolean  'Plastic (o/w metal) plates are used
@@ -86,10 +86,10 @@ Partial Public Class clsCoalStage
     'Total thickness in m of sheets arranged in an applicable stage
     Public Property ThicknessM() As Double
         Get
-            Return Me.di
+            Return Me.mThicknessM
         End Get
         Set(ByVal Value As Double)
-            Me.di = Value
+            Me.mThicknessM = Value
         End Set
     End Property
     'total thickness of the sheets in ft
