@@ -10,7 +10,7 @@ Partial Public Class clsCoalStage
     Private mDeviceID As Short    'MeteringSilo's device ID
     Private mThicknessM As Double   'Sheet thickness
     Private mNoOfElements As Double   'Number of elements
-    Private dk As Boolean  'Sheet orientation xx (xxx is vert, is horiz.)
+    Private mIsSheetVertical As Boolean  'Sheet orientation xx (xxx is vert, is horiz.)
     Private dl As Boolean  'Plastic (o/w metal) plates are used
     Private dm As Double   'Inclination (LSEP only)
     Private mOutsideDiaM As Double   'Dia (Element-holding canisters)
@@ -68,10 +68,10 @@ Partial Public Class clsCoalStage
     'Determines orientation of approach flow
     Public Property isSheetVertical() As Boolean
         Get
-            Return Me.dk
+            Return Me.mIsSheetVertical
         End Get
         Set(ByVal Value As Boolean)
-            Me.dk = Value
+            Me.mIsSheetVertical = Value
         End Set
     End Property
     'Determines if plela stage is going to be used
