@@ -11,7 +11,7 @@ Partial Public Class clsCoalStage
     Private mThicknessM As Double   'Sheet thickness
     Private mNoOfElements As Double   'Number of elements
     Private mIsSheetVertical As Boolean  'Sheet orientation xx (xxx is vert, is horiz.)
-    Private dl As Boolean  'Plastic (o/w metal) plates are used
+    Private mIsPlasticMaterial As Boolean  'Plastic (o/w metal) plates are used
     Private dm As Double   'Inclination (LSEP only)
     Private mOutsideDiaM As Double   'Dia (Element-holding canisters)
     Private mLengthM As Double   'Length (Element-holding canisters)
@@ -77,10 +77,10 @@ Partial Public Class clsCoalStage
     'Determines if plela stage is going to be used
     Public Property isPlasticMaterial() As Boolean
         Get
-            Return Me.dl
+            Return Me.mIsPlasticMaterial
         End Get
         Set(ByVal Value As Boolean)
-            Me.dl = Value
+            Me.mIsPlasticMaterial = Value
         End Set
     End Property
     'Total thickness in m of sheets arranged in an applicable stage
