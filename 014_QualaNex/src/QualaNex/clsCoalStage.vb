@@ -12,7 +12,7 @@ Partial Public Class clsCoalStage
     Private mNoOfElements As Double   'Number of elements
     Private mIsSheetVertical As Boolean  'Sheet orientation xx (xxx is vert, is horiz.)
     Private mIsPlasticMaterial As Boolean  'Plastic (o/w metal) plates are used
-    Private dm As Double   'Inclination (LSEP only)
+    Private mPlateOrientationAngleDeg As Double   'Inclination (LSEP only)
     Private mOutsideDiaM As Double   'Dia (Element-holding canisters)
     Private mLengthM As Double   'Length (Element-holding canisters)
     Private mPlateSpacingM As Double   'Metal plate spacingㅡIn case of parallel-plate metal plate
@@ -116,7 +116,7 @@ Partial Public Class clsCoalStage
     'Specifies inclination of the thin same sheets (LSEP only)
     Public WriteOnly Property PlateOrientationAngleDeg() As Double
         Set(ByVal Value As Double)
-            Me.dm = Value
+            Me.mPlateOrientationAngleDeg = Value
         End Set
     End Property
     'outside dia of the canisters filled with discmists in m; called-up by the main flow-sheet
