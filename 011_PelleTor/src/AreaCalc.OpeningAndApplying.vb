@@ -46,7 +46,7 @@ Partial Public Class AreaCalc
             .isPadAngleF(intLoadIndex) = blnPadAngleF
             .intAreaElements(intLoadIndex) = dblElements
             .SetTwrDiaM(intLoadIndex) = y
-            .TwrAreaM2(intLoadIndex) = x
+            .TwrAreaM2(intLoadIndex) = TowerAreaM2
         End With
     End Sub
 #End Region
@@ -87,7 +87,7 @@ Partial Public Class AreaCalc
     ''' diameter; sector: the PadAngleDeg share of the circle; donut: the ring between the
     ''' diameter and the inner diameter.
     ''' </summary>
-    Private ReadOnly Property x() As Double
+    Private ReadOnly Property TowerAreaM2() As Double
         Get
             If blnTwrAreaF Then Return dblTwrAreaM2
             Select Case mintAreaType
@@ -106,12 +106,12 @@ Partial Public Class AreaCalc
     End Property
 
     ''' <summary>
-    ''' Tower diameter in m: for a rectangle or a typed area the diameter of the circle of area x
+    ''' Tower diameter in m: for a rectangle or a typed area the diameter of the circle of area TowerAreaM2
     ''' (the equivalent tower diameter), else the diameter entered.
     ''' </summary>
     Private ReadOnly Property y() As Double
         Get
-            If mintAreaType = 2 Or blnTwrAreaF Then Return mTrayFunc.CircleDiaCalc(x)
+            If mintAreaType = 2 Or blnTwrAreaF Then Return mTrayFunc.CircleDiaCalc(TowerAreaM2)
             Return dblTwrDiaM
         End Get
     End Property

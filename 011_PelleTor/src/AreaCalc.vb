@@ -143,7 +143,7 @@ Partial Public Class AreaCalc
     ''' </summary>
     Public ReadOnly Property TowerArea() As Double
         Get
-            TowerArea = x / mUConv.AreaConversionFactor
+            TowerArea = TowerAreaM2 / mUConv.AreaConversionFactor
         End Get
     End Property
 
