@@ -45,7 +45,7 @@ Partial Public Class AreaCalc
             .PadAngleDeg(intLoadIndex) = dblPadAngleDeg
             .isPadAngleF(intLoadIndex) = blnPadAngleF
             .intAreaElements(intLoadIndex) = dblElements
-            .SetTwrDiaM(intLoadIndex) = y
+            .SetTwrDiaM(intLoadIndex) = TowerDiaM
             .TwrAreaM2(intLoadIndex) = TowerAreaM2
         End With
     End Sub
@@ -109,7 +109,7 @@ Partial Public Class AreaCalc
     ''' Tower diameter in m: for a rectangle or a typed area the diameter of the circle of area TowerAreaM2
     ''' (the equivalent tower diameter), else the diameter entered.
     ''' </summary>
-    Private ReadOnly Property y() As Double
+    Private ReadOnly Property TowerDiaM() As Double
         Get
             If mintAreaType = 2 Or blnTwrAreaF Then Return mTrayFunc.CircleDiaCalc(TowerAreaM2)
             Return dblTwrDiaM

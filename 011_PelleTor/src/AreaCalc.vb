@@ -149,7 +149,7 @@ Partial Public Class AreaCalc
 
     Public ReadOnly Property TowerDiameter() As Double
         Get
-            TowerDiameter = y / mUConv.TwrDiaConversionFactor
+            TowerDiameter = TowerDiaM / mUConv.TwrDiaConversionFactor
         End Get
     End Property
 
