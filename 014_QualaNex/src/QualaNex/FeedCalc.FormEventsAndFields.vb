@@ -37,7 +37,7 @@ Partial Public Class FeedCalc
             .lblCaseNameP.Text = objQuote.CaseName
         End With
         isDirty = False
-        Call SetRateCase(c.OPT_Design)
+        Call SetRateCase(FeedSheetCodes.OPT_Design)
         Call SetColumnFont(0)
         frmFeedForm.Show()
     End Sub
@@ -51,8 +51,8 @@ Partial Public Class FeedCalc
     End Sub
 
     Private Sub SetRateCase(ByVal intCode As Short)
-        blnMinLoad = (intCode = c.OPT_Min)
-        blnMaxLoad = (intCode = c.OPT_Max)
+        blnMinLoad = (intCode = FeedSheetCodes.OPT_Min)
+        blnMaxLoad = (intCode = FeedSheetCodes.OPT_Max)
         With frmFeedForm
             UtFunc.SetButtonFont(.btnDes, Not (blnMinLoad Or blnMaxLoad))
             UtFunc.SetButtonFont(.btnMin, blnMinLoad)
@@ -122,7 +122,7 @@ Partial Public Class FeedCalc
     Private Sub frmFeedForm_PrintFeedReport(ByVal isPreview As Boolean) Handles frmFeedForm.PrintFeedReport
         Dim strLines As New System.Collections.Generic.List(Of String)
         Dim strValue As String = ""
-        For intTitle As Short = c.PR_strST To c.PR_MaxEntrainment
+        For intTitle As Short = FeedSheetCodes.PR_strST To FeedSheetCodes.PR_MaxEntrainment
             Dim strLine As String = ""
             For intCol As Short = 0 To clsFeedPar.ConstNTraySize - 1
                 If Me.FeedPar(intCol) <> 0 Then
@@ -301,20 +301,20 @@ Partial Public Class FeedCalc
 #End Region
 
 #Region " Field order for the arrow keys "
-    Private ReadOnly intFieldOrder() As Short = {c.FEEDTOF_NewZoneName, c.FEEDTOF_NewDescription, c.FEEDTOF_TwrDia, c.FEEDTOF_NewTwrArea, c.FEEDTOF_NewInletNozzle, c.FEEDTOF_NewOutletNozzle}
+    Private ReadOnly intFieldOrder() As Short = {FeedSheetCodes.FEEDTOF_NewZoneName, FeedSheetCodes.FEEDTOF_NewDescription, FeedSheetCodes.FEEDTOF_TwrDia, FeedSheetCodes.FEEDTOF_NewTwrArea, FeedSheetCodes.FEEDTOF_NewInletNozzle, FeedSheetCodes.FEEDTOF_NewOutletNozzle}
 
     ''' <summary> The entry field of a field code in a column. </summary>
     Private Function GetFldPtr(ByVal intFld As Short, ByVal intCol As Short) As TextBox
         Select Case intFld
-            Case c.FEEDTOF_NewDescription
+            Case FeedSheetCodes.FEEDTOF_NewDescription
                 Return Description(intCol)
-            Case c.FEEDTOF_TwrDia
+            Case FeedSheetCodes.FEEDTOF_TwrDia
                 Return TwrDia(intCol)
-            Case c.FEEDTOF_NewTwrArea
+            Case FeedSheetCodes.FEEDTOF_NewTwrArea
                 Return TwrArea(intCol)
-            Case c.FEEDTOF_NewInletNozzle
+            Case FeedSheetCodes.FEEDTOF_NewInletNozzle
                 Return InletNozzleDia(intCol)
-            Case c.FEEDTOF_NewOutletNozzle
+            Case FeedSheetCodes.FEEDTOF_NewOutletNozzle
                 Return OutletNozzleDia(intCol)
             Case Else
                 Return ZoneName(intCol)
@@ -340,7 +340,7 @@ End Class
 ''' the rate-case options (123 design, 122 min, 121 max) and the field codes are the codes frmFeed
 ''' raises; the rest only need to differ from one another.
 ''' </summary>
-Public NotInheritable Class c
+Public NotInheritable Class FeedSheetCodes
     Public Const M_KeyDown As Short = 1
     Public Const M_KeyPress As Short = 2
     Public Const M_LostFocus As Short = 5

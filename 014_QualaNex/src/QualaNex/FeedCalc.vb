@@ -221,28 +221,28 @@ Partial Public Class FeedCalc
 
         Select Case intMsg
 
-            Case c.M_KeyDown
+            Case FeedSheetCodes.M_KeyDown
 
                 ' Zone name and description set the field directly, without going through
                 ' isFocusOnMe, so no dirty flag is raised here. Their LostFocus compares old and
                 ' new text instead.
-                If intFld = c.FEEDTOF_NewZoneName Or intFld = c.FEEDTOF_NewDescription Then
+                If intFld = FeedSheetCodes.FEEDTOF_NewZoneName Or intFld = FeedSheetCodes.FEEDTOF_NewDescription Then
                     blnFocusOnMe = True
                 Else
                     Call UtFunc.vbKeyPrs(blnFocusOnMe, KeyCode, Me.GetFldPtr(intFld, intCol))
                 End If
 
-            Case c.M_KeyPress
+            Case FeedSheetCodes.M_KeyPress
                 Select Case KeyCode
-                    Case c.KEY_Escape, c.KEY_Delete
+                    Case FeedSheetCodes.KEY_Escape, FeedSheetCodes.KEY_Delete
                         isFocusOnMe = True
-                    Case c.KEY_Enter, c.KEY_DownArrow
+                    Case FeedSheetCodes.KEY_Enter, FeedSheetCodes.KEY_DownArrow
                         Me.GetPrPtr(intFld, intCol).Focus()
                         blnEditMode = False
-                    Case c.KEY_UpArrow
+                    Case FeedSheetCodes.KEY_UpArrow
                         Me.GetPtrN(intFld, intCol).Focus()
 
-                    Case c.KEY_RightArrow
+                    Case FeedSheetCodes.KEY_RightArrow
                         ' move right
 
                         If Not blnEditMode Then
@@ -255,7 +255,7 @@ Partial Public Class FeedCalc
                             End If
                         End If
 
-                    Case c.KEY_LeftArrow
+                    Case FeedSheetCodes.KEY_LeftArrow
                         ' move left
                         If Not blnEditMode Then
                             If intCol > 0 Then
@@ -265,7 +265,7 @@ Partial Public Class FeedCalc
                             End If
                         End If
 
-                    Case c.KEY_F2
+                    Case FeedSheetCodes.KEY_F2
                         ' F2 enters edit mode only when the flag is not yet raised. While in edit
                         ' mode, left and right arrows are ignored here, and Enter or Down Arrow
                         ' ends it.
@@ -275,12 +275,12 @@ Partial Public Class FeedCalc
                         End If
                 End Select
 
-            Case c.M_LostFocus
+            Case FeedSheetCodes.M_LostFocus
 
                 Call SetColumnFont(intCol)
                 objFeedPar = Me.FeedPar
                 Select Case intFld
-                    Case c.FEEDTOF_NewZoneName
+                    Case FeedSheetCodes.FEEDTOF_NewZoneName
                         ' LTrim on both sides means a change in leading spaces alone is not
                         ' treated as an edit.
                         If LTrim(objFeedPar.ZoneName(intCol)) <> LTrim(Me.ZoneName(intCol).Text) Then
@@ -288,13 +288,13 @@ Partial Public Class FeedCalc
                             isDirty = True
                         End If
 
-                    Case c.FEEDTOF_NewDescription
+                    Case FeedSheetCodes.FEEDTOF_NewDescription
                         If objFeedPar.Description(intCol) <> Me.Description(intCol).Text Then
                             objFeedPar.Description(intCol) = Me.Description(intCol).Text
                             isDirty = True
                         End If
 
-                    Case c.FEEDTOF_TwrDia
+                    Case FeedSheetCodes.FEEDTOF_TwrDia
 
                         ' The typed tower diameter is written back only while the focus flag is
                         ' raised. Otherwise leaving the field discards the text, and the next
@@ -306,14 +306,14 @@ Partial Public Class FeedCalc
                             isFocusOnMe = False
                         End If
 
-                    Case c.FEEDTOF_NewTwrArea
+                    Case FeedSheetCodes.FEEDTOF_NewTwrArea
 
                         If isFocusOnMe Then
                             objFeedPar.TwrArea(intCol) = Val(Me.TwrArea(intCol).Text)
                             isFocusOnMe = False
                         End If
 
-                    Case c.FEEDTOF_NewInletNozzle
+                    Case FeedSheetCodes.FEEDTOF_NewInletNozzle
 
                         If isFocusOnMe Then
                             objFeedPar.InletNozzleDia(intCol) = Val(Me.InletNozzleDia(intCol).Text)
@@ -321,7 +321,7 @@ Partial Public Class FeedCalc
                         End If
 
 
-                    Case c.FEEDTOF_NewOutletNozzle
+                    Case FeedSheetCodes.FEEDTOF_NewOutletNozzle
 
                         If isFocusOnMe Then
                             objFeedPar.OutletNozzleDia(intCol) = Val(Me.OutletNozzleDia(intCol).Text)
@@ -331,7 +331,7 @@ Partial Public Class FeedCalc
                 End Select
                 objFeedPar = Nothing
 
-            Case c.M_Click
+            Case FeedSheetCodes.M_Click
 
                 ' Focus moves before the pipe orientation toggles, so any LostFocus handling of
                 ' the field being left runs first.
@@ -399,103 +399,103 @@ Partial Public Class FeedCalc
 
         Select Case intTitle
 
-            Case c.PR_VapMassRate
+            Case FeedSheetCodes.PR_VapMassRate
                 strValue = Format(thisFeed.VapMassRate(intCol) * VapRate, "##,##0.00")
 
-            Case c.PR_VapDens
+            Case FeedSheetCodes.PR_VapDens
                 strValue = Format(thisFeed.VapDens(intCol), "##,##0.00")
 
-            Case c.PR_VapVolRate
+            Case FeedSheetCodes.PR_VapVolRate
                 strValue = Format(thisFeed.VapVolRate(intCol) * VapRate, "##,##0.00")
 
-            Case c.PR_VapVisc
+            Case FeedSheetCodes.PR_VapVisc
                 strValue = Format(thisFeed.VapViscCp(intCol), "##,##0.000")
 
-            Case c.PR_LiqMassRate
+            Case FeedSheetCodes.PR_LiqMassRate
                 strValue = Format(thisFeed.LiqMassRate(intCol) * LiqRate, "##,##0.00")
 
-            Case c.PR_LiqDens
+            Case FeedSheetCodes.PR_LiqDens
                 strValue = Format(thisFeed.LiqDens(intCol), "##,##0.00")
 
-            Case c.PR_LiqVolRate
+            Case FeedSheetCodes.PR_LiqVolRate
                 strValue = Format(thisFeed.LiqVolRate(intCol) * LiqRate, "##,##0.0000")
 
-            Case c.PR_STension
+            Case FeedSheetCodes.PR_STension
                 strValue = Format(thisFeed.SurfTensionDynCm2(intCol), "##,##0.00")
 
-            Case c.PR_TemperatureDia
+            Case FeedSheetCodes.PR_TemperatureDia
 
                 strValue = Format(thisFeed.TwrDia(intCol), "##,##0.00")
 
-            Case c.PR_TemperatureArea
+            Case FeedSheetCodes.PR_TemperatureArea
                 strValue = Format(thisFeed.TwrArea(intCol), "##,##0.000")
 
-            Case c.PR_InletNozzleDia
+            Case FeedSheetCodes.PR_InletNozzleDia
                 strValue = Format(thisFeed.InletNozzleDia(intCol), "##,##0.00")
 
-            Case c.PR_InletNozzleArea
+            Case FeedSheetCodes.PR_InletNozzleArea
                 strValue = Format(thisFeed.InletNozzleArea(intCol), "##,##0.000")
 
-            Case c.PR_InletNozzleVelocity
+            Case FeedSheetCodes.PR_InletNozzleVelocity
                 strValue = Format(thisFeed.InletNozzleVelocity(intCol, isMinLoad, isMaxLoad), "##,##0.00")
 
-            Case c.PR_AvgFeedDensity
+            Case FeedSheetCodes.PR_AvgFeedDensity
                 strValue = Format(thisFeed.AvgFeedDensity(intCol, isMinLoad, isMaxLoad), "##,##0.000")
 
-            Case c.PR_FeedMomentum
+            Case FeedSheetCodes.PR_FeedMomentum
                 strValue = Format(thisFeed.FeedMomentum(intCol, isMinLoad, isMaxLoad), "##,##0.00")
 
-            Case c.PR_InletDevice
+            Case FeedSheetCodes.PR_InletDevice
                 strValue = thisFeed.strInletDevice(intCol, isMinLoad, isMaxLoad)
 
-            Case c.PR_MaxDropletSize
+            Case FeedSheetCodes.PR_MaxDropletSize
                 strValue = Format(thisFeed.MaxDropletSizeMicron(intCol, isMinLoad, isMaxLoad), "##,##0.00")
 
-            Case c.PR_MinEntrainment
+            Case FeedSheetCodes.PR_MinEntrainment
                 strValue = Format(thisFeed.Entrainment(intCol, isMinLoad, isMaxLoad, True), "##,##0.00")
 
-            Case c.PR_PipeStyle
+            Case FeedSheetCodes.PR_PipeStyle
                 strValue = thisFeed.strPipeStyle(intCol)
 
-            Case c.PR_VapFroude
+            Case FeedSheetCodes.PR_VapFroude
                 strValue = Format(thisFeed.VapFroudNumber(intCol, isMinLoad, isMaxLoad), "##,##0.000")
 
-            Case c.PR_LiqFroude
+            Case FeedSheetCodes.PR_LiqFroude
                 strValue = Format(thisFeed.LiqFroudNumber(intCol, isMinLoad, isMaxLoad), "##,##0.000")
 
-            Case c.PR_FlowType
+            Case FeedSheetCodes.PR_FlowType
                 strValue = thisFeed.strFlowType(intCol, isMinLoad, isMaxLoad)
 
-            Case c.PR_InletNozzleDP
+            Case FeedSheetCodes.PR_InletNozzleDP
                 strValue = Format(thisFeed.InletNozzleDP(intCol, isMinLoad, isMaxLoad), "##,##0.00")
 
-            Case c.PR_OutletNozzleDP
+            Case FeedSheetCodes.PR_OutletNozzleDP
                 strValue = Format(thisFeed.OutletNozzleDP(intCol, isMinLoad, isMaxLoad), "##,##0.00")
 
-            Case c.PR_OutletNozzleDia
+            Case FeedSheetCodes.PR_OutletNozzleDia
                 strValue = Format(thisFeed.OutletNozzleDia(intCol), "##,##0.00")
 
-            Case c.PR_OutletNozzleArea
+            Case FeedSheetCodes.PR_OutletNozzleArea
                 strValue = Format(thisFeed.OutletNozzleArea(intCol), "##,##0.000")
 
-            Case c.PR_OutletNozzleVelocity
+            Case FeedSheetCodes.PR_OutletNozzleVelocity
                 strValue = Format(thisFeed.OutletVapVelocity(intCol, isMinLoad, isMaxLoad), "##,##0.00")
 
-            Case c.PR_EntrainmentFraction
+            Case FeedSheetCodes.PR_EntrainmentFraction
                 strValue = Format(thisFeed.EntrainmentFraction(intCol, isMinLoad, isMaxLoad) * 100, "##,##0.00")
 
-            Case c.PR_MaxEntrainment
+            Case FeedSheetCodes.PR_MaxEntrainment
                 strValue = Format(thisFeed.Entrainment(intCol, isMinLoad, isMaxLoad, False), "##,##0.00")
 
             ' Select Case True takes the first true branch, so the min load label wins if both
             ' flags are set.
-            Case c.PR_strST
+            Case FeedSheetCodes.PR_strST
                 Select Case True
                     Case isMinLoad
-                        strValue = c.sFEEDLABEL_MinLoad
+                        strValue = FeedSheetCodes.sFEEDLABEL_MinLoad
 
                     Case isMaxLoad
-                        strValue = c.sFEEDLABEL_MaxLoad
+                        strValue = FeedSheetCodes.sFEEDLABEL_MaxLoad
                     Case Else
                         strZone = Trim(thisFeed.ZoneName(intCol))
                         ' A blank zone name falls back to the column number plus one. Str adds a
@@ -504,7 +504,7 @@ Partial Public Class FeedCalc
                         strValue = strZone
                 End Select
 
-            Case c.PR_Load
+            Case FeedSheetCodes.PR_Load
                 ' add % load to each phase to the description
 
                 Select Case True
@@ -514,23 +514,23 @@ Partial Public Class FeedCalc
                         ' the liquid figure.
                         If thisFeed.pctMinLoadVap(intCol) = thisFeed.pctMinLoadLiq(intCol) Then
                             ' if the load is the same, then just display once
-                            strValue = Format(thisFeed.pctMinLoadVap(intCol), "##0.0") & c.sAreaPCT
+                            strValue = Format(thisFeed.pctMinLoadVap(intCol), "##0.0") & FeedSheetCodes.sAreaPCT
 
                         Else
                             ' if the load are not the same, then mention vapor load and liquid load separately
                             strValue = Format(thisFeed.pctMinLoadVap(intCol), "##0.0")
-                            strValue = strValue & c.sLIQUIDPORTION & Format(thisFeed.pctMinLoadLiq(intCol), "##0.0")
+                            strValue = strValue & FeedSheetCodes.sLIQUIDPORTION & Format(thisFeed.pctMinLoadLiq(intCol), "##0.0")
 
                         End If
                     Case isMaxLoad
                         If thisFeed.pctMaxLoadVap(intCol) = thisFeed.pctMaxLoadLiq(intCol) Then
                             ' if the load is the same, then just display once
-                            strValue = Format(thisFeed.pctMaxLoadVap(intCol), "##0.0") & c.sAreaPCT
+                            strValue = Format(thisFeed.pctMaxLoadVap(intCol), "##0.0") & FeedSheetCodes.sAreaPCT
 
                         Else
                             ' if the load are not the same, then mention vapor load and liquid load separately
                             strValue = Format(thisFeed.pctMaxLoadVap(intCol), "##0.0")
-                            strValue = strValue & c.sLIQUIDPORTION & Format(thisFeed.pctMaxLoadLiq(intCol), "##0.0")
+                            strValue = strValue & FeedSheetCodes.sLIQUIDPORTION & Format(thisFeed.pctMaxLoadLiq(intCol), "##0.0")
 
                         End If
 
