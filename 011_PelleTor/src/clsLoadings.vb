@@ -15,7 +15,7 @@ Namespace Global.KGLoadings
 Public Class clsLoadings
     Private mUConv As UConv
     Private mTrayFunc As TrayFunc
-    Private L(4) As LoadRecord
+    Private mLoads(4) As LoadRecord
 
     Public Delegate Sub UpdateAndCalculateEventHandler(ByVal intLIndex As Short)
     Public Event UpdateAndCalculate As UpdateAndCalculateEventHandler
@@ -40,50 +40,50 @@ Public Class clsLoadings
         mUConv = New UConv
         mTrayFunc = New TrayFunc
         For i As Short = 0 To 4
-            L(i).AreaType = 1
-            L(i).SystemFactor = 1
+            mLoads(i).AreaType = 1
+            mLoads(i).SystemFactor = 1
         Next
     End Sub
 
 #Region " Names "
     Public Property ZoneName(ByVal intLIndex As Short) As String
         Get
-            Return L(intLIndex).ZoneName
+            Return mLoads(intLIndex).ZoneName
         End Get
         Set(ByVal Value As String)
-            L(intLIndex).ZoneName = Value
+            mLoads(intLIndex).ZoneName = Value
         End Set
     End Property
     Public Property Description(ByVal intLIndex As Short) As String
         Get
-            Return L(intLIndex).Description
+            Return mLoads(intLIndex).Description
         End Get
         Set(ByVal Value As String)
-            L(intLIndex).Description = Value
+            mLoads(intLIndex).Description = Value
         End Set
     End Property
     Public Property TrayBedNo(ByVal intLIndex As Short) As String
         Get
-            Return L(intLIndex).TrayBedNo
+            Return mLoads(intLIndex).TrayBedNo
         End Get
         Set(ByVal Value As String)
-            L(intLIndex).TrayBedNo = Value
+            mLoads(intLIndex).TrayBedNo = Value
         End Set
     End Property
     Public Property strDesignName(ByVal intLIndex As Short) As String
         Get
-            Return L(intLIndex).DesignName
+            Return mLoads(intLIndex).DesignName
         End Get
         Set(ByVal Value As String)
-            L(intLIndex).DesignName = Value
+            mLoads(intLIndex).DesignName = Value
         End Set
     End Property
     Public Property strOptionName(ByVal intLIndex As Short) As String
         Get
-            Return L(intLIndex).OptionName
+            Return mLoads(intLIndex).OptionName
         End Get
         Set(ByVal Value As String)
-            L(intLIndex).OptionName = Value
+            mLoads(intLIndex).OptionName = Value
         End Set
     End Property
 #End Region
@@ -91,23 +91,23 @@ Public Class clsLoadings
 #Region " Vapor "
     Public Property VapMassRateKgHr(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).VapMassRateKgHr
+            Return mLoads(intLIndex).VapMassRateKgHr
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).VapMassRateKgHr = Value
+            mLoads(intLIndex).VapMassRateKgHr = Value
         End Set
     End Property
     Public Property VapDensKgM3(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).VapDensKgM3
+            Return mLoads(intLIndex).VapDensKgM3
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).VapDensKgM3 = Value
+            mLoads(intLIndex).VapDensKgM3 = Value
         End Set
     End Property
     Public ReadOnly Property VapDensLbFt3(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).VapDensKgM3 / mUConv.KgM3toLbFt3CFac
+            Return mLoads(intLIndex).VapDensKgM3 / mUConv.KgM3toLbFt3CFac
         End Get
     End Property
     ''' <summary>
@@ -115,29 +115,29 @@ Public Class clsLoadings
     ''' </summary>
     Public ReadOnly Property VapVolRateFt3S(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            If L(intLIndex).VapDensKgM3 <= 0 Then Return 0
-            Return L(intLIndex).VapMassRateKgHr / L(intLIndex).VapDensKgM3 / mUConv.M3HtoFt3SCFac
+            If mLoads(intLIndex).VapDensKgM3 <= 0 Then Return 0
+            Return mLoads(intLIndex).VapMassRateKgHr / mLoads(intLIndex).VapDensKgM3 / mUConv.M3HtoFt3SCFac
         End Get
     End Property
     Public Property VapVisc(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).VapViscCp
+            Return mLoads(intLIndex).VapViscCp
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).VapViscCp = Value
+            mLoads(intLIndex).VapViscCp = Value
         End Set
     End Property
     Public ReadOnly Property VapTemperatureF(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).VapTemperatureC * 1.8 + 32
+            Return mLoads(intLIndex).VapTemperatureC * 1.8 + 32
         End Get
     End Property
     Public Property PressurePsia(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).PressurePsia
+            Return mLoads(intLIndex).PressurePsia
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PressurePsia = Value
+            mLoads(intLIndex).PressurePsia = Value
         End Set
     End Property
     ''' <summary>
@@ -146,8 +146,8 @@ Public Class clsLoadings
     ''' </summary>
     Public ReadOnly Property VapDensFactor(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            If L(intLIndex).LiqDensKgM3 <= L(intLIndex).VapDensKgM3 Then Return 0
-            Return L(intLIndex).VapDensKgM3 / (L(intLIndex).LiqDensKgM3 - L(intLIndex).VapDensKgM3)
+            If mLoads(intLIndex).LiqDensKgM3 <= mLoads(intLIndex).VapDensKgM3 Then Return 0
+            Return mLoads(intLIndex).VapDensKgM3 / (mLoads(intLIndex).LiqDensKgM3 - mLoads(intLIndex).VapDensKgM3)
         End Get
     End Property
 #End Region
@@ -155,45 +155,45 @@ Public Class clsLoadings
 #Region " Liquid "
     Public Property LiqMassRateKgHr(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).LiqMassRateKgHr
+            Return mLoads(intLIndex).LiqMassRateKgHr
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).LiqMassRateKgHr = Value
+            mLoads(intLIndex).LiqMassRateKgHr = Value
         End Set
     End Property
     Public Property LiqDensKgM3(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).LiqDensKgM3
+            Return mLoads(intLIndex).LiqDensKgM3
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).LiqDensKgM3 = Value
+            mLoads(intLIndex).LiqDensKgM3 = Value
         End Set
     End Property
     Public ReadOnly Property LiqDensLbFt3(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).LiqDensKgM3 / mUConv.KgM3toLbFt3CFac
+            Return mLoads(intLIndex).LiqDensKgM3 / mUConv.KgM3toLbFt3CFac
         End Get
     End Property
     Public ReadOnly Property LiqVolRateGPM(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            If L(intLIndex).LiqDensKgM3 <= 0 Then Return 0
-            Return L(intLIndex).LiqMassRateKgHr / L(intLIndex).LiqDensKgM3 / mUConv.M3HrtoGPMCFac
+            If mLoads(intLIndex).LiqDensKgM3 <= 0 Then Return 0
+            Return mLoads(intLIndex).LiqMassRateKgHr / mLoads(intLIndex).LiqDensKgM3 / mUConv.M3HrtoGPMCFac
         End Get
     End Property
     Public Property LiqVisc(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).LiqViscCp
+            Return mLoads(intLIndex).LiqViscCp
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).LiqViscCp = Value
+            mLoads(intLIndex).LiqViscCp = Value
         End Set
     End Property
     Public Property SurfTension(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).SurfTensionDynCm
+            Return mLoads(intLIndex).SurfTensionDynCm
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).SurfTensionDynCm = Value
+            mLoads(intLIndex).SurfTensionDynCm = Value
         End Set
     End Property
 #End Region
@@ -201,34 +201,34 @@ Public Class clsLoadings
 #Region " Turndown and Rates "
     Public Property pctMinLoadVap(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).PctMinLoadVap
+            Return mLoads(intLIndex).PctMinLoadVap
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctMinLoadVap = Value
+            mLoads(intLIndex).PctMinLoadVap = Value
         End Set
     End Property
     Public Property pctMaxLoadVap(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).PctMaxLoadVap
+            Return mLoads(intLIndex).PctMaxLoadVap
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctMaxLoadVap = Value
+            mLoads(intLIndex).PctMaxLoadVap = Value
         End Set
     End Property
     Public Property pctMinLoadLiq(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).PctMinLoadLiq
+            Return mLoads(intLIndex).PctMinLoadLiq
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctMinLoadLiq = Value
+            mLoads(intLIndex).PctMinLoadLiq = Value
         End Set
     End Property
     Public Property pctMaxLoadLiq(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).PctMaxLoadLiq
+            Return mLoads(intLIndex).PctMaxLoadLiq
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctMaxLoadLiq = Value
+            mLoads(intLIndex).PctMaxLoadLiq = Value
         End Set
     End Property
     ''' <summary>
@@ -236,15 +236,15 @@ Public Class clsLoadings
     ''' </summary>
     Public ReadOnly Property rtVapRate(ByVal intLIndex As Short, ByVal isMin As Boolean, ByVal isMax As Boolean) As Double
         Get
-            If isMin Then Return L(intLIndex).PctMinLoadVap / 100
-            If isMax Then Return L(intLIndex).PctMaxLoadVap / 100
+            If isMin Then Return mLoads(intLIndex).PctMinLoadVap / 100
+            If isMax Then Return mLoads(intLIndex).PctMaxLoadVap / 100
             Return 1
         End Get
     End Property
     Public ReadOnly Property rtLiqRate(ByVal intLIndex As Short, ByVal isMin As Boolean, ByVal isMax As Boolean) As Double
         Get
-            If isMin Then Return L(intLIndex).PctMinLoadLiq / 100
-            If isMax Then Return L(intLIndex).PctMaxLoadLiq / 100
+            If isMin Then Return mLoads(intLIndex).PctMinLoadLiq / 100
+            If isMax Then Return mLoads(intLIndex).PctMaxLoadLiq / 100
             Return 1
         End Get
     End Property
@@ -253,18 +253,18 @@ Public Class clsLoadings
 #Region " Tower Area and Shape "
     Public Property intAreaType(ByVal intLIndex As Short) As Short
         Get
-            Return L(intLIndex).AreaType
+            Return mLoads(intLIndex).AreaType
         End Get
         Set(ByVal Value As Short)
-            L(intLIndex).AreaType = Value
+            mLoads(intLIndex).AreaType = Value
         End Set
     End Property
     Public Property intAreaElements(ByVal intLIndex As Short) As Short
         Get
-            Return L(intLIndex).AreaElements
+            Return mLoads(intLIndex).AreaElements
         End Get
         Set(ByVal Value As Short)
-            L(intLIndex).AreaElements = Value
+            mLoads(intLIndex).AreaElements = Value
         End Set
     End Property
     ''' <summary>
@@ -273,16 +273,16 @@ Public Class clsLoadings
     ''' </summary>
     Public Property TwrDiaM(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).TwrDiaM
+            Return mLoads(intLIndex).TwrDiaM
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).TwrDiaM = Value
-            L(intLIndex).TwrAreaM2 = mTrayFunc.CircleAreaCalc(Value)
+            mLoads(intLIndex).TwrDiaM = Value
+            mLoads(intLIndex).TwrAreaM2 = mTrayFunc.CircleAreaCalc(Value)
         End Set
     End Property
     Public WriteOnly Property SetTwrDiaM(ByVal intLIndex As Short) As Double
         Set(ByVal Value As Double)
-            L(intLIndex).TwrDiaM = Value
+            mLoads(intLIndex).TwrDiaM = Value
         End Set
     End Property
     ''' <summary>
@@ -290,82 +290,82 @@ Public Class clsLoadings
     ''' </summary>
     Public Property TwrAreaM2(ByVal intLIndex As Short, Optional ByVal intElement As Short = 0, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).TwrAreaM2
+            Return mLoads(intLIndex).TwrAreaM2
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).TwrAreaM2 = Value
+            mLoads(intLIndex).TwrAreaM2 = Value
         End Set
     End Property
     Public Property TwrAreaFt2(ByVal intLIndex As Short, Optional ByVal intElement As Short = 0, Optional ByVal strModule As String = "") As Double
         Get
-            Return L(intLIndex).TwrAreaM2 / mUConv.M2toFt2CFac
+            Return mLoads(intLIndex).TwrAreaM2 / mUConv.M2toFt2CFac
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).TwrAreaM2 = Value * mUConv.M2toFt2CFac
+            mLoads(intLIndex).TwrAreaM2 = Value * mUConv.M2toFt2CFac
         End Set
     End Property
     Public Property isTwrDiaF(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).TwrDiaF
+            Return mLoads(intLIndex).TwrDiaF
         End Get
         Set(ByVal Value As Boolean)
-            L(intLIndex).TwrDiaF = Value
+            mLoads(intLIndex).TwrDiaF = Value
         End Set
     End Property
     Public Property isTwrAreaF(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).TwrAreaF
+            Return mLoads(intLIndex).TwrAreaF
         End Get
         Set(ByVal Value As Boolean)
-            L(intLIndex).TwrAreaF = Value
+            mLoads(intLIndex).TwrAreaF = Value
         End Set
     End Property
     Public Property WidthM(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).WidthM
+            Return mLoads(intLIndex).WidthM
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).WidthM = Value
+            mLoads(intLIndex).WidthM = Value
         End Set
     End Property
     Public Property isWidthF(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).WidthF
+            Return mLoads(intLIndex).WidthF
         End Get
         Set(ByVal Value As Boolean)
-            L(intLIndex).WidthF = Value
+            mLoads(intLIndex).WidthF = Value
         End Set
     End Property
     Public Property HeightM(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).HeightM
+            Return mLoads(intLIndex).HeightM
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).HeightM = Value
+            mLoads(intLIndex).HeightM = Value
         End Set
     End Property
     Public Property isHeightF(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).HeightF
+            Return mLoads(intLIndex).HeightF
         End Get
         Set(ByVal Value As Boolean)
-            L(intLIndex).HeightF = Value
+            mLoads(intLIndex).HeightF = Value
         End Set
     End Property
     Public Property PadAngleDeg(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).PadAngleDeg
+            Return mLoads(intLIndex).PadAngleDeg
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PadAngleDeg = Value
+            mLoads(intLIndex).PadAngleDeg = Value
         End Set
     End Property
     Public Property isPadAngleF(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).PadAngleF
+            Return mLoads(intLIndex).PadAngleF
         End Get
         Set(ByVal Value As Boolean)
-            L(intLIndex).PadAngleF = Value
+            mLoads(intLIndex).PadAngleF = Value
         End Set
     End Property
     ''' <summary>
@@ -374,7 +374,7 @@ Public Class clsLoadings
     ''' </summary>
     Public ReadOnly Property isAreaSet(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).TwrAreaF Or L(intLIndex).TwrDiaF Or L(intLIndex).WidthF
+            Return mLoads(intLIndex).TwrAreaF Or mLoads(intLIndex).TwrDiaF Or mLoads(intLIndex).WidthF
         End Get
     End Property
 #End Region
@@ -406,19 +406,19 @@ Public Class clsLoadings
     ''' </summary>
     Public Property PctLiquidEntrainedInGas(ByVal intLIndex As Short, ByVal rtVap As Double, ByVal rtLiq As Double) As Double
         Get
-            If L(intLIndex).PctEntrainedLiqF Then Return L(intLIndex).PctEntrainedLiq
+            If mLoads(intLIndex).PctEntrainedLiqF Then Return mLoads(intLIndex).PctEntrainedLiq
             Return 100
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctEntrainedLiq = Value
+            mLoads(intLIndex).PctEntrainedLiq = Value
         End Set
     End Property
     Public Property isPctEntrainedLiqLoadF(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).PctEntrainedLiqF
+            Return mLoads(intLIndex).PctEntrainedLiqF
         End Get
         Set(ByVal Value As Boolean)
-            L(intLIndex).PctEntrainedLiqF = Value
+            mLoads(intLIndex).PctEntrainedLiqF = Value
         End Set
     End Property
     ''' <summary>
@@ -426,19 +426,19 @@ Public Class clsLoadings
     ''' </summary>
     Public Property EntrainedLiquidLoadGpmFt2(ByVal intLIndex As Short, ByVal rtVap As Double, ByVal rtLiq As Double) As Double
         Get
-            If L(intLIndex).EntrainedLiqLoadF Then Return L(intLIndex).EntrainedLiqLoadGpmFt2
+            If mLoads(intLIndex).EntrainedLiqLoadF Then Return mLoads(intLIndex).EntrainedLiqLoadGpmFt2
             Return LiquidLoadGPMFt2(intLIndex, rtLiq) * PctLiquidEntrainedInGas(intLIndex, rtVap, rtLiq) / 100
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).EntrainedLiqLoadGpmFt2 = Value
+            mLoads(intLIndex).EntrainedLiqLoadGpmFt2 = Value
         End Set
     End Property
     Public Property isEntrainedLiquidLoadF(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).EntrainedLiqLoadF
+            Return mLoads(intLIndex).EntrainedLiqLoadF
         End Get
         Set(ByVal Value As Boolean)
-            L(intLIndex).EntrainedLiqLoadF = Value
+            mLoads(intLIndex).EntrainedLiqLoadF = Value
         End Set
     End Property
     ''' <summary>
@@ -447,17 +447,17 @@ Public Class clsLoadings
     ''' </summary>
     Public Function PlateDPInW(ByVal dblPctOpenArea As Double, ByVal intLIndex As Short, ByVal rtVap As Double, ByVal dblAreaM2 As Double) As Double
         Dim dblHoleVelocityMS As Double
-        If dblPctOpenArea <= 0 Or dblAreaM2 <= 0 Or L(intLIndex).VapDensKgM3 <= 0 Then Return 0
-        dblHoleVelocityMS = L(intLIndex).VapMassRateKgHr * rtVap / L(intLIndex).VapDensKgM3 / 3600 / (dblAreaM2 * dblPctOpenArea / 100)
+        If dblPctOpenArea <= 0 Or dblAreaM2 <= 0 Or mLoads(intLIndex).VapDensKgM3 <= 0 Then Return 0
+        dblHoleVelocityMS = mLoads(intLIndex).VapMassRateKgHr * rtVap / mLoads(intLIndex).VapDensKgM3 / 3600 / (dblAreaM2 * dblPctOpenArea / 100)
         ' Pa to kPa, to mmHg, to inches of water.
-        Return 0.5 * L(intLIndex).VapDensKgM3 * dblHoleVelocityMS ^ 2 / 1000 * mUConv.mmHgtokPaCFac / mUConv.mmHgtoInWCFac
+        Return 0.5 * mLoads(intLIndex).VapDensKgM3 * dblHoleVelocityMS ^ 2 / 1000 * mUConv.mmHgtokPaCFac / mUConv.mmHgtoInWCFac
     End Function
     Public Property isDemisterOverLimitx(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).DemisterOverLimit
+            Return mLoads(intLIndex).DemisterOverLimit
         End Get
         Set(ByVal Value As Boolean)
-            L(intLIndex).DemisterOverLimit = Value
+            mLoads(intLIndex).DemisterOverLimit = Value
         End Set
     End Property
 #End Region
@@ -465,58 +465,58 @@ Public Class clsLoadings
 #Region " Tray and Packing Design "
     Public Property TraySpacingM(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).TraySpacingM
+            Return mLoads(intLIndex).TraySpacingM
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).TraySpacingM = Value
+            mLoads(intLIndex).TraySpacingM = Value
         End Set
     End Property
     Public Property isTraySpacingF(ByVal intLIndex As Short) As Boolean
         Get
-            Return L(intLIndex).TraySpacingF
+            Return mLoads(intLIndex).TraySpacingF
         End Get
         Set(ByVal Value As Boolean)
-            L(intLIndex).TraySpacingF = Value
+            mLoads(intLIndex).TraySpacingF = Value
         End Set
     End Property
     Public Property intPackingID(ByVal intLIndex As Short) As Short
         Get
-            Return L(intLIndex).PackingID
+            Return mLoads(intLIndex).PackingID
         End Get
         Set(ByVal Value As Short)
-            L(intLIndex).PackingID = Value
+            mLoads(intLIndex).PackingID = Value
         End Set
     End Property
     Public Property SystemFactor(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).SystemFactor
+            Return mLoads(intLIndex).SystemFactor
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).SystemFactor = Value
+            mLoads(intLIndex).SystemFactor = Value
         End Set
     End Property
     Public Property PctJetFloodDes(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).PctJetFloodDes
+            Return mLoads(intLIndex).PctJetFloodDes
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctJetFloodDes = Value
+            mLoads(intLIndex).PctJetFloodDes = Value
         End Set
     End Property
     Public Property PctSystemLimitFlood(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).PctSystemLimitFlood
+            Return mLoads(intLIndex).PctSystemLimitFlood
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctSystemLimitFlood = Value
+            mLoads(intLIndex).PctSystemLimitFlood = Value
         End Set
     End Property
     Public Property PctFlood401ConstLV(ByVal intLIndex As Short) As Double
         Get
-            Return L(intLIndex).PctFlood401ConstLV
+            Return mLoads(intLIndex).PctFlood401ConstLV
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctFlood401ConstLV = Value
+            mLoads(intLIndex).PctFlood401ConstLV = Value
         End Set
     End Property
 #End Region
@@ -526,7 +526,7 @@ Public Class clsLoadings
     ''' given, and the liquid is denser than the vapour.
     ''' </summary>
     Public Function isValidLoad(ByVal intLIndex As Short, Optional ByVal strModule As String = "") As Boolean
-        With L(intLIndex)
+        With mLoads(intLIndex)
             Return .VapMassRateKgHr > 0 And .LiqMassRateKgHr > 0 And .VapDensKgM3 > 0 And _
                    .SurfTensionDynCm > 0 And .LiqDensKgM3 > .VapDensKgM3
         End With
