@@ -12,23 +12,23 @@ Partial Public Class clsFeedPar
     Public Sub New()
         TrayFuncs = New AlleRio.TrayFunc
         UConv = New VelteRio.UConv
-        ReDim L(ConstNTraySize - 1)
+        ReDim mLoads(ConstNTraySize - 1)
     End Sub
 
 #Region " Rate case "
     ''' <summary> The factor on the design vapour rate: the min or max percentage over 100, or 1 at design. </summary>
     Public ReadOnly Property rtVapRate(ByVal intIndex As Int16, ByVal isMin As Boolean, ByVal isMax As Boolean) As Double
         Get
-            If isMin Then Return L(intIndex).PctMinLoadVap / 100
-            If isMax Then Return L(intIndex).PctMaxLoadVap / 100
+            If isMin Then Return mLoads(intIndex).PctMinLoadVap / 100
+            If isMax Then Return mLoads(intIndex).PctMaxLoadVap / 100
             Return 1
         End Get
     End Property
 
     Public ReadOnly Property rtLiqRate(ByVal intIndex As Int16, ByVal isMin As Boolean, ByVal isMax As Boolean) As Double
         Get
-            If isMin Then Return L(intIndex).PctMinLoadLiq / 100
-            If isMax Then Return L(intIndex).PctMaxLoadLiq / 100
+            If isMin Then Return mLoads(intIndex).PctMinLoadLiq / 100
+            If isMax Then Return mLoads(intIndex).PctMaxLoadLiq / 100
             Return 1
         End Get
     End Property
@@ -38,7 +38,7 @@ Partial Public Class clsFeedPar
     ''' <summary> The entered area once an area is set, else the circle of the tower diameter. </summary>
     Public ReadOnly Property TwrAreaM2(ByVal intIndex As Int16) As Double
         Get
-            If isTwrAreaSet(intIndex) Then Return L(intIndex).TwrAreaM2
+            If isTwrAreaSet(intIndex) Then Return mLoads(intIndex).TwrAreaM2
             Return TrayFuncs.CircleAreaCalc(TwrDiaM(intIndex))
         End Get
     End Property

@@ -4,14 +4,14 @@ Namespace QualaNex
 Partial Public Class clsFeedPar
     Private TrayFuncs As TrayFunc
     Private UConv As UConv
-    Private L() As FeedRecord
+    Private mLoads() As FeedRecord
 
     Public Delegate Sub UpdateAndCalculateEventHandler(ByVal intCurID As Short)
     Public Event UpdateAndCalculate As UpdateAndCalculateEventHandler
 
     ''' <summary>
-    ''' FeedRecord is a Structure, so L(i).Field = x writes into the array element itself. Copying a
-    ''' record into a local variable and changing that copy would leave L untouched.
+    ''' FeedRecord is a Structure, so mLoads(i).Field = x writes into the array element itself. Copying a
+    ''' record into a local variable and changing that copy would leave mLoads untouched.
     ''' </summary>
     Private Structure FeedRecord
         Public ZoneName As String
@@ -50,64 +50,64 @@ Partial Public Class clsFeedPar
 
 #Region " Zone Name "
     ''' <summary>
-    ''' Indexes are not range-checked here. An index outside L throws IndexOutOfRangeException.
+    ''' Indexes are not range-checked here. An index outside mLoads throws IndexOutOfRangeException.
     ''' </summary>
     Public Property ZoneName(ByVal intIndex As Int16) As String
         Get
-            ZoneName = L(intIndex).ZoneName
+            ZoneName = mLoads(intIndex).ZoneName
         End Get
         Set(ByVal Value As String)
             ' Replacing a given name marks it as changed; the first name does not.
-            If Len(L(intIndex).ZoneName) > 0 Then L(intIndex).ZoneNameChanged = True
-            L(intIndex).ZoneName = Value
+            If Len(mLoads(intIndex).ZoneName) > 0 Then mLoads(intIndex).ZoneNameChanged = True
+            mLoads(intIndex).ZoneName = Value
             RaiseEvent UpdateAndCalculate(intIndex)
         End Set
     End Property
     Public ReadOnly Property isZoneNameChanged(ByVal intIndex As Int16) As Boolean
         Get
-            isZoneNameChanged = L(intIndex).ZoneNameChanged
+            isZoneNameChanged = mLoads(intIndex).ZoneNameChanged
         End Get
     End Property
 #End Region
 #Region " Description "
     Public Property Description(ByVal intIndex As Int16) As String
         Get
-            Description = L(intIndex).Description
+            Description = mLoads(intIndex).Description
         End Get
         Set(ByVal Value As String)
-            If Len(L(intIndex).Description) > 0 Then L(intIndex).DescriptionChanged = True
-            L(intIndex).Description = Value
+            If Len(mLoads(intIndex).Description) > 0 Then mLoads(intIndex).DescriptionChanged = True
+            mLoads(intIndex).Description = Value
             RaiseEvent UpdateAndCalculate(intIndex)
         End Set
     End Property
     Public ReadOnly Property isDescriptionChanged(ByVal intIndex As Int16) As Boolean
         Get
-            isDescriptionChanged = L(intIndex).DescriptionChanged
+            isDescriptionChanged = mLoads(intIndex).DescriptionChanged
         End Get
     End Property
 #End Region
 #Region " Sort Order "
     Public ReadOnly Property SortOrder(ByVal intIndex As Int16) As Short
         Get
-            SortOrder = L(intIndex).SortOrder
+            SortOrder = mLoads(intIndex).SortOrder
         End Get
     End Property
     Public ReadOnly Property isSortOrderChanged(ByVal intIndex As Int16) As Boolean
         Get
-            isSortOrderChanged = L(intIndex).SortOrderChanged
+            isSortOrderChanged = mLoads(intIndex).SortOrderChanged
         End Get
     End Property
 #End Region
 #Region " Vapor Mass Rate "
     Public Property VapMassRateKgHr(ByVal intIndex As Int16) As Double
         Get
-            VapMassRateKgHr = L(intIndex).VapMassRateKgHr
+            VapMassRateKgHr = mLoads(intIndex).VapMassRateKgHr
         End Get
         Set(ByVal Value As Double)
             ' The load setters only store the SI value and never raise UpdateAndCalculate. Every
             ' derived property recomputes from the stored fields on each read, so nothing cached
             ' can go stale.
-            L(intIndex).VapMassRateKgHr = Value
+            mLoads(intIndex).VapMassRateKgHr = Value
         End Set
     End Property
     ''' <summary>
@@ -123,10 +123,10 @@ Partial Public Class clsFeedPar
 #Region " Liquid Mass Rate "
     Public Property LiqMassRateKgHr(ByVal intIndex As Int16) As Double
         Get
-            LiqMassRateKgHr = L(intIndex).LiqMassRateKgHr
+            LiqMassRateKgHr = mLoads(intIndex).LiqMassRateKgHr
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).LiqMassRateKgHr = Value
+            mLoads(intIndex).LiqMassRateKgHr = Value
         End Set
     End Property
     Public ReadOnly Property LiqMassRate(ByVal intIndex As Int16) As Double
@@ -138,10 +138,10 @@ Partial Public Class clsFeedPar
 #Region " Vapor Volume Rate "
     Public Property VapVolRateM3Hr(ByVal intIndex As Int16) As Double
         Get
-            VapVolRateM3Hr = L(intIndex).VapVolRateM3Hr
+            VapVolRateM3Hr = mLoads(intIndex).VapVolRateM3Hr
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).VapVolRateM3Hr = Value
+            mLoads(intIndex).VapVolRateM3Hr = Value
         End Set
     End Property
     Public ReadOnly Property VapVolRateM3S(ByVal intIndex As Int16) As Double
@@ -159,10 +159,10 @@ Partial Public Class clsFeedPar
 #Region " Liquid Volume Rate "
     Public Property LiqVolRateM3Hr(ByVal intIndex As Int16) As Double
         Get
-            LiqVolRateM3Hr = L(intIndex).LiqVolRateM3Hr
+            LiqVolRateM3Hr = mLoads(intIndex).LiqVolRateM3Hr
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).LiqVolRateM3Hr = Value
+            mLoads(intIndex).LiqVolRateM3Hr = Value
         End Set
     End Property
     Public ReadOnly Property LiqVolRateM3S(ByVal intIndex As Int16) As Double
@@ -188,10 +188,10 @@ Partial Public Class clsFeedPar
     ''' </summary>
     Default Public Property VapDensKgM3(ByVal intIndex As Int16) As Double
         Get
-            VapDensKgM3 = L(intIndex).VapDensKgM3
+            VapDensKgM3 = mLoads(intIndex).VapDensKgM3
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).VapDensKgM3 = Value
+            mLoads(intIndex).VapDensKgM3 = Value
         End Set
     End Property
 #End Region
@@ -203,60 +203,60 @@ Partial Public Class clsFeedPar
     End Property
     Public Property LiqDensKgM3(ByVal intIndex As Int16) As Double
         Get
-            LiqDensKgM3 = L(intIndex).LiqDensKgM3
+            LiqDensKgM3 = mLoads(intIndex).LiqDensKgM3
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).LiqDensKgM3 = Value
+            mLoads(intIndex).LiqDensKgM3 = Value
         End Set
     End Property
 #End Region
 #Region " Vapor Viscosity "
     Public Property VapViscCp(ByVal intIndex As Int16) As Double
         Get
-            VapViscCp = L(intIndex).VapViscCp
+            VapViscCp = mLoads(intIndex).VapViscCp
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).VapViscCp = Value
+            mLoads(intIndex).VapViscCp = Value
         End Set
     End Property
 #End Region
 #Region " Liquid Viscosity "
     Public Property LiqViscCp(ByVal intIndex As Int16) As Double
         Get
-            LiqViscCp = L(intIndex).LiqViscCp
+            LiqViscCp = mLoads(intIndex).LiqViscCp
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).LiqViscCp = Value
+            mLoads(intIndex).LiqViscCp = Value
         End Set
     End Property
 #End Region
 #Region " Pressure "
     Public Property PressureKPa(ByVal intIndex As Int16) As Double
         Get
-            PressureKPa = L(intIndex).PressureKPa
+            PressureKPa = mLoads(intIndex).PressureKPa
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).PressureKPa = Value
+            mLoads(intIndex).PressureKPa = Value
         End Set
     End Property
 #End Region
 #Region " Temperature "
     Public Property TemperatureC(ByVal intIndex As Int16) As Double
         Get
-            TemperatureC = L(intIndex).TemperatureC
+            TemperatureC = mLoads(intIndex).TemperatureC
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).TemperatureC = Value
+            mLoads(intIndex).TemperatureC = Value
         End Set
     End Property
 #End Region
 #Region " Surface Tension "
     Public Property SurfTensionDynCm2(ByVal intIndex As Int16) As Double
         Get
-            SurfTensionDynCm2 = L(intIndex).SurfTensionDynCm2
+            SurfTensionDynCm2 = mLoads(intIndex).SurfTensionDynCm2
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).SurfTensionDynCm2 = Value
+            mLoads(intIndex).SurfTensionDynCm2 = Value
         End Set
     End Property
 #End Region
@@ -266,22 +266,22 @@ Partial Public Class clsFeedPar
             InletNozzleDia = InletNozzleDiaM(intIndex) / UConv.TwrDiaConversionFactor
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).InletNozzleDiaM = Value * UConv.TwrDiaConversionFactor
-            L(intIndex).InletNozzleIdf = True
+            mLoads(intIndex).InletNozzleDiaM = Value * UConv.TwrDiaConversionFactor
+            mLoads(intIndex).InletNozzleIdf = True
             RaiseEvent UpdateAndCalculate(intIndex)
         End Set
     End Property
     Public ReadOnly Property InletNozzleDiaM(ByVal intIndex As Int16) As Double
         Get
-            InletNozzleDiaM = L(intIndex).InletNozzleDiaM
+            InletNozzleDiaM = mLoads(intIndex).InletNozzleDiaM
         End Get
     End Property
     Public Property isInletNozzleIDF(ByVal intIndex As Int16) As Boolean
         Get
-            isInletNozzleIDF = L(intIndex).InletNozzleIdf
+            isInletNozzleIDF = mLoads(intIndex).InletNozzleIdf
         End Get
         Set(ByVal Value As Boolean)
-            L(intIndex).InletNozzleIdf = Value
+            mLoads(intIndex).InletNozzleIdf = Value
         End Set
     End Property
     Public Property OutletNozzleDia(ByVal intIndex As Int16) As Double
@@ -289,22 +289,22 @@ Partial Public Class clsFeedPar
             OutletNozzleDia = OutletNozzleDiaM(intIndex) / UConv.TwrDiaConversionFactor
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).OutletNozzleDiaM = Value * UConv.TwrDiaConversionFactor
-            L(intIndex).OutletNozzleIdf = True
+            mLoads(intIndex).OutletNozzleDiaM = Value * UConv.TwrDiaConversionFactor
+            mLoads(intIndex).OutletNozzleIdf = True
             RaiseEvent UpdateAndCalculate(intIndex)
         End Set
     End Property
     Public ReadOnly Property OutletNozzleDiaM(ByVal intIndex As Int16) As Double
         Get
-            OutletNozzleDiaM = L(intIndex).OutletNozzleDiaM
+            OutletNozzleDiaM = mLoads(intIndex).OutletNozzleDiaM
         End Get
     End Property
     Public Property isOutletNozzleIDF(ByVal intIndex As Int16) As Boolean
         Get
-            isOutletNozzleIDF = L(intIndex).OutletNozzleIdf
+            isOutletNozzleIDF = mLoads(intIndex).OutletNozzleIdf
         End Get
         Set(ByVal Value As Boolean)
-            L(intIndex).OutletNozzleIdf = Value
+            mLoads(intIndex).OutletNozzleIdf = Value
         End Set
     End Property
 #End Region
@@ -326,22 +326,22 @@ Partial Public Class clsFeedPar
             TwrDia = TwrDiaM(intIndex) / UConv.TwrDiaConversionFactor
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).TwrDiaM = Value * UConv.TwrDiaConversionFactor
-            L(intIndex).TwrDiaFlag = True
+            mLoads(intIndex).TwrDiaM = Value * UConv.TwrDiaConversionFactor
+            mLoads(intIndex).TwrDiaFlag = True
             RaiseEvent UpdateAndCalculate(intIndex)
         End Set
     End Property
     Public ReadOnly Property TwrDiaM(ByVal intIndex As Int16) As Double
         Get
-            TwrDiaM = L(intIndex).TwrDiaM
+            TwrDiaM = mLoads(intIndex).TwrDiaM
         End Get
     End Property
     Public Property isTwrDiaF(ByVal intIndex As Int16) As Boolean
         Get
-            isTwrDiaF = L(intIndex).TwrDiaFlag
+            isTwrDiaF = mLoads(intIndex).TwrDiaFlag
         End Get
         Set(ByVal Value As Boolean)
-            L(intIndex).TwrDiaFlag = Value
+            mLoads(intIndex).TwrDiaFlag = Value
         End Set
     End Property
 #End Region
@@ -351,44 +351,44 @@ Partial Public Class clsFeedPar
             TwrArea = TwrAreaM2(intIndex) / UConv.AreaConversionFactor
         End Get
         Set(ByVal Value As Double)
-            L(intIndex).TwrAreaM2 = Value * UConv.AreaConversionFactor
-            L(intIndex).TwrAreaFlag = True
+            mLoads(intIndex).TwrAreaM2 = Value * UConv.AreaConversionFactor
+            mLoads(intIndex).TwrAreaFlag = True
             RaiseEvent UpdateAndCalculate(intIndex)
         End Set
     End Property
     Public Property isTwrAreaF(ByVal intIndex As Int16) As Boolean
         Get
-            isTwrAreaF = L(intIndex).TwrAreaFlag
+            isTwrAreaF = mLoads(intIndex).TwrAreaFlag
         End Get
         Set(ByVal Value As Boolean)
-            L(intIndex).TwrAreaFlag = Value
+            mLoads(intIndex).TwrAreaFlag = Value
         End Set
     End Property
     Public Property isTwrAreaSet(ByVal intIndex As Int16) As Boolean
         Get
-            isTwrAreaSet = L(intIndex).TwrAreaSet
+            isTwrAreaSet = mLoads(intIndex).TwrAreaSet
         End Get
         Set(ByVal Value As Boolean)
-            L(intIndex).TwrAreaSet = Value
+            mLoads(intIndex).TwrAreaSet = Value
         End Set
     End Property
 #End Region
 #Region " Pipe Setting "
     Public ReadOnly Property isPipeVertical(ByVal intIndex As Short) As Boolean
         Get
-            isPipeVertical = L(intIndex).PipeVertical
+            isPipeVertical = mLoads(intIndex).PipeVertical
         End Get
     End Property
     Public WriteOnly Property isPipeVerticalSet(ByVal intIndex As Short) As Boolean
         Set(ByVal Value As Boolean)
-            L(intIndex).PipeVertical = Value
+            mLoads(intIndex).PipeVertical = Value
             RaiseEvent UpdateAndCalculate(intIndex)
         End Set
     End Property
     Public ReadOnly Property strPipeStyle(ByVal intIndex As Short) As String
         Get
             Dim strTemp As String = ""
-            If L(intIndex).PipeVertical Then
+            If mLoads(intIndex).PipeVertical Then
                 strTemp = "Vertical"
             Else
                 strTemp = "Horizontal"
@@ -596,10 +596,10 @@ Partial Public Class clsFeedPar
         ' Returns the first record whose SortOrder matches, so with duplicate values the lowest
         ' index wins. The result is -1 when nothing matches.
         intSortIndex = -1
-        ' The scan covers ConstNTraySize slots, so L must hold at least that many records or the
+        ' The scan covers ConstNTraySize slots, so mLoads must hold at least that many records or the
         ' array access throws.
         For intDIndex As Short = 0 To ConstNTraySize - 1
-            If L(intDIndex).SortOrder = intSortValue Then
+            If mLoads(intDIndex).SortOrder = intSortValue Then
                 Return CShort(intDIndex)
             End If
         Next
@@ -608,40 +608,40 @@ Partial Public Class clsFeedPar
 #Region " Percent Min Load Vapor "
     Public Property pctMinLoadVap(ByVal intLIndex As Int16) As Double
         Get
-            pctMinLoadVap = L(intLIndex).PctMinLoadVap
+            pctMinLoadVap = mLoads(intLIndex).PctMinLoadVap
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctMinLoadVap = Value
+            mLoads(intLIndex).PctMinLoadVap = Value
         End Set
     End Property
 #End Region
 #Region " Percent Min Load Liquid "
     Public Property pctMinLoadLiq(ByVal intLIndex As Int16) As Double
         Get
-            pctMinLoadLiq = L(intLIndex).PctMinLoadLiq
+            pctMinLoadLiq = mLoads(intLIndex).PctMinLoadLiq
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctMinLoadLiq = Value
+            mLoads(intLIndex).PctMinLoadLiq = Value
         End Set
     End Property
 #End Region
 #Region " Percent Max Load Vapor "
     Public Property pctMaxLoadVap(ByVal intLIndex As Int16) As Double
         Get
-            pctMaxLoadVap = L(intLIndex).PctMaxLoadVap
+            pctMaxLoadVap = mLoads(intLIndex).PctMaxLoadVap
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctMaxLoadVap = Value
+            mLoads(intLIndex).PctMaxLoadVap = Value
         End Set
     End Property
 #End Region
 #Region " Percent Max Load Liquid "
     Public Property pctMaxLoadLiq(ByVal intLIndex As Int16) As Double
         Get
-            pctMaxLoadLiq = L(intLIndex).PctMaxLoadLiq
+            pctMaxLoadLiq = mLoads(intLIndex).PctMaxLoadLiq
         End Get
         Set(ByVal Value As Double)
-            L(intLIndex).PctMaxLoadLiq = Value
+            mLoads(intLIndex).PctMaxLoadLiq = Value
         End Set
     End Property
 #End Region
