@@ -600,7 +600,7 @@ Partial Public Class clsFeedPar
         ' array access throws.
         For intDIndex As Short = 0 To ConstNTraySize - 1
             If mLoads(intDIndex).SortOrder = intSortValue Then
-                Return CShort(intDIndex)
+                Return intDIndex
             End If
         Next
     End Function
