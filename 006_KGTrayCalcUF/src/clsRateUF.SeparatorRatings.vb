@@ -11,7 +11,7 @@ Partial Public Class clsRateUF
 
 #Region "Separator geometry"
     Public Function SeparatorAreaFt2(SepDiaM As Double) As Double
-        SeparatorAreaFt2 = DcmAreaM2(SepDiaM) / cv.M2toFt2CFac
+        SeparatorAreaFt2 = DcmAreaM2(SepDiaM) / UnitConv.M2toFt2CFac
     End Function
 
     ''' <summary>Rows of slots on a separator: one per 0.1 m of separator height.</summary>
@@ -28,7 +28,7 @@ Partial Public Class clsRateUF
 
     ''' <summary>C-factor of the tray on the tower area (ft/s).</summary>
     Private Function CFactorTrayFtS(Tray As wTray) As Double
-        CFactorTrayFtS = Tray.VapRateCFS * Math.Sqrt(Tray.VapDensFact) / (cv.Pi * Tray.TwrDiaFt ^ 2 / 4)
+        CFactorTrayFtS = Tray.VapRateCFS * Math.Sqrt(Tray.VapDensFact) / (UnitConv.Pi * Tray.TwrDiaFt ^ 2 / 4)
     End Function
 
     Public Function PctEntrainmentFloodDRC(Angle As Double, SpacingIn As Double, CFactorFtS As Double, LiqRateSepGPM As Double) As Double
@@ -44,7 +44,7 @@ Partial Public Class clsRateUF
     End Function
 
     Public Function PctEntrainmentFloodVNIFT(Tray As wTray, SpacingM As Double) As Double
-        PctEntrainmentFloodVNIFT = 100 * CFactorTrayFtS(Tray) / CsFloodFtS(SpacingM / cv.MtoInCFac)
+        PctEntrainmentFloodVNIFT = 100 * CFactorTrayFtS(Tray) / CsFloodFtS(SpacingM / UnitConv.MtoInCFac)
     End Function
 
     Public Function PctEntrainmentFloodLowLiquid(CFactorFtS As Double, LiqRateSepGPM As Double) As Double
@@ -69,12 +69,12 @@ Partial Public Class clsRateUF
 #Region "Liquid heads and pressure drop"
     ''' <summary>Zone 1: Francis crest of the separator's liquid over the downcomer rim (pi x D).</summary>
     Public Function LiqHeadZone1In(DcmDiaM As Double, LiqRateSepGPM As Double) As Double
-        LiqHeadZone1In = 0.75 * (LiqRateSepGPM * 0.0000630901964 / (cv.Pi * DcmDiaM)) ^ (2 / 3) / cv.MtoInCFac
+        LiqHeadZone1In = 0.75 * (LiqRateSepGPM * 0.0000630901964 / (UnitConv.Pi * DcmDiaM)) ^ (2 / 3) / UnitConv.MtoInCFac
     End Function
 
     ''' <summary>Zone 2: velocity head of the liquid in the downcomer, u^2 / 2g.</summary>
     Public Function LiqHeadZone2In(DcmDiaM As Double, LiqRateSepGPM As Double) As Double
-        LiqHeadZone2In = (LiqRateSepGPM * 0.0000630901964 / DcmAreaM2(DcmDiaM)) ^ 2 / (2 * UF.GSI) / cv.MtoInCFac
+        LiqHeadZone2In = (LiqRateSepGPM * 0.0000630901964 / DcmAreaM2(DcmDiaM)) ^ 2 / (2 * UF.GSI) / UnitConv.MtoInCFac
     End Function
 
     ''' <summary>Zone 3: both heads together.</summary>
@@ -84,7 +84,7 @@ Partial Public Class clsRateUF
 
     ''' <summary>Clear liquid: Francis crest of the tray's liquid over the tower circumference.</summary>
     Public Function UFClearLiqHtM(Tray As wTray) As Double
-        UFClearLiqHtM = 0.75 * (Tray.LiqRateM3S / (cv.Pi * Tray.TwrDiaM)) ^ (2 / 3)
+        UFClearLiqHtM = 0.75 * (Tray.LiqRateM3S / (UnitConv.Pi * Tray.TwrDiaM)) ^ (2 / 3)
     End Function
 
     ''' <summary>

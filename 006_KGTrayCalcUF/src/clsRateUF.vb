@@ -5,7 +5,7 @@ Public Class clsRateUF
 
 #Region "Unit Conversior"
     Private UF As New AlleRio.TrayFunc
-    Private cv As New VelteRio.UConv
+    Private UnitConv As New VelteRio.UConv
 #End Region
 
 
@@ -24,7 +24,7 @@ Public Class clsRateUF
             Exit Function
         End If
 
-        If TwrDiaIn >= 4000 Then NoOfSeparatorsCalcNew = Int(cc * cv.Pi * (TwrDiaIn / 25.4) ^ 2 / 4) : Exit Function
+        If TwrDiaIn >= 4000 Then NoOfSeparatorsCalcNew = Int(cc * UnitConv.Pi * (TwrDiaIn / 25.4) ^ 2 / 4) : Exit Function
         For iindex = 2 To 34
             If TwrDiaIn + 1 < JTList(iindex) Then
                 NoOfSeparatorsCalcNew = DiaList(iindex - 1)
@@ -70,7 +70,7 @@ Public Class clsRateUF
         DAl = (5.97 * (0.0554 * Math.Sin(-0.0369 * a / 57.2958) - 0.0328))
     End Function
     Public Function DcmAreaM2(DcmDiaM As Double) As Double
-        DcmAreaM2 = cv.Pi * DcmDiaM * DcmDiaM / 4
+        DcmAreaM2 = UnitConv.Pi * DcmDiaM * DcmDiaM / 4
     End Function
     '*******************************************************
     Private Function DBl(a As Double) As Double
