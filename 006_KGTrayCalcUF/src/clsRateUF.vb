@@ -38,10 +38,10 @@ Public Class clsRateUF
         Dim JTList As Object = New Object() {1, 2, 100, 200, 300, 400, 500, 600, 700, 750, 800, 900, 1000, 1100, 1200, 1300, 1400, _
                         1500, 1600, 1700, 1800, 1900, 2000, 2100, 2200, 2300, 2400, 2450, 2500, 2600, 2700, 2800, 2900, 3000, 4000}
 
-        Dim kk As Short
+        Dim intBreakpoint As Short
         TwrDiaIn = TwrDiaIn * 25.4 ' the breakpoints are in mm
-        For kk = 1 To 34
-            If TwrDiaIn + 1 < JTList(kk) And TwrDiaIn + 1 > JTList(kk) - 2 Then
+        For intBreakpoint = 1 To 34
+            If TwrDiaIn + 1 < JTList(intBreakpoint) And TwrDiaIn + 1 > JTList(intBreakpoint) - 2 Then
                 isTwrDiaUFWarning = True
                 Exit Function
             End If
