@@ -11,18 +11,18 @@ Public Sub SetPackSizes(ByVal intPackType As Short, ByVal strMaterial As String,
 	' whatever the previous call set up.
 	If intPackType < 0 Then Exit Sub
 	
-	Dim s As Short
+	Dim intItem As Short
 	
 	mPackingType = intPackType
 	
 	' Every Tag is first reset to its own index, because Tags otherwise keep the codes from the
 	' previous type. A case then only has to override the items whose size code differs from their
 	' position. For example, with the plain metal list for type 0, item 3 keeps Tag 3.
-	s = 0
+	intItem = 0
 	Do 
-		cmnuPackSize(s).Tag = s
-		s = s + 1
-	Loop While s <= 19
+		cmnuPackSize(intItem).Tag = intItem
+		intItem = intItem + 1
+	Loop While intItem <= 19
 	
 	Dim intMaxIndex As Short
 	
@@ -214,8 +214,8 @@ Public Sub SetPackSizes(ByVal intPackType As Short, ByVal strMaterial As String,
 				
 				' Runs over 0 to 6 in both branches, so plastic codes are index plus 9. Item 0
 				' gets 9 and item 6 gets 15, even when items 4 to 6 are hidden.
-				For s = 0 To 6
-					cmnuPackSize(s).Tag = s + 9
+				For intItem = 0 To 6
+					cmnuPackSize(intItem).Tag = intItem + 9
 				Next 
 			Else
 				cmnuPSize0.Text = "1"
@@ -284,8 +284,8 @@ Public Sub SetPackSizes(ByVal intPackType As Short, ByVal strMaterial As String,
 				
 				' Plastic codes are index plus 5 for items 0 to 6, so "5/8"" is 5 and "1A (EU)" is
 				' 11, even when item 6 is hidden.
-				For s = 0 To 6
-					cmnuPackSize(s).Tag = s + 5
+				For intItem = 0 To 6
+					cmnuPackSize(intItem).Tag = intItem + 5
 				Next 
 			Else
 				cmnuPSize0.Text = "5/8"""
@@ -457,14 +457,14 @@ Public Sub SetPackSizes(ByVal intPackType As Short, ByVal strMaterial As String,
 	
 	' Items 0 to intMaxIndex are shown. intMaxIndex must not exceed 19, or the index runs past the
 	' last item.
-	For s = 0 To intMaxIndex
-		cmnuPackSize(s).Visible = True
+	For intItem = 0 To intMaxIndex
+		cmnuPackSize(intItem).Visible = True
 	Next 
 	
 	' At 19 every item stays visible and nothing is hidden.
 	If intMaxIndex < 19 Then
-		For s = intMaxIndex + 1 To 19
-			cmnuPackSize(s).Visible = False
+		For intItem = intMaxIndex + 1 To 19
+			cmnuPackSize(intItem).Visible = False
 		Next 
 	End If
 End Sub
