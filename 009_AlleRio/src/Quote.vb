@@ -319,11 +319,7 @@ Public Class Quote
     End Function
 
     Function GetOutputComment(ByVal intIndex As Short) As String
-        Dim s As String
-        Dim s1 As String
-        s1 = mCaseComment(intIndex + 1) & Space(80)
-        s = Left(s1, 80)
-        GetOutputComment = s
+        GetOutputComment = Left(mCaseComment(intIndex + 1) & Space(80), 80)
     End Function
     Sub SetOutputComment(ByVal intIndex As Short, ByVal strComm As String)
         mCaseComment(intIndex + 1) = strComm
