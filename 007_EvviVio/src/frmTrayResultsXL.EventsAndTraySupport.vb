@@ -217,14 +217,14 @@ End Class
         Public Function AreaFactor(ByVal mintPasses As Short, ByVal intDcmType As Short) As Double
             AreaFactor = 1
 
-            Dim ncl As Boolean
+            Dim isTwoOrFourPasses As Boolean
 
             'Correzione per stage doppio turno
-            ncl = (mintPasses = 2) Or (mintPasses = 4)
+            isTwoOrFourPasses = (mintPasses = 2) Or (mintPasses = 4)
 
             ' The factor is 2 only for 2 or 4 passes combined with type 1, 3 or 4. Every other
             ' combination keeps 1.
-            If ncl Then
+            If isTwoOrFourPasses Then
                 If intDcmType = 1 Or intDcmType = 3 Or intDcmType = 4 Then
                     AreaFactor = 2
 
