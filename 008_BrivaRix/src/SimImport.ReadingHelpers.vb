@@ -120,7 +120,7 @@ Partial Public Class SimImport
     ''' <summary>
     ''' Adds trays to the tower up to tray intTrayNo, which becomes its number of trays.
     ''' </summary>
-    Private Sub removeS(ByVal intTrayNo As Short, ByVal twr As MainTwr)
+    Private Sub AddTraysUpTo(ByVal intTrayNo As Short, ByVal twr As MainTwr)
         Do While twr.intTrayNum < intTrayNo
             twr.SetNewTray()
         Loop

@@ -212,13 +212,13 @@ Partial Public Class SimImport
                                 ' OverflowException outside the Short range.
                                 intTrayNum = CShort(GetNumber(strariN(StateCodes.Num(1))))
 
-                                ' removeS is called every time a tray number above intTot1
+                                ' AddTraysUpTo is called every time a tray number above intTot1
                                 ' appears, before TrayD of that number is touched. Every table
                                 ' below repeats this guard, so it must stay ahead of any TrayD
                                 ' access.
                                 If intTrayNum > intTot1 Then
                                     intTot1 = intTrayNum
-                                    removeS(intTrayNum, sc(intTwrNum))
+                                    AddTraysUpTo(intTrayNum, sc(intTwrNum))
                                 End If
 
                                 ' Rows whose first field fails the StateCodes.Num(0) check are
@@ -286,7 +286,7 @@ Partial Public Class SimImport
 
                                         If intTrayNum > intTot1 Then
                                             intTot1 = intTrayNum
-                                            removeS(intTrayNum, sc(intTwrNum))
+                                            AddTraysUpTo(intTrayNum, sc(intTwrNum))
                                         End If
 
                                         If intTrayNum > StateCodes.Num(0) Then
@@ -414,7 +414,7 @@ Partial Public Class SimImport
 
                                     If intTrayNum > intTot1 Then
                                         intTot1 = intTrayNum
-                                        removeS(intTrayNum, sc(intTwrNum))
+                                        AddTraysUpTo(intTrayNum, sc(intTwrNum))
                                     End If
 
                                     If intTrayNum > StateCodes.Num(0) Then
@@ -472,7 +472,7 @@ Partial Public Class SimImport
                             intTrayNum = CShort(GetNumber(Left(Right(strLine, Len(strLine) - StateCodes.Num(53)), StateCodes.Num(107))))
                             If intTrayNum > intTot1 Then
                                 intTot1 = intTrayNum
-                                removeS(intTrayNum, sc(intTwrNum))
+                                AddTraysUpTo(intTrayNum, sc(intTwrNum))
                             End If
 
                             ' A tray can take two feed names: the first goes into VapFeedName
@@ -499,7 +499,7 @@ Partial Public Class SimImport
 
                                 If intTrayNum > intTot1 Then
                                     intTot1 = intTrayNum
-                                    removeS(intTrayNum, sc(intTwrNum))
+                                    AddTraysUpTo(intTrayNum, sc(intTwrNum))
                                 End If
 
                                 If intTrayNum > StateCodes.Num(0) And Len(strariN(StateCodes.Num(1))) > StateCodes.Num(0) Then
