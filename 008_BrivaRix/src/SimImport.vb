@@ -1578,14 +1578,14 @@ Partial Public Class SimImport
                             End If
 
                             msglTrayNoLoad = StateCodes.Num(0) <> 0
-                            ' Rows classified as StateCodes.Num(117) are passed to getStm as
+                            ' Rows classified as StateCodes.Num(117) are passed to SetTrayStreamName as
                             ' feeds; all other rows are products.
                             If intCaseStatus = StateCodes.Num(117) Then msglTrayNoLoad = StateCodes.Num(1) <> 0
                             twr = newSimCase(intTot2)
                             intTrayNum = CShort(Val(strariN(StateCodes.Num(107))))
                             If intTrayNum > StateCodes.Num(0) Then
                                 If intFlowStripNum = StateCodes.Num(0) Then
-                                    getStm(msglTrayNoLoad, twr.TrayD(intTrayNum))
+                                    SetTrayStreamName(msglTrayNoLoad, twr.TrayD(intTrayNum))
                                 Else
                                     ' The report numbers stripper trays after the main tower,
                                     ' so subtracting MainTwrBasTray gives the stripper-local
@@ -1593,7 +1593,7 @@ Partial Public Class SimImport
                                     ' MainTwrBasTray is 20, report tray 22 becomes stripper
                                     ' tray 2.
                                     intTrayNum = intTrayNum - twr(intFlowStripNum).MainTwrBasTray
-                                    getStm(msglTrayNoLoad, twr(intFlowStripNum)(intTrayNum))
+                                    SetTrayStreamName(msglTrayNoLoad, twr(intFlowStripNum)(intTrayNum))
                                 End If
                                 intTemp2 = newSimCase.intFindStream(strariN(StateCodes.Num(145)), StateCodes.Num(1) <> 0)
                             End If
@@ -2633,7 +2633,7 @@ Partial Public Class SimImport
     ''' liquid slot, otherwise to Feed2Name. Products go to the water, vapor or liquid slot. A
     ''' later name in the same slot replaces the earlier one.
     ''' </summary>
-    Private Sub getStm(ByVal msgFeed As Boolean, ByRef trayTemp As TrayPar)
+    Private Sub SetTrayStreamName(ByVal msgFeed As Boolean, ByRef trayTemp As TrayPar)
         'Sets the feed or product stream names of a tray
         With trayTemp
             If msgFeed Then
