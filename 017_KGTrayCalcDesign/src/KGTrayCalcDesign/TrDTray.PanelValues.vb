@@ -134,7 +134,8 @@ Partial Public Class TrDTray
             startPitch = ConstantTable.DoubleValue(468)
             grossArea = .GrossActiveAreaSqFt * _unitConverter.M2toFt2CFac
             ' Every division by grossArea and activeArea below lies inside the Else. A gross area
-            ' equal to this constant sets only the error text and leaves the panel untouched.
+            ' equal to this constant sets the error text, marks the units not OK and leaves the
+            ' panel untouched.
             If grossArea = ConstantTable.DoubleValue(0) Then
                 _errorMessage = ResourceLoader.LookupString(10532)
                 _isUnitsOK = False
