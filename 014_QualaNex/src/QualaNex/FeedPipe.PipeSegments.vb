@@ -472,7 +472,7 @@ ExitProc:
             MPVertLgtAbvTrgh = Pow(MPVertLgtAbvTrgh, 2)
         End If
 
-        MaxTopWidth = TroughWidthM(intDIndex, intSIndex) / _unitConverter.MtoInCFac / 2 - Sqrt(SquaredValue - MPVertLgtAbvTrgh)
+        MaxTopWidth = TroughWidthM(intDIndex, intSIndex) / _unitConverter.MtoInCFac / 2 - Sqrt(Max(SquaredValue - MPVertLgtAbvTrgh, 0))
 
         blnMaxTopWidthNeg = MaxTopWidth < 0
         If blnMaxTopWidthNeg Then
