@@ -128,5 +128,27 @@ namespace CsTests
             Assert.True(pctWeepRT > 10 && pctWeepRT < 100);
             Assert.True(pctVapCT < 100 && pctVapRT > 100);
         }
+
+        public static T GenericEcho<T>(T value) => value;
+
+        public static string GenericName<T>(int n) => typeof(T).Name + n;
+
+        /// <summary>The part's internal binder for a return type and the type arguments of a generic method.</summary>
+        private static System.Reflection.Binder GenericBinder(Type returnType, params Type[] typeArguments) =>
+            (System.Reflection.Binder)Activator.CreateInstance(typeof(KGTrayCalcDcm.DcFMain).Assembly.GetType("App.Resources.GenericMethodBinder", true), returnType, typeArguments);
+
+        /// <summary>
+        /// A generic method invoked through GenericMethodBinder with its type arguments runs as the
+        /// method made with them, whether its parameters use the type argument or not.
+        /// </summary>
+        [Fact]
+        public void GenericMethodBinderInvokesTheConstructedMethod()
+        {
+            const System.Reflection.BindingFlags flags = System.Reflection.BindingFlags.InvokeMethod | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.Static;
+            var echo = GenericBinder(typeof(string), typeof(string));
+            Assert.Equal("abc", typeof(DcmWeepTests).InvokeMember(nameof(GenericEcho), flags, echo, null, new object[] { "abc" }));
+            var name = GenericBinder(typeof(string), typeof(double));
+            Assert.Equal("Double3", typeof(DcmWeepTests).InvokeMember(nameof(GenericName), flags, name, null, new object[] { 3 }));
+        }
     }
 }

@@ -97,11 +97,25 @@ namespace App.Resources
                                                 String[] names,
                                                 out object state)
         {
-            foreach (MethodBase method in match)
+            foreach (MethodBase candidate in match)
             {
+                MethodBase method = candidate;
                 ParameterInfo[] parameters = method.GetParameters();
 
                 if (_genericType != method.IsGenericMethodDefinition) continue;
+
+                if (_genericType)
+                {
+                    try
+                    {
+                        method = ((MethodInfo)method).MakeGenericMethod(_typeArguments);
+                    }
+                    catch (Exception)
+                    {
+                        continue;
+                    }
+                    parameters = method.GetParameters();
+                }
 
                 // Compare parameters
                 if (!CheckArgument(parameters, args)) continue;
