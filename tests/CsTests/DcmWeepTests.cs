@@ -133,22 +133,25 @@ namespace CsTests
 
         public static string GenericName<T>(int n) => typeof(T).Name + n;
 
-        /// <summary>The part's internal binder for a return type and the type arguments of a generic method.</summary>
-        private static System.Reflection.Binder GenericBinder(Type returnType, params Type[] typeArguments) =>
-            (System.Reflection.Binder)Activator.CreateInstance(typeof(KGTrayCalcDcm.DcFMain).Assembly.GetType("App.Resources.GenericMethodBinder", true), returnType, typeArguments);
+        /// <summary>An internal binder (016's or 003's) for a return type and the type arguments of a generic method.</summary>
+        private static System.Reflection.Binder GenericBinder(Type binderType, Type returnType, params Type[] typeArguments) =>
+            (System.Reflection.Binder)Activator.CreateInstance(binderType, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.NonPublic, null, new object[] { returnType, typeArguments }, null);
 
         /// <summary>
-        /// A generic method invoked through GenericMethodBinder with its type arguments runs as the
+        /// A generic method invoked through GenericMethodBinder or TypeMatchBinder with its type arguments runs as the
         /// method made with them, whether its parameters use the type argument or not.
         /// </summary>
         [Fact]
         public void GenericMethodBinderInvokesTheConstructedMethod()
         {
             const System.Reflection.BindingFlags flags = System.Reflection.BindingFlags.InvokeMethod | System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.Static;
-            var echo = GenericBinder(typeof(string), typeof(string));
-            Assert.Equal("abc", typeof(DcmWeepTests).InvokeMember(nameof(GenericEcho), flags, echo, null, new object[] { "abc" }));
-            var name = GenericBinder(typeof(string), typeof(double));
-            Assert.Equal("Double3", typeof(DcmWeepTests).InvokeMember(nameof(GenericName), flags, name, null, new object[] { 3 }));
+            foreach (var binderType in new[] { typeof(KGTrayCalcDcm.DcFMain).Assembly.GetType("App.Resources.GenericMethodBinder", true), typeof(VelteRio.UConv).Assembly.GetType("App.Binding.TypeMatchBinder", true) })
+            {
+                var echo = GenericBinder(binderType, typeof(string), typeof(string));
+                Assert.Equal("abc", typeof(DcmWeepTests).InvokeMember(nameof(GenericEcho), flags, echo, null, new object[] { "abc" }));
+                var name = GenericBinder(binderType, typeof(string), typeof(double));
+                Assert.Equal("Double3", typeof(DcmWeepTests).InvokeMember(nameof(GenericName), flags, name, null, new object[] { 3 }));
+            }
         }
     }
 }

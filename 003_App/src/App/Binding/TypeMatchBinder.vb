@@ -40,6 +40,14 @@ Friend NotInheritable Class TypeMatchBinder
             Select Case _isGeneric = candidate.IsGenericMethodDefinition
                 Case True
                     Dim parameters() As ParameterInfo
+                    Select Case _isGeneric
+                        Case True
+                            Try
+                                candidate = DirectCast(candidate, MethodInfo).MakeGenericMethod(_typeArguments)
+                            Catch
+                                Continue For
+                            End Try
+                    End Select
                     parameters = candidate.GetParameters()
                     Select Case ArgumentsMatch(parameters, args)
                         Case True
