@@ -311,7 +311,7 @@ Partial Public Class TrDTray
                         End If
                     End If
                 End If                                                              'Fixed pct Coverage
-                ' The flexipro path ends at the first pass that leaves no design error, raising
+                ' The flexipro path ends at the first pass that leaves a design error, raising
                 ' DesignUpdate only for ctrlSetIndex 1.
                 UpdatePanelValues(ctrlSetIndex, FirstPanel, False)
                 If _isUnitsOK = False Then
@@ -698,7 +698,7 @@ Partial Public Class TrDTray
             End If
 
             ' This follows the same early-exit pattern as the flexipro path: passes run panel by
-            ' panel and the method ends at the first pass that clears the design error.
+            ' panel and the method ends at the first pass that leaves a design error.
             ApplyDesignToPanel(ctrlSetIndex, FirstPanel, False)
             If _isUnitsOK = False Then
                 If ctrlSetIndex = 1 Then
@@ -941,8 +941,8 @@ Partial Public Class TrDTray
                                 CapSizeDim.IsFlagged = savedCapSizeFlag
                             End If
                         End If
-                        ' ProcessDesignUpdate runs only after every earlier pass has left a design
-                        ' error in place.
+                        ' ProcessDesignUpdate runs only after every earlier pass has left no design
+                        ' error.
                         ProcessDesignUpdate(ctrlSetIndex, False)
                         If isFlexiproTray And ispctOpenAreaF = False Then
                             FirstPanel.ispctOpenAreaF = ispctOpenAreaFBeforeFixedVFATLH
