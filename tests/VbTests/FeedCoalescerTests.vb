@@ -183,6 +183,15 @@ Public Class FeedCoalescerTests
     End Sub
 
     <Fact>
+    Public Sub CoalescerCartridgeBedIsTheDefaultInchesThick()
+        Dim stage As New clsCoalStage
+        stage.intStageType = 4 ' fibre cartridges
+        stage.ThicknessM = QuanoTro.DefaultBedThickIn * 0.0254
+        Assert.Equal(stage.TotalThicknessFt, stage.BedThicknessFt, 9)
+        Assert.Equal(stage.TotalThickness, stage.BedThickness, 9)
+    End Sub
+
+    <Fact>
     Public Sub FiberBedGivesAreaVelocityAndPressureDropForItsElements()
         Dim load As New KGLoadings.clsLoadings
         load.VapMassRateKgHr(0) = 20000

@@ -214,7 +214,7 @@ Partial Public Class clsCoalStage
     End Property
     Public ReadOnly Property BedThicknessFt() As Double
         Get
-            Return DefaultBedThickIn / mUConv.MtoInCFac
+            Return DefaultBedThickIn * mUConv.MtoInCFac / mUConv.MtoFtCFac
         End Get
     End Property
     'Removal efficiency in %
