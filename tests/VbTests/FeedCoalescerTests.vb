@@ -183,12 +183,19 @@ Public Class FeedCoalescerTests
     End Sub
 
     <Fact>
-    Public Sub CoalescerCartridgeBedIsTheDefaultInchesThick()
+    Public Sub CoalescerStagesTakeTheirInchSizesInFeet()
         Dim stage As New clsCoalStage
         stage.intStageType = 4 ' fibre cartridges
         stage.ThicknessM = QuanoTro.DefaultBedThickIn * 0.0254
         Assert.Equal(stage.TotalThicknessFt, stage.BedThicknessFt, 9)
         Assert.Equal(stage.TotalThickness, stage.BedThickness, 9)
+        ' Wire (inches) and fibre (microns) stages of one thickness: the pressure drop goes with
+        ' the surface area squared, so with the diameter ratio squared.
+        Dim wire As New clsCoalStage
+        wire.intStageType = 1
+        wire.ThicknessM = stage.ThicknessM
+        Dim dblRatio As Double = QuanoTro.MeshTable(0, 0) * 0.0254 / (QuanoTro.DefaultFiberDiaMic / 1000000.0)
+        Assert.Equal(dblRatio ^ 2, stage.PressureDrop(0.2, 50, 1) / wire.PressureDrop(0.2, 50, 1), 6)
     End Sub
 
     <Fact>

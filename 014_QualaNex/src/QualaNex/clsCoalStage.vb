@@ -183,7 +183,7 @@ Partial Public Class clsCoalStage
         Get
             ' intDeviceID selects the MeshTable row, so it must be set to a valid device before
             ' this is read.
-            Return MeshTable(intDeviceID, TD_WireDia) / mUConv.MtoInCFac / mUConv.MtoFtCFac
+            Return MeshTable(intDeviceID, TD_WireDia) * mUConv.MtoInCFac / mUConv.MtoFtCFac
         End Get
     End Property
     'bulk density of the discmists
