@@ -228,9 +228,9 @@ Partial Public Class clsFBED
             If Me.isInnerElementHtFx(intDIndex) Then
                 Return Me._designs(intDIndex).InnerElementHeight
             Else
-                ' Without a fixed inner height the inner element takes the outer element's height,
-                ' using the design's base element count as the device ID.
-                Return Me.ElementHtMx(intDIndex, Me.intBaseNoOfElements(intDIndex))
+                ' Without a fixed inner height the inner element takes the outer element's height
+                ' for the design's device.
+                Return Me.ElementHtMx(intDIndex, Me.intDeviceIDx(intDIndex))
             End If
         End Get
     End Property
