@@ -14,7 +14,7 @@ Public Class clsRateUF
     Public Function NoOfSeparatorsCalcNew(TwrDiaIn As Double) As Double
         Dim JTList As Object = New Object() {1, 2, 100, 200, 300, 400, 500, 600, 700, 750, 800, 900, 1000, 1100, 1200, 1300, 1400, _
                         1500, 1600, 1700, 1800, 1900, 2000, 2100, 2200, 2300, 2400, 2450, 2500, 2600, 2700, 2800, 2900, 3000, 4000}
-        Dim DiaList As Object = New Object() {1, 2, 0, 1, 2, 3, 4, 5, 6, 7, 8, 10, 12, 14, 16, 18, 20, 22, 24, 26, 28, 30, 32, 34, 36, 38, 39, 40, 42, 44, 46, 48, 12, 60, 0}
+        Dim DiaList As Object = New Object() {1, 2, 0, 1, 2, 3, 4, 5, 6, 7, 8, 10, 12, 14, 16, 18, 20, 22, 24, 26, 28, 30, 32, 34, 36, 38, 39, 40, 42, 44, 46, 48, 50, 60, 0}
         Const cc As Double = 0.006
         Dim iindex As Short
         TwrDiaIn = TwrDiaIn * 25.4 ' the breakpoints are in mm

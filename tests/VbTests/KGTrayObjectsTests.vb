@@ -97,6 +97,7 @@ Public Class KGTrayObjectsTests
         Dim rate As New KGTrayCalcUF.clsRateUF
         Assert.Equal(32.0, rate.NoOfSeparatorsCalcNew(2000 / 25.4))
         Assert.Equal(2.0, rate.NoOfSeparatorsCalcNew(0.01))
+        Assert.Equal(50.0, rate.NoOfSeparatorsCalcNew(2950 / 25.4))
         Assert.True(rate.isTwrDiaUFWarning(1998.5 / 25.4))
         Assert.False(rate.isTwrDiaUFWarning(1950 / 25.4))
         Assert.Equal(0.35, rate.SeparatorHtMCalc(0.6), 9)
