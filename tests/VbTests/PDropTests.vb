@@ -90,6 +90,23 @@ Public Class PDropTests
         If strKind = "kittel" Or strKind = "provalve" Then Assert.True(dblDry(1) > dblDry(0))
     End Sub
 
+    ''' <summary>
+    ''' The valve F-factor, worked in ft/s and lb/ft3, reads back in metric as the tray's m3/s over
+    ''' the open area times the root of the kg/m3 density.
+    ''' </summary>
+    <Fact>
+    Public Sub ValveFFactorReadsBackInMetric()
+        Dim t As wTray = MakeTray(0, 20000, 50000)
+        Dim p As Panel = MakePanel(2)
+        Dim r As wPnlRes = MakeResults()
+        r.LoadInWeirWithoutBypass = 1
+        Dim calc As New PDrMain
+        calc.PDropCalc(False, t, p, r)
+        Dim dblMetric As Double = t.VapRateM3S / p.OpenAreaM2 * Math.Sqrt(t.VapDensKgM3)
+        Assert.True(dblMetric > 0)
+        Assert.Equal(1.0, r.FSValveMS / dblMetric, 4)
+    End Sub
+
 #End Region
 
 #Region " PDrBkup "

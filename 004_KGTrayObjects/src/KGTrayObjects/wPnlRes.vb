@@ -522,12 +522,12 @@ Partial Public Class wPnlRes
 
     Public Property FSValveFtS() As Double
         Get
-            Return mFSValve / 60
+            Return mFSValve / (Me.mUConv.MtoFtCFac * Sqrt(Me.mUConv.KgM3toLbFt3CFac))
         End Get
         Set(value As Double)
-            ' The setter multiplies by 60 and the getter divides by 60, so a value set here reads
-            ' back unchanged.
-            mFSValve = Value * 60
+            ' ft/s times the root of lb/ft3 is held as m/s times the root of kg/m3, the basis
+            ' FSValveMS returns and FSValve converts for display.
+            mFSValve = Value * Me.mUConv.MtoFtCFac * Sqrt(Me.mUConv.KgM3toLbFt3CFac)
         End Set
     End Property
 
