@@ -76,6 +76,17 @@ Public Class KGTrayObjectsTests
         Assert.Equal(0.08, dcm.ClearanceM)
     End Sub
 
+    ''' <summary>A Nye ratio that is not user-set is 1 plus the insert's share of the active area.</summary>
+    <Fact>
+    Public Sub NyeRatio_FollowsInsertShareOfActiveArea()
+        Dim uc As New VelteRio.UConv
+        Dim pnl As New Panel
+        pnl.SetGrossActiveAreaM2 = 2
+        pnl.EffNyeInsertAreaSqFt = 0.2 / uc.M2toFt2CFac
+        Assert.False(pnl.isNyeRatioF)
+        Assert.Equal(1.1, pnl.NyeRatio, 9)
+    End Sub
+
     ''' <summary>Downcomer defaults given in inches come back in metres.</summary>
     <Fact>
     Public Sub DowncomerDefaults_InchesGiveMetres()

@@ -60,8 +60,8 @@ Partial Public Class Panel
     Public ReadOnly Property NyeRatio() As Double
         Get
             ' When the mvarNyeRatio.IsFixed flag is set the stored mvarNyeRatio.Value value is returned as it is; otherwise the
-            ' ratio is worked out from the two members on each read.
-            Return If(mvarNyeRatio.IsFixed, mvarNyeRatio.Value, EffNyeInsertAreaM2 + rtNyeInserttoAA)
+            ' ratio is worked out on each read as 1 plus the insert's share of the active area.
+            Return If(mvarNyeRatio.IsFixed, mvarNyeRatio.Value, 1 + rtNyeInserttoAA)
         End Get
     End Property
 
