@@ -326,8 +326,8 @@ Partial Public Class clsQinfo
         ' Rows are grouped by quote, then revision, then tower, with cases innermost. A quote is
         ' identified by file name when the row has one, otherwise by quote number. Within each
         ' group the criterion picks which row comes next. intNoOfQuotes receives the number of
-        ' quote groups, not rows: it is set by the first quote pass that places nothing, and the
-        ' last pass, one past intMax, always places nothing.
+        ' lines placed, which AddCase takes as the next free row: it is set by the first quote
+        ' pass that places nothing, and the last pass, one past intMax, always places nothing.
         For intNewQuote = 0 To intMax + 1
             For intNewTower = 0 To intMax
                 For intNewRev = 0 To intMax
@@ -631,7 +631,7 @@ Partial Public Class clsQinfo
             Next
 
             If Not isNewQuote Then
-                intNoOfQuotes = intNewQuote
+                intNoOfQuotes = intNewFile + 1
                 Exit For
             End If
             isNewQuote = False

@@ -56,6 +56,24 @@ Public Class AlleRioTests
     End Sub
 
     <Fact>
+    Public Sub CaseAddedAfterSortOfAMultiCaseQuoteKeepsEveryLine()
+        Dim q As clsQinfo = NewTable()
+        Dim n As Short
+        q.SortQuotes(5, n)
+        q.AddCase(0, "TRAY", "Case2", n)
+        q.SortQuotes(5, n)
+        Assert.Equal(CShort(4), n)
+        q.AddCase(0, "TRAY", "Case3", n)
+        Dim strCases As New List(Of String)
+        For i As Short = 0 To 2
+            Assert.Equal("c.kgt", q.TxFileName(q(i)))
+            strCases.Add(q.CaseName(q(i)))
+        Next
+        strCases.Sort()
+        Assert.Equal("Case1,Case2,Case3", String.Join(",", strCases))
+    End Sub
+
+    <Fact>
     Public Sub QuoteDesignNamesCommentsAndOrder()
         Dim q As New Quote()
         q.isDesignUsedInOtherCases("D1") = True
