@@ -711,7 +711,7 @@ Partial Public Class clsQinfo
         SortLPointer(intNoOfQuotes) = intCaseLineIndex + 1
         SortQPointer(intCaseLineIndex + 1) = intNoOfQuotes
 
-        CopyQInfo(intCaseLineIndex, intNoOfQuotes)
+        CopyQInfo(SortQPointer(intCaseLineIndex), intNoOfQuotes)
         QLine(intNoOfQuotes).EquipType = strEquipType
         QLine(intNoOfQuotes).CaseName = strNewCaseName
         If strNewTowerName <> "" Then

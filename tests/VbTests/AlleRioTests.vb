@@ -74,6 +74,16 @@ Public Class AlleRioTests
     End Sub
 
     <Fact>
+    Public Sub CaseAddedAfterSortCopiesTheLineItFollows()
+        Dim q As clsQinfo = NewTable()
+        Dim n As Short
+        q.SortQuotes(10, n)
+        q.AddCase(0, "TRAY", "Case2", n)
+        Assert.Equal("a.kgt,a.kgt,b.kgt", Order(q))
+        Assert.Equal("Charlie", q.Customer(q(1)))
+    End Sub
+
+    <Fact>
     Public Sub QuoteDesignNamesCommentsAndOrder()
         Dim q As New Quote()
         q.isDesignUsedInOtherCases("D1") = True
