@@ -145,10 +145,6 @@ namespace DalroTia
                     mfrmTrayDesignXL.cboTrayType.Items.Clear();
                     mfrmTrayDesignXL.cboTrayType.Items.Add("VALVE");
                     mfrmTrayDesignXL.cboTrayType.Items.Add("SIEVE");
-                    // SelectedIndex is set while only VALVE and SIEVE are in the list.
-                    // intDesTrayIndex must therefore be 0 or 1 here, even when the extra tray
-                    // types are about to be added.
-                    mfrmTrayDesignXL.cboTrayType.SelectedIndex = TrayStd.intDesTrayIndex;
                     if (isTrayDesignOK)
                     {
                         mfrmTrayDesignXL.cboTrayType.Items.Add("TRITON®");
@@ -157,6 +153,9 @@ namespace DalroTia
                     }
                     else
                         RemoveTrayResults();
+                    // The tray type is selected once the HP types are in the list: the HP tray
+                    // chosen while they are offered, else the standard tray's VALVE or SIEVE.
+                    mfrmTrayDesignXL.cboTrayType.SelectedIndex = isTrayDesignOK && isHPTChosen ? mintTrayTypeIndex : TrayStd.intDesTrayIndex;
 
                     mfrmTrayDesignXL.cmdResults.Enabled = isTrayDesignOK;
                     mfrmTrayDesignXL.mnuWindowTrayResults.Enabled = isTrayDesignOK;
@@ -168,7 +167,6 @@ namespace DalroTia
                     mfrmTrayDesign.cboTrayType.Items.Clear();
                     mfrmTrayDesign.cboTrayType.Items.Add("VALVE");
                     mfrmTrayDesign.cboTrayType.Items.Add("SIEVE");
-                    mfrmTrayDesign.cboTrayType.SelectedIndex = TrayStd.intDesTrayIndex;
                     if (isTrayDesignOK)
                     {
                         mfrmTrayDesign.cboTrayType.Items.Add("TRITON®");
@@ -177,6 +175,7 @@ namespace DalroTia
                     }
                     else
                         RemoveTrayResults();
+                    mfrmTrayDesign.cboTrayType.SelectedIndex = isTrayDesignOK && isHPTChosen ? mintTrayTypeIndex : TrayStd.intDesTrayIndex;
 
                     mfrmTrayDesign.cmdResults.Enabled = isTrayDesignOK;
                     mfrmTrayDesign.mnuWindowTrayResults.Enabled = isTrayDesignOK;

@@ -19,7 +19,7 @@ namespace CsTests
         private readonly string strFolder = Path.Combine(Path.GetTempPath(), "traydesign-" + Guid.NewGuid().ToString("N"));
         private string strFile => Path.Combine(strFolder, "case.kgt");
 
-        private LoadingsMain Open()
+        private LoadingsMain Open(bool isLargeFonts = false)
         {
             if (!File.Exists(strFile))
             {
@@ -29,9 +29,9 @@ namespace CsTests
                     "STNX = 25", "$ENDZONE", "$OUT", "$ENDF" };
                 File.WriteAllLines(strFile, strLines.Select(s => "\"" + s + "\""));
             }
-            LoadingsMain lm = new LoadingsMain { mGlobalInfo = new GlobalInfo { strActiveFileName = strFile, strVersionNumber = "5.4" } };
+            LoadingsMain lm = new LoadingsMain { mGlobalInfo = new GlobalInfo { strActiveFileName = strFile, strVersionNumber = "5.4", isLargeFonts = isLargeFonts } };
             lm.InitializeMain(strFolder);
-            frmLoads.Menu.MenuItems.Cast<MenuItem>().SelectMany(m => m.MenuItems.Cast<MenuItem>()).First(m => m.Name == "mnuWindowTrayDesign").PerformClick();
+            (isLargeFonts ? Application.OpenForms.OfType<LoadsForm>().Last() : frmLoads).Menu.MenuItems.Cast<MenuItem>().SelectMany(m => m.MenuItems.Cast<MenuItem>()).First(m => m.Name == "mnuWindowTrayDesign").PerformClick();
             Application.DoEvents();
             return lm;
         }
@@ -43,9 +43,9 @@ namespace CsTests
         /// <summary>
         /// Types a value into a box of the design screen and leaves it, as a user does.
         /// </summary>
-        private static void Type(string strBox, string strText)
+        private static void Type(string strBox, string strText, Form frm = null)
         {
-            TextBox txt = (TextBox)frmDesign.Controls.Find(strBox, true)[0];
+            TextBox txt = (TextBox)(frm ?? frmDesign).Controls.Find(strBox, true)[0];
             txt.Focus();
             typeof(Control).GetMethod("OnKeyPress", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(txt, new object[] { new KeyPressEventArgs(strText[0]) });
             txt.Text = strText;
@@ -106,6 +106,31 @@ namespace CsTests
             frmDesign.cmdClose.PerformClick();
             Assert.False(frmDesign.Visible);
             Assert.True(frmLoads.Visible);
+        }
+
+        /// <summary>
+        /// A TRITON tray picked on the design screen, in either font size, is still the one shown
+        /// there once the packing screen has reset the menus.
+        /// </summary>
+        [Theory]
+        [InlineData(false)]
+        [InlineData(true)]
+        public void AnHPTrayPickedStaysShownWhenTheMenusAreReset(bool isLargeFonts)
+        {
+            LoadingsMain lm = Open(isLargeFonts);
+            Form frm = Application.OpenForms.Cast<Form>().Last(f => f.Visible && (f is EvviVio.frmTrayDesign || f is EvviVio.frmTrayDesignXL));
+            ComboBox Combo(string strName) => (ComboBox)frm.Controls.Find(strName, true)[0];
+            Type("txtTray0", "2", frm);
+            Type("txtTray5", "0.6", frm);
+            Combo("cboPasses").SelectedIndex = 0;
+            Combo("cboValveType").SelectedIndex = 1;
+            foreach (var (strBox, strText) in new[] { ("txtDcmSide0", "0.3"), ("txtDcmSide1", "0.3"), ("txtDcmSide7", "1.4"), ("txtDcmSide2", "0.05") })
+                Type(strBox, strText, frm);
+            Assert.Equal(5, Combo("cboTrayType").Items.Count);
+            // Rating the HP tray stops in the hidden-value stand-in (README), after it is chosen.
+            Assert.Throws<IndexOutOfRangeException>(() => Combo("cboTrayType").SelectedIndex = 2);
+            typeof(LoadingsMain).GetMethod("ActivatePackings", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(lm, null);
+            Assert.Equal("TRITON®", Combo("cboTrayType").Text);
         }
 
         [Fact]
