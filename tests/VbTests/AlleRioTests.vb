@@ -56,7 +56,7 @@ Public Class AlleRioTests
     End Sub
 
     <Fact>
-    Public Sub CaseAddedAfterSortOfAMultiCaseQuoteKeepsEveryLine()
+    Public Sub CaseAddedAfterASortKeepsEveryLineAndCopiesTheLineItFollows()
         Dim q As clsQinfo = NewTable()
         Dim n As Short
         q.SortQuotes(5, n)
@@ -71,12 +71,9 @@ Public Class AlleRioTests
         Next
         strCases.Sort()
         Assert.Equal("Case1,Case2,Case3", String.Join(",", strCases))
-    End Sub
 
-    <Fact>
-    Public Sub CaseAddedAfterSortCopiesTheLineItFollows()
-        Dim q As clsQinfo = NewTable()
-        Dim n As Short
+        ' The new case copies the line it follows in the sorted list.
+        q = NewTable()
         q.SortQuotes(10, n)
         q.AddCase(0, "TRAY", "Case2", n)
         Assert.Equal("a.kgt,a.kgt,b.kgt", Order(q))
