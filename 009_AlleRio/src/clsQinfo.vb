@@ -889,6 +889,7 @@ Partial Public Class clsQinfo
         intQuoteLineIndex = SortQPointer(intCaseLineIndex)
 
         SetCustomer(intQuoteLineIndex, strCustomer)
+        SetCustomerReference(intQuoteLineIndex, strCustomerReference)
         SetEndUser(intQuoteLineIndex, strUser)
         SetOrder(intQuoteLineIndex, strOrder)
         SetQuoteNumber(intQuoteLineIndex, strNewQuoteNumber)

@@ -47,6 +47,8 @@ Public Class AlleRioTests
         Assert.Equal(q.TxFileName(0), q.TxFileName(3))
         q.DeleteCase(q.SortLIndex(3), n)
         Assert.Equal(CShort(3), n)
+        q.ModifyInfo(0, "Delta", "R7", "", "", "Q3", "0", "", "", "", "")
+        Assert.Equal("R7", q.CustomerReference(q(0)))
 
         q = NewTable()
         q.SortQuotes(10, n)
