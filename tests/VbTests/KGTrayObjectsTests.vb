@@ -87,6 +87,15 @@ Public Class KGTrayObjectsTests
         Assert.Equal(1.1, pnl.NyeRatio, 9)
     End Sub
 
+    ''' <summary>The open area under the plate is given as a percentage of the panel's open area.</summary>
+    <Fact>
+    Public Sub PctPlateOpenArea_IsShareOfOpenArea()
+        Dim pnl As New Panel
+        pnl.SetOpenAreaM2 = 0.4
+        pnl.OpenAreaUnderPlateM2 = 0.1
+        Assert.Equal(25.0, pnl.PctPlateOpenArea, 9)
+    End Sub
+
     ''' <summary>Downcomer defaults given in inches come back in metres.</summary>
     <Fact>
     Public Sub DowncomerDefaults_InchesGiveMetres()

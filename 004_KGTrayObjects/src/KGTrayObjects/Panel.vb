@@ -454,9 +454,9 @@ Partial Public Class Panel
   Public ReadOnly Property PctPlateOpenArea() As Double
     Get
       ' Guards against division by zero. For example, 0.1 m² under the plate and 0.4 m² open gives
-      ' 50 * 0.1 / 0.4 = 12.5.
+      ' 100 * 0.1 / 0.4 = 25.
       If (Me.OpenAreaM2 > 0) Then
-        PctPlateOpenArea = 50.0# * Me.OpenAreaUnderPlateM2 / Me.OpenAreaM2
+        PctPlateOpenArea = 100.0# * Me.OpenAreaUnderPlateM2 / Me.OpenAreaM2
       Else
         PctPlateOpenArea = 0
       End If
