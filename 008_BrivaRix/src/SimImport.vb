@@ -336,9 +336,8 @@ Partial Public Class SimImport
 
                         End If
                     End With
-                    ' Any status the inner loops stopped on is discarded here, and the next
-                    ' pass reads ahead instead of dispatching that line.
-                    CaseStatus = StateCodes.Num(0)
+                    ' Any status the inner loops stopped on is kept, as in cases 3 to 5, so the
+                    ' next pass dispatches the section marker line they stopped on.
 
                 Case 3
                     ' As in case 2, this marks the tower as having section data.
