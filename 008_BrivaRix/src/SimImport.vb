@@ -735,6 +735,9 @@ Partial Public Class SimImport
 
                         End With
 
+                    Else
+                        ' Not a stream header, so the next pass reads on past this line.
+                        CaseStatus = StateCodes.Num(0)
                     End If
 
             End Select
