@@ -42,6 +42,7 @@ Public Class FeedCoalescerTests
             Assert.Equal(par.VapVolRateM3Hr(z) / 3600 / (Math.PI / 4 * par.OutletNozzleDiaM(z) ^ 2), par.OutletVapVelocityMS(z, False, False), 6)
             Assert.Equal((5000.0 * (z + 1) + 8000) / (1000.0 * (z + 1) + 10), par.AvgFeedDensityKgM3(z, False, False), 6)
             Assert.Equal(par.AvgFeedDensityKgM3(z, False, False) * dblVel ^ 2, par.FeedMomentumKgMS2(z, False, False), 6)
+            Assert.Equal(800 * par.OutletLiqVelocityMS(z, False, False) ^ 2, par.LiqOutMomentumKgMS2(z, False, False), 6)
             Assert.True(par.InletNozzleDPMmHg(z, False, False) > 0 And par.OutletNozzleDPMmHg(z, False, False) > 0)
             Assert.InRange(par.EntrainmentFraction(z, False, False), 0.0, 1.0)
             ' The device follows the momentum bands 225 / 1400 / 4500 and never steps back.

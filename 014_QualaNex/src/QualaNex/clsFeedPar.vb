@@ -520,7 +520,7 @@ Partial Public Class clsFeedPar
 #Region " Inlet Device and Deentrainment Zone "
     Public ReadOnly Property LiqOutMomentumKgMS2(ByVal intIndex As Int16, ByVal isMin As Boolean, ByVal isMax As Boolean) As Double
         Get
-            LiqOutMomentumKgMS2 = (AvgFeedDensityKgM3(intIndex, isMin, isMax)) * (OutletLiqVelocityMS(intIndex, isMin, isMax)) ^ 2
+            LiqOutMomentumKgMS2 = LiqDensKgM3(intIndex) * (OutletLiqVelocityMS(intIndex, isMin, isMax)) ^ 2
         End Get
     End Property
     Public ReadOnly Property LiqOutMomentum(ByVal intIndex As Int16, ByVal isMin As Boolean, ByVal isMax As Boolean) As Double
