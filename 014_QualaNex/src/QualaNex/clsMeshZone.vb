@@ -189,7 +189,7 @@ Partial Public Class clsMeshZone
         Get
             ' This is rounded to two decimals by a trip through text, so it may differ slightly
             ' from the unrounded per-mm value times 25.4.
-            Return Val(Format$((NoOfLayersOfMeshPMMThickness * 1000 * mUConv.MtoInCFac), "####.00"))
+            Return CDbl(Format$((NoOfLayersOfMeshPMMThickness * 1000 * mUConv.MtoInCFac), "####.00"))
         End Get
     End Property
 
