@@ -255,7 +255,7 @@ Partial Public Class FeedPipe
                 WrapTotalHoleAreaM2 = _pipeRecords(intDIndex).WallHeight
             ElseIf isSlots(intDIndex) Then
                 WrapTotalHoleAreaM2 = intNumOfHolesOrSlots(intDIndex, intSplitIndex) * RefinedSlotAreaM2(intDIndex)
-            ElseIf _pipeRecords(ConstantLookup.agu(2)).TroughFlag Then
+            ElseIf _pipeRecords(intDIndex).TroughFlag Then
                 WrapTotalHoleAreaM2 = _pipeRecords(intDIndex).WallHeight / ConstantLookup.agy(69)
             Else
                 ' Holes are sized as n * Pi * agy(602) * wrap diameter * hole diameter. Both
