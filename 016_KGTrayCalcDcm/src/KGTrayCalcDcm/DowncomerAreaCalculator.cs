@@ -96,11 +96,11 @@ namespace KGTrayCalcDcm
                             }
                             break;
                         case 2:
-                            centerDistance = wuDcm.BtmCtoWDistFt + index * widthStep * (wuDcm.TopCtoWDistFt - wuDcm.BtmCtoWDistFt) / taperLength;
+                            centerDistance = wuDcm.BtmCtoWDistFt + index * sliceHeight * (wuDcm.TopCtoWDistFt - wuDcm.BtmCtoWDistFt) / taperLength;
                             area += sliceHeight * (clsTray.SgmAreaCalc(diameterM, centerDistance + TrayConstants.q(36) * sliceWidth, wallWidthM) - clsTray.SgmAreaCalc(diameterM, centerDistance - TrayConstants.q(36) * sliceWidth, wallWidthM));
                             break;
                         case 4:
-                            centerDistance = wuDcm.BtmCtoWDistFt + index * widthStep * (wuDcm.TopCtoWDistFt - wuDcm.BtmCtoWDistFt) / taperLength;
+                            centerDistance = wuDcm.BtmCtoWDistFt + index * sliceHeight * (wuDcm.TopCtoWDistFt - wuDcm.BtmCtoWDistFt) / taperLength;
                             area += sliceHeight * (clsTray.SgmAreaCalc(diameterM, centerDistance + TrayConstants.q(36) * sliceWidth, wallWidthM) - clsTray.SgmAreaCalc(diameterM, centerDistance - TrayConstants.q(36) * sliceWidth, wallWidthM));
                             break;
                     }
