@@ -93,6 +93,18 @@ Public Class TrayDesignTests
         End With
     End Sub
 
+    <Fact>
+    Public Sub EnteredPitchIsFixedAndReleasesTheUnitCount()
+        ' A valve tray whose unit count was given: an entered pitch is fixed and frees the count,
+        ' so the pitch drives it.
+        Dim tray As TrDTray = NewTray()
+        Assert.True(tray.isUnitsF)
+        tray.PitchIn = 3
+        Assert.True(tray.isPitchF)
+        Assert.Equal(3.0, tray.PitchIn, 9)
+        Assert.False(tray.isUnitsF)
+    End Sub
+
 #Region "Downcomer seal types"
 
     <Fact>

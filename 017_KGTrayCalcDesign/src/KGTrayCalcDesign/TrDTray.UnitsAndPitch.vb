@@ -156,15 +156,15 @@ Partial Public Class TrDTray
                 _netRiseSetting.ZoneLoad = Value * _unitConverter.MtoInCFac
                 _netRiseSetting.IsFlagged = True
 
-                ' For dual-flow trays, a new pitch also flags the unit-count and density settings
-                ' as well as the pitch setting.
-                If isDualflowTray Then
-                    If (isFixedValves() = True) Or (isFixedValves() And isNetRiseF) Then
-                        _fixedValveSetting.IsFlagged = True
-                        CapSizeDim.IsFlagged = True
+                ' A new pitch releases the unit-count and density settings, so the pitch drives
+                ' the count. Dual-flow trays keep their flags, as in PitchFPIn.
+                If isDualflowTray = False Then
+                    If (isFixedValves() = False) Or (isFixedValves() And isNetRiseF) Then
+                        _fixedValveSetting.IsFlagged = False
+                        CapSizeDim.IsFlagged = False
                     End If
-                    _panelSettingX.IsFlagged = True
-                    _unitsOverride.IsFlagged = True
+                    _panelSettingX.IsFlagged = False
+                    _unitsOverride.IsFlagged = False
                 End If
 
             Else
