@@ -337,7 +337,8 @@ Partial Public Class TrDTray
                         End If
                     End If
                 End If
-                ' A fixed density keeps the zone value and is not rederived from the count.
+                ' The density was already rederived from the count above, as ApplyDesignToPanel
+                ' does; only a panel's own fixed density is kept, as SetUnitsDensFP skips it.
                 If isDensFixed = False Then .SetUnitsDensFP = .UnitsFP / grossArea
                 ' Open area and percent are rebuilt from the final unit counts, so the stored
                 ' values match the counts rather than the entered area.
