@@ -122,6 +122,32 @@ Public Class TrayDesignTests
         Assert.True(tray.DcmSide.isSFTrays3T)
     End Sub
 
+    <Fact>
+    Public Sub LouvresOfAnMFCenterDowncomerMakeUpItsFixedEscapeArea()
+        ' A two-pass tray with MF devices, whose center downcomer has a fixed escape area, hole
+        ' count and zero front-wall clearance: the louvres take what the holes leave, so the
+        ' escape area comes back as given, to within one louvre.
+        Dim tray As New TrDTray
+        tray.intPasses = 2
+        tray.TowerDiameterM = 2
+        For Each dcm As Downcomer In {tray.DcmSide, tray.DcmCenter}
+            dcm.isSFrTrays = True
+            dcm.SetintSFType = 6
+        Next
+        With tray.DcmCenter
+            .BtmWdtM = 0.3
+            .CenterHoleDiaM = 0.025
+            .EscAreaM2 = 0.05
+            .NoOfCLHolesSet = 10
+            .isNoOfCLHolesF = True
+            .isFWClearanceF = True
+        End With
+        tray.PanelA.LouvreDiaM = 0.02
+        GetType(TrDTray).GetMethod("CalculateDowncomerArea", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing,
+                                   {GetType(Downcomer).MakeByRefType, GetType(Short)}, Nothing).Invoke(tray, New Object() {tray.DcmCenter, 1S})
+        Assert.Equal(0.05, tray.DcmCenter.EscAreaM2, 3)
+    End Sub
+
 #End Region
 
     <Fact>

@@ -228,7 +228,7 @@ Partial Public Class TrDTray
                             ' marked too few.
                             If (holeArea < clHolesTargetArea) Then dcm.isCLHolesLow = True
 
-                            If ((dcm.isSFTraysWithMF = False) And (dcm.isCLHolesHigh = False) And (dcm.isCLHolesLow = False) And (isLouvresFixed = False)) Then
+                            If ((dcm.isSFTraysWithMF) And (dcm.isCLHolesHigh = False) And (dcm.isCLHolesLow = False) And (isLouvresFixed = False)) Then
                                 louvreArea = (targetArea - (holeArea / 3))
                                 louvresCount = Round((louvreArea / pnlO.LouvreAreaM2(intPlateHoleType)))
                             End If
