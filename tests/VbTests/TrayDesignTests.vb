@@ -123,6 +123,20 @@ Public Class TrayDesignTests
     End Sub
 
     <Fact>
+    Public Sub NewSealTypeReachesTheOffCenterDowncomersOfAThreePassTray()
+        ' A three-pass tray has no center downcomer; its off-center pair carries MF devices too.
+        Dim tray As New TrDTray
+        tray.intPasses = 3
+        For Each dcm As Downcomer In {tray.DcmSide, tray.DcmOffCenterToC, tray.DcmOffCenterToS}
+            dcm.isSFrTrays = True
+            dcm.SetintSFType = 6
+        Next
+        tray.UpdateSFTypes(0, 5)
+        Assert.True(tray.DcmOffCenterToC.isSFTrays3T)
+        Assert.True(tray.DcmOffCenterToS.isSFTrays3T)
+    End Sub
+
+    <Fact>
     Public Sub LouvresOfAnMFCenterDowncomerMakeUpItsFixedEscapeArea()
         ' A two-pass tray with MF devices, whose center downcomer has a fixed escape area, hole
         ' count and zero front-wall clearance: the louvres take what the holes leave, so the

@@ -141,8 +141,7 @@ Partial Public Class TrDTray
             End If
         Else
             ' Only downcomers that already carry MF or 3T devices take the new type, and each pair
-            ' follows its first member. Beyond the side downcomer, nothing changes here without a
-            ' center downcomer.
+            ' follows its first member. The downcomers checked are those of the remove branch.
             If CenterDowncomer.isSFTraysWithMF Or CenterDowncomer.isSFTrays3T Then
                 CenterDowncomer.SetintSFType = intNewType
             End If
@@ -150,17 +149,17 @@ Partial Public Class TrDTray
                 If CenterDowncomer2.isSFTraysWithMF Or CenterDowncomer2.isSFTrays3T Then
                     CenterDowncomer2.SetintSFType = intNewType
                 End If
-                If _trayType > 2 Then
-                    If Downcomer.isSFTraysWithMF Or Downcomer.isSFTrays3T Then
-                        Downcomer.SetintSFType = intNewType
-                        SecondaryDowncomer.SetintSFType = intNewType
-                    End If
+            End If
+            If _trayType > 2 Then
+                If Downcomer.isSFTraysWithMF Or Downcomer.isSFTrays3T Then
+                    Downcomer.SetintSFType = intNewType
+                    SecondaryDowncomer.SetintSFType = intNewType
                 End If
-                If _trayType > 4 Then
-                    If LeftDowncomer.isSFTraysWithMF Or LeftDowncomer.isSFTrays3T Then
-                        LeftDowncomer.SetintSFType = intNewType
-                        FourthDowncomer.SetintSFType = intNewType
-                    End If
+            End If
+            If _trayType > 4 Then
+                If LeftDowncomer.isSFTraysWithMF Or LeftDowncomer.isSFTrays3T Then
+                    LeftDowncomer.SetintSFType = intNewType
+                    FourthDowncomer.SetintSFType = intNewType
                 End If
             End If
         End If
