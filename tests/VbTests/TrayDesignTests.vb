@@ -107,33 +107,24 @@ Public Class TrayDesignTests
 
 #Region "Downcomer seal types"
 
-    <Fact>
-    Public Sub NewSealTypeReachesTheSideDowncomer()
-        ' A two-pass SUPERFRAC tray whose side and center downcomers both carry MF devices: a new
-        ' 3T type reaches both of them.
+    <Theory>
+    <InlineData(2S)>
+    <InlineData(3S)>
+    Public Sub NewSealTypeReachesEveryDowncomerCarryingMF(ByVal intPasses As Short)
+        ' A two-pass SUPERFRAC tray whose side and center downcomers carry MF devices, and a
+        ' three-pass one, with no center downcomer, whose side and off-center pair do: a new 3T
+        ' type reaches each of them.
         Dim tray As New TrDTray
-        tray.intPasses = 2
-        For Each dcm As Downcomer In {tray.DcmSide, tray.DcmCenter}
+        tray.intPasses = intPasses
+        Dim dcms() As Downcomer = If(intPasses = 2, {tray.DcmSide, tray.DcmCenter}, {tray.DcmSide, tray.DcmOffCenterToC, tray.DcmOffCenterToS})
+        For Each dcm As Downcomer In dcms
             dcm.isSFrTrays = True
             dcm.SetintSFType = 6
         Next
         tray.UpdateSFTypes(0, 5)
-        Assert.True(tray.DcmCenter.isSFTrays3T)
-        Assert.True(tray.DcmSide.isSFTrays3T)
-    End Sub
-
-    <Fact>
-    Public Sub NewSealTypeReachesTheOffCenterDowncomersOfAThreePassTray()
-        ' A three-pass tray has no center downcomer; its off-center pair carries MF devices too.
-        Dim tray As New TrDTray
-        tray.intPasses = 3
-        For Each dcm As Downcomer In {tray.DcmSide, tray.DcmOffCenterToC, tray.DcmOffCenterToS}
-            dcm.isSFrTrays = True
-            dcm.SetintSFType = 6
+        For Each dcm As Downcomer In dcms
+            Assert.True(dcm.isSFTrays3T)
         Next
-        tray.UpdateSFTypes(0, 5)
-        Assert.True(tray.DcmOffCenterToC.isSFTrays3T)
-        Assert.True(tray.DcmOffCenterToS.isSFTrays3T)
     End Sub
 
     <Fact>
