@@ -76,21 +76,19 @@ Public Class KGTrayObjectsTests
         Assert.Equal(0.08, dcm.ClearanceM)
     End Sub
 
-    ''' <summary>A Nye ratio that is not user-set is 1 plus the insert's share of the active area.</summary>
+    ''' <summary>
+    ''' Ratios taken from a panel's areas: a Nye ratio that is not user-set is 1 plus the insert's
+    ''' share of the active area, and the open area under the plate is a percentage of the
+    ''' panel's open area.
+    ''' </summary>
     <Fact>
-    Public Sub NyeRatio_FollowsInsertShareOfActiveArea()
+    Public Sub AreaRatios_FollowTheirAreas()
         Dim uc As New VelteRio.UConv
         Dim pnl As New Panel
         pnl.SetGrossActiveAreaM2 = 2
         pnl.EffNyeInsertAreaSqFt = 0.2 / uc.M2toFt2CFac
         Assert.False(pnl.isNyeRatioF)
         Assert.Equal(1.1, pnl.NyeRatio, 9)
-    End Sub
-
-    ''' <summary>The open area under the plate is given as a percentage of the panel's open area.</summary>
-    <Fact>
-    Public Sub PctPlateOpenArea_IsShareOfOpenArea()
-        Dim pnl As New Panel
         pnl.SetOpenAreaM2 = 0.4
         pnl.OpenAreaUnderPlateM2 = 0.1
         Assert.Equal(25.0, pnl.PctPlateOpenArea, 9)
